@@ -1,0 +1,2 @@
+Partial Module MDL_BUFR_Tables
+End Module

@@ -1,0 +1,51 @@
+Partial Class MetarFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents comboRVR1changeVis2 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRVR1maxVis As System.Windows.Forms.TextBox
+    Friend WithEvents txtRVR1minVis As System.Windows.Forms.TextBox
+    Friend WithEvents comboRVR1minVis As System.Windows.Forms.ComboBox
+    Friend WithEvents comboRVR1changeVis As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRVR1meanVis As System.Windows.Forms.TextBox
+    Friend WithEvents comboRVR1parallel As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRVR1band As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents chkShowRVR As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWindshrAll As System.Windows.Forms.CheckBox
+    Friend WithEvents txtWSband1 As System.Windows.Forms.TextBox
+    Friend WithEvents comboSeaState As System.Windows.Forms.ComboBox
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents txtSeaTemp As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents txtBandNumber As System.Windows.Forms.TextBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents comboBandSurface As System.Windows.Forms.ComboBox
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents comboBandPolutionExt As System.Windows.Forms.ComboBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents chkBandPolution As System.Windows.Forms.CheckBox
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents chkBandSnow As System.Windows.Forms.CheckBox
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents radioSpeci As System.Windows.Forms.RadioButton
+    Friend WithEvents radioMetarHalf As System.Windows.Forms.RadioButton
+    Friend WithEvents radioMetar As System.Windows.Forms.RadioButton
+    Friend WithEvents btnReport As System.Windows.Forms.Button
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents txtRVR4band As System.Windows.Forms.TextBox
+    Friend WithEvents comboRVR4parallel As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRVR4meanVis As System.Windows.Forms.TextBox
+    Friend WithEvents comboRVR4changeVis As System.Windows.Forms.ComboBox
+    Friend WithEvents comboRVR4minVis As System.Windows.Forms.ComboBox
+    Friend WithEvents txtRVR4minVis As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,62 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents gboxChanList As System.Windows.Forms.GroupBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents DGRD As System.Windows.Forms.DataGridView
+    Friend WithEvents tabShow As System.Windows.Forms.TabPage
+    Friend WithEvents SplitContainer9 As System.Windows.Forms.SplitContainer
+    Friend WithEvents chbZoom As System.Windows.Forms.CheckBox
+    Friend WithEvents gaugepanel As clsGaugePanel.GaugePanel
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents lblIP As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblPort As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsLogOut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuSystem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubSpace2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubLogOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSpace1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDatalogger As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubStation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubAddStation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubeditStation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubVoiceAlarm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator35 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubUsers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSpace2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuStandardReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubMetar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubClimat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWindANDIMportantP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator32 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubAboutSystem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator38 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubSettingStandard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubSentSynMet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReports As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubPressureTemperature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubReportByDateTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmnuReportBySensor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubReportByMonth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSubReportByYear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator42 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator40 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator41 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubBouy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator43 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tssUsername As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator44 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator45 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator46 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmnuServiceSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSubMonthlyShamsi As System.Windows.Forms.ToolStripMenuItem
+
+End Class

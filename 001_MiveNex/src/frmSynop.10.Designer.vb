@@ -1,0 +1,51 @@
+Partial Class frmSynop
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents comboCH As System.Windows.Forms.ComboBox
+    Friend WithEvents txtMaxTemperature As System.Windows.Forms.TextBox
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents txtQFE_COR As System.Windows.Forms.TextBox
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents txtAssignetTemp As System.Windows.Forms.TextBox
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents txtReadPressure As System.Windows.Forms.TextBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents txtReflectedRad As System.Windows.Forms.TextBox
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents grRad2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents pnlSnow As System.Windows.Forms.Panel
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents combo8CH As System.Windows.Forms.ComboBox
+    Friend WithEvents combo8CM As System.Windows.Forms.ComboBox
+    Friend WithEvents combo8CL As System.Windows.Forms.ComboBox
+    Friend WithEvents combo8Nh As System.Windows.Forms.ComboBox
+    Friend WithEvents txtCL1 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents chkCoastal As System.Windows.Forms.CheckBox
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents chkCOR As System.Windows.Forms.CheckBox
+    Friend WithEvents btnSendSyn As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents btnSynop As System.Windows.Forms.Button
+    Friend WithEvents radio4 As System.Windows.Forms.RadioButton
+    Friend WithEvents radio3 As System.Windows.Forms.RadioButton
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents lblupdateDateTime As System.Windows.Forms.Label
+    Friend WithEvents Label133 As System.Windows.Forms.Label
+    Friend WithEvents comboCOR As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPressure3h As System.Windows.Forms.TextBox
+    Friend WithEvents chbxBufr As System.Windows.Forms.CheckBox
+    Friend WithEvents btnSnowFresh As System.Windows.Forms.Button
+    Friend WithEvents chbxSending As System.Windows.Forms.CheckBox
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+End Class
