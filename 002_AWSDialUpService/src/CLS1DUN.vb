@@ -327,7 +327,7 @@ Public Class CLS_DUN
         lpdwSize As Integer) As Integer
     End Function
     <DllImport("rasapi32.dll", CharSet:=CharSet.Ansi)> _
-    Public Shared Function RasSetEntryProperties(ByVal lpszPhonebook As String, ByVal lpszEntry As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpRasEntry As String, ByVal dwEntryInfoSize As UInteger, _
+    Public Shared Function RasSetEntryProperties(ByVal lpszPhonebook As String, ByVal lpszEntry As String, ByVal lpRasEntry As Byte(), ByVal dwEntryInfoSize As UInteger, _
                                                  <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpbDeviceInfo As String, ByVal dwDeviceInfoSize As UInteger) As UInteger
     End Function
 
@@ -409,9 +409,8 @@ Public Class CLS_DUN
         lpRasEntry.dwfOptions = RasEntryOptions.RASEO_SpecificNameServers Or RasEntryOptions.RASEO_IpHeaderCompression Or RasEntryOptions.RASEO_RemoteDefaultGateway Or RasEntryOptions.RASEO_SwCompression Or RasEntryOptions.RASEO_PreviewUserPw Or RasEntryOptions.RASEO_ShowDialingProgress
         lpRasEntry.szLocalPhoneNumber = PhoneNumber
 
-        ' The structure is marshalled to unmanaged memory and copied out as bytes. Each byte then
-        ' becomes one character of a string, because RasSetEntryProperties takes the entry as a VB
-        ' by-ref string.
+        ' The structure is marshalled to unmanaged memory and copied out as bytes, which go to
+        ' RasSetEntryProperties as they are: as a string they would end at the first zero byte.
         nPtr = System.Runtime.InteropServices.Marshal.AllocHGlobal(lpdwSize + 1)
         System.Runtime.InteropServices.Marshal.StructureToPtr(lpRasEntry, nPtr, True)
         ReDim lpbybuffer(lpdwSize + 1)
@@ -422,7 +421,7 @@ Public Class CLS_DUN
 
         ' The phone book is Nothing, so the entry is written to the default phone book. The return
         ' value is 0 on success and otherwise the RAS error code.
-        nFail = RasSetEntryProperties(Nothing, EntryName, _str, lpdwSize, IntPtr.Zero, Nothing)
+        nFail = RasSetEntryProperties(Nothing, EntryName, lpbybuffer, lpdwSize, IntPtr.Zero, Nothing)
         If nFail <> 0 Then
             WriteLog(VBRASErrorHandler(nFail))
         End If

@@ -4,9 +4,9 @@ Imports System.IO.Directory
 Imports System.Environment
 Imports Microsoft.Win32.Registry
 Imports SharpCompress
-Imports SharpCompress.Archive
+Imports SharpCompress.Archives
 Imports SharpCompress.Common
-Imports SharpCompress.Reader
+Imports SharpCompress.Readers
 Imports System.Data.SqlClient
 Imports System.ServiceProcess
 Imports System.Threading
@@ -62,7 +62,7 @@ Public Class Updater
                     Dim StatusMSG As String = ""
 
                     StatusMSG = "Downloading..."
-                    Dim downstat As Long = Download("http://update-server.example:8085/" & GetUpdateLink(Soft_list(I).SOFT_Name), Soft_list(I).SOFT_Name, Soft_list(I).SOFT_Path, StatusMSG)
+                    Dim downstat As Long = Download(My.Settings.UpdateServer & GetUpdateLink(Soft_list(I).SOFT_Name), Soft_list(I).SOFT_Name, Soft_list(I).SOFT_Path, StatusMSG)
 
                     Try
 
@@ -155,7 +155,7 @@ Public Class Updater
                                 Using archive As IArchive = ArchiveFactory.Open(destination & filename)
                                     For Each entry As IArchiveEntry In archive.Entries
                                         If Not entry.IsDirectory Then
-                                            entry.WriteToDirectory(destination, ExtractOptions.ExtractFullPath Or ExtractOptions.Overwrite)
+                                            entry.WriteToDirectory(destination, New ExtractionOptions() With {.ExtractFullPath = True, .Overwrite = True})
                                         End If
                                     Next
                                 End Using
@@ -166,7 +166,7 @@ Public Class Updater
                             Using archive As IArchive = ArchiveFactory.Open(destination & filename)
                                 For Each entry As IArchiveEntry In archive.Entries
                                     If Not entry.IsDirectory Then
-                                        entry.WriteToDirectory(destination, ExtractOptions.ExtractFullPath Or ExtractOptions.Overwrite)
+                                        entry.WriteToDirectory(destination, New ExtractionOptions() With {.ExtractFullPath = True, .Overwrite = True})
 
                                     End If
 

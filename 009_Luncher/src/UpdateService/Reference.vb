@@ -171,3 +171,46 @@ Namespace UpdateService
         Function Get_Link(ByVal Title As String) As String
     End Interface
 End Namespace
+
+Namespace UpdateService
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
+    Public Interface WebServiceSoapChannel
+        Inherits UpdateService.WebServiceSoap, System.ServiceModel.IClientChannel
+    End Interface
+
+    ''' <summary>
+    ''' The proxy; New() takes the one client endpoint for contract "UpdateService.WebServiceSoap" from
+    ''' the application config.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
+    Partial Public Class WebServiceSoapClient
+        Inherits System.ServiceModel.ClientBase(Of UpdateService.WebServiceSoap)
+        Implements UpdateService.WebServiceSoap
+
+        Public Sub New()
+            MyBase.New
+        End Sub
+
+        Public Sub New(ByVal endpointConfigurationName As String)
+            MyBase.New(endpointConfigurationName)
+        End Sub
+
+        Public Sub New(ByVal binding As System.ServiceModel.Channels.Binding, ByVal remoteAddress As System.ServiceModel.EndpointAddress)
+            MyBase.New(binding, remoteAddress)
+        End Sub
+
+        Public Function Stations() As UpdateService.Stations() Implements UpdateService.WebServiceSoap.Stations
+            Return MyBase.Channel.Stations
+        End Function
+
+        Public Function Get_Version(ByVal Title As String) As String Implements UpdateService.WebServiceSoap.Get_Version
+            Return MyBase.Channel.Get_Version(Title)
+        End Function
+
+        Public Function Get_Link(ByVal Title As String) As String Implements UpdateService.WebServiceSoap.Get_Link
+            Return MyBase.Channel.Get_Link(Title)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+CREATE PROCEDURE usp_AllReports_SelectByUser
+    @Username nvarchar(50),
+    @startsatetime datetime,
+    @endsatetime datetime
+AS
+BEGIN
+    SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
+    FROM tblReports
+    WHERE UserName = @Username AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
+    ORDER BY ReportDateTime DESC
+END

@@ -1,0 +1,11 @@
+CREATE PROCEDURE usp_AllReports_SelectByUser_Miscellaneous
+    @Username nvarchar(50),
+    @startsatetime datetime,
+    @endsatetime datetime
+AS
+BEGIN
+    SELECT MiscellaneousID, ReportTypeName, MiscellaneousContent, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
+    FROM tblMiscellaneous
+    WHERE Username = @Username AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime
+    ORDER BY MiscellaneousDateTime DESC
+END

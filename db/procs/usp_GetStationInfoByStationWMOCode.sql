@@ -1,0 +1,6 @@
+CREATE PROCEDURE usp_GetStationInfoByStationWMOCode
+    @WMOCode bigint
+AS
+BEGIN
+    SELECT * FROM tblStations WHERE WMOCODE = @WMOCode
+END

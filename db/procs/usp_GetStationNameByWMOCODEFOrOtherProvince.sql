@@ -1,0 +1,6 @@
+CREATE PROCEDURE usp_GetStationNameByWMOCODEFOrOtherProvince
+    @WMOCODE bigint
+AS
+BEGIN
+    SELECT TOP 1 StationName FROM tblStations WHERE WMOCODE = @WMOCODE
+END

@@ -1,0 +1,8 @@
+CREATE TABLE tblFRC (
+    FrcID bigint IDENTITY(1,1) NOT NULL,
+    WMOCode bigint NOT NULL,
+    Fk_JoinSensorType_LoggerModuleID bigint NOT NULL,
+    Value float NULL,
+    MonthNum int NULL,
+    FRCDateTime datetime NOT NULL
+)

@@ -1,0 +1,4 @@
+CREATE TABLE tblStationType (
+    StationTypeID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    StationTypeName nvarchar(50) NOT NULL
+)
