@@ -11,8 +11,7 @@ if [ -z "$dlls" ]; then echo "0 passed, 0 failed"; exit 0; fi
 out=$(mktemp -d)
 xvfb-run -a mono "$runner" $dlls -parallel none -noshadow -xml "$out/results.xml"
 rc=$?
-total=$(grep -o 'total="[0-9]*"' "$out/results.xml" | grep -o '[0-9]*' | paste -sd+ | bc)
-failed=$(grep -o 'failed="[0-9]*"' "$out/results.xml" | grep -o '[0-9]*' | paste -sd+ | bc)
-skipped=$(grep -o 'skipped="[0-9]*"' "$out/results.xml" | grep -o '[0-9]*' | paste -sd+ | bc)
-echo "$((total - failed - skipped)) passed, $failed failed"
+sum() { grep -o "<assembly [^>]*" "$out/results.xml" | grep -o " $1=\"[0-9]*\"" | grep -o '[0-9]*' | paste -sd+ | bc; }
+passed=$(sum passed); failed=$(sum failed)
+echo "${passed:-0} passed, ${failed:-0} failed"
 exit $rc
