@@ -77,13 +77,13 @@ Partial Module MDL_Assign
             ' get 6 instead of 14. The codes are 14 for COR+SPECI, 1 for COR+METAR, 6 for SPECI
             ' and 0 for anything else.
             If mdlConfig.MetarFrmptr.chkCOR.Checked And mdlConfig.MetarFrmptr.radioSpeci.Checked Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_avaiLabel___307051_307045_008079, 14, 1)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_available___307051_307045_008079, 14, 1)
             ElseIf mdlConfig.MetarFrmptr.chkCOR.Checked And mdlConfig.MetarFrmptr.radioMetar.Checked Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_avaiLabel___307051_307045_008079, 1, 1)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_available___307051_307045_008079, 1, 1)
             ElseIf mdlConfig.MetarFrmptr.radioSpeci.Checked Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_avaiLabel___307051_307045_008079, 6, 1)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_available___307051_307045_008079, 6, 1)
             Else
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_avaiLabel___307051_307045_008079, 0, 1)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Aviation_product_status___routine_special_corrected_not_available___307051_307045_008079, 0, 1)
             End If
         Catch ex As Exception
             WriteLog(" metar bufr 2 " & ex.Message)
@@ -173,7 +173,7 @@ Partial Module MDL_Assign
         Try
             ' Sensor height is fixed at 10 for wind and, further down, 2 for temperature. These
             ' are not taken from configuration.
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_avaiLabel___307051_307045_007032i, 10, 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_available___307051_307045_007032i, 10, 1)
         Catch ex As Exception
             WriteLog("bufr Metar 15 " & ex.Message)
         End Try
@@ -361,7 +361,7 @@ Partial Module MDL_Assign
 
         '28
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____2m___if_the_actual_value_is_not_avaiLabel___307051_307045_007032ii, 2, 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____2m___if_the_actual_value_is_not_available___307051_307045_007032ii, 2, 1)
         Catch ex As Exception
             WriteLog("bufr Metar 28 " & ex.Message)
         End Try
@@ -822,7 +822,7 @@ Partial Module MDL_Assign
 
                 For t = 1 To 1
                     bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Short_delayed_replication_count___0_or_1___307051_307048_031000i_, 1, t)
-                    bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_avaiLabel___307051_307048_007032i_, , t)
+                    bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_available___307051_307048_007032i_, , t)
                     bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_direction_307051_307048_011001_, , t)
                     bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Qualifier_for_wind_speed_or_wind_gusts_307051_307048_008054i_, , t)
                     bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_speed___km_or_h_____see_Note_5___307051_307048_011083_, , t)

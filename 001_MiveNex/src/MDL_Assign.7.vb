@@ -141,7 +141,7 @@ Partial Module MDL_Assign
         '   descriptors and element names of segments : (3 07 056 / 3 07 053  ) Surface wind
 
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_avaiLabel___307056_307053_007032i, Nothing, 1, True)     '15.(1 times, m)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_available___307056_307053_007032i, Nothing, 1, True)     '15.(1 times, m)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Wind_direction_307056_307053_011001, Nothing, 1, True)     '16.(1 times, degreetrue)
         ' This qualifier applies to the wind speed fields after it. The second qualifier before
         ' the gusts replaces it.
@@ -224,7 +224,7 @@ Partial Module MDL_Assign
         '   descriptors and element names of segments : (3 07 056 / 3 07 054  ) Screen - level forecast extremes
 
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____2m___if_the_actual_value_is_not_avaiLabel___307056_307054_007032i, Nothing, 1, True)     '33.(1 times, m)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____2m___if_the_actual_value_is_not_available___307056_307054_007032i, Nothing, 1, True)     '33.(1 times, m)
         ' Each temperature extreme is written as time significance, day, hour, statistic and
         ' temperature. The second extreme repeats this same five-step pattern below.
         bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Time_significance____3___Forecast_time_of_maximum_temperature___307056_307054_008039i, Nothing, 1, True)     '34.(1 times, units)
@@ -300,7 +300,7 @@ Partial Module MDL_Assign
             '   descriptors and element names of segments : (3 07 056 / 3 07 055 / 3 07 053  ) Surface wind
 
 
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_avaiLabel___307056_307055_307053_007032i_, Nothing, changeNo, True)     '55.(1 times, m)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Height_of_sensor_above_local_ground____10m___if_the_actual_value_is_not_available___307056_307055_307053_007032i_, Nothing, changeNo, True)     '55.(1 times, m)
             ' The change group repeats the main surface wind layout under 3 07 055, with changeNo
             ' as the index instead of 1.
             bufr.SetParameter(MDL_BUFR_CODES.CLS_TAF_BUFR.Parameters.Wind_direction_307056_307055_307053_011001_, Nothing, changeNo, True)     '56.(1 times, degreetrue)

@@ -341,7 +341,7 @@ Module MDL_Main
 
     Public Class MyMath
 
-        Public Shared Function round(ByVal value As Object, ByVal decimals As Integer, ByVal MidPointrounding As System.MidpointRounding) As Object
+        Public Shared Function round(ByVal value As Object, ByVal decimals As Integer, Optional ByVal MidPointrounding As System.MidpointRounding = CType(2, System.MidpointRounding)) As Object
             ' ToEven (0) and AwayFromZero (1) go to Math.Round. Any other value rounds half up
             ' toward positive infinity, e.g. -2.5 with 0 decimals gives -2. The outer Round
             ' trims binary noise from the division.

@@ -158,7 +158,7 @@ Public Class cSYNOP_IR
         DecodeReport(report)
     End Sub
 
-    Public ReadOnly Property Report() As MiveNex.ISYNOP_IR.Reports Implements MiveNex.ISYNOP_IR.Report
+    Public ReadOnly Property Report() As ISYNOP_IR.Reports Implements ISYNOP_IR.Report
         Get
             Return _Report
         End Get
@@ -167,11 +167,11 @@ Public Class cSYNOP_IR
     ''' Hours divisible by 6 set iR to 1 and all other hours set it to 4. This overwrites any iR set
     ''' earlier, so set Time before filling iR.
     ''' </summary>
-    Public Property Time() As MiveNex.ISYNOP_IR.Times Implements MiveNex.ISYNOP_IR.Time
+    Public Property Time() As ISYNOP_IR.Times Implements ISYNOP_IR.Time
         Get
             Return _time
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.Times)
+        Set(ByVal value As ISYNOP_IR.Times)
             _time = value
             If _time Mod 6 = 0 Then
                 '1:0664 groupRIX
@@ -182,7 +182,7 @@ Public Class cSYNOP_IR
             End If
         End Set
     End Property
-    Public Property Day() As Integer Implements MiveNex.ISYNOP_IR.Day
+    Public Property Day() As Integer Implements ISYNOP_IR.Day
         Get
             Return _day
         End Get
@@ -191,7 +191,7 @@ Public Class cSYNOP_IR
         End Set
     End Property
 
-    Public Property StationCode() As String Implements MiveNex.ISYNOP_IR.StationCode
+    Public Property StationCode() As String Implements ISYNOP_IR.StationCode
         Get
             Return _stationCode
         End Get
@@ -199,7 +199,7 @@ Public Class cSYNOP_IR
             _stationCode = value
         End Set
     End Property
-    Public Property StationHeight() As Single Implements MiveNex.ISYNOP_IR.StationHeight
+    Public Property StationHeight() As Single Implements ISYNOP_IR.StationHeight
         Get
             Return _stationHeight
         End Get
@@ -211,108 +211,108 @@ Public Class cSYNOP_IR
     ''' Sets ix from the observation type. Assigning either group 7 object afterwards sets ix again,
     ''' to 1 or 4, and the last assignment wins.
     ''' </summary>
-    Public Property ObservationType() As MiveNex.ISYNOP_IR.ObservationTypes Implements MiveNex.ISYNOP_IR.ObservationType
+    Public Property ObservationType() As ISYNOP_IR.ObservationTypes Implements ISYNOP_IR.ObservationType
         Get
             Return _observationType
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.ObservationTypes)
+        Set(ByVal value As ISYNOP_IR.ObservationTypes)
             _observationType = value
             Select Case _observationType
-                Case ISYNOP_IR.ObservationTypes.Automatic, ISYNOP_IR.ObservationTypes.Manual
+                Case ISYNOP_IR.ObservationTypes.Automatic, ISYNOP_IR.ObservationTypes.Human
                     '0:6400
                     __iRixhVV._ix.Value = 2
-                Case ISYNOP_IR.ObservationTypes.Manned
+                Case ISYNOP_IR.ObservationTypes.Both
                     '6:6400
                     __iRixhVV._ix.Value = 6
             End Select
         End Set
     End Property
-    Public Property _iRixhVV() As MiveNex.ISYNOP_IR.cSECTION1.ciRixhVV Implements MiveNex.ISYNOP_IR._iRixhVV
+    Public Property _iRixhVV() As ISYNOP_IR.cSECTION1.ciRixhVV Implements ISYNOP_IR._iRixhVV
         Get
             Return __iRixhVV
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.ciRixhVV)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.ciRixhVV)
             __iRixhVV = value
         End Set
     End Property
 
-    Public Property _Nddff() As MiveNex.ISYNOP_IR.cSECTION1.cNddff Implements MiveNex.ISYNOP_IR._Nddff
+    Public Property _Nddff() As ISYNOP_IR.cSECTION1.cNddff Implements ISYNOP_IR._Nddff
         Get
             Return __Nddff
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.cNddff)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.cNddff)
             __Nddff = value
         End Set
     End Property
 
-    Public Property _00fff() As MiveNex.ISYNOP_IR.cSECTION1.c00fff Implements MiveNex.ISYNOP_IR._00fff
+    Public Property _00fff() As ISYNOP_IR.cSECTION1.c00fff Implements ISYNOP_IR._00fff
         Get
             Return __00fff
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c00fff)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c00fff)
             __00fff = value
         End Set
     End Property
 
-    Public Property _1snTTT() As MiveNex.ISYNOP_IR.cSECTION1.c1snTTT Implements MiveNex.ISYNOP_IR._1snTTT
+    Public Property _1snTTT() As ISYNOP_IR.cSECTION1.c1snTTT Implements ISYNOP_IR._1snTTT
         Get
             Return __1snTTT
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c1snTTT)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c1snTTT)
             __1snTTT = value
         End Set
     End Property
 
-    Public Property _2snTdTdTd() As MiveNex.ISYNOP_IR.cSECTION1.c2snTdTdTd Implements MiveNex.ISYNOP_IR._2snTdTdTd
+    Public Property _2snTdTdTd() As ISYNOP_IR.cSECTION1.c2snTdTdTd Implements ISYNOP_IR._2snTdTdTd
         Get
             Return __2snTdTdTd
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c2snTdTdTd)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c2snTdTdTd)
             __2snTdTdTd = value
         End Set
     End Property
 
-    Public Property _3P0P0P0P0() As MiveNex.ISYNOP_IR.cSECTION1.c3P0P0P0P0 Implements MiveNex.ISYNOP_IR._3P0P0P0P0
+    Public Property _3P0P0P0P0() As ISYNOP_IR.cSECTION1.c3P0P0P0P0 Implements ISYNOP_IR._3P0P0P0P0
         Get
             Return __3P0P0P0P0
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c3P0P0P0P0)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c3P0P0P0P0)
             __3P0P0P0P0 = value
         End Set
     End Property
 
-    Public Property _4PPPP() As MiveNex.ISYNOP_IR.cSECTION1.c4PPPP Implements MiveNex.ISYNOP_IR._4PPPP
+    Public Property _4PPPP() As ISYNOP_IR.cSECTION1.c4PPPP Implements ISYNOP_IR._4PPPP
         Get
             Return __4PPPP
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c4PPPP)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c4PPPP)
             __4PPPP = value
         End Set
     End Property
 
-    Public Property _5appp() As MiveNex.ISYNOP_IR.cSECTION1.c5appp Implements MiveNex.ISYNOP_IR._5appp
+    Public Property _5appp() As ISYNOP_IR.cSECTION1.c5appp Implements ISYNOP_IR._5appp
         Get
             Return __5appp
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c5appp)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c5appp)
             __5appp = value
         End Set
     End Property
 
-    Public Property _6RRRtR() As MiveNex.ISYNOP_IR.cSECTION1.c6RRRtR Implements MiveNex.ISYNOP_IR._6RRRtR
+    Public Property _6RRRtR() As ISYNOP_IR.cSECTION1.c6RRRtR Implements ISYNOP_IR._6RRRtR
         Get
             Return __6RRRtR
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c6RRRtR)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c6RRRtR)
             __6RRRtR = value
         End Set
     End Property
 
-    Public Property _7wwW1W2() As MiveNex.ISYNOP_IR.cSECTION1.c7wwW1W2 Implements MiveNex.ISYNOP_IR._7wwW1W2
+    Public Property _7wwW1W2() As ISYNOP_IR.cSECTION1.c7wwW1W2 Implements ISYNOP_IR._7wwW1W2
         Get
             Return __7wwW1W2
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c7wwW1W2)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c7wwW1W2)
             ' Assigning this object selects the ww form (ix 1) in GenerateReport and DecodeReport.
             ' Filling the group through SetParameter does not change ix.
             __7wwW1W2 = value
@@ -321,11 +321,11 @@ Public Class cSYNOP_IR
         End Set
     End Property
 
-    Public Property _7wawaWa1Wa2() As MiveNex.ISYNOP_IR.cSECTION1.c7wawaWa1Wa2 Implements MiveNex.ISYNOP_IR._7wawaWa1Wa2
+    Public Property _7wawaWa1Wa2() As ISYNOP_IR.cSECTION1.c7wawaWa1Wa2 Implements ISYNOP_IR._7wawaWa1Wa2
         Get
             Return __7wawaWa1Wa2
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c7wawaWa1Wa2)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c7wawaWa1Wa2)
             ' Assigning this object selects the wawa form (ix 4). Filling the group through
             ' SetParameter does not change ix.
             __7wawaWa1Wa2 = value
@@ -334,154 +334,154 @@ Public Class cSYNOP_IR
         End Set
     End Property
 
-    Public Property _8NhCLCMCH() As MiveNex.ISYNOP_IR.cSECTION1.c8NhCLCMCH Implements MiveNex.ISYNOP_IR._8NhCLCMCH
+    Public Property _8NhCLCMCH() As ISYNOP_IR.cSECTION1.c8NhCLCMCH Implements ISYNOP_IR._8NhCLCMCH
         Get
             Return __8NhCLCMCH
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c8NhCLCMCH)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c8NhCLCMCH)
             __8NhCLCMCH = value
         End Set
     End Property
 
-    Public Property _9GGgg() As MiveNex.ISYNOP_IR.cSECTION1.c9GGgg Implements MiveNex.ISYNOP_IR._9GGgg
+    Public Property _9GGgg() As ISYNOP_IR.cSECTION1.c9GGgg Implements ISYNOP_IR._9GGgg
         Get
             Return Me.__9GGgg
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION1.c9GGgg)
+        Set(ByVal value As ISYNOP_IR.cSECTION1.c9GGgg)
             Me.__9GGgg = value
         End Set
     End Property
 
     ' 333 
-    Public ReadOnly Property _333() As MiveNex.ISYNOP_IR.cSECTION3.c333 Implements MiveNex.ISYNOP_IR._333
+    Public ReadOnly Property _333() As ISYNOP_IR.cSECTION3.c333 Implements ISYNOP_IR._333
         Get
             Return __333
         End Get
     End Property
     '    1sntxtxtx 
-    Public Property _1snTxTxTx() As MiveNex.ISYNOP_IR.cSECTION3.c1snTxTxTx Implements MiveNex.ISYNOP_IR._1snTxTxTx
+    Public Property _1snTxTxTx() As ISYNOP_IR.cSECTION3.c1snTxTxTx Implements ISYNOP_IR._1snTxTxTx
         Get
             Return __1snTxTxTx
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c1snTxTxTx)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c1snTxTxTx)
             __1snTxTxTx = value
         End Set
     End Property
     '    2sntntntn 
-    Public Property _2snTnTnTn() As MiveNex.ISYNOP_IR.cSECTION3.c2snTnTnTn Implements MiveNex.ISYNOP_IR._2snTnTnTn
+    Public Property _2snTnTnTn() As ISYNOP_IR.cSECTION3.c2snTnTnTn Implements ISYNOP_IR._2snTnTnTn
         Get
             Return __2snTnTnTn
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c2snTnTnTn)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c2snTnTnTn)
             __2snTnTnTn = value
         End Set
     End Property
     '    3esntgtg 
-    Public Property _3ESnTgTg() As MiveNex.ISYNOP_IR.cSECTION3.c3ESnTgTg Implements MiveNex.ISYNOP_IR._3ESnTgTg
+    Public Property _3ESnTgTg() As ISYNOP_IR.cSECTION3.c3ESnTgTg Implements ISYNOP_IR._3ESnTgTg
         Get
             Return __3ESnTgTg
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c3ESnTgTg)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c3ESnTgTg)
             __3ESnTgTg = value
         End Set
     End Property
     '    4E_prime_sss 
-    Public Property _4E_prime_sss() As MiveNex.ISYNOP_IR.cSECTION3.c4E_prime_sss Implements MiveNex.ISYNOP_IR._4E_prime_sss
+    Public Property _4E_prime_sss() As ISYNOP_IR.cSECTION3.c4E_prime_sss Implements ISYNOP_IR._4E_prime_sss
         Get
             Return __4E_prime_sss
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c4E_prime_sss)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c4E_prime_sss)
             __4E_prime_sss = value
         End Set
     End Property
     '    4a3hhh 
-    Public Property _4a3hhh() As MiveNex.ISYNOP_IR.cSECTION3.c4a3hhh
+    Public Property _4a3hhh() As ISYNOP_IR.cSECTION3.c4a3hhh Implements ISYNOP_IR._4a3hhh
         Get
             Return Me.__4a3hhh
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c4a3hhh)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c4a3hhh)
             Me.__4a3hhh = value
         End Set
     End Property
     '    5EEEiE 
-    Public Property _5EEEiE() As MiveNex.ISYNOP_IR.cSECTION3.c5EEEiE Implements MiveNex.ISYNOP_IR._5EEEiE
+    Public Property _5EEEiE() As ISYNOP_IR.cSECTION3.c5EEEiE Implements ISYNOP_IR._5EEEiE
         Get
             Return __5EEEiE
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c5EEEiE)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c5EEEiE)
             __5EEEiE = value
         End Set
     End Property
 
     '    55SSS 
-    Public Property _55SSS() As MiveNex.ISYNOP_IR.cSECTION3.c55SSS Implements MiveNex.ISYNOP_IR._55SSS
+    Public Property _55SSS() As ISYNOP_IR.cSECTION3.c55SSS Implements ISYNOP_IR._55SSS
         Get
             Return __55SSS
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c55SSS)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c55SSS)
             __55SSS = value
         End Set
     End Property
     '    J5F24F24F24F24 
-    Public Property _J5F24F24F24F24() As MiveNex.ISYNOP_IR.cSECTION3.cJ5F24F24F24F24 Implements MiveNex.ISYNOP_IR._J5F24F24F24F24
+    Public Property _J5F24F24F24F24() As ISYNOP_IR.cSECTION3.cJ5F24F24F24F24 Implements ISYNOP_IR._J5F24F24F24F24
         Get
             Return __J5F24F24F24F24
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.cJ5F24F24F24F24)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.cJ5F24F24F24F24)
             __J5F24F24F24F24 = value
         End Set
     End Property
     '    7R24R24R24R24 
-    Public Property _7R24R24R24R24() As MiveNex.ISYNOP_IR.cSECTION3.c7R24R24R24R24 Implements MiveNex.ISYNOP_IR._7R24R24R24R24
+    Public Property _7R24R24R24R24() As ISYNOP_IR.cSECTION3.c7R24R24R24R24 Implements ISYNOP_IR._7R24R24R24R24
         Get
             Return __7R24R24R24R24
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c7R24R24R24R24)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c7R24R24R24R24)
             __7R24R24R24R24 = value
         End Set
     End Property
     '    8NsChshs_1 
-    Public Property _8NsChshs_1() As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs Implements MiveNex.ISYNOP_IR._8NsChshs_1
+    Public Property _8NsChshs_1() As ISYNOP_IR.cSECTION3.c8NsChshs Implements ISYNOP_IR._8NsChshs_1
         Get
             Return __8NsChshs_1
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c8NsChshs)
             __8NsChshs_1 = value
         End Set
     End Property
     '    8NsChshs_2 
-    Public Property _8NsChshs_2() As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs Implements MiveNex.ISYNOP_IR._8NsChshs_2
+    Public Property _8NsChshs_2() As ISYNOP_IR.cSECTION3.c8NsChshs Implements ISYNOP_IR._8NsChshs_2
         Get
             Return __8NsChshs_2
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c8NsChshs)
             __8NsChshs_2 = value
         End Set
     End Property
     '    8NsChshs_3 
-    Public Property _8NsChshs_3() As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs Implements MiveNex.ISYNOP_IR._8NsChshs_3
+    Public Property _8NsChshs_3() As ISYNOP_IR.cSECTION3.c8NsChshs Implements ISYNOP_IR._8NsChshs_3
         Get
             Return __8NsChshs_3
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c8NsChshs)
             __8NsChshs_3 = value
         End Set
     End Property
     '    8NsChshs_4 
-    Public Property _8NsChshs_4() As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs Implements MiveNex.ISYNOP_IR._8NsChshs_4
+    Public Property _8NsChshs_4() As ISYNOP_IR.cSECTION3.c8NsChshs Implements ISYNOP_IR._8NsChshs_4
         Get
             Return __8NsChshs_4
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c8NsChshs)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c8NsChshs)
             __8NsChshs_4 = value
         End Set
     End Property
     '    9snTwTwTw 
-    Public Property _9snTwTwTw() As MiveNex.ISYNOP_IR.cSECTION3.c9snTwTwTw Implements MiveNex.ISYNOP_IR._9snTwTwTw
+    Public Property _9snTwTwTw() As ISYNOP_IR.cSECTION3.c9snTwTwTw Implements ISYNOP_IR._9snTwTwTw
         Get
             Return __9snTwTwTw
         End Get
-        Set(ByVal value As MiveNex.ISYNOP_IR.cSECTION3.c9snTwTwTw)
+        Set(ByVal value As ISYNOP_IR.cSECTION3.c9snTwTwTw)
             __9snTwTwTw = value
         End Set
     End Property
@@ -493,7 +493,7 @@ Public Class cSYNOP_IR
     ''' slash-only or blank field counts as missing. Val turns "/" into 0, so a slashed digit used
     ''' inside a rule counts as zero.
     ''' </summary>
-    Public Function QC_Check(Optional ByVal English As Boolean = True, Optional ByVal Farsi As Boolean = False) As String Implements MiveNex.ISYNOP_IR.QC_Check
+    Public Function QC_Check(Optional ByVal English As Boolean = True, Optional ByVal Farsi As Boolean = False) As String
         Dim s As String
         Dim errs As New List(Of String)
         ' Checked only when both a and ppp are present. Steady (a = 4) with a nonzero change is
@@ -711,7 +711,7 @@ GET_OUT:
     ''' stored state as it goes (dd, ff, fff and iR). Any exception returns "REP???" and discards
     ''' the partial text.
     ''' </summary>
-    Public Function GenerateReport() As String Implements MiveNex.ISYNOP_IR.GenerateReport
+    Public Function GenerateReport() As String
         Try
             Dim s As String
             Dim sr3 As String
@@ -1505,7 +1505,7 @@ GET_OUT:
     ''' and is only logged at 99 or above. Nothing, blank, -9999, -99999, -999999 and NaN are
     ''' treated as missing and change nothing beyond the dictionaries.
     ''' </summary>
-    Public Sub SetParameter(ByVal parameter As SynopParameters, ByVal value As Object, Optional ByVal minimum As Object = Nothing, Optional ByVal maximum As Object = Nothing) Implements MiveNex.ISYNOP_IR.SetParameter
+    Public Sub SetParameter(ByVal parameter As SynopParameters, ByVal value As Object, Optional ByVal minimum As Object = Nothing, Optional ByVal maximum As Object = Nothing)
         ' Both dictionaries are replaced together, because QC_Check looks up _ranges for every key
         ' of _values.
         If _ranges.ContainsKey(parameter) Then _ranges.Remove(parameter)
@@ -1742,7 +1742,7 @@ GET_OUT:
         End Select
     End Sub
     '    WindSpeed 
-    Public Property WindSpeed() As Integer
+    Public Property WindSpeed() As Integer Implements ISYNOP_IR.WindSpeed
         Get
             Return _windSpeed
         End Get
@@ -1762,7 +1762,7 @@ GET_OUT:
         End Set
     End Property
     '    WindDirection 
-    Public Property WindDirection() As Integer
+    Public Property WindDirection() As Integer Implements ISYNOP_IR.WindDirection
         Get
             Return _windDirection
         End Get
@@ -1774,7 +1774,7 @@ GET_OUT:
         End Set
     End Property
     '    AirTemperature 
-    Public Property AirTemperature() As Single
+    Public Property AirTemperature() As Single Implements ISYNOP_IR.AirTemperature
         Get
             Return _airTemperature
         End Get
@@ -1784,7 +1784,7 @@ GET_OUT:
         End Set
     End Property
     '    AirPressure 
-    Public Property AirPressure() As Single
+    Public Property AirPressure() As Single Implements ISYNOP_IR.AirPressure
         Get
             Return _airPressure
         End Get
@@ -1796,7 +1796,7 @@ GET_OUT:
         End Set
     End Property
     '    TotalRadiation 
-    Public Property TotalRadiation() As Integer
+    Public Property TotalRadiation() As Integer Implements ISYNOP_IR.TotalRadiation
         Get
             Return _totalRadiation
         End Get
@@ -1806,7 +1806,7 @@ GET_OUT:
         End Set
     End Property
     '    Precipitation_6 
-    Public Property Precipitation_6() As Single
+    Public Property Precipitation_6() As Single Implements ISYNOP_IR.Precipitation_6
         Get
             Return _precipitation_6
         End Get
@@ -1821,7 +1821,7 @@ GET_OUT:
         End Set
     End Property
     '    Precipitation_24 
-    Public Property Precipitation_24() As Single
+    Public Property Precipitation_24() As Single Implements ISYNOP_IR.Precipitation_24
         Get
             Return _precipitation_24
         End Get
@@ -1831,7 +1831,7 @@ GET_OUT:
         End Set
     End Property
     '    SurfaceTemperature 
-    Public Property SurfaceTemperature() As Single
+    Public Property SurfaceTemperature() As Single Implements ISYNOP_IR.SurfaceTemperature
         Get
             Return _surfaceTemperature
         End Get
@@ -1841,7 +1841,7 @@ GET_OUT:
         End Set
     End Property
     '    DewPoint 
-    Public Property DewPoint() As Single
+    Public Property DewPoint() As Single Implements ISYNOP_IR.DewPoint
         Get
             Return _dewPoint
         End Get
@@ -1851,7 +1851,7 @@ GET_OUT:
         End Set
     End Property
     '    WetTemperature 
-    Public Property WetTemperature() As Single
+    Public Property WetTemperature() As Single Implements ISYNOP_IR.WetTemperature
         Get
             Return _wetTemperature
         End Get
@@ -1861,7 +1861,7 @@ GET_OUT:
         End Set
     End Property
     '    QFF 
-    Public Property QFF() As Single
+    Public Property QFF() As Single Implements ISYNOP_IR.QFF
         Get
             Return _QFF
         End Get
@@ -1871,7 +1871,7 @@ GET_OUT:
         End Set
     End Property
     '    Evaporation 
-    Public Property Evaporation() As Single
+    Public Property Evaporation() As Single Implements ISYNOP_IR.Evaporation
         Get
             Return _evaporation
         End Get
@@ -1886,7 +1886,7 @@ GET_OUT:
         End Set
     End Property
     '    RelativeHumidity 
-    Public Property RelativeHumidity() As Single
+    Public Property RelativeHumidity() As Single Implements ISYNOP_IR.RelativeHumidity
         Get
             Return _relativeHumidity
         End Get
@@ -1895,7 +1895,7 @@ GET_OUT:
         End Set
     End Property
     '    MinTemperature 
-    Public Property MinTemperature() As Single
+    Public Property MinTemperature() As Single Implements ISYNOP_IR.MinTemperature
         Get
             Return _minTemperature
         End Get
@@ -1905,7 +1905,7 @@ GET_OUT:
         End Set
     End Property
     '    MaxTemperature 
-    Public Property MaxTemperature() As Single
+    Public Property MaxTemperature() As Single Implements ISYNOP_IR.MaxTemperature
         Get
             Return _maxTemperature
         End Get
@@ -1915,7 +1915,7 @@ GET_OUT:
         End Set
     End Property
     '    AirPressure_1h 
-    Public Property AirPressure_1h() As Single
+    Public Property AirPressure_1h() As Single Implements ISYNOP_IR.AirPressure_1h
         Get
             Return _airPressure_1h
         End Get
@@ -1925,7 +1925,7 @@ GET_OUT:
         End Set
     End Property
     '    AirPressure_2h 
-    Public Property AirPressure_2h() As Single
+    Public Property AirPressure_2h() As Single Implements ISYNOP_IR.AirPressure_2h
         Get
             Return _airPressure_2h
         End Get
@@ -1935,7 +1935,7 @@ GET_OUT:
         End Set
     End Property
     '    AirPressure_3h 
-    Public Property AirPressure_3h() As Single
+    Public Property AirPressure_3h() As Single Implements ISYNOP_IR.AirPressure_3h
         Get
             Return _airPressure_3h
         End Get

@@ -18,7 +18,6 @@ Partial Public Class clsLoggerInterface
 #End Region
 
 #Region "Properties & Events"
-    Public WithEvents SamplingTimer, tmrWaitingTimeout As Timers.Timer
 
     Private Sub SPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SPort.DataReceived
         Dim T As List(Of Byte)

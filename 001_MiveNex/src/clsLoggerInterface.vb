@@ -40,6 +40,7 @@ Partial Public Class clsLoggerInterface
 
 
     Dim strJalbetecCommand As String
+    Dim strPartoCommand As String
     Private VChannels() As String
     Private read_chan_counter As Int64
     Private busy_logfile As Boolean = False
@@ -88,11 +89,11 @@ Partial Public Class clsLoggerInterface
     Public WithEvents SPort As New System.IO.Ports.SerialPort
 #Region "Public Events"
 
-    Public Event Primary_Initilization_Terminated As Primary_Initilization_TerminatedEventHandler
-    Public Event Polling_Terminated As Polling_TerminatedEventHandler
-    Public Event Good_Time_For_Read_Logs As Good_Time_For_Read_LogsEventHandler
-    Public Event Good_Time_For_Synch As Good_Time_For_SynchEventHandler
-    Public Event Primary_Initilization_Error As Primary_Initilization_ErrorEventHandler
+    Public Event Primary_Initilization_Terminated(ByVal LoggersModules As List(Of LOGGER))
+    Public Event Polling_Terminated(ByVal LoggersModules As List(Of LOGGER))
+    Public Event Good_Time_For_Read_Logs()
+    Public Event Good_Time_For_Synch(ByVal LoggersModules As List(Of LOGGER))
+    Public Event Primary_Initilization_Error(ByVal ErrorCode As Long)
 
 #End Region
 

@@ -9,7 +9,7 @@ Partial Public Class frmBuoy
     Inherits System.Windows.Forms.Form
 
     Private Sub _reg_inputs()
-        With CLS_Event_Manager
+        With New CLS_Event_Manager
             .Register_Text_Input(txtQAA, 1, 0, 0, 3, False, False, "", "'/'")
             .Register_Text_Input(txtQt, 1, 0, 0, 5, False, False, "", "")
             .Register_Text_Input(txtQll, 1, 0, 0, 5, False, False, "", "")

@@ -191,13 +191,13 @@ Partial Public Class frmBuoy
             ' current profile.
             Try
                 For Each i As ListViewItem In ListView1.Items
-                    _buoy.SetParameter(CLS_BUOY.Parameters.S3_SeaTemperatureSalinityProfile, New String() {i.SubItems(0).Text, i.SubItems(1).Text, i.SubItems(2).Text})
+                    _buoy.SetParameter(CLS_BUOY.Parameters.S3_Salinity, New String() {i.SubItems(0).Text, i.SubItems(1).Text, i.SubItems(2).Text})
                 Next
                 _buoy.SetParameter(CLS_BUOY.Parameters.S3_DurationAndTimeOfCurrentMeasurement, GetRegKey("Software\Lordabex\AWS\Config", "JaryanTime"))
                 _buoy.SetParameter(CLS_BUOY.Parameters.S3_MethodOfRemovingTheVelocityAndMotionOfTheShipOrBuoyFromCurrentMeasurement, GetRegKey("Software\Lordabex\AWS\Config", "Hazf"))
 
                 For Each i As ListViewItem In ListView2.Items
-                    _buoy.SetParameter(CLS_BUOY.Parameters.S3_CurrentProfile, New String() {i.SubItems(0).Text, i.SubItems(1).Text, i.SubItems(2).Text})
+                    _buoy.SetParameter(CLS_BUOY.Parameters.S3_Current, New String() {i.SubItems(0).Text, i.SubItems(1).Text, i.SubItems(2).Text})
                 Next
 
             Catch ex As Exception

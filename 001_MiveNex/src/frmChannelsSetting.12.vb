@@ -196,7 +196,7 @@ Partial Public Class frmChannelsSetting
                         mduMain.WriteLog("Inserting Module " & strname & " start ")
                         ' Each line is saved with its own call, so lines read before a failure
                         ' stay in the database.
-                        DatabaseLayer.DefineLoggerModules_For_Station(tblConfigModules, CStr(Stcode))
+                        DatabaseLayer.DefineLoggerModules_For_Station(tblConfigModules, CStr(Stcode), False)
                     End If
                 End While
 
@@ -209,7 +209,7 @@ Partial Public Class frmChannelsSetting
 
             Try
 
-                DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode)
+                DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode, False)
             Catch ex As Exception
 
             End Try

@@ -47,7 +47,7 @@ Partial Public Class frmChannelsSetting
         '--------------------dgrd aval---------------------------------------------------------------------------
         Try
 
-            Call DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode)
+            Call DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode, False)
 
             For i As Integer = 0 To tblModules.Rows.Count - 1
 
@@ -95,7 +95,7 @@ Partial Public Class frmChannelsSetting
             tblAddSensors.Columns.Add("FK_LoggerModuleID")
             tblAddSensors.Columns.Add("IsSendingAlarm")
             tblAddSensors.Columns.Add("WMOCode")
-            Call DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode)
+            Call DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode, False)
 
 
         Catch ex As Exception

@@ -203,7 +203,7 @@ Partial Public Class frmChannelsSetting
                         ' Modules are saved only if every row filled without error. If a row
                         ' fails, the save is skipped, but the grid and the text file are still
                         ' built from the partial table.
-                        DatabaseLayer.DefineLoggerModules_For_Station(temptbl, stWmocode)
+                        DatabaseLayer.DefineLoggerModules_For_Station(temptbl, stWmocode, False)
 
                     Catch ex
                         MsgBox("define" & ex.Message)

@@ -42,7 +42,7 @@ Partial Class frmChannelsSettingSonati
             WriteLog("txt:" & ex.Message)
         End Try
         Try
-            DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode)
+            DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode, False)
             Dim ii As Integer = 0
             For ii = 0 To tblModules.Rows.Count - 1
                 cmbModule.Items.Add(tblModules.Rows(ii)("LoggerModuleName"))
@@ -81,7 +81,7 @@ Partial Class frmChannelsSettingSonati
             tblAddSensors.Columns.Add("FK_LoggerModuleID")
             tblAddSensors.Columns.Add("IsSendingAlarm")
             tblAddSensors.Columns.Add("WMOCode")
-            DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode)
+            DatabaseLayer.GetLoggerModules_Of_Staion(tblModules, stWmocode, False)
         Catch ex As Exception
             WriteLog("GetLoggerModules_Of_Staion:" & ex.Message)
         End Try
@@ -241,7 +241,7 @@ Partial Class frmChannelsSettingSonati
             Catch ex As Exception
                 tblAdd.Rows(0)("ChannelNumber") = ""
             End Try
-            DatabaseLayer.DefineLoggerModules_For_Station(tblAdd, stWmocode)
+            DatabaseLayer.DefineLoggerModules_For_Station(tblAdd, stWmocode, False)
             Dim ii As Integer = 0
             For ii = 0 To tblAdd.Rows.Count - 1
                 DGRDModules.Rows.Add()

@@ -5,7 +5,6 @@ Imports System.Data.OleDb
 Imports System.Threading.Thread
 Imports System.Threading
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 

@@ -2,7 +2,6 @@ Option Compare Text
 Imports System.Data.SqlClient
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
-Imports Microsoft.Office.Interop.Excel.XlWBATemplate
 Imports System.Runtime.InteropServices
 Public Class frmReportBySensorName
     Dim con As New SqlConnection

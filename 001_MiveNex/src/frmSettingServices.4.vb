@@ -527,11 +527,11 @@ Partial Public Class frmSettingServices
         'cbo devices
         Try
             cboDevices.Items.Clear()
-            ' Only devices reporting DUNSupport are listed. The first is chosen, then replaced by
+            ' Only devices of a dial-up type (modem, ISDN) are listed. The first is chosen, then replaced by
             ' the stored cboDevices value below if present.
             cboDevices.Items.AddRange( _
-              (From dev In CLS_DUN.GetDevices Where dev.DUNSupport = True _
-              Select dev.Name).ToArray)
+              (From dev In CLS_DUN.GetDevices Where dev.szDeviceType = "modem" OrElse dev.szDeviceType = "isdn" _
+              Select dev.szDeviceName).ToArray)
 
             If cboDevices.Items.Count > 0 Then cboDevices.SelectedIndex = 0
         Catch

@@ -166,6 +166,7 @@ Public Class clsConfigAccess
                 Case "IKAOCODE", "IKAOID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue("IKAOID") : rk.Close() : Catch ex As Exception : GetConfigItem = "IKAOID" : End Try
                 Case "STATIONTYPE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "SYNOPTIC" : End Try
                 Case "SENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "REPORTSENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
                 Case "MAINLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
                 Case "LOGGINGPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "C:\" : End Try
                 Case "LOCALLOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\Logs\" : End Try
@@ -196,6 +197,18 @@ Public Class clsConfigAccess
                     Catch ex As Exception
                         GetConfigItem = 10000
                     End Try
+                Case "REPORT_SENDER_MAINTASK_INTERVAL"
+                    Try
+                        Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True)
+                        GetConfigItem = CLng(rk.GetValue(item))
+                        If GetConfigItem = 0 Then GetConfigItem = 10000
+                        rk.Close()
+                    Catch ex As Exception
+                        GetConfigItem = 10000
+                    End Try
+                Case "CLEAR-LOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "NEWPRODUCTSPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\NewProducts\" : End Try
+                Case "UPDATECHECKLISTREG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
                 Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try

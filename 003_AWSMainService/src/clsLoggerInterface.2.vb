@@ -32,7 +32,7 @@ Partial Public Class clsLoggerInterface
                     Me.tmrWaitingTimeout.Interval = 3000
                     Me.tmrWaitingTimeout.Enabled = True
                     WriteLogs("$01G" & sDateTime, "Info")
-                    Me.SPort.Write("$01H" & vbCr)
+                    Me.SPort.Write("$01G" & sDateTime & vbCr)
                     While Me.Buff_Ready = False And Me.Waiting_timeout = False
                         Application.DoEvents()
                     End While

@@ -1041,13 +1041,13 @@ Partial Public Class clsLoggerInterface
                     ' after ":" preloads VChannels, and the other rep branch maps values to those
                     ' names by position.
                     Spil = Split(CA.GetConfigItem("Software\Lordabex\AWS\Config", "VAISALA-TCOnline-GUIDE"), ":")
-                    strPartoCommand = Spil(0)
+                    strJalbetecCommand = Spil(0)
                     VChannels = Split(Spil(1), ";")
                 Catch ex As Exception
                     ' Without a parsable value, the command falls back to this fixed word. The rep
                     ' reply is then parsed by the first branch below, which builds VChannels from
                     ' the reply itself.
-                    strPartoCommand = "lordabex"
+                    strJalbetecCommand = "lordabex"
                     WriteLogs("Error 609: " & ex.Message, "Error_Log")
                 End Try
 
@@ -1142,7 +1142,7 @@ Partial Public Class clsLoggerInterface
                             End Try
 
 
-                            WriteLogs("Send:rep " & strPartoCommand, "Info")
+                            WriteLogs("Send:rep " & strJalbetecCommand, "Info")
                             Delay_ms(500)
 
                             Visala_Rec_Status = 0
@@ -1151,17 +1151,17 @@ Partial Public Class clsLoggerInterface
                             Buff_Ready = False
                             tmrWaitingTimeout.Interval = 4000
                             tmrWaitingTimeout.Enabled = True
-                            SPort.Write("rep " & strPartoCommand & vbCrLf)
+                            SPort.Write("rep " & strJalbetecCommand & vbCrLf)
                             While (Not Buff_Ready And Not Waiting_timeout)
                                 System.Windows.Forms.Application.DoEvents()
                             End While
                             tmrWaitingTimeout.Enabled = False
                             If Buff_Ready Then
-                                WriteLogs("Response of rep " & strPartoCommand, "Info")
+                                WriteLogs("Response of rep " & strJalbetecCommand, "Info")
                                 WriteLogs("===================TCOnline========================", "Info")
                                 WriteLogs(res_buffer, "Info")
                                 WriteLogs("===================================================", "Info")
-                                If strPartoCommand = "lordabex" Then
+                                If strJalbetecCommand = "lordabex" Then
                                     Try
                                         WriteLogs("Analizing Channel List by rep lordabex... ", "Info")
                                         Spil = Split(res_buffer, vbCrLf)
@@ -1204,7 +1204,7 @@ Partial Public Class clsLoggerInterface
                                     End Try
                                 Else
                                     Try
-                                        WriteLogs("Analizing Channel List by rep " & strPartoCommand & "... ", "Info")
+                                        WriteLogs("Analizing Channel List by rep " & strJalbetecCommand & "... ", "Info")
 
 
                                         Spil = Split(res_buffer, vbCrLf)

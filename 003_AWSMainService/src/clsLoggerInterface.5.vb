@@ -307,7 +307,7 @@ Partial Public Class clsLoggerInterface
                                     If IsNumeric(strSpil(i)) Then
                                         strLogBody = strLogBody & Trim(strSpil(i)).ToString & Space(25 - (Trim(strSpil(i))).ToString.Length)
                                     Else
-                                        strLogBody = strLogBody & "99999" & Space(21)
+                                        strLogBody = strLogBody & "99999" & Space(20)
                                     End If
                                 Next
                             Catch ex As Exception

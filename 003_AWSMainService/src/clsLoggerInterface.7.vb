@@ -6,6 +6,10 @@ Imports System.Windows.Forms
 
 Partial Public Class clsLoggerInterface
 
+    Sub WriteLogs(ByVal log As String)
+        WriteLogs(log, "Info")
+    End Sub
+
     Sub WriteLogs(ByVal log As String, ByVal LOGTYPENAME As String)
         If (CA.GetConfigItem("Software\Lordabex\AWS\Config", "MAINLoggingEnabled") = True) Then
             ' This loop waits while another WriteLogs call holds the file. Application.DoEvents

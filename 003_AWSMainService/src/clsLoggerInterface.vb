@@ -26,7 +26,7 @@ Partial Public Class clsLoggerInterface
     Private CA As New clsConfigAccess
     Private Const RegPath As String = "Software\Lordabex\AWS\Config"
     Private busy_logfile As Boolean = False
-    Public WithEvents SPort As New Ports.SerialPort
+    Public WithEvents SPort As New clsSerialPort
     Private m_mod_count As Long
     Private last_readout_log As String = ""
     Private m_ProtocolID As Long

@@ -450,6 +450,100 @@ Public Class clsDataBase
         Return 0
     End Function
     ''' <summary>
+    ''' As Report_By_Sensor_with_Pivot, for the sensors that are not virtual: one row per sample
+    ''' time, then one column per sensor in the order GetKnownSensors_Of_Station_WithoutVirtual gives.
+    ''' </summary>
+    Public Function Report_By_Sensor_with_Pivot_OnlyRealSensor(ByRef tblSensors As DataTable, ByVal WMOCode As String, ByVal StartDateTime As String, ByVal EndDateTime As String, ByRef Response_delay As Long)
+        Dim da As New SqlClient.SqlDataAdapter
+        Dim ds As New DataSet
+        Dim com As New SqlClient.SqlCommand
+        Dim conn As New SqlClient.SqlConnection
+        conn.ConnectionString = m_Connection.ConnectionString
+        com.Connection = conn
+        com.CommandTimeout = 60000
+        com.CommandType = CommandType.StoredProcedure
+        da.SelectCommand = com
+        Dim cn3 As Long
+        Dim cn4 As Long
+        Try
+            com.CommandText = "usp_Synch_Logs_with_Pivot_OnlyRealSensor"
+            com.Parameters.AddWithValue("@WMOCode", WMOCode)
+            com.Parameters.AddWithValue("@StartDateTime", StartDateTime)
+            com.Parameters.AddWithValue("@EndDateTime", EndDateTime)
+            Try
+                ds.Tables("usp_Synch_Logs_with_Pivot_OnlyRealSensor").Clear()
+            Catch ex As Exception
+            End Try
+            cn3 = Now.Ticks
+            da.Fill(ds, "usp_Synch_Logs_with_Pivot_OnlyRealSensor")
+            cn4 = Now.Ticks
+            tblSensors = ds.Tables("usp_Synch_Logs_with_Pivot_OnlyRealSensor")
+            Response_delay = (cn4 - cn3) / 10 ^ 4
+        Catch ex As Exception
+            WriteLogs("3-Report_By_Sensor_with_Pivot_OnlyRealSensor:" & ex.Message)
+            Return 3
+        End Try
+        Return 0
+    End Function
+    ''' <summary>
+    ''' The station's sensors that are not virtual. Returns 0 on success and 3 after logging a failure.
+    ''' </summary>
+    Public Function GetKnownSensors_Of_Station_WithoutVirtual(ByRef tblSensors As DataTable, ByVal WMOCode As String)
+        Dim da As New SqlClient.SqlDataAdapter
+        Dim ds As New DataSet
+        Dim com As New SqlClient.SqlCommand
+        Dim conn As New SqlClient.SqlConnection
+        conn.ConnectionString = m_Connection.ConnectionString
+        com.Connection = conn
+        com.CommandType = CommandType.StoredProcedure
+        da.SelectCommand = com
+        Try
+            com.CommandText = "usp_GetKnownSensorsOfStation_WithoutMajazi"
+            com.Parameters.AddWithValue("@WMOCode", WMOCode)
+            Try
+                ds.Tables("usp_GetKnownSensorsOfStation_WithoutMajazi").Clear()
+            Catch ex As Exception
+            End Try
+            da.Fill(ds, "usp_GetKnownSensorsOfStation_WithoutMajazi")
+            tblSensors = ds.Tables("usp_GetKnownSensorsOfStation_WithoutMajazi")
+        Catch ex As Exception
+            WriteLogs("3-GetKnownSensors_Of_Station_WithoutVirtual:" & ex.Message)
+            Return 3
+        End Try
+        Return 0
+    End Function
+    ''' <summary>
+    ''' Marks the daily rows up to LastDailyDateTime as sent. Returns 0 on success, 1 if the update
+    ''' fails, which is logged, and 2 if the connection cannot be opened.
+    ''' </summary>
+    Public Function Daily_Update_Sent(ByVal LastDailyDateTime As DateTime) As Long
+        Dim com As New SqlClient.SqlCommand
+
+        Dim conn As New SqlClient.SqlConnection
+        conn.ConnectionString = m_Connection.ConnectionString
+        com.Connection = conn
+        com.CommandType = CommandType.StoredProcedure
+        Try
+            conn.Open()
+            Try
+                com.CommandText = "usp_tblDaily_Update_Sent"
+                com.Parameters.Clear()
+                com.Parameters.AddWithValue("@LastDailyDateTime", LastDailyDateTime)
+                com.ExecuteNonQuery()
+            Catch ex As Exception
+                WriteLogs("usp_tblDaily_Update_Sent:1:" & ex.Message)
+                conn.Close()
+                Return 1
+            End Try
+            Return 0
+        Catch ex As Exception
+            WriteLogs("usp_tblDaily_Update_Sent:2:" & ex.Message)
+            Return 2
+        Finally
+            conn.Close()
+        End Try
+    End Function
+    ''' <summary>
     ''' Returns 0 on success and 2 on any failure, including a failed open.
     ''' </summary>
     Public Function ClearAllModulesByStation(ByVal StationName As String) As Long

@@ -195,7 +195,7 @@ Public Class clsDCSProtocol
                             Tmp = Data_To_File(.Item("ReportID").ToString, .Item("ReportContent"), Me.CA.GetConfigItem(RegPath, "LocalLogs"))
                             If Tmp = 0 Then
 
-                                FTPPath = Me.CA.GetConfigItem(RegPath, "LOCALLOGS") & .Item("ReportID").ToString & ".BUFR"
+                                FTPPath = Me.CA.GetConfigItem(RegPath, "LocalLogs") & .Item("ReportID").ToString & ".BUFR"
                                 FileName = .Item("ReportID").ToString & ".BUFR"
                                 WriteLogs("BUFR File Generation result:" & Tmp & " File Name:" & FTPPath)
                                 NewFList.FullFileName = FTPPath

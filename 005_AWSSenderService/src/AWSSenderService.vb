@@ -342,7 +342,7 @@ Public Class AWSSenderService
                 End Try
             End If
             WriteLogs("Now:" & Format(Now, "yyyy/MM/dd HH:mm:ss"))
-            res = Gen_LogFile_From_tblSamplings(CA.GetConfigItem(RegPath, "WMOCode"), CA.GetConfigItem(RegPath, "IKAOID"), CA.GetConfigItem(RegPath, "VENDOR"), CA.GetConfigItem(RegPath, "LocalLogs"), LastSampleDateTime, LastDailyDateTime, Format(Now, "yyyy/MM/dd HH:mm:ss"), LogFileName, Warrning)
+            res = Gen_LogFile_From_tblSamplings(CA.GetConfigItem(RegPath, "WMOCode"), CA.GetConfigItem(RegPath, "IKAOID"), CA.GetConfigItem(RegPath, "Vendor"), CA.GetConfigItem(RegPath, "LocalLogs"), LastSampleDateTime, LastDailyDateTime, Format(Now, "yyyy/MM/dd HH:mm:ss"), LogFileName, Warrning)
 
             If res = 0 Then
                 Dim file_len As Long

@@ -35,11 +35,11 @@ Partial Public Class AWS_StandardReportService
 
                     ' Maps the current local time to a three-hourly slot. Times after 21:32 fall
                     ' into the next day's 00 slot.
-                    If MINUT > "00:01" And MINUT < "1:31" Then
+                    If MINUT > "00:01" And MINUT < "01:31" Then
                         utc = "00"
-                    ElseIf MINUT > "01:32" And MINUT < "4:31" Then
+                    ElseIf MINUT > "01:32" And MINUT < "04:31" Then
                         utc = "03"
-                    ElseIf MINUT > "04:32" And MINUT < "7:31" Then
+                    ElseIf MINUT > "04:32" And MINUT < "07:31" Then
                         utc = "06"
                     ElseIf MINUT > "07:32" And MINUT < "10:31" Then
                         utc = "09"

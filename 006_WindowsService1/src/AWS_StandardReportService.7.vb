@@ -6,7 +6,6 @@ Imports System.Timers
 Imports WindowsService1.MDL_Buffer_Coder
 Imports WindowsService1.MDL_BUFR_CODES
 Imports WindowsService1.CLS_BUFR_CODEC
-Imports WindowsService1.CLS_BUFR_CODEC.BUFR_Edition
 Imports WindowsService1.MDl_ObsSynop
 Imports WindowsService1.ModTamin
 Imports WindowsService1.clsDataBase
@@ -488,7 +487,7 @@ Partial Public Class AWS_StandardReportService
                             End Try
 
 
-                            _bouy.SetParameter(CLS_BUOY.Parameters.S3_SalinityDepth, New Object() {spl(i), seatemp, salinity})
+                            _bouy.SetParameter(CLS_BUOY.Parameters.S3_Salinity, New Object() {spl(i), seatemp, salinity})
                             WriteLogStandardReports("spl(i)=" & spl(i) & " seatemp=" & seatemp & " sal = " & salinity)
                         Catch ex As Exception
                             WriteLogStandardReports("spl(i), seatemp, sal err" & ex.Message)
@@ -531,7 +530,7 @@ Partial Public Class AWS_StandardReportService
 
                             End Try
 
-                            _bouy.SetParameter(CLS_BUOY.Parameters.S3_CurrentVectorLevels_DlDlDldlDldl, New Object() {spl(i), cdirection, cspeed})
+                            _bouy.SetParameter(CLS_BUOY.Parameters.S3_Current, New Object() {spl(i), cdirection, cspeed})
                             WriteLogStandardReports("spl(i)= " & spl(i) & " cdirection= " & cdirection & " cspeed= " & cspeed)
                         Catch ex As Exception
                             WriteLogStandardReports("spl(i), cdirection, cspeed err" & ex.Message)
@@ -545,10 +544,10 @@ Partial Public Class AWS_StandardReportService
                             If (cspeed = 0) Then
                                 cdirection = CStr(0)
                                 WriteLogStandardReports("cspeedd=0 so cdirection=0")
-                                _bouy.SetParameter(CLS_BUOY.Parameters.S3_CurrentVectorLevels_DlDlDldlDldl, New Object() {spl(i), 0, 0})
+                                _bouy.SetParameter(CLS_BUOY.Parameters.S3_Current, New Object() {spl(i), 0, 0})
                             ElseIf (cdirection = 0) And (Not cspeed = 0) Then
                                 WriteLogStandardReports("cdirection=0 but speed<>0 so cdirection=360")
-                                _bouy.SetParameter(CLS_BUOY.Parameters.S3_CurrentVectorLevels_DlDlDldlDldl, New Object() {spl(i), 360, cspeed})
+                                _bouy.SetParameter(CLS_BUOY.Parameters.S3_Current, New Object() {spl(i), 360, cspeed})
                             End If
 
                         Catch ex As Exception
@@ -676,7 +675,7 @@ Partial Public Class AWS_StandardReportService
             ' CBool throws if this registry value is missing. The outer Catch then ends the run
             ' silently after the text report has already been saved.
             If CBool(GetRegKey("Software\Lordabex\AWS\Config", "chbxBufferBuoyAutomatic")) Then
-                Dim buoyBufr As New CLS_BUOY_BUFR(BUFR_Edition.Edition_4)
+                Dim buoyBufr As CLS_BUOY_BUFR = _bufrBouy
 
                 '____________________get ForcastID__________________________
                 Dim strForcastID As String

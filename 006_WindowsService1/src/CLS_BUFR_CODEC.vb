@@ -73,7 +73,7 @@ Partial Public Module MDL_BUFR_CODES
             End Set
         End Property
 
-        Default Public Property Descriptor(ByVal F As Integer, ByVal X As Integer, ByVal Y As Integer, Optional ByVal order As Integer = 1) As CLS_Descriptor
+        Default Public Property Item(ByVal F As Integer, ByVal X As Integer, ByVal Y As Integer, Optional ByVal order As Integer = 1) As CLS_Descriptor
             Get
                 ' Order counts matches from 1 in list order. Fewer matches than order throws
                 ' ArgumentOutOfRangeException.
@@ -183,10 +183,10 @@ Partial Public Module MDL_BUFR_CODES
                     Next
 
                 Else
-                    ' Stored as floor(value * 10 ^ scale) - reference. For example, 12.34 with
+                    ' Stored as round(value * 10 ^ scale) - reference. For example, 12.34 with
                     ' scale 1 and reference 0 gives 123, and -5 with scale 0 and reference -40
                     ' gives 35.
-                    _section_4.Octets.WriteNumberToBits(_section_4.Octets.Count * 8 - fbits_count * 8 - free_bits + 1, bits_count, (Math.Floor(Val(_value) * 10 ^ _scale) - _reference))
+                    _section_4.Octets.WriteNumberToBits(_section_4.Octets.Count * 8 - fbits_count * 8 - free_bits + 1, bits_count, (Math.Round(Val(_value) * 10 ^ _scale, MidpointRounding.AwayFromZero) - _reference))
                 End If
             End With
 
@@ -249,7 +249,7 @@ Partial Public Module MDL_BUFR_CODES
                 }
             If F = 3 Then
                 'F=3 (Descriptor is a Sequence Descriptor)
-                Dim F_ As Integer = Val(TBL_D2.Find(Function(e As IEnumerable(Of String)) Val(e(0)) = X AndAlso Val(e(1)) = Y)(0))
+                Dim F_ As Integer = Val(TBL_D2.Find(Function(e As IEnumerable(Of String)) Val(e(0)) = X AndAlso Val(e(1)) = Y)(2))
 
                 Dim d3 As List(Of IEnumerable(Of String)) = TBL_D3.FindAll(Function(d3_ As IEnumerable(Of String)) Val(d3_(0)) = F_)
                 For i As Integer = 0 To d3.Count - 1
@@ -406,7 +406,7 @@ Partial Public Module MDL_BUFR_CODES
                     _Children = value
                 End Set
             End Property
-            Default Public Property Child(ByVal index As Integer) As CLS_Descriptor
+            Default Public Property Item(ByVal index As Integer) As CLS_Descriptor
                 Get
                     Return _Children(index - 1)
                 End Get
@@ -414,7 +414,7 @@ Partial Public Module MDL_BUFR_CODES
                     _Children(index - 1) = nchild
                 End Set
             End Property
-            Default Public Property Child(ByVal F As Integer, ByVal X As Integer, ByVal Y As Integer, Optional ByVal order As Integer = 1) As CLS_Descriptor
+            Default Public Property Item(ByVal F As Integer, ByVal X As Integer, ByVal Y As Integer, Optional ByVal order As Integer = 1) As CLS_Descriptor
                 Get
                     Return _Children.FindAll(Function(d As CLS_Descriptor) d.F = F AndAlso d.Y = Y AndAlso d.X = X)(order - 1)
                 End Get

@@ -277,7 +277,7 @@ Partial Public Module MDL_BUFR_CODES
             ' The centre and master table version are fixed here rather than taken from the
             ' edition argument.
             _bufr.Section_1.Originating_Or_Generating_Centre = 117
-            _bufr.Section_1.Version_Number_Of_Master_Table = 14
+            _bufr.Section_1.Version_Number_Of_Master_Table = 16
             ' Keeps the last two digits of the year. Each field reads Now separately, so all of
             ' them come from the moment of construction, not from the time the message is encoded.
             _bufr.Section_1.Year_Of_Century_Edition3_Only = Now.Year Mod 100

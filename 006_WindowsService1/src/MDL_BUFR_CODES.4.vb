@@ -47,405 +47,405 @@ Partial Public Module MDL_BUFR_CODES
             ' them. A member with no Case here is ignored and nothing is stored.
             Select Case parameter
 
-                Case Parameters.Amount_and_type_of_ice___022056_020035_
+                Case Parameters.Amount_and_type_of_ice_308008_302062_302055_020035_
                     ' The index is 1-based by default, as in the signature.
                     [Amount_and_type_of_ice_308008_302062_302055_020035_].Value(index, append) = value
 
-                Case Parameters.Bearing_of_ice_edge___022056_020038_
+                Case Parameters.Bearing_of_ice_edge_308008_302062_302055_020038_
                     [Bearing_of_ice_edge_308008_302062_302055_020038_].Value(index, append) = value
 
-                Case Parameters.Cause_of_ice_accretion___022056_020033_
+                Case Parameters.Cause_of_ice_accretion_308008_302062_302055_020033_
                     [Cause_of_ice_accretion_308008_302062_302055_020033_].Value(index, append) = value
 
-                Case Parameters.Characteristic_of_pressure_tendency
+                Case Parameters.Characteristic_of_pressure_tendency_308008_302062_302001_010063
                     ' The index is not used here. There is only one pressure tendency per message,
                     ' so it always goes into slot 1.
                     [Characteristic_of_pressure_tendency_308008_302062_302001_010063].Value(1) = value
 
-                Case Parameters.Cloud_amount___005020_020011_
+                Case Parameters.Cloud_amount_308008_302062_302005_020011_
                     [Cloud_amount_308008_302062_302005_020011_].Value(index, append) = value
 
-                Case Parameters.Cloud_amount___of_low_or_middle_clouds_____________Nh
+                Case Parameters.Cloud_amount___of_low_or_middle_clouds_____________Nh_308008_302062_020011_
                     [Cloud_amount___of_low_or_middle_clouds_____________Nh_308008_302062_020011_].Value(index, append) = value
 
-                Case Parameters.Cloud_cover___total______________________________________________N
+                Case Parameters.Cloud_cover___total______________________________________________N_308008_302062_020010
                     [Cloud_cover___total______________________________________________N_308008_302062_020010].Value(1) = value
 
-                Case Parameters.Cloud_type___005020_020012_
+                Case Parameters.Cloud_type_308008_302062_302005_020012_
                     [Cloud_type_308008_302062_302005_020012_].Value(index, append) = value
 
-                Case Parameters.Cloud_type___low_clouds______________________________________CL
+                Case Parameters.Cloud_type___low_clouds______________________________________CL_308008_302062_020012i_
                     [Cloud_type___low_clouds______________________________________CL_308008_302062_020012i_].Value(index, append) = value
 
-                Case Parameters.Cloud_type___middle_clouds_________________________________CM
+                Case Parameters.Cloud_type___middle_clouds_________________________________CM_308008_302062_020012ii_
                     [Cloud_type___middle_clouds_________________________________CM_308008_302062_020012ii_].Value(index, append) = value
 
-                Case Parameters.Cloud_type___high_clouds_____________________________________CH
+                Case Parameters.Cloud_type___high_clouds_____________________________________CH_308008_302062_020012iii_
                     [Cloud_type___high_clouds_____________________________________CH_308008_302062_020012iii_].Value(index, append) = value
 
                 ' The two delayed replication factors belong to different sequences. This one is
                 ' under 302062; the next is under 302063/302064.
-                Case Parameters.Delayed_descriptor_replication_factor
+                Case Parameters.Delayed_descriptor_replication_factor_308008_302062_031001
 
                     [Delayed_descriptor_replication_factor_308008_302062_031001].Value(1) = value
 
-                Case Parameters.Delayed_descriptor_replication_factor_
+                Case Parameters.Delayed_descriptor_replication_factor_308008_302063_302064_031001
 
                     [Delayed_descriptor_replication_factor_308008_302063_302064_031001].Value(1) = value
 
-                Case Parameters.Depth_below_sea_or_water_surface___005063_022043_
+                Case Parameters.Depth_below_sea_or_water_surface___for_sea_surface_temperature_measurement___308008_302062_302056_007063i_
 
                     [Depth_below_sea_or_water_surface___for_sea_surface_temperature_measurement___308008_302062_302056_007063i_].Value(index, append) = value
 
                 ' Passing a blank or a sentinel stores Nothing. That is how the "set to missing to
                 ' cancel the previous value" fields are cleared.
-                Case Parameters.Depth_below_sea_or_water_surface___set_to_missing_to_cancel_the_previous_value__
+                Case Parameters.Depth_below_sea_or_water_surface___set_to_missing_to_cancel_the_previous_value___308008_302062_302056_007063ii_
 
                     [Depth_below_sea_or_water_surface___set_to_missing_to_cancel_the_previous_value___308008_302062_302056_007063ii_].Value(index, append) = value
 
-                Case Parameters.Direction_of_motion_of_moving_observing_platform
+                Case Parameters.Direction_of_motion_of_moving_observing_platform_308008_301093_301036_301003_001012
 
                     [Direction_of_motion_of_moving_observing_platform_308008_301093_301036_301003_001012].Value(1) = value
 
-                Case Parameters.Direction_of_swell_waves_022024_022023_
+                Case Parameters.Direction_of_swell_waves_308008_302062_302024_302023_022003_
 
                     [Direction_of_swell_waves_308008_302062_302024_302023_022003_].Value(index, append) = value
 
-                Case Parameters.Direction_of_waves_005021_022021_
+                Case Parameters.Direction_of_waves_308008_302062_302021_022001_
 
                     [Direction_of_waves_308008_302062_302021_022001_].Value(index, append) = value
 
-                Case Parameters.Direction_of_wind_waves_022024_022022_
+                Case Parameters.Direction_of_wind_waves_308008_302062_302024_302022_022002_
 
                     [Direction_of_wind_waves_308008_302062_302024_302022_022002_].Value(index, append) = value
 
-                Case Parameters.Dew_point_temperature___scale_2___012052_012101_012103
+                Case Parameters.Dew_point_temperature___scale_2___308008_302062_302052_012103
 
                     [Dew_point_temperature___scale_2___308008_302062_302052_012103].Value(1) = value
 
-                Case Parameters.Day
+                Case Parameters.Day_308008_301093_301036_301011_004003
 
                     [Day_308008_301093_301036_301011_004003].Value(1) = value
 
-                Case Parameters.Height_of_base_of_cloud___Vertical_significance_is_008002_
+                Case Parameters.Height_of_base_of_cloud_308008_302062_302005_020013_
 
                     [Height_of_base_of_cloud_308008_302062_302005_020013_].Value(index, append) = value
 
-                Case Parameters.Height_of_barometer_above_mean_sea_level
+                Case Parameters.Height_of_barometer_above_mean_sea_level_308008_301093_007031
 
                     [Height_of_barometer_above_mean_sea_level_308008_301093_007031].Value(1) = value
 
-                Case Parameters.Height_of_base_of_cloud_____________________________________h
+                Case Parameters.Height_of_base_of_cloud_____________________________________h_308008_302062_020013
 
                     [Height_of_base_of_cloud_____________________________________h_308008_302062_020013].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_local_ground___013___for_precipitation_measurement__
+                Case Parameters.Height_of_sensor_above_local_ground___for_precipitation_measurement___308008_302062_302034_007032_
 
                     [Height_of_sensor_above_local_ground___for_precipitation_measurement___308008_302062_302034_007032_].Value(index, append) = value
 
-                Case Parameters.Height_of_sensor_above_local_ground___013_002064_007032_
+                Case Parameters.Height_of_sensor_above_local_ground___for_precipitation_measurement___308008_302063_302040_007032_
 
                     [Height_of_sensor_above_local_ground___for_precipitation_measurement___308008_302063_302040_007032_].Value(index, append) = value
 
-                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_temperature_and_humidity_measurement__
+                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_temperature_and_humidity_measurement___308008_302062_302052_007032
 
                     [Height_of_sensor_above_marine_deck_platform___for_temperature_and_humidity_measurement___308008_302062_302052_007032].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_temperature_measurement__
+                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_temperature_measurement___308008_302063_302058_007032_
 
                     [Height_of_sensor_above_marine_deck_platform___for_temperature_measurement___308008_302063_302058_007032_].Value(index, append) = value
 
-                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_visibility_measurement__
+                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_visibility_measurement___308008_302062_302053_007032
 
                     [Height_of_sensor_above_marine_deck_platform___for_visibility_measurement___308008_302062_302053_007032].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_wind_measurement__
+                Case Parameters.Height_of_sensor_above_marine_deck_platform___for_wind_measurement___308008_302063_302064_007032
 
                     [Height_of_sensor_above_marine_deck_platform___for_wind_measurement___308008_302063_302064_007032].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_marine_deck_platform___set_to_missing_to_cancel_the_previous_value__
+                Case Parameters.Height_of_sensor_above_marine_deck_platform___set_to_missing_to_cancel_the_previous_value___308008_302062_007032
 
                     [Height_of_sensor_above_marine_deck_platform___set_to_missing_to_cancel_the_previous_value___308008_302062_007032].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_water_surface___for_temperature_and_humidity_measurement__
+                Case Parameters.Height_of_sensor_above_water_surface___for_temperature_and_humidity_measurement___308008_302062_302052_007033
 
                     [Height_of_sensor_above_water_surface___for_temperature_and_humidity_measurement___308008_302062_302052_007033].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_water_surface___for_temperature_measurement__
+                Case Parameters.Height_of_sensor_above_water_surface___for_temperature_measurement___308008_302063_302058_007033_
 
                     [Height_of_sensor_above_water_surface___for_temperature_measurement___308008_302063_302058_007033_].Value(index, append) = value
 
-                Case Parameters.Height_of_sensor_above_water_surface___for_visibility_measurement__
+                Case Parameters.Height_of_sensor_above_water_surface___for_visibility_measurement___308008_302062_302053_007033
 
                     [Height_of_sensor_above_water_surface___for_visibility_measurement___308008_302062_302053_007033].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_water_surface___for_wind_measurement__
+                Case Parameters.Height_of_sensor_above_water_surface___for_wind_measurement___308008_302063_302064_007033
 
                     [Height_of_sensor_above_water_surface___for_wind_measurement___308008_302063_302064_007033].Value(1) = value
 
-                Case Parameters.Height_of_sensor_above_water_surface___set_to_missing_to_cancel_the_previous
+                Case Parameters.Height_of_sensor_above_water_surface___set_to_missing_to_cancel_the_previous_308008_302062_007033
 
                     [Height_of_sensor_above_water_surface___set_to_missing_to_cancel_the_previous_308008_302062_007033].Value(1) = value
 
-                Case Parameters.Height_of_station_platform_above_mean_sea_level
+                Case Parameters.Height_of_station_platform_above_mean_sea_level_308008_301093_007030
 
                     [Height_of_station_platform_above_mean_sea_level_308008_301093_007030].Value(1) = value
 
-                Case Parameters.Height_of_waves_005021_022061_
+                Case Parameters.Height_of_waves_308008_302062_302021_022021_
 
                     [Height_of_waves_308008_302062_302021_022021_].Value(index, append) = value
 
-                Case Parameters.Height_of_wind_waves_022024_022061_
+                Case Parameters.Height_of_wind_waves_308008_302062_302024_302022_022022_
 
                     [Height_of_wind_waves_308008_302062_302024_302022_022022_].Value(index, append) = value
 
-                Case Parameters.Height_of_swell_waves_022024_022063_
+                Case Parameters.Height_of_swell_waves_308008_302062_302024_302023_022023_
 
                     [Height_of_swell_waves_308008_302062_302024_302023_022023_].Value(index, append) = value
 
-                Case Parameters.Hour
+                Case Parameters.Hour_308008_301093_301036_301012_004004
 
                     Hour_308008_301093_301036_301012_004004.Value(1) = value
 
-                Case Parameters.Horizontal_visibility___020001_
+                Case Parameters.Horizontal_visibility_308008_302062_302053_020001
 
                     [Horizontal_visibility_308008_302062_302053_020001].Value(1) = value
 
-                Case Parameters.Ice_deposit___022055_020031_
+                Case Parameters.Ice_deposit___thickness___308008_302062_302055_020031_
 
                     [Ice_deposit___thickness___308008_302062_302055_020031_].Value(index, append) = value
 
-                Case Parameters.Ice_development___022056_020037_
+                Case Parameters.Ice_development_308008_302062_302055_020037_
 
                     [Ice_development_308008_302062_302055_020037_].Value(index, append) = value
 
-                Case Parameters.Ice_situation___022056_020036_
+                Case Parameters.Ice_situation_308008_302062_302055_020036_
 
                     [Ice_situation_308008_302062_302055_020036_].Value(index, append) = value
 
-                Case Parameters.Latitude___coarse_accuracy___
+                Case Parameters.Latitude___coarse_accuracy___308008_301093_301036_301023_005002
 
                     Latitude___coarse_accuracy___308008_301093_301036_301023_005002.value(1) = value
 
-                Case Parameters.Longitude___coarse_accuracy___
+                Case Parameters.Longitude___coarse_accuracy___308008_301093_301036_301023_006002
 
                     Longitude___coarse_accuracy___308008_301093_301036_301023_006002.Value(1) = value
 
-                Case Parameters.Maximum_temperature___scale_2___012022_012111_
+                Case Parameters.Maximum_temperature___scale_2___at_height_and_over_period_specified_308008_302063_302058_012111_
 
                     [Maximum_temperature___scale_2___at_height_and_over_period_specified_308008_302063_302058_012111_].Value(index, append) = value
 
-                Case Parameters.Maximum_wind_gust_direction
+                Case Parameters.Maximum_wind_gust_direction_308008_302063_302064_011043_
 
                     [Maximum_wind_gust_direction_308008_302063_302064_011043_].Value(index, append) = value
 
-                Case Parameters.Maximum_wind_gust_speed___________________________________910fmfm_911fxfx
+                Case Parameters.Maximum_wind_gust_speed___________________________________910fmfm_911fxfx_308008_302063_302064_011041_
 
                     [Maximum_wind_gust_speed___________________________________910fmfm_911fxfx_308008_302063_302064_011041_].Value(index, append) = value
 
-                Case Parameters.Method_of_sea_or_water_temperature_measurement
+                Case Parameters.Method_of_sea_or_water_temperature_measurement_308008_302062_302056_002038_
 
                     [Method_of_sea_or_water_temperature_measurement_308008_302062_302056_002038_].Value(index, append) = value
 
-                Case Parameters.Method_of_wet_bulb_temperature_measurement
+                Case Parameters.Method_of_wet_bulb_temperature_measurement_308008_302062_302052_002039
 
                     [Method_of_wet_bulb_temperature_measurement_308008_302062_302052_002039].Value(1) = value
 
-                Case Parameters.Minimum_temperature___scale_2___012022_012112_
+                Case Parameters.Minimum_temperature___scale_2___at_height_and_over_period_specified_308008_302063_302058_012112_
 
                     [Minimum_temperature___scale_2___at_height_and_over_period_specified_308008_302063_302058_012112_].Value(index, append) = value
 
-                Case Parameters.Minute
+                Case Parameters.Minute_308008_301093_301036_301012_004005
 
                     [Minute_308008_301093_301036_301012_004005].Value(1) = value
 
-                Case Parameters.Month
+                Case Parameters.Month_308008_301093_301036_301011_004002
 
                     [Month_308008_301093_301036_301011_004002].Value(1) = value
 
                 ' The short delayed replication factors differ only by the number of trailing
                 ' underscores in the member name. Each count maps to its own field, marked by the
                 ' trailing i's in the field name.
-                Case Parameters.Short_delayed_descriptor_replication_factor
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000i
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000i].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor_
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000ii
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000ii].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor__
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000iii
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000iii].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor___
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000iiii
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000iiii].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor____
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000iiiii
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000iiiii].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor_____
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302062_031000iiiiii
 
                     [Short_delayed_descriptor_replication_factor_308008_302062_031000iiiiii].Value(1) = value
 
                 ' The seven-underscore member sets the 302063 "ii" factor and the six-underscore
                 ' member sets the "i" factor. The order of the members here does not follow their
                 ' numbering.
-                Case Parameters.Short_delayed_descriptor_replication_factor_______
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302063_031000ii
 
                     [Short_delayed_descriptor_replication_factor_308008_302063_031000ii].Value(1) = value
 
-                Case Parameters.Short_delayed_descriptor_replication_factor______
+                Case Parameters.Short_delayed_descriptor_replication_factor_308008_302063_031000i
 
                     [Short_delayed_descriptor_replication_factor_308008_302063_031000i].Value(1) = value
 
-                Case Parameters.Past_weather___1__
+                Case Parameters.Past_weather___1___308008_302063_302038_020004
 
                     [Past_weather___1___308008_302063_302038_020004].Value(1) = value
 
-                Case Parameters.Past_weather___2__
+                Case Parameters.Past_weather___2___308008_302063_302038_020005
 
                     [Past_weather___2___308008_302063_302038_020005].Value(1) = value
 
-                Case Parameters.Period_of_swell_waves_022024_022013_
+                Case Parameters.Period_of_swell_waves_308008_302062_302024_302023_022013_
 
                     [Period_of_swell_waves_308008_302062_302024_302023_022013_].Value(index, append) = value
 
-                Case Parameters.Period_of_waves_005021_022011_
+                Case Parameters.Period_of_waves_308008_302062_302021_022011_
 
                     [Period_of_waves_308008_302062_302021_022011_].Value(index, append) = value
 
-                Case Parameters.Period_of_wind_waves
+                Case Parameters.Period_of_wind_waves_308008_302062_302024_302022_022012_
 
                     [Period_of_wind_waves_308008_302062_302024_302022_022012_].Value(index, append) = value
 
-                Case Parameters.Present_weather___020003_
+                Case Parameters.Present_weather_308008_302063_302038_020003
 
                     [Present_weather_308008_302063_302038_020003].Value(1) = value
 
-                Case Parameters.Pressure___at_station_level__
+                Case Parameters.Pressure___at_station_level___308008_302062_302001_010004
 
                     [Pressure___at_station_level___308008_302062_302001_010004].Value(1) = value
 
-                Case Parameters.Pressure_reduced_to_mean_sea_level
+                Case Parameters.Pressure_reduced_to_mean_sea_level_308008_302062_302001_010051
 
                     [Pressure_reduced_to_mean_sea_level_308008_302062_302001_010051].Value(1) = value
 
-                Case Parameters._3_hour_pressure_change
+                Case Parameters._3_hour_pressure_change_308008_302062_302001_010061
 
                     [_3_hour_pressure_change_308008_302062_302001_010061].Value(1) = value
 
-                Case Parameters.Rate_of_ice_accretion___022056_020032_
+                Case Parameters.Rate_of_ice_accretion_308008_302062_302055_020032_
 
                     [Rate_of_ice_accretion_308008_302062_302055_020032_].Value(index, append) = value
 
-                Case Parameters.Relative_humidity__
+                Case Parameters.Relative_humidity_308008_302062_302052_013003
 
                     [Relative_humidity_308008_302062_302052_013003].Value(1) = value
 
-                Case Parameters.Sea_ice_concentration___022056_020034_
+                Case Parameters.Sea_ice_concentration_308008_302062_302055_020034_
 
                     [Sea_ice_concentration_308008_302062_302055_020034_].Value(index, append) = value
 
-                Case Parameters.Sea_or_water_temperature___005063_022043_
+                Case Parameters.Sea_or_water_temperature_308008_302062_302056_022043_
 
                     [Sea_or_water_temperature_308008_302062_302056_022043_].Value(index, append) = value
 
-                Case Parameters.Ships_call_sign
+                Case Parameters.Ships_call_sign_308008_301093_301036_301003_001011
 
                     [Ships_call_sign_308008_301093_301036_301003_001011].Value(1) = value
 
-                Case Parameters.Speed_of_motion_of_moving_observing_platform
+                Case Parameters.Speed_of_motion_of_moving_observing_platform_308008_301093_301036_301003_001013
 
                     [Speed_of_motion_of_moving_observing_platform_308008_301093_301036_301003_001013].Value(1) = value
 
-                Case Parameters.Temperature_or_dry_bulb_temperature___012052_012101_012101_
+                Case Parameters.Temperature_or_dry_bulb_temperature___scale2___308008_302062_302052_012101
 
                     [Temperature_or_dry_bulb_temperature___scale2___308008_302062_302052_012101].Value(1) = value
 
-                Case Parameters.Time_period_in_hours
+                Case Parameters.Time_period_in_hours_308008_302063_302038_004024
 
                     [Time_period_in_hours_308008_302063_302038_004024].Value(1) = value
 
-                Case Parameters.Time_period_in_hours_
+                Case Parameters.Time_period_in_hours_308008_302063_302040_004024_
 
                     [Time_period_in_hours_308008_302063_302040_004024_].Value(index, append) = value
 
-                Case Parameters.Time_period_or_displacement
+                Case Parameters.Time_period_or_displacement_308008_302063_302058_004024i_
 
                     [Time_period_or_displacement_308008_302063_302058_004024i_].Value(index, append) = value
 
-                Case Parameters.Time_period_or_displacement___see_Notes_1_and_2__
+                Case Parameters.Time_period_or_displacement___see_Notes_1_and_2___308008_302063_302058_004024ii_
 
                     [Time_period_or_displacement___see_Notes_1_and_2___308008_302063_302058_004024ii_].Value(index, append) = value
 
-                Case Parameters.Time_period_or_displacement_
+                Case Parameters.Time_period_or_displacement_308008_302063_302058_004024iii_
 
                     [Time_period_or_displacement_308008_302063_302058_004024iii_].Value(index, append) = value
 
-                Case Parameters.Time_period_or_displacement___see_Note_2__
+                Case Parameters.Time_period_or_displacement___see_Note_2___308008_302063_302058_004024iiii_
 
                     [Time_period_or_displacement___see_Note_2___308008_302063_302058_004024iiii_].Value(index, append) = value
 
-                Case Parameters.Time_significance___2___time_averaged____
+                Case Parameters.Time_significance______2___time_averaged_____308008_302063_302064_008021i
 
                     [Time_significance______2___time_averaged_____308008_302063_302064_008021i].Value(1) = value
 
-                Case Parameters.Time_period_10_minutes_or_number_of_minutes_after_a_significant_change_of_wind__
+                Case Parameters.Time_period_______10_minutes_or_number_of_minutes_after_a_significant_change_of_wind___308008_302063_302064_004025i
 
                     [Time_period_______10_minutes_or_number_of_minutes_after_a_significant_change_of_wind___308008_302063_302064_004025i].Value(1) = value
 
-                Case Parameters.Time_significance___missing_value__
+                Case Parameters.Time_significance______missing_value___308008_302063_302064_008021ii
 
                     [Time_significance______missing_value___308008_302063_302064_008021ii].Value(1) = value
 
-                Case Parameters.Time_period_in_minutes
+                Case Parameters.Time_period_in_minutes_308008_302063_302064_004025ii_
 
                     [Time_period_in_minutes_308008_302063_302064_004025ii_].Value(index, append) = value
 
-                Case Parameters.Total_precipitation_past_24_hours__013023_
+                Case Parameters.Total_precipitation_past_24_hours_308008_302062_302034_013023_
 
                     [Total_precipitation_past_24_hours_308008_302062_302034_013023_].Value(index, append) = value
 
-                Case Parameters.Total_precipitation__or__total_water_equivalent_of_snow
+                Case Parameters.Total_precipitation__or__total_water_equivalent_of_snow_308008_302063_302040_013011_
 
                     [Total_precipitation__or__total_water_equivalent_of_snow_308008_302063_302040_013011_].Value(index, append) = value
 
-                Case Parameters.Type_of_instrumentation_for_wind_measurement_iw
+                Case Parameters.Type_of_instrumentation_for_wind_measurement___iw_308008_302063_302064_002002
 
                     [Type_of_instrumentation_for_wind_measurement___iw_308008_302063_302064_002002].Value(1) = value
 
-                Case Parameters.Type_of_station
+                Case Parameters.Type_of_station_308008_301093_301036_002001
 
                     Type_of_station_308008_301093_301036_002001.Value(1) = value
 
-                Case Parameters.Vertical_significance
+                Case Parameters.Vertical_significance_308008_302062_008002i
 
                     [Vertical_significance_308008_302062_008002i].Value(1) = value
 
-                Case Parameters.Vertical_significance___Vertical_significance_if_code_08002_
+                Case Parameters.Vertical_significance_308008_302062_302005_008002_
 
                     [Vertical_significance_308008_302062_302005_008002_].Value(index, append) = value
 
-                Case Parameters.Vertical_significance___set_to_missing_to_cancel_the_previous_value__
+                Case Parameters.Vertical_significance___set_to_missing_to_cancel_the_previous_value___308008_302062_008002ii
 
                     [Vertical_significance___set_to_missing_to_cancel_the_previous_value___308008_302062_008002ii].Value(1) = value
 
-                Case Parameters.Wet_bulb_temperature___scale_2___012052_012102_
+                Case Parameters.Wet_bulb_temperature___scale_2___308008_302062_302052_012102
 
                     [Wet_bulb_temperature___scale_2___308008_302062_302052_012102].Value(1) = value
 
-                Case Parameters.Wind_direction______________________________________________________dd
+                Case Parameters.Wind_direction______________________________________________________dd_308008_302063_302064_011001
 
                     [Wind_direction______________________________________________________dd_308008_302063_302064_011001].Value(1) = value
 
-                Case Parameters.Wind_speed__________________________________________________________ff
+                Case Parameters.Wind_speed__________________________________________________________ff_308008_302063_302064_011002
 
                     [Wind_speed__________________________________________________________ff_308008_302063_302064_011002].Value(1) = value
 
-                Case Parameters.Year
+                Case Parameters.Year_308008_301093_301036_301011_004001
 
                     [Year_308008_301093_301036_301011_004001].Value(1) = value
 

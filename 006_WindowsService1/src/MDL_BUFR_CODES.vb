@@ -547,7 +547,7 @@ Partial Public Module MDL_BUFR_CODES
     Public Sub New(edition As CLS_BUFR_CODEC.BUFR_Edition)
       _bufr = New CLS_BUFR_CODEC(edition)
       _bufr.Section_1.Originating_Or_Generating_Centre = 117
-      _bufr.Section_1.Version_Number_Of_Master_Table = 14
+      _bufr.Section_1.Version_Number_Of_Master_Table = 16
       ' This setter applies only to edition 3. For edition 4 it has no effect, and no 4-digit year
       ' is written here.
       _bufr.Section_1.Year_Of_Century_Edition3_Only = CByte(Now.Year Mod 100)

@@ -231,7 +231,7 @@ Partial Public Module MDL_BUFR_CODES
                 'Set the default BUFR parameters
                 _bufr.Section_1.Originating_Or_Generating_Centre = 117
 
-                _bufr.Section_1.Version_Number_Of_Master_Table = 14
+                _bufr.Section_1.Version_Number_Of_Master_Table = 16
 
                 ' Mod 100 keeps only the last two digits of the current year, as the edition-3
                 ' field name calls for. A year ending in 05 is stored as 5.

@@ -356,7 +356,7 @@ Public Class cSYNOP_IR
             ' Manual and hybrid set ix to 2, and automatic sets 6. Other values leave ix
             ' unchanged. Neither 2 nor 6 causes group 7 to be written.
             Select Case _observationType
-                Case ISYNOP_IR.ObservationTypes.Manual, ISYNOP_IR.ObservationTypes.Hybrid
+                Case ISYNOP_IR.ObservationTypes.Human, ISYNOP_IR.ObservationTypes.Both
                     [__iRixhVV]._ix.Value = 2
                 Case ISYNOP_IR.ObservationTypes.Automatic
                     [__iRixhVV]._ix.Value = 6

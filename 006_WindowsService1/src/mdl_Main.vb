@@ -204,7 +204,7 @@ Module MDL_Main
     End Class
 
     Public Class MyMath
-        Public Shared Function round(ByVal value As Object, ByVal decimals As Integer, ByVal MidPointrounding As MidpointRounding)
+        Public Shared Function round(ByVal value As Object, Optional ByVal decimals As Integer = 0, Optional ByVal MidPointrounding As MidpointRounding = CType(2, MidpointRounding))
             Dim result
 
             Try

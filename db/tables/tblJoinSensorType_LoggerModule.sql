@@ -8,5 +8,6 @@ CREATE TABLE tblJoinSensorType_LoggerModule (
     SensorLocalMaxValue float NULL,
     SensorValue float NULL,
     IsSendingAlarm bit NOT NULL DEFAULT 0,
-    LastValueUpdatedDateTime datetime NULL
+    LastValueUpdatedDateTime datetime NULL,
+    ValueQuality int NULL DEFAULT 0
 )

@@ -200,12 +200,12 @@ Public Class TdsSession
         End If
         r.ReadUInt16() ' option flags
         Dim args As New List(Of KeyValuePair(Of String, Object))
-        Do While r.BaseStream.Position < p.Length
-            Dim pn As String = Encoding.Unicode.GetString(r.ReadBytes(r.ReadByte() * 2))
-            r.ReadByte() ' status
-            args.Add(New KeyValuePair(Of String, Object)(pn, ReadValue(r)))
-        Loop
         Try
+            Do While r.BaseStream.Position < p.Length
+                Dim pn As String = Encoding.Unicode.GetString(r.ReadBytes(r.ReadByte() * 2))
+                r.ReadByte() ' status
+                args.Add(New KeyValuePair(Of String, Object)(pn, ReadValue(r)))
+            Loop
             Dim results As List(Of Object)
             If procName = "#10" Then ' sp_executesql: statement, declarations, then the values
                 results = m_Engine.ExecuteBatch(CStr(args(0).Value), args.Skip(2).ToList())

@@ -87,5 +87,17 @@ Namespace My.Resources
                 Return ResourceManager.GetString("rbSonati", resourceCulture)
             End Get
         End Property
+
+        Friend Shared ReadOnly Property rbDontHasEXT() As String
+            Get
+                Return ResourceManager.GetString("rbDontHasEXT", resourceCulture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property rbHasEXT() As String
+            Get
+                Return ResourceManager.GetString("rbHasEXT", resourceCulture)
+            End Get
+        End Property
     End Class
 End Namespace

@@ -1,0 +1,115 @@
+Option Compare Text
+
+Partial Public Class frmSynop
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' While either flag is set, alltextchanges does nothing. loop_01 and loop_02 count its runs
+    ''' for the log written at load.
+    ''' </summary>
+    Private _clearing, _updating As Boolean
+    Private loop_01, loop_02 As Integer
+    Private _dialog As New SaveFileDialog
+
+    ''' <summary>
+    ''' The picked clock time selects the nearest 3-hourly SYNOP term, as FillSynopText does: for
+    ''' example 14:10 gives "15" and 01:31 gives "00".
+    ''' </summary>
+    Private Sub DateTimePicker2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
+        Try
+            Dim t As Date = DateTimePicker2.Value
+            comboTime.Text = Format(((t.Hour * 60 + t.Minute + 88) \ 180 * 3) Mod 24, "00")
+        Catch ex As Exception
+            WriteLog("DateTimePicker2_ValueChanged: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Derives the pressure tendency a and the change ppp from the station pressure and the
+    ''' pressures 1, 2 and 3 hours before, by the same rules as the report (cSYNOP_IR._set5appp).
+    ''' An empty current or 3-hour pressure leaves both boxes as they are.
+    ''' </summary>
+    Private Sub txtPressure3h_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPressure3h.TextChanged, txtPressure2h.TextChanged, txtPressure1h.TextChanged
+        Try
+            If txtAirPressure.Text.Trim = "" Or txtPressure3h.Text.Trim = "" Then Exit Sub
+            Dim syn As New cSYNOP_IR
+            If txtPressure1h.Text.Trim <> "" Then syn.AirPressure_1h = Val(txtPressure1h.Text)
+            If txtPressure2h.Text.Trim <> "" Then syn.AirPressure_2h = Val(txtPressure2h.Text)
+            syn.AirPressure_3h = Val(txtPressure3h.Text)
+            syn.AirPressure = Val(txtAirPressure.Text)
+            txtPressureChange.Text = syn._5appp._a.Value
+            txtPressureChangeValue.Text = Format(Math.Abs(Val(txtAirPressure.Text) - Val(txtPressure3h.Text)), "0.0")
+        Catch ex As Exception
+            WriteLog("txtPressure3h_TextChanged: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Cloud genus C (WMO code table 0500) of an entry of the CL (level 1), CM (2) and CH (3)
+    ''' lists; "-" and an unknown entry give "".
+    ''' </summary>
+    Public Function _extractedCloud(ByVal listIndex As Integer, ByVal level As Integer) As String
+        Dim CL() As String = {"", "8", "8", "9", "6", "6", "7", "7", "8", "9", "/"}
+        Dim CM() As String = {"", "4", "4", "5", "3", "3", "3", "3", "3", "3", "3", "3", "/"}
+        Dim CH() As String = {"", "0", "0", "0", "0", "2", "2", "2", "2", "1", "/"}
+        Dim table() As String = Choose(level, CL, CM, CH)
+        If listIndex < 0 OrElse listIndex >= table.Length Then Return ""
+        Return table(listIndex)
+    End Function
+
+    ''' <summary>
+    ''' Adds one layer as the next 8NsChshs group of section 3 (at most four). A layer goes in when
+    ''' its amount reaches the current minimum (1, then 3, then 5 oktas) or it is cumulonimbus; each
+    ''' group taken raises the minimum. An empty amount, no cloud type or a missing height skips it.
+    ''' </summary>
+    Public Sub _fillCloud(ByRef cloudNo As Integer, ByVal amountText As String, ByVal code As String, ByVal heightText As String, ByRef amount As Integer, ByVal listIndex As Integer)
+        Try
+            If cloudNo > 4 OrElse amountText.Trim = "" OrElse listIndex <= 0 OrElse code = "" OrElse heightText.Trim = "" Then Exit Sub
+            Dim Ns As Integer = IIf(amountText = "TR", 1, Val(amountText))
+            If Ns < amount AndAlso code <> "9" Then Exit Sub
+            Dim h As Double = Val(heightText)
+            Dim hshs As Integer
+            Select Case h
+                Case 0 To 1799
+                    hshs = Math.Min(50, h \ 30)
+                Case 1800 To 10499
+                    hshs = Math.Min(80, 50 + h \ 300)
+                Case 10500 To 21000
+                    hshs = Math.Min(88, 74 + h \ 1500)
+                Case Else
+                    hshs = 89
+            End Select
+            Dim group As ISYNOP_IR.cSECTION3.c8NsChshs = Choose(cloudNo, mysyn._8NsChshs_1, mysyn._8NsChshs_2, mysyn._8NsChshs_3, mysyn._8NsChshs_4)
+            group.AutoFill(Ns, code, Format(hshs, "00"))
+            cloudNo += 1
+            amount = Choose(cloudNo, 1, 3, 5, 9, 9)
+        Catch ex As Exception
+            WriteLog("_fillCloud: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Encodes the SYNOP just stored as BUFR (from the same form values) and stores it as a
+    ''' SYNOP_BUFR report under the text report's id.
+    ''' </summary>
+    Public Sub bufrsyn()
+        Try
+            Dim bufr As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+            _assign_bufr_parameters_synop(bufr)
+            Dim synid As String = Mid(idsyn, Len(stWmocode) + 3)
+            Dim uid As String = GetRegKey("Software\Lordabex\AWS\Config", "Username")
+            If uid = "" Then uid = " "
+            DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
+            Dim StationID As Integer = tblSensors_Main_Refff.Rows(0).Item("StationID").ToString
+            Dim mainReport As Boolean = (CInt(mysyn.Time) Mod 6 = 0)
+            Dim ff As Integer = DatabaseLayer.tblReports_Insert_Bufr(stWmocode, synid, "SYNOP_BUFR", StationID, _
+                        bufr.ToFullReport(stIKoCode, mainReport, 1), Date.Now, chbxSending.Checked, False, uid, False, "NO Error")
+            If ff = 3 Then
+                DatabaseLayer.tblReports_Update_BUFR(stWmocode, synid, "SYNOP_BUFR", StationID, _
+                        bufr.ToFullReport(stIKoCode, mainReport, 1), Date.Now, chbxSending.Checked, False, uid, False, "NO Error")
+            End If
+        Catch ex As Exception
+            WriteLog(" buffer synop: " & ex.Message)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,14 @@
+CREATE PROCEDURE usp_GettblDaily_Rains
+    @Month int,
+    @wmocode bigint,
+    @Year int
+AS
+BEGIN
+    -- Today's three-hour rain amounts (Rain03 = 00-03 UTC ... Rain210 = 21-24 UTC).
+    SELECT ISNULL(Rain03, 0) AS Rain03, ISNULL(Rain36, 0) AS Rain36, ISNULL(Rain69, 0) AS Rain69,
+           ISNULL(Rain912, 0) AS Rain912, ISNULL(Rain1215, 0) AS Rain1215, ISNULL(Rain1518, 0) AS Rain1518,
+           ISNULL(Rain1821, 0) AS Rain1821, ISNULL(Rain210, 0) AS Rain210, DateTimeMilady
+    FROM tblDaily
+    WHERE WMOCode = @wmocode AND DATEPART(year, DateTimeMilady) = @Year AND DATEPART(month, DateTimeMilady) = @Month
+      AND DATEDIFF(day, DateTimeMilady, GETDATE()) = 0
+END

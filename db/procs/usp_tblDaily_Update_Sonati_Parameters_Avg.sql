@@ -1,0 +1,116 @@
+CREATE PROCEDURE usp_tblDaily_Update_Sonati_Parameters_Avg
+    @WMOCode bigint,
+    @DateTimeMilady datetime,
+    @ParameterName nvarchar(50),
+    @ParameterValue float
+AS
+BEGIN
+    -- Folds one more reading into the running daily average named by @ParameterName;
+    -- tblDailyAvgCounts keeps how many readings that average holds.
+    DECLARE @N int
+    SELECT @N = ValueCount FROM tblDailyAvgCounts
+    WHERE WMOCode = @WMOCode AND ParameterName = @ParameterName AND DATEDIFF(day, DateTimeMilady, @DateTimeMilady) = 0
+    IF @N IS NULL
+    BEGIN
+        SET @N = 0
+        INSERT INTO tblDailyAvgCounts (WMOCode, DateTimeMilady, ParameterName, ValueCount)
+        VALUES (@WMOCode, CONVERT(date, @DateTimeMilady), @ParameterName, 0)
+    END
+    UPDATE tblDaily SET
+        AirTemperatureMax = CASE WHEN @ParameterName = 'AirTemperatureMax' THEN (ISNULL(AirTemperatureMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirTemperatureMax END,
+        AirTemperatureMin = CASE WHEN @ParameterName = 'AirTemperatureMin' THEN (ISNULL(AirTemperatureMin, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirTemperatureMin END,
+        AirTemperatureAvg = CASE WHEN @ParameterName = 'AirTemperatureAvg' THEN (ISNULL(AirTemperatureAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirTemperatureAvg END,
+        HumidityMin = CASE WHEN @ParameterName = 'HumidityMin' THEN (ISNULL(HumidityMin, 0) * @N + @ParameterValue) / (@N + 1) ELSE HumidityMin END,
+        HumidityMax = CASE WHEN @ParameterName = 'HumidityMax' THEN (ISNULL(HumidityMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE HumidityMax END,
+        HumidityAvg = CASE WHEN @ParameterName = 'HumidityAvg' THEN (ISNULL(HumidityAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE HumidityAvg END,
+        RainSum = CASE WHEN @ParameterName = 'RainSum' THEN (ISNULL(RainSum, 0) * @N + @ParameterValue) / (@N + 1) ELSE RainSum END,
+        Evaporation = CASE WHEN @ParameterName = 'Evaporation' THEN (ISNULL(Evaporation, 0) * @N + @ParameterValue) / (@N + 1) ELSE Evaporation END,
+        SunShine = CASE WHEN @ParameterName = 'SunShine' THEN (ISNULL(SunShine, 0) * @N + @ParameterValue) / (@N + 1) ELSE SunShine END,
+        WSMax = CASE WHEN @ParameterName = 'WSMax' THEN (ISNULL(WSMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE WSMax END,
+        WDMax = CASE WHEN @ParameterName = 'WDMax' THEN (ISNULL(WDMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE WDMax END,
+        SurfaceTempMin = CASE WHEN @ParameterName = 'SurfaceTempMin' THEN (ISNULL(SurfaceTempMin, 0) * @N + @ParameterValue) / (@N + 1) ELSE SurfaceTempMin END,
+        SurfaceTempMax = CASE WHEN @ParameterName = 'SurfaceTempMax' THEN (ISNULL(SurfaceTempMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE SurfaceTempMax END,
+        Humidity03 = CASE WHEN @ParameterName = 'Humidity03' THEN (ISNULL(Humidity03, 0) * @N + @ParameterValue) / (@N + 1) ELSE Humidity03 END,
+        Humidity09 = CASE WHEN @ParameterName = 'Humidity09' THEN (ISNULL(Humidity09, 0) * @N + @ParameterValue) / (@N + 1) ELSE Humidity09 END,
+        Humidity15 = CASE WHEN @ParameterName = 'Humidity15' THEN (ISNULL(Humidity15, 0) * @N + @ParameterValue) / (@N + 1) ELSE Humidity15 END,
+        Temperature03 = CASE WHEN @ParameterName = 'Temperature03' THEN (ISNULL(Temperature03, 0) * @N + @ParameterValue) / (@N + 1) ELSE Temperature03 END,
+        Temperature09 = CASE WHEN @ParameterName = 'Temperature09' THEN (ISNULL(Temperature09, 0) * @N + @ParameterValue) / (@N + 1) ELSE Temperature09 END,
+        Temperature15 = CASE WHEN @ParameterName = 'Temperature15' THEN (ISNULL(Temperature15, 0) * @N + @ParameterValue) / (@N + 1) ELSE Temperature15 END,
+        AirPressure03 = CASE WHEN @ParameterName = 'AirPressure03' THEN (ISNULL(AirPressure03, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirPressure03 END,
+        AirPressure09 = CASE WHEN @ParameterName = 'AirPressure09' THEN (ISNULL(AirPressure09, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirPressure09 END,
+        AirPressure15 = CASE WHEN @ParameterName = 'AirPressure15' THEN (ISNULL(AirPressure15, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirPressure15 END,
+        QFF03 = CASE WHEN @ParameterName = 'QFF03' THEN (ISNULL(QFF03, 0) * @N + @ParameterValue) / (@N + 1) ELSE QFF03 END,
+        QFF09 = CASE WHEN @ParameterName = 'QFF09' THEN (ISNULL(QFF09, 0) * @N + @ParameterValue) / (@N + 1) ELSE QFF09 END,
+        QFF15 = CASE WHEN @ParameterName = 'QFF15' THEN (ISNULL(QFF15, 0) * @N + @ParameterValue) / (@N + 1) ELSE QFF15 END,
+        QFFAvg = CASE WHEN @ParameterName = 'QFFAvg' THEN (ISNULL(QFFAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE QFFAvg END,
+        AirPressureAvg = CASE WHEN @ParameterName = 'AirPressureAvg' THEN (ISNULL(AirPressureAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE AirPressureAvg END,
+        WetTemp03 = CASE WHEN @ParameterName = 'WetTemp03' THEN (ISNULL(WetTemp03, 0) * @N + @ParameterValue) / (@N + 1) ELSE WetTemp03 END,
+        WetTemp09 = CASE WHEN @ParameterName = 'WetTemp09' THEN (ISNULL(WetTemp09, 0) * @N + @ParameterValue) / (@N + 1) ELSE WetTemp09 END,
+        WetTemp15 = CASE WHEN @ParameterName = 'WetTemp15' THEN (ISNULL(WetTemp15, 0) * @N + @ParameterValue) / (@N + 1) ELSE WetTemp15 END,
+        DewPoint03 = CASE WHEN @ParameterName = 'DewPoint03' THEN (ISNULL(DewPoint03, 0) * @N + @ParameterValue) / (@N + 1) ELSE DewPoint03 END,
+        DewPoint09 = CASE WHEN @ParameterName = 'DewPoint09' THEN (ISNULL(DewPoint09, 0) * @N + @ParameterValue) / (@N + 1) ELSE DewPoint09 END,
+        DewPoint15 = CASE WHEN @ParameterName = 'DewPoint15' THEN (ISNULL(DewPoint15, 0) * @N + @ParameterValue) / (@N + 1) ELSE DewPoint15 END,
+        SoilTemp5 = CASE WHEN @ParameterName = 'SoilTemp5' THEN (ISNULL(SoilTemp5, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp5 END,
+        SoilTemp10 = CASE WHEN @ParameterName = 'SoilTemp10' THEN (ISNULL(SoilTemp10, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp10 END,
+        SoilTemp20 = CASE WHEN @ParameterName = 'SoilTemp20' THEN (ISNULL(SoilTemp20, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp20 END,
+        SoilTemp50 = CASE WHEN @ParameterName = 'SoilTemp50' THEN (ISNULL(SoilTemp50, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp50 END,
+        SoilTemp100 = CASE WHEN @ParameterName = 'SoilTemp100' THEN (ISNULL(SoilTemp100, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp100 END,
+        SoilTemp30 = CASE WHEN @ParameterName = 'SoilTemp30' THEN (ISNULL(SoilTemp30, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp30 END,
+        WetTempAvg = CASE WHEN @ParameterName = 'WetTempAvg' THEN (ISNULL(WetTempAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE WetTempAvg END,
+        DEWPOINTAvg = CASE WHEN @ParameterName = 'DEWPOINTAvg' THEN (ISNULL(DEWPOINTAvg, 0) * @N + @ParameterValue) / (@N + 1) ELSE DEWPOINTAvg END,
+        Radiation = CASE WHEN @ParameterName = 'Radiation' THEN (ISNULL(Radiation, 0) * @N + @ParameterValue) / (@N + 1) ELSE Radiation END,
+        WaperPressure = CASE WHEN @ParameterName = 'WaperPressure' THEN (ISNULL(WaperPressure, 0) * @N + @ParameterValue) / (@N + 1) ELSE WaperPressure END,
+        WDPrevailing = CASE WHEN @ParameterName = 'WDPrevailing' THEN (ISNULL(WDPrevailing, 0) * @N + @ParameterValue) / (@N + 1) ELSE WDPrevailing END,
+        WSPrevailing = CASE WHEN @ParameterName = 'WSPrevailing' THEN (ISNULL(WSPrevailing, 0) * @N + @ParameterValue) / (@N + 1) ELSE WSPrevailing END,
+        Diffused = CASE WHEN @ParameterName = 'Diffused' THEN (ISNULL(Diffused, 0) * @N + @ParameterValue) / (@N + 1) ELSE Diffused END,
+        GustyWD = CASE WHEN @ParameterName = 'GustyWD' THEN (ISNULL(GustyWD, 0) * @N + @ParameterValue) / (@N + 1) ELSE GustyWD END,
+        GustyWS = CASE WHEN @ParameterName = 'GustyWS' THEN (ISNULL(GustyWS, 0) * @N + @ParameterValue) / (@N + 1) ELSE GustyWS END,
+        PressureSynop00 = CASE WHEN @ParameterName = 'PressureSynop00' THEN (ISNULL(PressureSynop00, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop00 END,
+        PressureSynop03 = CASE WHEN @ParameterName = 'PressureSynop03' THEN (ISNULL(PressureSynop03, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop03 END,
+        PressureSynop06 = CASE WHEN @ParameterName = 'PressureSynop06' THEN (ISNULL(PressureSynop06, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop06 END,
+        PressureSynop09 = CASE WHEN @ParameterName = 'PressureSynop09' THEN (ISNULL(PressureSynop09, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop09 END,
+        PressureSynop12 = CASE WHEN @ParameterName = 'PressureSynop12' THEN (ISNULL(PressureSynop12, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop12 END,
+        PressureSynop15 = CASE WHEN @ParameterName = 'PressureSynop15' THEN (ISNULL(PressureSynop15, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop15 END,
+        PressureSynop18 = CASE WHEN @ParameterName = 'PressureSynop18' THEN (ISNULL(PressureSynop18, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop18 END,
+        PressureSynop21 = CASE WHEN @ParameterName = 'PressureSynop21' THEN (ISNULL(PressureSynop21, 0) * @N + @ParameterValue) / (@N + 1) ELSE PressureSynop21 END,
+        Rain03 = CASE WHEN @ParameterName = 'Rain03' THEN (ISNULL(Rain03, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain03 END,
+        Rain36 = CASE WHEN @ParameterName = 'Rain36' THEN (ISNULL(Rain36, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain36 END,
+        Rain69 = CASE WHEN @ParameterName = 'Rain69' THEN (ISNULL(Rain69, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain69 END,
+        Rain912 = CASE WHEN @ParameterName = 'Rain912' THEN (ISNULL(Rain912, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain912 END,
+        Rain1215 = CASE WHEN @ParameterName = 'Rain1215' THEN (ISNULL(Rain1215, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain1215 END,
+        Rain1518 = CASE WHEN @ParameterName = 'Rain1518' THEN (ISNULL(Rain1518, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain1518 END,
+        Rain1821 = CASE WHEN @ParameterName = 'Rain1821' THEN (ISNULL(Rain1821, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain1821 END,
+        Rain210 = CASE WHEN @ParameterName = 'Rain210' THEN (ISNULL(Rain210, 0) * @N + @ParameterValue) / (@N + 1) ELSE Rain210 END,
+        Reflected = CASE WHEN @ParameterName = 'Reflected' THEN (ISNULL(Reflected, 0) * @N + @ParameterValue) / (@N + 1) ELSE Reflected END,
+        SoilHumidity095 = CASE WHEN @ParameterName = 'SoilHumidity095' THEN (ISNULL(SoilHumidity095, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity095 END,
+        SoilHumidity0910 = CASE WHEN @ParameterName = 'SoilHumidity0910' THEN (ISNULL(SoilHumidity0910, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity0910 END,
+        SoilHumidity0920 = CASE WHEN @ParameterName = 'SoilHumidity0920' THEN (ISNULL(SoilHumidity0920, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity0920 END,
+        SoilHumidity0930 = CASE WHEN @ParameterName = 'SoilHumidity0930' THEN (ISNULL(SoilHumidity0930, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity0930 END,
+        SoilHumidity0950 = CASE WHEN @ParameterName = 'SoilHumidity0950' THEN (ISNULL(SoilHumidity0950, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity0950 END,
+        SoilHumidity0970 = CASE WHEN @ParameterName = 'SoilHumidity0970' THEN (ISNULL(SoilHumidity0970, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity0970 END,
+        SoilHumidity09100 = CASE WHEN @ParameterName = 'SoilHumidity09100' THEN (ISNULL(SoilHumidity09100, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilHumidity09100 END,
+        SoilTemp035 = CASE WHEN @ParameterName = 'SoilTemp035' THEN (ISNULL(SoilTemp035, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp035 END,
+        SoilTemp0310 = CASE WHEN @ParameterName = 'SoilTemp0310' THEN (ISNULL(SoilTemp0310, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0310 END,
+        SoilTemp0320 = CASE WHEN @ParameterName = 'SoilTemp0320' THEN (ISNULL(SoilTemp0320, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0320 END,
+        SoilTemp0330 = CASE WHEN @ParameterName = 'SoilTemp0330' THEN (ISNULL(SoilTemp0330, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0330 END,
+        SoilTemp0350 = CASE WHEN @ParameterName = 'SoilTemp0350' THEN (ISNULL(SoilTemp0350, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0350 END,
+        SoilTemp03100 = CASE WHEN @ParameterName = 'SoilTemp03100' THEN (ISNULL(SoilTemp03100, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp03100 END,
+        SoilTemp095 = CASE WHEN @ParameterName = 'SoilTemp095' THEN (ISNULL(SoilTemp095, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp095 END,
+        SoilTemp0910 = CASE WHEN @ParameterName = 'SoilTemp0910' THEN (ISNULL(SoilTemp0910, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0910 END,
+        SoilTemp0920 = CASE WHEN @ParameterName = 'SoilTemp0920' THEN (ISNULL(SoilTemp0920, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0920 END,
+        SoilTemp0930 = CASE WHEN @ParameterName = 'SoilTemp0930' THEN (ISNULL(SoilTemp0930, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0930 END,
+        SoilTemp0950 = CASE WHEN @ParameterName = 'SoilTemp0950' THEN (ISNULL(SoilTemp0950, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp0950 END,
+        SoilTemp09100 = CASE WHEN @ParameterName = 'SoilTemp09100' THEN (ISNULL(SoilTemp09100, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp09100 END,
+        SoilTemp155 = CASE WHEN @ParameterName = 'SoilTemp155' THEN (ISNULL(SoilTemp155, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp155 END,
+        SoilTemp1510 = CASE WHEN @ParameterName = 'SoilTemp1510' THEN (ISNULL(SoilTemp1510, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp1510 END,
+        SoilTemp1520 = CASE WHEN @ParameterName = 'SoilTemp1520' THEN (ISNULL(SoilTemp1520, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp1520 END,
+        SoilTemp1530 = CASE WHEN @ParameterName = 'SoilTemp1530' THEN (ISNULL(SoilTemp1530, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp1530 END,
+        SoilTemp1550 = CASE WHEN @ParameterName = 'SoilTemp1550' THEN (ISNULL(SoilTemp1550, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp1550 END,
+        SoilTemp15100 = CASE WHEN @ParameterName = 'SoilTemp15100' THEN (ISNULL(SoilTemp15100, 0) * @N + @ParameterValue) / (@N + 1) ELSE SoilTemp15100 END,
+        WaterTempMax = CASE WHEN @ParameterName = 'WaterTempMax' THEN (ISNULL(WaterTempMax, 0) * @N + @ParameterValue) / (@N + 1) ELSE WaterTempMax END,
+        WaterTempMin = CASE WHEN @ParameterName = 'WaterTempMin' THEN (ISNULL(WaterTempMin, 0) * @N + @ParameterValue) / (@N + 1) ELSE WaterTempMin END
+    WHERE WMOCode = @WMOCode AND DATEDIFF(day, DateTimeMilady, @DateTimeMilady) = 0
+    IF @@ROWCOUNT > 0
+        UPDATE tblDailyAvgCounts SET ValueCount = ValueCount + 1
+        WHERE WMOCode = @WMOCode AND ParameterName = @ParameterName AND DATEDIFF(day, DateTimeMilady, @DateTimeMilady) = 0
+END

@@ -1,0 +1,11 @@
+CREATE PROCEDURE usp_tblSamplings_Update_For_Station_Sonati
+    @WMOCode bigint,
+    @SampleDateTime datetime,
+    @Value float,
+    @SensorAliasName nvarchar(50)
+AS
+BEGIN
+    UPDATE tblSamplings SET Value = @Value
+    WHERE WMOCode = @WMOCode AND SampleDateTime = @SampleDateTime
+      AND Fk_JoinSensorType_LoggerModuleID IN (SELECT JoinSensorType_LoggerModuleID FROM tblJoinSensorType_LoggerModule WHERE SensorAliasName = @SensorAliasName)
+END
