@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Closes every message box the code shows while it is in use, and keeps their texts.
 ''' </summary>
-Friend Class MsgBoxCatcher
+Public Class MsgBoxCatcher
     Implements IDisposable
 
     Public ReadOnly Texts As New List(Of String)
