@@ -7,6 +7,6 @@ BEGIN
            j.LastValueUpdatedDateTime
     FROM tblJoinSensorType_LoggerModule j
     INNER JOIN tblLoggerModules m ON m.LoggerModuleID = j.FK_LoggerModuleID
-    WHERE m.WMOCode = @wmocode AND j.SensorAliasName = @Aliasname
+    WHERE m.WMOCode = @wmocode AND j.SensorAliasName = RTRIM(@Aliasname)
       AND j.SensorValue IS NOT NULL AND j.SensorValue <> 99999
 END

@@ -5,7 +5,7 @@ CREATE PROCEDURE usp_tblSamplings_BySensors
     @EndDateTime nvarchar(30)
 AS
 BEGIN
-    SELECT s.SampleDateTime, s.Value
+    SELECT s.Value, s.SampleDateTime
     FROM tblSamplings s
     INNER JOIN tblJoinSensorType_LoggerModule j ON j.JoinSensorType_LoggerModuleID = s.Fk_JoinSensorType_LoggerModuleID
     WHERE s.WMOCode = @WMOCode AND j.SensorAliasName = @Senaliasname

@@ -1,7 +1,7 @@
 CREATE PROCEDURE usp_tblSavedFormula_SelectAll
 AS
 BEGIN
-    SELECT SavedFormulaID, Name, Formula
+    SELECT SavedFormulaID, Name, FormulaContent
     FROM tblSavedFormula
     ORDER BY Name
 END

@@ -8,5 +8,6 @@ CREATE TABLE tblMiscellaneous (
     MiscellaneousContent nvarchar(max) NULL,
     MiscellaneousDateTime datetime NOT NULL,
     SendingToSwitch bit NOT NULL DEFAULT 0,
-    SentToSwitch bit NOT NULL DEFAULT 0
+    SentToSwitch bit NOT NULL DEFAULT 0,
+    CONSTRAINT UQ_tblMiscellaneous_Report UNIQUE (WMOCode, ReportTypeName, dt)
 )

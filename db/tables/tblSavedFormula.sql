@@ -1,5 +1,5 @@
 CREATE TABLE tblSavedFormula (
     SavedFormulaID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Name nvarchar(50) NOT NULL,
-    Formula nvarchar(max) NULL
+    FormulaContent nvarchar(max) NULL
 )

@@ -1,0 +1,22 @@
+CREATE TABLE tblForecastWeathers (
+    ForecastWeatherID bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    WMOCode bigint NOT NULL,
+    FW_DateTime datetime NULL,
+    Min_Temperature float NULL,
+    Max_Temperature float NULL,
+    WS1 nvarchar(100) NULL,
+    WC1 nvarchar(100) NULL,
+    WS2 nvarchar(100) NULL,
+    WC2 nvarchar(100) NULL,
+    WS3 nvarchar(100) NULL,
+    WC3 nvarchar(100) NULL,
+    WS4 nvarchar(100) NULL,
+    WC4 nvarchar(100) NULL,
+    WS5 nvarchar(100) NULL,
+    WC5 nvarchar(100) NULL,
+    WS6 nvarchar(100) NULL,
+    WSCode nvarchar(20) NULL,
+    Term_Of_Forecast int NOT NULL,
+    XMLFilename nvarchar(260) NULL,
+    weather nvarchar(20) NULL
+)

@@ -1,0 +1,43 @@
+''' <summary>
+''' The BUFR encoder the report jobs use, on its own: values that go in come back out of a
+''' standard decoder, and bad input takes the encoder's own error paths.
+''' </summary>
+Public Class EncoderTests
+
+    <Fact>
+    Public Sub Synop_Bufr_DecodesToTheValuesSet()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.WMO_block_number_307080_301090_301004_001001, 40, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.WMO_station_number_307080_301090_301004_001002, 754, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Station_or_site_name_307080_301090_301004_001015, "TEHRAN", 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, 6, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Temperature_or_dry_bulb_temperature___scale_2___307080_302035_302032_012101, "294.65", 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Pressure___at_station_level___307080_302031_302001_010004, 88120, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Wind_speed_307080_302043_302042_011002, 99999, 1, True)
+
+        Dim d = Bufr.Decode(b.ToFullReport("OIII", True))
+        Assert.Equal("40", Bufr.Value(d, "blockNumber"))
+        Assert.Equal("754", Bufr.Value(d, "stationNumber"))
+        Assert.Equal("TEHRAN", Bufr.Value(d, "stationOrSiteName"))
+        Assert.Equal("6", Bufr.Value(d, "hour"))
+        Assert.Equal("294.65", Bufr.Value(d, "airTemperature"))
+        Assert.Equal("88120", Bufr.Value(d, "nonCoordinatePressure"))
+        ' the missing-value marker goes out as missing
+        Assert.Equal("null", Bufr.Value(d, "windSpeed"))
+    End Sub
+
+    <Fact>
+    Public Sub TextWithoutDigits_GoesOutAsMissing_AndLengthPrefixCountsTheMessage()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Temperature_or_dry_bulb_temperature___scale_2___307080_302035_302032_012101, "N/A", 1, True)
+        Dim full As Byte() = b.ToFullReport("OIII", False)
+        Assert.Equal("null", Bufr.Value(Bufr.Decode(full), "airTemperature"))
+        Assert.Equal(Format(full.Length - 10, "00000000") & "00", Text.Encoding.ASCII.GetString(full, 0, 10))
+    End Sub
+
+    <Fact>
+    Public Sub UnknownSequence_Throws()
+        Assert.ThrowsAny(Of Exception)(Function() MDL_BUFR_CODES.CLS_BUFR_CODEC.Create_Descriptor(3, 99, 999))
+    End Sub
+
+End Class
