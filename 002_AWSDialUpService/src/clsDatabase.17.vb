@@ -369,7 +369,7 @@ Partial Public Class clsDataBase
         Try
             cmd.CommandText = "usp_tblMiscellaneous_Insert"
             cmd.Parameters.AddWithValue("@dt", dt)
-            cmd.Parameters.AddWithValue("@WMOCode ", WMOCode)
+            cmd.Parameters.AddWithValue("@WMOCode", WMOCode)
             ' The METAR-named arguments fill the general Miscellaneous parameters. Nothing here
             ' limits the content to METAR text.
             cmd.Parameters.AddWithValue("@MiscellaneousContent", METARContent)
@@ -432,7 +432,7 @@ Partial Public Class clsDataBase
         Try
             cmd.CommandText = "usp_tblMiscellaneous_Update"
             cmd.Parameters.AddWithValue("@MiscellaneousID", METARID)
-            cmd.Parameters.AddWithValue("@wmocode ", wmocode)
+            cmd.Parameters.AddWithValue("@wmocode", wmocode)
             cmd.Parameters.AddWithValue("@MiscellaneousContent", METARContent)
             cmd.Parameters.AddWithValue("@MiscellaneousDateTime", METARDateTime)
             ' The switch flags are named @IsSendingToSwitch and @HasSentToSwitch here, unlike

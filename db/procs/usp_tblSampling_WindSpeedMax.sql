@@ -18,5 +18,5 @@ BEGIN
     SELECT j.SensorAliasName, f.Value, f.SampleDateTime
     FROM tblSamplings f
     INNER JOIN tblJoinSensorType_LoggerModule j ON j.JoinSensorType_LoggerModuleID = f.Fk_JoinSensorType_LoggerModuleID
-    WHERE f.WMOCode = @WMOCode AND f.SampleDateTime = @at AND (j.SensorAliasName = 'Wind Speed' OR j.SensorAliasName = 'Wind Direction')
+    WHERE f.WMOCode = @WMOCode AND DATEDIFF(second, f.SampleDateTime, @at) = 0 AND (j.SensorAliasName = 'Wind Speed' OR j.SensorAliasName = 'Wind Direction')
 END

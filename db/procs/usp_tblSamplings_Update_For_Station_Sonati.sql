@@ -6,6 +6,6 @@ CREATE PROCEDURE usp_tblSamplings_Update_For_Station_Sonati
 AS
 BEGIN
     UPDATE tblSamplings SET Value = @Value
-    WHERE WMOCode = @WMOCode AND SampleDateTime = @SampleDateTime
+    WHERE WMOCode = @WMOCode AND DATEDIFF(second, SampleDateTime, @SampleDateTime) = 0
       AND Fk_JoinSensorType_LoggerModuleID IN (SELECT JoinSensorType_LoggerModuleID FROM tblJoinSensorType_LoggerModule WHERE SensorAliasName = @SensorAliasName)
 END
