@@ -217,6 +217,7 @@ Partial Public Class frmClimat
     ''' </summary>
     Sub CLIMAT_BUFR()
         Dim bufrmsg As CLS_CLIMAT_BUFR = New CLS_CLIMAT_BUFR(CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        _assign_bufr_parameters(bufrmsg)
         Dim snd_word As String
         Dim minute As String
         If GetRegKey("Software\Lordabex\AWS\Config", "Username") = "" Then

@@ -298,7 +298,7 @@ Partial Public Class frmMainSonati
         Try
             ' The launcher is looked up beside the running program's directory, not the current
             ' working directory. Any exception from starting it ends in the same message.
-            Process.Start(My.Application.Info.DirectoryPath & "\Luncher.exe")
+            Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "Luncher.exe"))
         Catch ex As Exception
             MsgBox("the updater exe is not exist.")
         End Try

@@ -462,7 +462,7 @@ Partial Module MDL_Assign
         End Try
         '34
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Altimeter_setting___QNH___307051_307045_010052, mdlConfig.MetarFrmptr.txtQNH.Text, 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Altimeter_setting___QNH___307051_307045_010052, mdlConfig.MetarFrmptr.txtQNH.Text * 100, 1)
         Catch ex As Exception
             WriteLog("bufr Metar 32 " & ex.Message)
         End Try

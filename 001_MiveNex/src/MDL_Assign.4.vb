@@ -76,8 +76,8 @@ Partial Module MDL_Assign
         "  3 08 008 / 3 02 062  "
         Dim A1 = _
         "  3 08 008 / 3 02 062 / 3 02 001  "
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Pressure___at_station_level___308008_302062_302001_010004)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Pressure_reduced_to_mean_sea_level_308008_302062_302001_010051)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Pressure___at_station_level___308008_302062_302001_010004, IIf(frmBuoyptr.txtAirPressure.Text.Trim = "", Nothing, Val(frmBuoyptr.txtAirPressure.Text) * 100))
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Pressure_reduced_to_mean_sea_level_308008_302062_302001_010051, IIf(frmBuoyptr.txtQFF.Text.Trim = "", Nothing, Val(frmBuoyptr.txtQFF.Text) * 100))
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters._3_hour_pressure_change_308008_302062_302001_010061)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Characteristic_of_pressure_tendency_308008_302062_302001_010063)
         A1 = Nothing
@@ -88,7 +88,7 @@ Partial Module MDL_Assign
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Height_of_sensor_above_marine_deck_platform___for_temperature_and_humidity_measurement___308008_302062_302052_007032)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Height_of_sensor_above_water_surface___for_temperature_and_humidity_measurement___308008_302062_302052_007033)
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Temperature_or_dry_bulb_temperature___scale2___308008_302062_302052_012101)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Temperature_or_dry_bulb_temperature___scale2___308008_302062_302052_012101, IIf(frmBuoyptr.txtAirTemperature.Text.Trim = "", Nothing, Val(frmBuoyptr.txtAirTemperature.Text) + 273.15))
 
 
         Try
@@ -114,7 +114,7 @@ Partial Module MDL_Assign
 
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wet_bulb_temperature___scale_2___308008_302062_302052_012102)
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Dew_point_temperature___scale_2___308008_302062_302052_012103)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Dew_point_temperature___scale_2___308008_302062_302052_012103, IIf(frmBuoyptr.txtDewPoint.Text.Trim = "", Nothing, Val(frmBuoyptr.txtDewPoint.Text) + 273.15))
 
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Relative_humidity_308008_302062_302052_013003)
 
@@ -380,8 +380,8 @@ Partial Module MDL_Assign
 
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Time_period_______10_minutes_or_number_of_minutes_after_a_significant_change_of_wind___308008_302063_302064_004025i)
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wind_direction______________________________________________________dd_308008_302063_302064_011001)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wind_speed__________________________________________________________ff_308008_302063_302064_011002)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wind_direction______________________________________________________dd_308008_302063_302064_011001, IIf(frmBuoyptr.txtWindDirection.Text.Trim = "", Nothing, Val(frmBuoyptr.txtWindDirection.Text)))
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wind_speed__________________________________________________________ff_308008_302063_302064_011002, IIf(frmBuoyptr.txtWindSpeed.Text.Trim = "", Nothing, Val(frmBuoyptr.txtWindSpeed.Text)))
         ' Per its name this clears the time-averaged significance set before the wind entries.
         ' Without it, the gust entries that follow would be read under the 10-minute averaging
         ' above.

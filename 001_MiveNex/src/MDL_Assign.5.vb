@@ -1,7 +1,7 @@
 Partial Module MDL_Assign
 
     'ARG: Sets all BUFR parameters
-    Private Sub _assign_bufr_parameters(bufr As MDL_BUFR_CODES.CLS_CLIMAT_BUFR)
+    Public Sub _assign_bufr_parameters(bufr As MDL_BUFR_CODES.CLS_CLIMAT_BUFR)
 
         'Table descriptor ...
 

@@ -916,11 +916,11 @@ Public Class cMETAR
                     ' 9999. Examples: 770 gives 0750, 4380 gives 4300, 7600 gives 7000, 12000
                     ' gives 9999.
                     If minimumVisibility <= 800 Then
-                        minimumVisibility = minimumVisibility \ 50 * 50
+                        minimumVisibility = (minimumVisibility \ 50) * 50
                     ElseIf minimumVisibility <= 5000 Then
-                        minimumVisibility = minimumVisibility \ 100 * 100
+                        minimumVisibility = (minimumVisibility \ 100) * 100
                     ElseIf minimumVisibility <= 9999 Then
-                        minimumVisibility = minimumVisibility \ 1000 * 1000
+                        minimumVisibility = (minimumVisibility \ 1000) * 1000
                     Else
                         minimumVisibility = 9999
                     End If
@@ -932,11 +932,11 @@ Public Class cMETAR
                 Dim hvisibility As Integer = lhvisibility
                 Try
                     If hvisibility <= 800 Then
-                        hvisibility = hvisibility \ 50 * 50
+                        hvisibility = (hvisibility \ 50) * 50
                     ElseIf hvisibility <= 5000 Then
-                        hvisibility = hvisibility \ 100 * 100
+                        hvisibility = (hvisibility \ 100) * 100
                     ElseIf hvisibility <= 9999 Then
-                        hvisibility = hvisibility \ 1000 * 1000
+                        hvisibility = (hvisibility \ 1000) * 1000
                     Else
                         hvisibility = 9999
                     End If
@@ -947,11 +947,11 @@ Public Class cMETAR
                     If _minimumVisibility > -1 Then
                         hvisibility = _minimumVisibility
                         If hvisibility <= 800 Then
-                            hvisibility = hvisibility \ 50 * 50
+                            hvisibility = (hvisibility \ 50) * 50
                         ElseIf hvisibility <= 5000 Then
-                            hvisibility = hvisibility \ 100 * 100
+                            hvisibility = (hvisibility \ 100) * 100
                         ElseIf hvisibility <= 9999 Then
-                            hvisibility = hvisibility \ 1000 * 1000
+                            hvisibility = (hvisibility \ 1000) * 1000
                         Else
                             hvisibility = 9999
                         End If

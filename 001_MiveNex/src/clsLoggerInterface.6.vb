@@ -407,17 +407,17 @@ Partial Public Class clsLoggerInterface
     End Sub
 
 #Region "Timers"
-    Public Sub SamplingTimer_Tick()
+    Public Sub SamplingTimer_Tick() Handles SamplingTimer.Elapsed
         ReadChannels()
     End Sub
 
-    Public Sub tmrWaitingTimeout_Tick()
+    Public Sub tmrWaitingTimeout_Tick() Handles tmrWaitingTimeout.Elapsed
         ' The timer is stopped first so the flag is set once per wait.
         tmrWaitingTimeout.Enabled = False
         Waiting_timeout = True
     End Sub
 
-    Public Sub tmrIdelCounter_Tick()
+    Public Sub tmrIdelCounter_Tick() Handles tmrIdelCounter.Elapsed
         idel_counter = idel_counter + 1
     End Sub
 

@@ -86,7 +86,7 @@ Partial Public Class clsLoggerInterface
 
 #End Region
 
-    Public WithEvents SPort As New System.IO.Ports.SerialPort
+    Public WithEvents SPort As New AWS_Main_Service.clsSerialPort
 #Region "Public Events"
 
     Public Event Primary_Initilization_Terminated(ByVal LoggersModules As List(Of LOGGER))

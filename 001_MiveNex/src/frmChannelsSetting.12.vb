@@ -48,7 +48,7 @@ Partial Public Class frmChannelsSetting
             Try
                 ' Modules are cleared before either file is opened. If the module file then cannot
                 ' be opened, the method exits with the station emptied and both grids blank.
-                DatabaseLayer.ClearAllModulesByStation(stWmocode)
+                DatabaseLayer.ClearAllModulesByStation(False)
             Catch ex As Exception
                 MsgBox("3" + ex.Message)
             End Try

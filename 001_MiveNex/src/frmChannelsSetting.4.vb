@@ -87,7 +87,7 @@ Partial Public Class frmChannelsSetting
         Try
             ' The station's modules are cleared before the bus is scanned, and nothing restores
             ' them if the scan fails.
-            DatabaseLayer.ClearAllModulesByStation(stWmocode)
+            DatabaseLayer.ClearAllModulesByStation(False)
  
             temptbl.Clear()
 

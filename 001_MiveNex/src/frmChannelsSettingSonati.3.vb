@@ -198,7 +198,7 @@ Partial Class frmChannelsSettingSonati
 
         ' The delete runs before the new module is defined, so a failure after this point leaves
         ' the station without its old modules.
-        DatabaseLayer.ClearAllModulesByStation(stWmocode)
+        DatabaseLayer.ClearAllModulesByStation(False)
 
 
         tblAdd.Clear()

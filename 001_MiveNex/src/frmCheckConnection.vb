@@ -46,12 +46,12 @@ Public Class frmCheckConnection
             pic(i + 1).SizeMode = PictureBoxSizeMode.CenterImage
             ' A relative path resolves against the current directory. A missing file throws here,
             ' and nothing in Load catches it.
-            pic(i + 1).Image = System.Drawing.Image.FromFile("Pics\yellow.png")
+            pic(i + 1).Image = System.Drawing.Image.FromFile("Pics/yellow.png")
             loc.X += 15
             ss += 15
         Next
 
-        pic(1).Image = System.Drawing.Image.FromFile("Pics\dot.png")
+        pic(1).Image = System.Drawing.Image.FromFile("Pics/dot.png")
         currentdot = 2
         ping()
 
@@ -71,14 +71,14 @@ Public Class frmCheckConnection
                 Else
                     Label3.Text = My.Resources.RsrcfrmCheckConnectionFarsi.Label3_1 & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIP")
                 End If
-                PictureBox3.Image = System.Drawing.Image.FromFile("Pics\images.png")
+                PictureBox3.Image = System.Drawing.Image.FromFile("Pics/images.png")
             Else
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
                     Label3.Text = My.Resources.RsrcfrmCheckConnectionENG.Label3_2 & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIP")
                 Else
                     Label3.Text = My.Resources.RsrcfrmCheckConnectionFarsi.Label3_2 & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIP")
                 End If
-                PictureBox3.Image = System.Drawing.Image.FromFile("Pics\Cross.png")
+                PictureBox3.Image = System.Drawing.Image.FromFile("Pics/Cross.png")
             End If
         Catch ex As Exception
             If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
@@ -86,7 +86,7 @@ Public Class frmCheckConnection
             Else
                 Label3.Text = My.Resources.RsrcfrmCheckConnectionFarsi.Label3_3
             End If
-            PictureBox3.Image = System.Drawing.Image.FromFile("Pics\cross.png")
+            PictureBox3.Image = System.Drawing.Image.FromFile("Pics/cross.png")
         End Try
         Timer1.Interval = 5000
         Timer1.Enabled = True
@@ -103,11 +103,11 @@ Public Class frmCheckConnection
 
         ' currentdot stays between 1 and 9. When it is 1, the dot before it is pic(9).
         If currentdot > 1 Then
-            pic(currentdot - 1).Image = System.Drawing.Image.FromFile("Pics\yellow.png")
+            pic(currentdot - 1).Image = System.Drawing.Image.FromFile("Pics/yellow.png")
         ElseIf currentdot <> 0 Then
-            pic(9).Image = System.Drawing.Image.FromFile("Pics\yellow.png")
+            pic(9).Image = System.Drawing.Image.FromFile("Pics/yellow.png")
         End If
-        pic(currentdot).Image = System.Drawing.Image.FromFile("Pics\dot.png")
+        pic(currentdot).Image = System.Drawing.Image.FromFile("Pics/dot.png")
 
         currentdot += 1
         If currentdot = 10 Then currentdot = 1

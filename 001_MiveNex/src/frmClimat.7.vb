@@ -21,6 +21,7 @@ Partial Public Class frmClimat
             txtSumRain.Text = "" And txtSumSunShine.Text = "" Then
 
         Else
+            clsCLIMATSSSS = New clsCLIMAT
 
 
             Try

@@ -90,6 +90,7 @@ Partial Class frmDegreanXaria
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "frmDegreanXaria"
+        Me.Text = "دیده بانی زاریا"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -648,7 +648,7 @@ Public Class frmForecast
                     ' The icon file name is the day or night prefix plus the weather code. For
                     ' example, a weather code of 3 before 21:00 gives ...\Forecast ICONS\D3.png
                     ' under the application folder.
-                    Me.PictureBox24.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\Forecast ICONS\" + fileName + ".png")
+                    Me.PictureBox24.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Forecast ICONS", fileName + ".png"))
                 ElseIf tmptable24.Rows(count).Item("Term_Of_Forecast") = "48" Then
                     lblMaxT48.Text = tmptable24.Rows(count).Item("Max_Temperature")
                     lblMinT48.Text = tmptable24.Rows(count).Item("Min_Temperature")
@@ -656,7 +656,7 @@ Public Class frmForecast
                     lblUpdateDT48.Text = tmptable24.Rows(count).Item("FW_DateTime")
 
                     fileName = GetforecastPictures(tmptable24.Rows(count).Item("weather"))
-                    Me.PictureBox48.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\Forecast ICONS\" + fileName + ".png")
+                    Me.PictureBox48.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Forecast ICONS", fileName + ".png"))
                 ElseIf tmptable24.Rows(count).Item("Term_Of_Forecast") = "72" Then
                     lblMaxT72.Text = tmptable24.Rows(count).Item("Max_Temperature")
                     lblMinT72.Text = tmptable24.Rows(count).Item("Min_Temperature")
@@ -664,7 +664,7 @@ Public Class frmForecast
                     lblUpdateDT72.Text = tmptable24.Rows(count).Item("FW_DateTime")
 
                     fileName = GetforecastPictures(tmptable24.Rows(count).Item("weather"))
-                    Me.PictureBox72.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\Forecast ICONS\" + fileName + ".png")
+                    Me.PictureBox72.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Forecast ICONS", fileName + ".png"))
                 End If
 
             Next
@@ -682,7 +682,7 @@ Public Class frmForecast
                 fileName = GetforecastPictures(tmptable.Rows(count2).Item("weather"))
                 ' A missing icon file throws here. That error is logged, and the labels below it
                 ' are not updated for that row.
-                Me.PictureBoxnow.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\Forecast ICONS\" + fileName + ".png")
+                Me.PictureBoxnow.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Forecast ICONS", fileName + ".png"))
                 lblnow.Text = tmptable.Rows(count2).Item("WS_Farsi")
                 lblTemp.Text = tmptable.Rows(count2).Item("Cur_Temperature")
                 lblWS.Text = tmptable.Rows(count2).Item("Cur_Wind_Speed")

@@ -56,11 +56,11 @@ Public Class frmLanguageMnu
         Try
             Dim strPath As String = My.Application.Info.DirectoryPath
             If Me.cboLang.SelectedItem = "English" Then
-                pbxflag.Image = System.Drawing.Image.FromFile(strPath & "\Pics\en_lang.gif")
+                pbxflag.Image = System.Drawing.Image.FromFile(IO.Path.Combine(strPath, "Pics", "en_lang.gif"))
             ElseIf Me.cboLang.SelectedItem = "فارسی" Then
-                pbxflag.Image = System.Drawing.Image.FromFile(strPath & "\Pics\ir_lang.gif")
+                pbxflag.Image = System.Drawing.Image.FromFile(IO.Path.Combine(strPath, "Pics", "ir_lang.gif"))
             ElseIf Me.cboLang.SelectedItem = "French" Then
-                pbxflag.Image = System.Drawing.Image.FromFile(strPath & "\Pics\fr_lang.gif")
+                pbxflag.Image = System.Drawing.Image.FromFile(IO.Path.Combine(strPath, "Pics", "fr_lang.gif"))
             End If
         Catch ex As Exception
 

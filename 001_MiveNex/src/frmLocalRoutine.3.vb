@@ -4,6 +4,7 @@ Partial Public Class frmLocalRoutine
     Inherits System.Windows.Forms.Form
 
     Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
+        LRGenerator = New clsLocalRoutine
         ' Any state other than METAR checked produces the special report type.
         If radioMetar.Checked = True Then LRGenerator.Report_Type = clsLocalRoutine.REP_TYPE.METAR Else LRGenerator.Report_Type = clsLocalRoutine.REP_TYPE.SEPECI
         LRGenerator.ICAO_Location = "MASA"

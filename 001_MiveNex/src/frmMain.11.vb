@@ -330,7 +330,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub بروزرسانیToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles بروزرسانیToolStripMenuItem.Click
         Try
-            System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\Luncher.exe")
+            System.Diagnostics.Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "Luncher.exe"))
         Catch ex As Exception
             ' Every exception from Process.Start shows this same message, whatever the actual
             ' cause.

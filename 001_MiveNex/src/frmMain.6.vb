@@ -72,7 +72,7 @@ Partial Public Class frmMain
                 End
                 Try
                     Me.PictureBox7.Visible = False
-                    Me.PictureBox4.Image = Image.FromFile(CurPath & "\Pics\logo-ZQ.png")
+                    Me.PictureBox4.Image = Image.FromFile(IO.Path.Combine(CurPath, "Pics", "logo-ZQ.png"))
                     Me.mnuForcast.Visible = False
                     Me.ToolStripSeparator42.Visible = False
                     Me.ToolStripSeparator32.Visible = False
@@ -102,8 +102,8 @@ Partial Public Class frmMain
             Else
                 Try
                     Me.PictureBox7.Visible = True
-                    Me.PictureBox4.Image = Image.FromFile(CurPath & "\Pics\Arm-Sazman.png")
-                    Me.PictureBox7.Image = Image.FromFile(CurPath & "\Pics\logo.png")
+                    Me.PictureBox4.Image = Image.FromFile(IO.Path.Combine(CurPath, "Pics", "Arm-Sazman.png"))
+                    Me.PictureBox7.Image = Image.FromFile(IO.Path.Combine(CurPath, "Pics", "logo.png"))
                     Me.mnuSubVoiceAlarm.Visible = True
                     Me.ToolStripSeparator58.Visible = False
                     Me.mnuSubShamsiSensor.Visible = True
@@ -370,7 +370,7 @@ Partial Public Class frmMain
             Catch ex As Exception
 
                 CurPath = My.Application.Info.DirectoryPath
-                PictureBox1.Image = Image.FromFile(CurPath & "\Pics\Weatherstation.jpg")
+                PictureBox1.Image = Image.FromFile(IO.Path.Combine(CurPath, "Pics", "Weatherstation.jpg"))
             End Try
             Try
 

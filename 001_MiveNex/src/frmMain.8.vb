@@ -143,14 +143,14 @@ Partial Public Class frmMain
                 ' picture.
                 x = Ph(CInt(GetPhenomenafromSynop(tblLastReport.Rows(0)("ReportContents").ToString, stWmocode)))
 
-                picPhnomena.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\ICONS\" & x & ".png")
+                picPhnomena.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "ICONS", x & ".png"))
 
             ElseIf _ReportType = "Metar" Then
 
 
                 x = Ph(CInt(GetPhenomenafromMetar(tblLastReport.Rows(0)("ReportContents").ToString)))
 
-                picPhnomena.Image = Image.FromFile(My.Application.Info.DirectoryPath + "\ICONS\" & x & ".png")
+                picPhnomena.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "ICONS", x & ".png"))
             Else
                 lblpic.Visible = True
                 picPhnomena.Visible = False

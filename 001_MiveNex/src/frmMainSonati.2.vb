@@ -85,10 +85,10 @@ Partial Public Class frmMainSonati
                 ' Ph must be filled before the first tick. An index outside Ph, or a missing icon
                 ' file, throws, and the Catch below shows the label instead.
                 phenomenonCode = Ph(GetPhenomenafromSynop(tab.Rows(0).Item("ReportContents").ToString(), stWmocode))
-                picPhnomena.Image = Bitmap.FromFile(My.Application.Info.DirectoryPath & "\ICONS\" & phenomenonCode & ".png")
+                picPhnomena.Image = Bitmap.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "ICONS", phenomenonCode & ".png"))
             ElseIf repTYP = "Metar" Then
                 phenomenonCode = Ph(GetPhenomenafromMetar(tab.Rows(0).Item("ReportContents").ToString()))
-                picPhnomena.Image = Bitmap.FromFile(My.Application.Info.DirectoryPath & "\ICONS\" & phenomenonCode & ".png")
+                picPhnomena.Image = Bitmap.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "ICONS", phenomenonCode & ".png"))
             Else
                 lblpic.Visible = True
                 picPhnomena.Visible = False

@@ -82,7 +82,7 @@ Partial Public Class frmMainSonati
                 End
                 PictureBox7.Visible = False
 
-                PictureBox6.Image = Image.FromFile(strPath & "\Pics\logo-ZQ.png")
+                PictureBox6.Image = Image.FromFile(IO.Path.Combine(strPath, "Pics", "logo-ZQ.png"))
 
                 mnuForcast.Visible = False
                 ToolStripSeparator9.Visible = False
@@ -118,13 +118,13 @@ Partial Public Class frmMainSonati
 
                 ' Every other language value, including an empty one, uses the Farsi layout. If
                 ' this image file is missing, the outer Catch is taken and setToFarsi is skipped.
-                PictureBox6.Image = Image.FromFile(strPath & "\Pics\Arm-Sazman.png")
+                PictureBox6.Image = Image.FromFile(IO.Path.Combine(strPath, "Pics", "Arm-Sazman.png"))
 
                 ' This inner Try lets setToFarsi still run when logo.png is missing or a menu item
                 ' fails.
                 Try
                     PictureBox7.Visible = True
-                    PictureBox7.Image = Image.FromFile(strPath & "\Pics\logo.png")
+                    PictureBox7.Image = Image.FromFile(IO.Path.Combine(strPath, "Pics", "logo.png"))
 
 
                     mnuRunWay.Enabled = False

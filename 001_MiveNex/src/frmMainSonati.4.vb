@@ -380,6 +380,7 @@ Partial Public Class frmMainSonati
     End Sub
 
     Private Sub mnusubSimpleEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnusubSimpleEditor.Click
+        frmSimpleEditorptr = frmSimpleEditor
         frmSimpleEditor.Show()
     End Sub
 

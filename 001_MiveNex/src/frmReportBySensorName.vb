@@ -93,7 +93,7 @@ Public Class frmReportBySensorName
             Dim t As Type = System.Type.GetTypeFromCLSID(myGuid)
             ' If this throws, ObjExcel stays Nothing, and the first use below lands in the outer
             ' Catch after message _0137.
-            ObjExcel = Activator.CreateInstance(t)
+            ObjExcel = CreateObject("Excel.Application")
             If ObjExcel Is Nothing Then
                 MsgBox("ERROR: EXCEL couldn't be started!")
                 System.Environment.[Exit](0)

@@ -98,11 +98,11 @@ Public Class frmReportMonthly
         Dim xlappp As Excel.Application
 
         Try
-            ' The CLSID is resolved to a COM type at run time. If creation fails, the catch tells
+            ' Excel is created from its ProgID at run time. If creation fails, the catch tells
             ' the user to install Excel and no sheet is built.
             Dim g As New Guid("00024500-0000-0000-C000-000000000046")
             Dim t2 As Type = Type.GetTypeFromCLSID(g)
-            xlappp = Activator.CreateInstance(t2)
+            xlappp = CreateObject("Excel.Application")
             If (xlappp Is Nothing) Then
                 MsgBox("ERROR: EXCEL couldn't be started!")
                 ' ExitCode only affects the process exit code when the application ends; this
@@ -657,7 +657,7 @@ Public Class frmReportMonthly
                 ' message.
                 Dim g As New Guid("00024500-0000-0000-C000-000000000046")
                 Dim t As Type = Type.GetTypeFromCLSID(g)
-                xlappp = Activator.CreateInstance(t)
+                xlappp = CreateObject("Excel.Application")
                 If (xlappp Is Nothing) Then
                     MsgBox("ERROR: EXCEL couldn't be started!")
                     System.Environment.ExitCode = 0

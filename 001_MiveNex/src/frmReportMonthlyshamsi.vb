@@ -86,10 +86,10 @@ Public Class frmReportMonthlyshamsi
         ' Start Excel and get Application object.
         Try
             Dim clsid As New Guid("00024500-0000-0000-C000-000000000046")
-            ' Excel is created through COM from its CLSID rather than with New, then cast to the
+            ' Excel is created through COM from its ProgID rather than with New, then cast to the
             ' Interop Application type. Any failure here, not only a missing install, lands in the
             ' Catch and shows the install message.
-            _Application = CType(Activator.CreateInstance(System.Type.GetTypeFromCLSID(clsid)), Microsoft.Office.Interop.Excel.Application)
+            _Application = CType(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
             If _Application Is Nothing Then
                 MsgBox("ERROR: EXCEL couldn't be started!", MsgBoxStyle.OkOnly)
                 ' ExitCode only records the process exit code. The application keeps running, and
@@ -638,7 +638,7 @@ Public Class frmReportMonthlyshamsi
             ' Start Excel and get Application object.
             Try
                 Dim clsid As New Guid("00024500-0000-0000-C000-000000000046")
-                _Application = CType(Activator.CreateInstance(System.Type.GetTypeFromCLSID(clsid)), Microsoft.Office.Interop.Excel.Application)
+                _Application = CType(CreateObject("Excel.Application"), Microsoft.Office.Interop.Excel.Application)
                 If _Application Is Nothing Then
                     MsgBox("ERROR: EXCEL couldn't be started!", MsgBoxStyle.OkOnly)
                     System.Environment.ExitCode = 0

@@ -14,15 +14,15 @@ Public Class frmSendAndReceiveLogs
                 DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "LOGS", TODATE, FROMATE)
                 ' Clearing first forces a rebind; reassigning the same table object alone would
                 ' not refresh the grid.
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             ElseIf chbxBufr.Checked = True Then
                 DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "BUFR", TODATE, FROMATE)
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             ElseIf chbxSCData.Checked = True Then
                 DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "SCData", TODATE, FROMATE)
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             End If
         Catch ex As Exception

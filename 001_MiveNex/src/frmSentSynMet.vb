@@ -63,7 +63,7 @@ Public Class frmSentSynMet
                 mduMain.DatabaseLayer.usp_AllReports_Automatic(tblAuto, "-", "all", datefrom, dateto)
                 ' Clearing DataSource first forces the grid to rebind and rebuild its columns.
                 ' Reassigning the same DataTable instance would not refresh it.
-                DataGridView1.DataSource = ""
+                DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblAuto
                 ' Sets only the header; the column comes from the query's first field.
                 DataGridView1.Columns(0).HeaderText = "Content"
@@ -78,12 +78,12 @@ Public Class frmSentSynMet
                     ' combo's selection is ignored.
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -92,13 +92,13 @@ Public Class frmSentSynMet
                 If chbxSynop.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
 
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -107,12 +107,12 @@ Public Class frmSentSynMet
                 If chbxClimat.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -121,12 +121,12 @@ Public Class frmSentSynMet
                 If chbxMinMax.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -135,12 +135,12 @@ Public Class frmSentSynMet
                 If chbxMetarHalf.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -150,12 +150,12 @@ Public Class frmSentSynMet
                 If chbxBouy.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -164,12 +164,12 @@ Public Class frmSentSynMet
                 If chbxSpeci.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If
@@ -181,12 +181,12 @@ Public Class frmSentSynMet
                 If chbxAllReport.Checked = True Then
                     If chbxAll.Checked = True Then
                         mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, "all", datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
                         mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, Me.ComboBox1.SelectedItem, datefrom, dateto)
-                        DataGridView1.DataSource = ""
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     End If

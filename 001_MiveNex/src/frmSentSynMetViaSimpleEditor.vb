@@ -59,14 +59,14 @@ Public Class frmSentSynMetViaSimpleEditor
                     ' Clearing the source first makes the grid rebind even though the same table
                     ' object is assigned again, so its columns are rebuilt from the new result.
                     ' The same pattern repeats in every branch below.
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     ' Column 0 is taken to be the report text. The cell click handler reads the
                     ' same index into the text box.
                     DataGridView1.Columns(0).HeaderText = "Content"
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METAR", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -77,13 +77,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxSynop.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -94,13 +94,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxClimat.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -110,13 +110,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxMinMax.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -126,13 +126,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxMetarHalf.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -142,13 +142,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxBouy.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -158,13 +158,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxSpeci.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
@@ -178,13 +178,13 @@ Public Class frmSentSynMetViaSimpleEditor
             If chbxAllReport.Checked = True Then
                 If chbxAll.Checked = True Then
                     mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "all", date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
                     mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, CType(ComboBox1.SelectedItem, String), date1, date2)
-                    DataGridView1.DataSource = ""
+                    DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 

@@ -578,7 +578,7 @@ Partial Public Class frmSettingServices
         ' Filled separately from cmbConnectUsing and appended to without clearing.
         For Counter As Integer = 0 To My.Computer.Ports.SerialPortNames.Count - 1
             porttype = My.Computer.Ports.SerialPortNames(Counter)
-            Dim number As Integer = porttype.Replace("COM", "")
+            Dim number As Integer = Val(porttype.Replace("COM", ""))
             cmbPort.Items.Add(porttype)
         Next
 

@@ -34,11 +34,28 @@ Public Class frmStart
     Function PrevInstance() As Boolean
         ' UBound counts from zero, so one running copy gives 0 and a second copy gives 1; only a
         ' count of two or more processes with this name ends the start.
-        If UBound(Diagnostics.Process.GetProcessesByName(Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 Then
+        If UBound(Diagnostics.Process.GetProcessesByName(Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 OrElse MonoCopies() > 1 Then
             Return True
         Else
             Return False
         End If
+    End Function
+
+    ''' <summary>
+    ''' Under Mono every program runs under the name of the runtime, so the copies of this program are
+    ''' told by the program file in their command line. Elsewhere this gives 0.
+    ''' </summary>
+    Function MonoCopies() As Integer
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return 0
+        Dim exe As String = IO.Path.GetFileName(Application.ExecutablePath)
+        Dim count As Integer = 0
+        For Each p As Diagnostics.Process In Diagnostics.Process.GetProcesses()
+            Try
+                If IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(a) IO.Path.GetFileName(a) = exe) Then count += 1
+            Catch ex As Exception
+            End Try
+        Next
+        Return count
     End Function
 
     Private Sub frmStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -122,6 +122,7 @@ Partial Class frmStartButton
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmStartButton"
+        Me.Text = "انتخاب نوع ایستگاه"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.Yes
         Me.RightToLeftLayout = True
         Me.GroupBox1.ResumeLayout(False)

@@ -94,7 +94,7 @@ Partial Public Class frmSynop
     ''' </summary>
     Public Sub bufrsyn()
         Try
-            Dim bufr As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+            Dim bufr As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(IIf(radio3.Checked, MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_3, MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4))
             _assign_bufr_parameters_synop(bufr)
             Dim synid As String = Mid(idsyn, Len(stWmocode) + 3)
             Dim uid As String = GetRegKey("Software\Lordabex\AWS\Config", "Username")
@@ -111,5 +111,102 @@ Partial Public Class frmSynop
         Catch ex As Exception
             WriteLog(" buffer synop: " & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Builds the bulletin from the form: the checks the form holds first, then mysyn filled as for
+    ''' BUFR, under the SM (main hours) or SI header with the correction suffix.
+    ''' </summary>
+    Private Sub btnSynop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynop.Click
+        If Not _chk_phenomena_and_visibility() OrElse Not _check_clouds_amounts() OrElse Not _check_clouds(True) OrElse Not _chk_qc() Then Exit Sub
+        Try
+            mysyn = New cSYNOP_IR
+            _assign_bufr_parameters_synop(New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4))
+            Dim sl As String() = mysyn.GenerateReport().Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim tt As String = IIf(CInt(mysyn.Time) Mod 6 = 0, "SM" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSM1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSM2"), "SI" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSI1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSI2"))
+            Dim dt As Date = IIf(Now.Hour = 23 And CInt(mysyn.Time) = 0, Now.AddDays(1), Now)
+            txtSynop.Text = "ZCZC" & vbCrLf & tt & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(dt.Day, "00") & Format(CInt(mysyn.Time), "00") & "00" & IIf(chkCOR.Checked, Choose(comboCOR.SelectedIndex, " CCA", " CCB", " CCC"), "") & vbCrLf & sl(0) & " " & sl(1) & vbCrLf & String.Join(" ", sl.Skip(2).ToArray()) & "=" & vbCrLf & "NNNN"
+        Catch ex As Exception
+            WriteLog("btnSynop_Click: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        _clearing = True
+        _clear_texts(Me)
+        _clearing = False
+    End Sub
+
+    Private Sub _clear_texts(ByVal ctrl As Control)
+        For Each c As Control In ctrl.Controls
+            If TypeOf c Is TextBox Then
+                c.Text = ""
+                c.Tag = ""
+            ElseIf TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).Items.Count > 0 Then
+                DirectCast(c, ComboBox).SelectedIndex = 0
+            Else
+                _clear_texts(c)
+            End If
+        Next
+    End Sub
+
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+        Try
+            FillSynopText()
+        Catch ex As Exception
+            WriteLog("btnRefresh_Click: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnMohasebati_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMohasebati.Click
+        frmMohasebati.Show()
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Dim f As New frmLastPhenomena
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Any entered value that a derived field depends on recomputes the derived fields.
+    ''' </summary>
+    Private Sub _inputs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDewPoint.TextChanged, txtAirTemperature.TextChanged, txtAirPressure.TextChanged, txtTemp12h.TextChanged, txtRelativeHumidity.TextChanged, txtWetTemperature.TextChanged, txtSP.TextChanged, txtReadPressure.TextChanged, txtAssignetTemp.TextChanged, txtQFF.TextChanged, txtQNH.TextChanged, txtAg.TextChanged, txtHeightOf850.TextChanged
+        alltextchanges()
+    End Sub
+
+    Private Sub chkCoastal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCoastal.CheckedChanged
+        If chkCoastal.Checked Then frmCoastal.ShowDialog()
+    End Sub
+    ''' <summary>
+    ''' The help buttons beside iR, ix, h and E (and a double click in those boxes) open the code
+    ''' table of the field, which writes the picked code back into it.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, txtIR.DoubleClick
+        Dim f As New frmIR
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, txtIx.DoubleClick
+        Dim f As New frmIX
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim f As New frmKafeAbr
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click, txtGroundStatus.DoubleClick
+        Dim f As New frmZamin
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub txtPresentWeather_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPresentWeather.DoubleClick
+        Button4_Click(Nothing, Nothing)
     End Sub
 End Class

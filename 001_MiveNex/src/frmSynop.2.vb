@@ -9,7 +9,7 @@ Partial Public Class frmSynop
     ''' pressure, wind, temperature and rain from stored readings or builds the report text. Finally
     ''' it sets labels and defaults and shows the load time in seconds.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim dtFirst, dtLast As DateTime
         dtFirst = Now

@@ -93,26 +93,26 @@ Partial Public Class frmSynop
                 If chkCOR.Checked Then
                     ' A 00 term sent during hour 23 is dated tomorrow. A 00 term sent from
                     ' midnight on keeps today's date.
-                    If Now.Hour = 23 And Format(mysyn.Time, "00") = "00" Then
+                    If Now.Hour = 23 And Format(CInt(mysyn.Time), "00") = "00" Then
                         Dim nowplus18 As Date
                         nowplus18 = Now.AddDays(1)
                         synid = Format(nowplus18, "yyyyMMdd00" & cccx)
                         'add zero hour synop to data base
                         idsyn = stWmocode & "01" & synid
                     Else
-                        synid = Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00") & cccx)
+                        synid = Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00") & cccx)
                         idsyn = stWmocode & "01" & synid
                     End If
                 Else
-                    If Now.Hour = 23 And Format(mysyn.Time, "00") = "00" Then
+                    If Now.Hour = 23 And Format(CInt(mysyn.Time), "00") = "00" Then
                         Dim nowplus18 As Date
                         nowplus18 = Now.AddDays(1)
                         synid = Format(nowplus18, "yyyyMMdd") & "00" & cccx
                         'zero hour synop to data base
                         idsyn = stWmocode & "01" & synid
                     Else
-                        synid = Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00") & cccx)
-                        idsyn = stWmocode & "01" & Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00") & cccx)
+                        synid = Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00") & cccx)
+                        idsyn = stWmocode & "01" & Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00") & cccx)
                     End If
                 End If
 
@@ -141,7 +141,7 @@ Partial Public Class frmSynop
                             MsgBox(GetMsgByCode_Lang("_0019", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
                             ' The creation key is today's date plus the synop hour. It uses
                             ' today's date even when the 00 term was dated tomorrow above.
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00")))
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
                             ' tmrSendSyn runs at 5000 ms with its counter cleared. This happens
                             ' only when sending is ticked; the unticked path stores the report
                             ' without starting the timer.
@@ -160,7 +160,7 @@ Partial Public Class frmSynop
                     Else
                         'insert
                         MsgBox(GetMsgByCode_Lang("_0026", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
                         tmrSendSyn.Interval = 5000
                         tmrSendSyn.Enabled = True
                         tmrSendSynCounter = 0
@@ -184,7 +184,7 @@ Partial Public Class frmSynop
                             DatabaseLayer.tblReports_Update(idsyn, "SYNOP", StationID, txtSynop.Text, Date.Now, False, False, uid, False, qccheck)
                             'insert
                             MsgBox(GetMsgByCode_Lang("_0019", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00")))
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
                         Else
                             'insert
                             MsgBox(GetMsgByCode_Lang("_0017", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
@@ -195,7 +195,7 @@ Partial Public Class frmSynop
                     Else
                         'insert
                         MsgBox(GetMsgByCode_Lang("_0026", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(mysyn.Time, "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
 
 
                     End If

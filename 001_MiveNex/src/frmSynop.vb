@@ -293,7 +293,7 @@ Partial Public Class frmSynop
     ''' Stopping the send timer comes first, so it cannot fire while the rest of the closing work is
     ''' done.
     ''' </summary>
-    Private Sub frmSynop_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmSynop_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
             tmrSendSyn.Enabled = False
         Catch ex As Exception
@@ -326,7 +326,7 @@ Partial Public Class frmSynop
 
     End Sub
 
-    Private Sub frmSynop_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub frmSynop_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
     End Sub
 
 End Class

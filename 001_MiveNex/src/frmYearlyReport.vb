@@ -9,7 +9,7 @@ Public Class frmYearlyReport
     Dim WMOCodelist As New List(Of String)
     Private Sub btnReport_Click(sender As Object, e As EventArgs) Handles btnReport.Click
         Try
-            ' The COM class from this CLSID is created at run time and cast to the Excel
+            ' The COM class of Excel's ProgID is created at run time and cast to the Excel
             ' Application type. Any failure to create it is reported as Excel not being installed.
             Dim guid As New Guid("00024500-0000-0000-C000-000000000046")
             Dim t As Type = Type.GetTypeFromCLSID(guid)
@@ -20,7 +20,7 @@ Public Class frmYearlyReport
             Dim objWorksheet As Microsoft.Office.Interop.Excel._Worksheet
 
             Try
-                objExcel = Activator.CreateInstance(t)
+                objExcel = CreateObject("Excel.Application")
                 If objExcel Is Nothing Then
                     MsgBox("ERROR: EXCEL couldn't be started!")
                     System.Environment.ExitCode = 0
@@ -363,7 +363,7 @@ Public Class frmYearlyReport
             Dim objWorksheet As Microsoft.Office.Interop.Excel._Worksheet
 
             Try
-                objExcel = Activator.CreateInstance(t)
+                objExcel = CreateObject("Excel.Application")
                 If objExcel Is Nothing Then
                     MsgBox("ERROR: EXCEL couldn't be started!")
                     Exit Sub

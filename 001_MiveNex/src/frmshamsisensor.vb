@@ -70,7 +70,7 @@ Public Class frmshamsisensor
         Try
             Call mduMain.DatabaseLayer.usp_Report_By_Sensor_with_Pivot_Datetime_shamsi(tblShowReport, stWmocode, datetimeto, datetimefrom)
             ' Clears the old binding so the grid builds its columns from the new table.
-            DataGridView1.DataSource = ""
+            DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = tblShowReport
             ' Assumes the first result column holds the date-time.
             DataGridView1.Columns.Item(0).DefaultCellStyle.Format = "yyyy/MM/dd HH:mm:ss"

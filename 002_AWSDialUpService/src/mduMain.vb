@@ -25,7 +25,7 @@ Module mduMain
     ''' </summary>
     Public DatabaseLayer As New clsDataBase(GetRegKey(regAdd, "ICSDBConnectionString"))
     Public stName As String
-    Public stWmocode As Long
+    Public stWmocode As Long = Val(GetRegKey(regAdd, "WMOCode") & "")
     Public stChannelNum As Integer
     Public stIKoCode As String
     Public stLattittude As String

@@ -108,7 +108,7 @@ Public Class clsConfigAccess
                         GetConfigItem = 10000
                     End Try
                 Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 ' ------------------------------------------------------------
@@ -210,9 +210,11 @@ Public Class clsConfigAccess
                 Case "NEWPRODUCTSPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\NewProducts\" : End Try
                 Case "UPDATECHECKLISTREG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
                 Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                ' The About window's contact values, as stored; empty when missing.
+                Case "WEBSITE", "EMAIL", "PHONE", "COMPANYNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item, "") : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
                 ' ------------------------------------------------------------
 
                 Case Else

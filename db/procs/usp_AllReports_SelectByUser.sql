@@ -6,6 +6,6 @@ AS
 BEGIN
     SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
     FROM tblReports
-    WHERE UserName = @Username AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
+    WHERE (@Username = 'all' OR UserName = @Username) AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
     ORDER BY ReportDateTime DESC
 END

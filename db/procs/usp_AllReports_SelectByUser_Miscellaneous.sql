@@ -6,6 +6,6 @@ AS
 BEGIN
     SELECT MiscellaneousID, ReportTypeName, MiscellaneousContent, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
     FROM tblMiscellaneous
-    WHERE Username = @Username AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime
+    WHERE (@Username = 'all' OR Username = @Username) AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime
     ORDER BY MiscellaneousDateTime DESC
 END

@@ -7,7 +7,7 @@ AS
 BEGIN
     SELECT MiscellaneousID, ReportTypeName, MiscellaneousContent, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
     FROM tblMiscellaneous
-    WHERE Username = @Username AND ReportTypeName = @ReportTypeName
+    WHERE (@Username = 'all' OR Username = @Username) AND ReportTypeName = @ReportTypeName
       AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime
     ORDER BY MiscellaneousDateTime DESC
 END

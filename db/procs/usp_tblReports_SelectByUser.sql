@@ -7,7 +7,7 @@ AS
 BEGIN
     SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
     FROM tblReports
-    WHERE UserName = @Username AND ReportTypeName = @ReportTypeName
+    WHERE (@Username = 'all' OR UserName = @Username) AND ReportTypeName = @ReportTypeName
       AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
     ORDER BY ReportDateTime DESC
 END

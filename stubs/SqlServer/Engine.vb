@@ -398,14 +398,31 @@ Public Class Engine
         Next
         Dim names As New List(Of String)
         Dim q As New List(Of Tok)(toks.GetRange(0, j))
+        Dim reads As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
         For Each item As List(Of Tok) In SplitCommas(toks, j, fromAt)
             If item.Count < 3 OrElse item(0).K <> "v"c OrElse Not item(1).P("=") Then Throw Syntax(item)
             names.Add(item(0).T.Substring(1))
+            Translate(item, 2, item.Count, reads)
             If q.Count > j Then q.Add(New Tok("p"c, ","))
             q.AddRange(item.GetRange(2, item.Count - 2))
         Next
         q.AddRange(toks.GetRange(fromAt, toks.Count - fromAt))
         Dim used As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        If names.Exists(AddressOf reads.Contains) Then
+            ' SELECT @s = CONCAT(@s, x) FROM ...: each row sees the values the rows before it gave
+            Dim sql As String = Translate(q, 0, q.Count, used)
+            Dim k As Integer = 0
+            Do
+                Dim one As ResultSet = Query("SELECT * FROM (" & sql & ") LIMIT 1 OFFSET " & k, used, ctx)
+                If one.Rows.Count = 0 Then Exit Do
+                For i As Integer = 0 To names.Count - 1
+                    Assign(names(i), one.Rows(0)(i), ctx)
+                Next
+                k += 1
+            Loop
+            ctx.RowCount = k
+            Return
+        End If
         Dim rs As ResultSet = Query(Translate(q, 0, q.Count, used), used, ctx)
         For Each row As Object() In rs.Rows
             For i As Integer = 0 To names.Count - 1
@@ -416,6 +433,17 @@ Public Class Engine
     End Sub
 
     Private Sub RunExec(ByVal toks As List(Of Tok), ByVal ctx As Ctx)
+        If toks.Count > 0 AndAlso toks(0).P("(") Then
+            ' EXEC (@sql): strings and variables joined by +, run as a batch of its own
+            Dim text As New StringBuilder
+            For Each t As Tok In toks.GetRange(1, Match(toks, 0) - 1)
+                If Not t.P("+") Then text.Append(Convert.ToString(EvalScalar(New List(Of Tok) From {t}, ctx), Inv))
+            Next
+            Dim batch As New Ctx With {.Out = ctx.Out, .Depth = ctx.Depth + 1}
+            Run(New Parser(Tokenize(text.ToString())).ParseAll(), batch)
+            ctx.RowCount = batch.RowCount
+            Return
+        End If
         Dim i As Integer = 0
         If toks.Count > 1 AndAlso toks(0).K = "v"c AndAlso toks(1).P("=") Then i = 2
         Dim nameEnd As Integer = i
@@ -432,6 +460,19 @@ Public Class Engine
             If item.Count = 1 AndAlso item(0).Kw("DEFAULT") Then Continue For
             args.Add(New KeyValuePair(Of String, Object)(pn, EvalScalar(item, ctx)))
         Next
+        If String.Equals(name, "sp_executesql", StringComparison.OrdinalIgnoreCase) Then
+            ' the statement, its parameter declarations, then their values (by name or in order)
+            Dim decl As RegularExpressions.MatchCollection = RegularExpressions.Regex.Matches(If(args.Count > 1, CStr(args(1).Value), ""), "@\w+")
+            Dim inner As New Ctx With {.Out = ctx.Out, .Depth = ctx.Depth + 1}
+            For k As Integer = 2 To args.Count - 1
+                Dim pn As String = If(args(k).Key, decl(k - 2).Value).TrimStart("@"c)
+                inner.Types(pn) = ""
+                inner.Vars(pn) = args(k).Value
+            Next
+            Run(New Parser(Tokenize(CStr(args(0).Value))).ParseAll(), inner)
+            ctx.RowCount = inner.RowCount
+            Return
+        End If
         InvokeProc(name, args, ctx.Out, ctx.Depth + 1)
     End Sub
 
@@ -582,6 +623,19 @@ Public Class Engine
         Next
         NonQuery(ti.Sql(), New HashSet(Of String), ctx)
         Tables(name) = ti
+        DateTriggers(ti, ctx)
+    End Sub
+
+    ''' <summary>Keeps each datetime a table stores in one text form, however the statement wrote it.</summary>
+    Private Sub DateTriggers(ByVal ti As TableInfo, ByVal ctx As Ctx, Optional ByVal except As String = Nothing)
+        Dim used As New HashSet(Of String)
+        Dim cols As List(Of String()) = ti.Cols.FindAll(Function(c) c(1).Contains(" COLLATE DATETIME") AndAlso Not String.Equals(c(0), except, StringComparison.OrdinalIgnoreCase))
+        For Each ev As String In {"INSERT", "UPDATE"}
+            NonQuery("DROP TRIGGER IF EXISTS " & Q(ti.Name & "_dt_" & ev), used, ctx)
+            If cols.Count = 0 Then Continue For
+            NonQuery("CREATE TRIGGER " & Q(ti.Name & "_dt_" & ev) & " AFTER " & ev & If(ev = "UPDATE", " OF " & String.Join(", ", cols.Select(Function(c) Q(c(0)))), "") & " ON " & Q(ti.Name) &
+                     " BEGIN UPDATE " & Q(ti.Name) & " SET " & String.Join(", ", cols.Select(Function(c) Q(c(0)) & " = convert_('" & c(1).Split(" "c)(0) & "', " & Q(c(0)) & ")")) & " WHERE rowid = NEW.rowid; END", used, ctx)
+        Next
     End Sub
 
     ''' <summary>Turns a T-SQL column definition (after the name) into SQLite's.</summary>
@@ -620,6 +674,7 @@ Public Class Engine
             End Select
         Loop
         If RegularExpressions.Regex.IsMatch(type, "char|text", RegularExpressions.RegexOptions.IgnoreCase) Then sb.Append(" COLLATE NOCASE")
+        If RegularExpressions.Regex.IsMatch(type, "^(date|datetime|smalldatetime|datetime2)$") Then sb.Append(" COLLATE DATETIME")
         Return sb.ToString()
     End Function
 
@@ -635,6 +690,7 @@ Public Class Engine
             If toks(i).Kw("CONSTRAINT") Then Return
             If toks(i).Kw("COLUMN") Then i += 1
             Dim col As String = toks(i).T
+            DateTriggers(ti, ctx, col)
             NonQuery("ALTER TABLE " & Q(name) & " DROP COLUMN " & Q(col), used, ctx)
             ti.Cols.RemoveAll(Function(c) String.Equals(c(0), col, StringComparison.OrdinalIgnoreCase))
             Return
@@ -684,6 +740,7 @@ Public Class Engine
                 End Try
             End If
         Next
+        DateTriggers(ti, ctx)
     End Sub
 
     ''' <summary>Puts a changed table definition in place of the old one (data stay as they are).</summary>
@@ -883,7 +940,7 @@ Public Class Engine
         {"SQRT", "sqrt_"}, {"ISNUMERIC", "isnumeric_"}, {"NEWID", "newid_"}, {"SCOPE_IDENTITY", "last_insert_rowid"},
         {"DATALENGTH", "length"}, {"COUNT_BIG", "count"}, {"SPACE", "space_"}, {"REPLICATE", "replicate_"},
         {"STR", "str_"}, {"ABS", "abs"}, {"GETDATE", "getdate_"}, {"GETUTCDATE", "getutcdate_"}, {"SYSDATETIME", "getdate_"},
-        {"ERROR_MESSAGE", "error_message_"}}
+        {"ERROR_MESSAGE", "error_message_"}, {"QUOTENAME", "quotename_"}}
 
     ''' <summary>Rewrites T-SQL tokens [from, to) as SQLite text; variables found go to used.</summary>
     Public Shared Function Translate(ByVal toks As List(Of Tok), ByVal from As Integer, ByVal [to] As Integer, ByVal used As HashSet(Of String)) As String

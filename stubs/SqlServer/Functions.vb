@@ -42,6 +42,8 @@ Public Module Functions
                                        End Function)
         db.CreateFunction("convert_", Function(a As Object()) ConvertTo(a(1), CStr(a(0)), If(a.Length > 2 AndAlso Not IsNull(a(2)), CObj(CInt(a(2))), Nothing)))
         db.CreateFunction("cast_", Function(v As Object, t As String) ConvertTo(v, t, Nothing))
+        db.CreateFunction("quotename_", Function(s As Object) If(IsNull(s), Nothing, CObj("[" & Text(s).Replace("]", "]]") & "]")))
+        db.CreateCollation("DATETIME", AddressOf CompareDates)
     End Sub
 
     Private Function IsNull(ByVal v As Object) As Boolean
@@ -66,8 +68,18 @@ Public Module Functions
 
     Public Function ParseDate(ByVal s As String, ByRef d As DateTime) As Boolean
         s = s.Trim()
-        Return DateTime.TryParseExact(s, {Engine.DateFormat, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd", "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyy-MM-ddTHH:mm:ss.FFFFFFF"}, Inv, DateTimeStyles.None, d) _
-            OrElse DateTime.TryParse(s, Inv, DateTimeStyles.AllowWhiteSpaces, d)
+        Dim ok As Boolean = DateTime.TryParseExact(s, {Engine.DateFormat, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd", "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyy-MM-ddTHH:mm:ss.FFFFFFF"}, Inv, DateTimeStyles.None, d) _
+            OrElse DateTime.TryParse(s, Inv, DateTimeStyles.AllowWhiteSpaces Or DateTimeStyles.NoCurrentDateDefault, d)
+        If ok AndAlso d.Year = 1 Then d = New DateTime(1900, 1, 1).Add(d.TimeOfDay) ' a time alone is on 1900-01-01
+        Return ok
+    End Function
+
+    ''' <summary>The collation of datetime columns: compares the dates the texts hold, whatever their form.</summary>
+    Public Function CompareDates(ByVal a As String, ByVal b As String) As Integer
+        Dim x, y As DateTime
+        If DateText.IsMatch(a) AndAlso DateText.IsMatch(b) Then Return String.CompareOrdinal(a, b)
+        If ParseDate(a, x) AndAlso ParseDate(b, y) Then Return x.CompareTo(y)
+        Return String.CompareOrdinal(a, b)
     End Function
 
     Public Function ToDate(ByVal v As Object) As DateTime
@@ -178,10 +190,11 @@ Public Module Functions
                     Dim d As DateTime
                     If TypeOf v Is String AndAlso style IsNot Nothing Then
                         Dim fmt As String = StyleFormat(CInt(style))
-                        If fmt Is Nothing OrElse Not DateTime.TryParseExact(CStr(v).Trim(), fmt, Inv, DateTimeStyles.AllowWhiteSpaces, d) Then d = ToDate(v)
+                        If fmt Is Nothing OrElse Not DateTime.TryParseExact(CStr(v).Trim(), fmt, Inv, DateTimeStyles.AllowWhiteSpaces Or DateTimeStyles.NoCurrentDateDefault, d) Then d = ToDate(v)
                     Else
                         d = ToDate(v)
                     End If
+                    If d.Year = 1 Then d = New DateTime(1900, 1, 1).Add(d.TimeOfDay)
                     If baseType = "date" Then d = d.Date
                     Return d.ToString(Engine.DateFormat, Inv)
                 Case "char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname", "uniqueidentifier", "xml"
@@ -271,7 +284,7 @@ Public Module Functions
                     kind = "nvarchar"
                 End If
             End If
-            If Not known AndAlso Not RegularExpressions.Regex.IsMatch(rs.Names(i), "^[A-Za-z_]\w*$") Then rs.Names(i) = ""
+            If Not known AndAlso Not RegularExpressions.Regex.IsMatch(rs.Names(i), "^[A-Za-z_][\w .]*$") Then rs.Names(i) = ""
             Dim ok As Boolean = True
             Dim conv As New List(Of Object)
             For Each r As Object() In rs.Rows

@@ -1,0 +1,48 @@
+''' <summary>BUOY (frmBuoy, modal) opened from the main window, generated, stored with its BUFR, sent.</summary>
+<Collection("Reports")>
+Public Class BuoyTests
+    Private ReadOnly S As Station
+
+    Public Sub New(ByVal s As Station)
+        Me.S = s
+        s.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub GenerateSaveAndSendShowsGreen()
+        For Each kv As String() In {({"ID", "OIBB"}), ({"BoyeA1bw", "23"}), ({"BoyeNum", "5"}), ({"Mogheyat", "1"}), ({"Lat", "27.30.00"}), ({"Long", "52.36.00"}), ({"WSUnit", "1"})}
+            SetConfig(kv(0), kv(1))
+        Next
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
+                Sub(f)
+                    Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                    "txtAirPressure", "1010.3", "txtQFF", "1012.5")
+                    Station.Click(f, "Button1")
+                    Dim text As String = CType(Station.Part(f, "txtReport"), TextBox).Text
+                    Dim lines() As String = text.Split({vbCrLf}, StringSplitOptions.None)
+                    Assert.True(lines.Length = 4, String.Join("|", catcher.Texts) & text)
+                    Assert.Equal("ZCZC", lines(0))
+                    Assert.Matches("^SSVF46 OIBB \d{6}$", lines(1))
+                    Assert.Matches("^ZZYY 23005 \d{5} \d{4}1 127500 052600 .* 02705 10152 20050 30103 40125 .*=$", lines(2))
+                    Assert.Equal("NNNN", lines(3))
+
+                    CType(Station.Part(f, "chbxSending"), CheckBox).Checked = True
+                    CType(Station.Part(f, "chbxBufr"), CheckBox).Checked = True
+                    Station.Click(f, "Button2")
+                    Dim row As DataRow = S.Report("BOUY")
+                    Assert.True(row IsNot Nothing, String.Join("|", catcher.Texts) & S.Logs())
+                    Assert.StartsWith("ZCZC ", row("ReportContent").ToString)
+                    Assert.StartsWith("4075405", row("ReportID").ToString)
+                    Dim bufr As DataRow = S.Report("BOUY_BUFR")
+                    Assert.True(bufr IsNot Nothing, S.Logs())
+                    Dim decoded = Station.Decode(CType(bufr("BufrContent"), Byte()))
+                    For Each kv As String() In {({"nonCoordinatePressure", "101030"}), ({"pressureReducedToMeanSeaLevel", "101250"}), ({"airTemperature", "288.35"}),
+                                               ({"dewpointTemperature", "278.15"}), ({"windDirection", "270"}), ({"windSpeed", "5"})}
+                        Assert.Contains(New KeyValuePair(Of String, String)(kv(0), kv(1)), decoded)
+                    Next
+                    Assert.True(Station.TurnsGreen(S, CType(Station.Part(f, "lblstatus"), Label)), "status label not green")
+                End Sub)
+        End Using
+    End Sub
+End Class

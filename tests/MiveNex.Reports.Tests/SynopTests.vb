@@ -1,0 +1,82 @@
+''' <summary>SYNOP (frmSynop) opened from the main window, generated, stored with its BUFR, sent.</summary>
+<Collection("Reports")>
+Public Class SynopTests
+    Private ReadOnly S As Station
+
+    Public Sub New(ByVal s As Station)
+        Me.S = s
+        s.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub GenerateSaveAndSendShowsGreen()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
+            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
+            Try
+                Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtPressure3h", "884.1", "txtTemp12h", "10.0")
+                Station.Click(f, "btnSynop")
+                Dim text As String = CType(Station.Part(f, "txtSynop"), TextBox).Text
+                Dim lines() As String = text.Split({vbCrLf}, StringSplitOptions.None)
+                Assert.Equal("ZCZC", lines(0))
+                Assert.Matches("^S[MI]IR4[01] OIII \d{6}$", lines(1))
+                Assert.StartsWith("AAXX ", lines(2))
+                Assert.StartsWith("40754 ", lines(3))
+                Assert.Contains(" 10152 20050 38853 ", lines(3))
+                Assert.EndsWith("=", lines(3))
+                Assert.Equal("NNNN", lines(4))
+
+                CType(Station.Part(f, "chbxSending"), CheckBox).Checked = True
+                CType(Station.Part(f, "chbxBufr"), CheckBox).Checked = True
+                SetConfig("ZCZC", "41")
+                Station.Click(f, "btnSendSyn")
+                Dim row As DataRow = S.Report("SYNOP")
+                Assert.True(row IsNot Nothing, String.Join("|", catcher.Texts) & S.Logs())
+                Assert.StartsWith("ZCZC 042" & vbCrLf, row("ReportContent").ToString)
+                Assert.True(CBool(row("SendingToSwitch")))
+                Assert.Equal("observer", row("UserName"))
+                Dim id As String = row("ReportID").ToString
+                Assert.StartsWith("4075401", id)
+                Assert.Equal(Mid(id, 8, 10), GetConfig("LastCreationReportTimeSYNOP"))
+                Assert.Equal("NO Error", row("ErrorContent"))
+                ' The station pressure goes into the day's row under the report hour.
+                Dim hh As String = CType(Station.Part(f, "comboTime"), ComboBox).Text
+                Assert.Contains(885.3, S.Db.Execute("SELECT PressureSynop" & hh & " AS p FROM tblDaily WHERE WMOCode = 40754").Rows.Cast(Of DataRow).Select(Function(r) If(IsDBNull(r("p")), 0.0, CDbl(r("p")))))
+                Dim bufr As DataRow = S.Report("SYNOP_BUFR")
+                Assert.NotNull(bufr)
+                Dim decoded = Station.Decode(CType(bufr("BufrContent"), Byte()))
+                Assert.Contains(New KeyValuePair(Of String, String)("airTemperature", "288.35"), decoded)
+                Assert.Contains(New KeyValuePair(Of String, String)("nonCoordinatePressure", "88530"), decoded)
+                Assert.True(Station.TurnsGreen(S, CType(Station.Part(f, "lblstatus"), Label)), "status label not green")
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub UpdateSensorsFillsTheLatestReadings()
+        S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 2)")
+        S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, ChannelName, SensorAliasName, SensorValue, LastValueUpdatedDateTime) VALUES (1, 1, 'CH1', 'Air Temperature', 21.43, GETDATE()), (2, 1, 'CH2', 'Air Pressure', 884.127, GETDATE())")
+        Try
+            Using catcher As New MsgBoxCatcher, main As New frmMain
+                Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
+                Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
+                Try
+                    Station.Click(f, "Button8")
+                    Assert.Equal("", CType(Station.Part(f, "txtAirTemperature"), TextBox).Text)
+                    Station.Click(f, "btnRefresh")
+                    Assert.Equal("21.4", CType(Station.Part(f, "txtAirTemperature"), TextBox).Text)
+                    Assert.Equal("884.1", CType(Station.Part(f, "txtAirPressure"), TextBox).Text)
+                Finally
+                    f.Close()
+                    f.Dispose()
+                End Try
+            End Using
+        Finally
+            S.Db.Execute("DELETE FROM tblJoinSensorType_LoggerModule")
+            S.Db.Execute("DELETE FROM tblLoggerModules")
+        End Try
+    End Sub
+End Class
