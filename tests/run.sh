@@ -9,7 +9,7 @@ export MONO_REGISTRY_PATH=$(mktemp -d) MONO_IOMAP=all
 dlls=$(ls tests/*/bin/Debug/net48/*.Tests.dll 2>/dev/null)
 if [ -z "$dlls" ]; then echo "0 passed, 0 failed"; exit 0; fi
 out=$(mktemp -d)
-xvfb-run -a mono "$runner" $dlls -parallel none -noshadow -xml "$out/results.xml"
+timeout -k 30 75m xvfb-run -a mono "$runner" $dlls -parallel none -noshadow -xml "$out/results.xml"
 rc=$?
 sum() { grep -o "<assembly [^>]*" "$out/results.xml" | grep -o " $1=\"[0-9]*\"" | grep -o '[0-9]*' | paste -sd+ | bc; }
 passed=$(sum passed); failed=$(sum failed)

@@ -667,7 +667,7 @@ Public Class frmGroupsUsers
         strGroupName = trwUsers.SelectedNode.Text.ToString
         If strGroupName = "All Groups" Then
             MsgBox("Please  select Group in advance")
-        ElseIf trwUsers.SelectedNode.Parent Is Nothing Then
+        ElseIf trwUsers.SelectedNode.Parent.Parent Is Nothing Then
 
             Try
                 lngGroupID = GroupID(trwUsers.SelectedNode.Index)
@@ -696,7 +696,7 @@ Public Class frmGroupsUsers
             Exit Sub
 
         End If
-        If trwUsers.SelectedNode.Parent Is Nothing Then
+        If trwUsers.SelectedNode.Parent.Parent Is Nothing Then
             Try
                 lngUserGroupID = GroupID(trwUsers.SelectedNode.Index)
                 Dim frmAddGroup As New frmAddNewUser()
@@ -720,7 +720,7 @@ Public Class frmGroupsUsers
             Exit Sub
 
         End If
-        If trwUsers.SelectedNode.Parent Is Nothing Then
+        If trwUsers.SelectedNode.Parent.Parent Is Nothing Then
             Try
                 lngGroupID = GroupID(trwUsers.SelectedNode.Index)
                 Dim frmAddGroup As New frmUpdateGroup()

@@ -84,6 +84,12 @@ Public Class frmInsertProvince
     ''' is not coloured. Values outside the enum keep the current selection colour.
     ''' </summary>
     Public Sub WritetextLogs(ByVal text As String, ByVal type As TextType)
+        ' The import thread writes through the window's own thread: Mono's text box blocks when
+        ' another thread scrolls it.
+        If txtinfo.InvokeRequired Then
+            txtinfo.Invoke(New Action(Of String, TextType)(AddressOf WritetextLogs), text, type)
+            Return
+        End If
         Select Case type
             Case TextType.INFO
                 txtinfo.SelectionColor = Color.Blue

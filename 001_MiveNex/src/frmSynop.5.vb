@@ -153,7 +153,7 @@ Partial Public Class frmSynop
         End If
 
     End Sub
-    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnSnowHeight.Click
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnSnowHeight.Click, txtSnowHeight.DoubleClick
         Dim f As New frmBarf
         f.ShowDialog()
         ' The dialog is disposed after it closes, since ShowDialog does not dispose it.

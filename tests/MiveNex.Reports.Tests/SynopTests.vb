@@ -79,4 +79,45 @@ Public Class SynopTests
             S.Db.Execute("DELETE FROM tblLoggerModules")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub FocusedEntryBoxShowsItsTextEnlarged()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
+            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
+            Try
+                Dim box As TextBox = CType(Station.Part(f, "txtWindSpeed"), TextBox)
+                Dim tip As Label = CType(Station.Part(f, "lblToolTip"), Label)
+                box.Text = "12"
+                Station.Invoke(box, "OnLostFocus", EventArgs.Empty)
+                Assert.False(tip.Visible)
+                Station.Invoke(box, "OnGotFocus", EventArgs.Empty)
+                Assert.True(tip.Visible)
+                Assert.Equal("12", tip.Text)
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSensorsPutsFiveOClockInTheSixOClockReport()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
+            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
+            Try
+                ' The clock is stopped so that the picked time stays.
+                CType(Station.Part(f, "Timer1"), Timer).Stop()
+                CType(Station.Part(f, "DateTimePicker2"), DateTimePicker).Value = Today.AddHours(5)
+                Dim hour As ComboBox = CType(Station.Part(f, "comboTime"), ComboBox)
+                hour.Text = "00"
+                Station.Invoke(f, "btnRefresh_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("06", hour.Text)
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class

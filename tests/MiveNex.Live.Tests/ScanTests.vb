@@ -1,0 +1,108 @@
+''' <summary>
+''' Logger configuration of an automatic station (frmChannelsSetting, "1- Reconfigure"): the logger
+''' bus is scanned over the serial port (clsLoggerInterface.Scan_BUS) against the logger stand-in
+''' (stubs/Logger, a Vaisala WXT520 here) at the far end of a pseudo-terminal pair.
+''' </summary>
+<Collection("Live")>
+Public Class ScanTests
+    Private ReadOnly S As Station
+
+    Public Sub New(ByVal s As Station)
+        Me.S = s
+    End Sub
+
+    Private Function Start(ByVal exe As String, ByVal args As String) As Process
+        Dim psi As New ProcessStartInfo(exe, args)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.RedirectStandardError = True
+        Dim p As Process = Process.Start(psi)
+        p.BeginOutputReadLine()
+        p.BeginErrorReadLine()
+        Return p
+    End Function
+
+    ''' <summary>One scan against a logger answering with these readings (none: no logger); returns the channel names stored.</summary>
+    Private Function Scan(ByVal readings As String) As List(Of String)
+        Dim bus As String = Path.Combine(S.Dir, "bus"), logger As String = Path.Combine(S.Dir, "logger")
+        Using socat As Process = Start("socat", "pty,raw,echo=0,link=" & bus & " pty,raw,echo=0,link=" & logger)
+            Dim deadline As Date = Now.AddSeconds(10)
+            Do Until File.Exists(bus) AndAlso File.Exists(logger) OrElse Now > deadline
+                Threading.Thread.Sleep(100)
+            Loop
+            Dim exe As String = Path.Combine(RepoRoot(), "stubs", "Logger", "bin", "Debug", "net48", "Logger.exe")
+            Using stub As Process = If(readings Is Nothing, Start("sleep", "60"), Start("mono", """" & exe & """ """ & logger & """ 45 """ & readings & """"))
+                Try
+                    SetConfig("COMPort", bus)
+                    Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+                    f.Show()
+                    Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+                    f.Dispose()
+                Finally
+                    stub.Kill()
+                    socat.Kill()
+                End Try
+            End Using
+        End Using
+        Return Channels()
+    End Function
+
+    Private Function Channels() As List(Of String)
+        Return S.Db.Execute("SELECT j.ChannelName FROM tblJoinSensorType_LoggerModule j JOIN tblLoggerModules m ON m.LoggerModuleID = j.FK_LoggerModuleID WHERE m.WMOCode = 40754 ORDER BY j.JoinSensorType_LoggerModuleID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
+    End Function
+
+    <Fact>
+    Public Sub ReconfigureStoresTheModulesAndChannelsTheBusAnswers()
+        ' Mono opens a serial port on a pseudo-terminal only with the logger stand-in's mono.config,
+        ' which it reads at start: without it, this test runs again in a runner of its own that has it.
+        Dim config As String = Path.Combine(RepoRoot(), "stubs", "Logger", "mono.config")
+        If Environment.GetEnvironmentVariable("MONO_CONFIG") <> config Then
+            Dim args As String = """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(ScanTests).Assembly.Location & """ -method " &
+                                 GetType(ScanTests).FullName & ".ReconfigureStoresTheModulesAndChannelsTheBusAnswers -parallel none -noshadow"
+            Dim psi As New ProcessStartInfo("mono", args)
+            psi.UseShellExecute = False
+            psi.RedirectStandardOutput = True
+            psi.EnvironmentVariables("MONO_CONFIG") = config
+            ' A registry of its own, so the run's settings here stay as they are.
+            psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(S.Dir, "registry")
+            Using p As Process = Process.Start(psi)
+                Dim output As String = p.StandardOutput.ReadToEnd
+                p.WaitForExit()
+                Assert.True(p.ExitCode = 0 AndAlso output.Contains("Total: 1, Errors: 0, Failed: 0"), output)
+            End Using
+            Return
+        End If
+        S.Sensors("Old|1|0|1")
+        SetConfig("BaudRate", "9600")
+        SetConfig("Databits", "8")
+        SetConfig("Parity", "n")
+        SetConfig("RTSENABLED", "False")
+        SetConfig("ProtocolID", "45")
+        SetConfig("Module_Count", "1")
+        SetConfig("StationName", "Test")
+        Using msg As New MsgBoxCatcher
+            Assert.Equal({"Ta", "Ua"}, Scan("Ta=21.4C;Ua=40.2P"))
+            Assert.Equal(Station.Msg("_0561"), msg.Texts.Last)
+            Dim m = S.Db.Execute("SELECT LoggerModuleName, VendorName, LoggerModuleModel FROM tblLoggerModules WHERE WMOCode = 40754")
+            Assert.Equal("WXT520", m.Rows.Cast(Of DataRow).Single()("LoggerModuleModel"))
+            Assert.Equal("VAISALA", m.Rows(0)("VendorName"))
+            Assert.Contains("WXT520", File.ReadAllText(Path.Combine(S.Dir, "ConfigModule_40754.txt")))
+            ' "3- Save" writes the sensor config file; a second scan replaces the module's channels
+            ' with what the bus answers now; import from the config files brings the saved ones back.
+            Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+            f.Show()
+            Station.Invoke(f, "btn_Click", Nothing, EventArgs.Empty)
+            f.Dispose()
+            Assert.Equal({"Dn", "Sm", "Pa"}, Scan("Dn=236D;Sm=3.5M;Pa=880.1H"))
+            f = Station.DefaultForm("frmChannelsSetting")
+            f.Show()
+            Station.Invoke(f, "btnReadFromConfig_Click", Nothing, EventArgs.Empty)
+            f.Dispose()
+            Assert.Equal({"Ta", "Ua"}, Channels())
+            ' A silent bus: the wait for the answer times out, nothing is found and no success is told.
+            Dim told As Integer = msg.Texts.Count
+            Assert.Empty(Scan(Nothing))
+            Assert.DoesNotContain(Station.Msg("_0561"), msg.Texts.Skip(told))
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,49 @@
+''' <summary>
+''' Parameter settings of a traditional station (frmChannelsSettingSonati): reconfigure to the one
+''' default module, pick the parameters the station observes, delete one.
+''' </summary>
+<Collection("Live")>
+Public Class SonatiSettingsTests
+    Private ReadOnly S As Station
+
+    Public Sub New(ByVal s As Station)
+        Me.S = s
+    End Sub
+
+    Private Function Stored() As List(Of String)
+        Return S.Db.Execute("SELECT j.SensorAliasName FROM tblJoinSensorType_LoggerModule j JOIN tblLoggerModules m ON m.LoggerModuleID = j.FK_LoggerModuleID WHERE m.WMOCode = 40754 ORDER BY j.JoinSensorType_LoggerModuleID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
+    End Function
+
+    <Fact>
+    Public Sub ReconfigurePickAndDeleteParameters()
+        S.Sensors("Old|1|0|1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim m = S.Db.Execute("SELECT LoggerModuleID, LoggerModuleName FROM tblLoggerModules WHERE WMOCode = 40754")
+            Assert.Equal("ScreenBox", m.Rows.Cast(Of DataRow).Single()("LoggerModuleName"))
+            Assert.Equal(407540L, CLng(m.Rows(0)("LoggerModuleID")))
+            Assert.Empty(Stored())
+            Assert.Contains("ScreenBox", File.ReadAllText(Path.Combine(S.Dir, "ConfigModule_40754.txt")))
+
+            ' The default parameter list is offered; two are picked and stored.
+            Dim grid As DataGridView = Station.Part(f, "DGRD")
+            Assert.Equal("Wind Speed", grid.Rows(0).Cells(5).Value)
+            Dim picked As String = CStr(grid.Rows(2).Cells(5).Value)
+            grid.Rows(0).Cells("SSelect").Value = True
+            grid.Rows(2).Cells("SSelect").Value = True
+            Station.Invoke(f, "btnAdd_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"Wind Speed", picked}, Stored())
+            Assert.Equal(2, grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+
+            grid.Rows(0).Cells("SSelect").Value = True
+            Station.Invoke(f, "btnSensorDel_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({picked}, Stored())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+End Class
