@@ -21,6 +21,8 @@ Public Class StationTests
         F.Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID, FK_TypeOfCommunicationID, FK_RegionID, Active) " &
                      "SELECT 40800, 'OIFM', 'Isfahan', '51.66', '32.51', 1550.4, 1, 1, RegionID, 0 FROM tblRegions WHERE RegionName = 'Center'")
         F.Db.Execute("UPDATE tblStations SET Active = 0")
+        ' Another run in this process may have left a station type; the form then keeps it.
+        SetConfig("StationType", "")
         Dim errors As New List(Of Exception)
         Try
             Using boxes As New MsgBoxCatcher, driver As New DialogDriver
