@@ -6,15 +6,7 @@ Imports System.Timers
 
 Module mdlConfig
     Public stName As String
-    ' The station code lives with 002's clsDataBase, whose wrappers read it.
-    Public Property stWmocode As Long
-        Get
-            Return AWS_DialUp_Service.mduMain.stWmocode
-        End Get
-        Set(ByVal value As Long)
-            AWS_DialUp_Service.mduMain.stWmocode = value
-        End Set
-    End Property
+    Public stWmocode As Long
     Public stChannelNum As Integer
     Public stIKoCode As String
     Public stLattittude As String
