@@ -461,18 +461,14 @@ Public Module ModuleWS
     ''' 100 C and about 23.4 at 20 C.
     ''' </summary>
     Public Function Saturated_Vapor_Pressure_Over_Water_WetBulbTemp_is_greater_than_273_15_kelvin(ByVal T As Double) As Double
-        Dim logEs As Double
-        Dim Es As Double
-        logEs = -7.90298 * (373.16 / (T + 273.15) - 1) + 5.02808 * Math.Log10(373.16 / (T + 273.15)) - 0.00000013816 * (Math.Pow(10, 11.344 * (1 - (T + 273.15) / 373.16)) - 1) + 0.008132799999999999 * (Math.Pow(10, -3.49149 * (373.16 / (T + 273.15) - 1)) - 1) + Math.Log10(1013.246)
-        Es = Math.Pow(10, logEs)
-        Return Es
+        Return mcCalc.Saturated_Vapor_Pressure_Over_Water_WetBulbTemp_is_greater_than_273_15_kelvin(T)
     End Function
 
     ''' <summary>
     ''' RH is a percentage. T 20 and RH 50 give about 11.7 hPa.
     ''' </summary>
     Public Function VAPORPRESSURE(ByVal t As Decimal, ByVal rh As Decimal) As Decimal
-        Return rh * Saturated_Vapor_Pressure_Over_Water_WetBulbTemp_is_greater_than_273_15_kelvin(t) / 100
+        Return mcCalc.VAPORPRESSURE(t, rh)
     End Function
 
     Public Function RELATIVEHUMIDITY(ByVal TEMP As Decimal, ByVal WETBULBTEMP As Decimal, ByVal PRESSURE As Decimal) As Decimal
