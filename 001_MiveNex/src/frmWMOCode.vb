@@ -210,6 +210,7 @@ Public Class frmWMOCode
             DatabaseLayer.GetStationInfo_Load(StInfo, cboWMOCOde.SelectedItem.ToString)
             stName = StInfo.Rows.Item(0)("StationName")
             stWmocode = StInfo.Rows.Item(0)("WMOCode")
+            AWS_DialUp_Service.mduMain.stWmocode = stWmocode
             stIKoCode = StInfo.Rows.Item(0)("IKAOCode")
             stLongtude = StInfo.Rows.Item(0)("GPSLongitude")
             stLattittude = StInfo.Rows.Item(0)("GPSLatitude")

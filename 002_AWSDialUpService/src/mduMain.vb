@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 ''' Shared state for the service: registry helpers, daily log writing, and the database layer used
 ''' by every other class.
 ''' </summary>
-Module mduMain
+Public Module mduMain
 
 
 #Region "Class Objects & Constances"

@@ -10,8 +10,10 @@ CREATE PROCEDURE usp_SensorDefenition
     @SensorLocalMaxValue float = NULL
 AS
 BEGIN
-    -- A sensor is one channel of a logger module. Its ID is the station's WMO code followed by a
-    -- four-digit number; a sensor type named for the first time is added to tblSensorTypes.
+    -- A sensor is one channel of a logger module under one alias (the manual inputs share the
+    -- channel "Phenomenon", the virtual sensors "Arithmetic"). Its ID is the station's WMO code
+    -- followed by a four-digit number; a sensor type named for the first time is added to
+    -- tblSensorTypes.
     DECLARE @TypeID bigint
     DECLARE @WMOCode bigint
     DECLARE @ID bigint
@@ -26,6 +28,7 @@ BEGIN
     END
     SELECT @ID = JoinSensorType_LoggerModuleID FROM tblJoinSensorType_LoggerModule
     WHERE FK_LoggerModuleID = @FK_LoggerModuleID AND ChannelName = @ChannelName
+      AND ISNULL(SensorAliasName, '') = ISNULL(@SensorAliasName, '')
     IF @ID IS NOT NULL
     BEGIN
         UPDATE tblJoinSensorType_LoggerModule

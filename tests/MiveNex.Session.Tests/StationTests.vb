@@ -58,10 +58,11 @@ Public Class StationTests
             Assert.Equal("Esfahan", GetConfig("ProvinceName"))
             Assert.Equal("Synoptic", GetConfig("StationType"))
             Assert.True(CBool(F.Db.Execute("SELECT Active FROM tblStations WHERE WMOCODE = 40800").Rows(0)(0)))
-            Assert.True(File.Exists(Path.Combine(F.Dir, "ConfigStation_40800.txt")))
+            Assert.StartsWith("40800 ", File.ReadAllLines(Path.Combine(F.Dir, "ConfigStation_40800.txt"))(1))
         Finally
             SetConfig("WMOCode", "40754")
             SetModuleField("mdlConfig", "stWmocode", 40754L)
+            AWS_DialUp_Service.mduMain.stWmocode = 40754
             F.Db.Execute("UPDATE tblStations SET Active = CASE WHEN WMOCODE = 40754 THEN 1 ELSE 0 END")
         End Try
     End Sub
