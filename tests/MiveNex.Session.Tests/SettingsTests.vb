@@ -20,9 +20,19 @@ Public Class SettingsTests
                     Ctl(Of ComboBox)(frm, "cboRate").SelectedIndex = 0
                     Ctl(Of ComboBox)(frm, "cboDataBits").SelectedIndex = 0
                     gsmRate = CStr(Ctl(Of ComboBox)(frm, "cboRate").SelectedItem)
+                    ' The protocol's data folder: Xaria's form for that protocol, Datawell's for another.
+                    For Each p In {"6 Degrean Xaria|frmDegreanXaria|txtXariaPath|/data/xaria/", "1 Theodor Fredrich|frmDatawell|txtDatawellPath|/data/buoy/"}
+                        Dim part() As String = p.Split("|"c)
+                        Ctl(Of ComboBox)(frm, "cmbProtocolID").SelectedItem = part(0)
+                        Raise(frm, "btnxaria_Click")
+                        Ctl(Of TextBox)(DefaultForm(part(1)), part(2)).Text = part(3)
+                        Raise(DefaultForm(part(1)), "btnGenerate_Click")
+                    Next
                     Raise(frm, "btnOK_Click")
                 End Sub)
             Assert.Equal(gsmRate, GetConfig("Baudrate", "GSM"))
+            Assert.Equal("/data/xaria/", GetConfig("GDP_OBSV_PATH"))
+            Assert.Equal("/data/buoy/", GetConfig("BUOY-DATAFOLDER"))
             Assert.Equal("Data Source=.;Initial Catalog=ICSDB;User ID=sa;Password=admin11", GetConfig("ICSDBConnectionString"))
             Assert.Equal("c:\Life-Log\", GetConfig("LoggingPath"))
             Assert.Equal("D:\Logs\", GetConfig("LocalLogs"))

@@ -35,10 +35,16 @@ Public Class UsersGroupsTests
                                             Ctl(Of TextBox)(g, "txtMessage").Text = "welcome"
                                             Raise(g, "btnOk_Click")
                                         End Sub)
+            Dim userNames As New Queue(Of String)({"sara", "reza"})
             driver.On("frmAddNewUser", Sub(u)
-                                           Ctl(Of TextBox)(u, "txtUsername").Text = "sara"
+                                           ' No name, no OK: the code's own check.
+                                           Ctl(Of TextBox)(u, "txtUsername").Text = "x"
+                                           Ctl(Of TextBox)(u, "txtUsername").Text = ""
+                                           Assert.False(Ctl(Of Button)(u, "btnOk").Enabled)
+                                           Dim name As String = userNames.Dequeue()
+                                           Ctl(Of TextBox)(u, "txtUsername").Text = name
                                            Ctl(Of TextBox)(u, "txtPassword").Text = "s1"
-                                           Ctl(Of TextBox)(u, "txtEmail").Text = "sara@example.org"
+                                           Ctl(Of TextBox)(u, "txtEmail").Text = name & "@example.org"
                                            Ctl(Of TextBox)(u, "txtPort").Text = "8080"
                                            Raise(u, "btnOk_Click")
                                        End Sub)
@@ -64,7 +70,10 @@ Public Class UsersGroupsTests
                                                 Assert.Contains("This Group has been Existed already", boxes.Texts)
                                                 RightClick(frm, Node(frm, "Forecasters"), "mnuSubNewNodes_Click")
                                                 Assert.Equal("s1", F.Db.Execute("SELECT u.UserPassword FROM tblUser u JOIN tblGroup g ON g.GroupID = u.FK_GroupID WHERE u.UserName = 'sara' AND g.GroupName = 'Forecasters'").Rows(0)(0))
-                                                Assert.Contains("sara@example.org", File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40754.txt")))
+                                                RightClick(frm, Node(frm, "Forecasters"), "mnuSubNewNodes_Click")
+                                                Dim users As String = File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40754.txt"))
+                                                Assert.Contains("sara@example.org", users)
+                                                Assert.Contains("reza@example.org", users)
                                                 RightClick(frm, Node(frm, "Forecasters", "sara"), "mnuSubEditNode_Click")
                                                 Assert.Equal("s2", F.Db.Execute("SELECT UserPassword FROM tblUser WHERE UserName = 'sara'").Rows(0)(0))
                                                 RightClick(frm, Node(frm, "Forecasters"), "mnuSubEditNode_Click")
@@ -79,7 +88,7 @@ Public Class UsersGroupsTests
                                             frm.Close()
                                         End Sub)
             Raise(DefaultForm("frmMain"), "mnuSubUsers_Click")
-            Assert.Equal(New String() {"frmGroupsUsers", "frmAddNewGroup", "frmAddNewGroup", "frmAddNewUser", "frmUpdateUser", "frmUpdateGroup"}, driver.Seen.ToArray())
+            Assert.Equal(New String() {"frmGroupsUsers", "frmAddNewGroup", "frmAddNewGroup", "frmAddNewUser", "frmAddNewUser", "frmUpdateUser", "frmUpdateGroup"}, driver.Seen.ToArray())
         End Using
         If errors.Count > 0 Then Throw errors(0)
     End Sub
