@@ -432,7 +432,7 @@ Partial Public Class frmWindANDImportantParameter
 3320:   Dim from06 As Date = CDate(Date.Now.Date & "  14:59:59")
 3330:   Dim to06 As Date = CDate(Date.Now.Date & "  17:59:59")
 3340:   Dim from09 As Date = CDate(Date.Now.Date & "  20:59:59")
-3350:   Dim to09 As Date = CDate(Date.Now.Date & "  22:59:59")
+3350:   Dim to09 As Date = CDate(Date.Now.Date & "  23:59:59")
 
 
 

@@ -13,6 +13,7 @@ BEGIN
     DECLARE @ID bigint
     SELECT @ID = JoinSensorType_LoggerModuleID FROM tblJoinSensorType_LoggerModule
     WHERE FK_LoggerModuleID = @FK_LoggerModuleID AND ChannelName = @ChannelName
+      AND ISNULL(SensorAliasName, '') = ISNULL(@SensorAliasName, '')
     IF @ID IS NOT NULL
     BEGIN
         UPDATE tblJoinSensorType_LoggerModule

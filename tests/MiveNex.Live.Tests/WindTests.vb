@@ -48,4 +48,25 @@ Public Class WindTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TheWindowSumsTheRainOfEachSynopticPeriod()
+        S.Sensors("Rain|7|0.4|1")
+        S.Db.Execute("DELETE FROM tblSamplings")
+        ' Hours from today's midnight, as the window builds its periods; the evening ones may lie ahead.
+        For Each r In {({-12, 3.0}), ({1, 0.2}), ({4, 1.0}), ({19, 0.5}), ({23.5, 0.8})}
+            S.Db.Execute("INSERT INTO tblSamplings (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, SampleDateTime) VALUES (40754, 1, " & r(1).ToString(Globalization.CultureInfo.InvariantCulture) & ", '" & Date.Now.Date.AddHours(r(0)).ToString("yyyy/MM/dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "')")
+        Next
+        Using main As New frmMain
+            Station.Invoke(main, "mnuWindANDIMportantP_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim f As Form = Station.DefaultForm("frmWindANDImportantParameter")
+        Try
+            CType(Station.Part(f, "tmrUpdateValue4Wind"), Timers.Timer).Enabled = False
+            Dim text = Function(name As String) CType(Station.Part(f, name), TextBox).Text
+            Assert.Equal({"1.2", "0.2", "1", "1.3", "0.5", "0.8", "4.2", "0.4"}, {text("txt_00"), text("txt0_3"), text("txt3_6"), text("txt_18"), text("txt18_21"), text("txt21_24"), text("txt_24"), text("txtRain")})
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class

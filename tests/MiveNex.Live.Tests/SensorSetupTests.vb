@@ -1,0 +1,215 @@
+''' <summary>
+''' Sensor setup on the logger configuration of an automatic station (frmChannelsSetting): manual
+''' inputs, virtual and physical sensors, delete, import from the saved config files and the scan
+''' of channel names. The station's module is stored as the scan stores it (WMO code, "0", index).
+''' </summary>
+<Collection("Live")>
+Public Class SensorSetupTests
+    Private ReadOnly S As Station
+
+    Public Sub New(ByVal s As Station)
+        Me.S = s
+    End Sub
+
+    Private Sub Sensors(ParamArray entries() As String)
+        S.Sensors(entries)
+        S.Db.Execute("UPDATE tblLoggerModules SET LoggerModuleID = 4075400")
+        S.Db.Execute("UPDATE tblJoinSensorType_LoggerModule SET FK_LoggerModuleID = 4075400")
+        S.Db.Execute("DELETE FROM tblFormula")
+        SetConfig("ManualInpit", "False")
+    End Sub
+
+    Private Function Stored(ByVal column As String) As List(Of String)
+        Return S.Db.Execute("SELECT " & column & " FROM tblJoinSensorType_LoggerModule j LEFT JOIN tblSensorTypes t ON t.SensorTypeID = j.FK_SensorTypeID ORDER BY j.JoinSensorType_LoggerModuleID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
+    End Function
+
+    Private Shared Function Fields50(ParamArray v() As String) As String
+        Return String.Concat(v.Select(Function(x) x.PadRight(50)))
+    End Function
+
+    Private Shared Function Shown(ByVal f As Form, ByVal column As String) As List(Of String)
+        Return CType(Station.Part(f, "DGRD"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(column).Value)).ToList
+    End Function
+
+    <Fact>
+    Public Sub ManualInputAddsTheFourPhenomenaAndUntickingRemovesThem()
+        Sensors("Air Temperature|8|21.5|1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Dim manual As CheckBox = Station.Part(f, "chbxManualInpit")
+                manual.Checked = True
+                Dim phenomena = {"Hail", "Thunder Storme", "Snow Depth", "Visibility"}
+                Assert.Equal({"Air Temperature"}.Concat(phenomena), Stored("SensorAliasName"))
+                Assert.Equal({"CH1", "Phenomenon", "Phenomenon", "Phenomenon", "Phenomenon"}, Stored("ChannelName"))
+                Assert.Equal(Enumerable.Repeat("Manual Input", 4), Stored("SensorTypeName").Skip(1))
+                Assert.Equal({"Air Temperature"}.Concat(phenomena), Shown(f, "AliasName"))
+                Assert.Equal("True", CStr(GetConfig("ManualInpit")))
+                manual.Checked = False
+                Assert.Equal({"Air Temperature"}, Stored("SensorAliasName"))
+                Assert.Equal({"Air Temperature"}, Shown(f, "AliasName"))
+                Assert.Equal({Station.Msg("_0074"), "Manual Input Deleted successfully."}, msg.Texts)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VirtualSensorsKeepTheirFormulasAPhysicalOneIsAddedAndBadAddsAreRefused()
+        Sensors("Temp|1|21.5|1")
+        S.Db.Execute("DELETE FROM tblSavedFormula")
+        S.Db.Execute("INSERT INTO tblSavedFormula (Name, FormulaContent) VALUES ('TempDouble', 'P_Temp *2'), ('TempTriple', 'P_Temp *3')")
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Dim type As ComboBox = Station.Part(f, "cmbSentype"), aliasName As ComboBox = Station.Part(f, "cmbaliasname")
+                Dim channel As ComboBox = Station.Part(f, "cmbchannelName")
+                For Each v In {({"TempDouble", "P_Temp *2"}), ({"TempTriple", "P_Temp *3"})}
+                    ' The formula comes from the builder, which also sets the sensor type to Virtual.
+                    Station.Invoke(f, "btnAddformula_Click", Nothing, EventArgs.Empty)
+                    Dim builder As Form = Station.DefaultForm("frmFormula")
+                    CType(Station.Part(builder, "txtFormula"), TextBox).Text = v(1)
+                    Station.Invoke(builder, "btnAdd_Click", Nothing, EventArgs.Empty)
+                    Assert.Equal("Arithmetic", channel.Text)
+                    aliasName.SelectedItem = v(0)
+                    Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Next
+                Dim formulas = S.Db.Execute("SELECT j.SensorAliasName, f.Formula FROM tblFormula f JOIN tblJoinSensorType_LoggerModule j ON j.JoinSensorType_LoggerModuleID = f.JoinSensorType_LoggerModuleID ORDER BY j.JoinSensorType_LoggerModuleID")
+                Assert.Equal({"TempDouble=P_Temp *2", "TempTriple=P_Temp *3"}, formulas.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1)))
+                Assert.Equal({"-", "P_Temp *2", "P_Temp *3"}, Shown(f, "formula"))
+                Assert.Empty(msg.Texts)
+
+                ' Refused: a virtual sensor without a formula, and one whose alias the station has.
+                CType(Station.Part(f, "txtFormula"), TextBox).Text = ""
+                Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(Station.Msg("_0070"), msg.Texts.Last)
+                CType(Station.Part(f, "txtFormula"), TextBox).Text = "P_Temp *2"
+                Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(Station.Msg("_0071"), msg.Texts.Last)
+
+                ' A physical sensor goes to the chosen module under its type's alias, once.
+                type.SelectedItem = "Air Pressure"
+                channel.Text = "Pa"
+                Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"Temp", "TempDouble", "TempTriple", "Air Pressure"}, Stored("SensorAliasName"))
+                Assert.Equal("Air Pressure", Stored("SensorTypeName").Last)
+                Assert.Equal({"CH1", "Arithmetic", "Arithmetic", "Pa"}, Shown(f, "SenName"))
+                Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({Station.Msg("_0070"), Station.Msg("_0071"), Station.Msg("_0071")}, msg.Texts)
+                Assert.Equal(4, Stored("SensorAliasName").Count)
+            End Using
+        Finally
+            For Each name In {"frmFormula", "frmChannelsSettingSonati"}
+                Station.DefaultForm(name).Dispose()
+            Next
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheTickedSensorsWithTheirFormula()
+        Sensors("Air Temperature|8|21.5|1", "RH|2|40|1", "TempDouble|4|43|1")
+        S.Db.Execute("UPDATE tblJoinSensorType_LoggerModule SET ChannelName = 'Arithmetic' WHERE JoinSensorType_LoggerModuleID = 3")
+        S.Db.Execute("INSERT INTO tblFormula (JoinSensorType_LoggerModuleID, AliasName, Formula, unit) VALUES (3, 'TempDouble', 'P_Air Temperature *2', '-')")
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Dim grid As DataGridView = Station.Part(f, "DGRD")
+                grid.Rows(1).Cells("SSelect").Value = True
+                grid.Rows(2).Cells("SSelect").Value = True
+                Station.Invoke(f, "btnSensorDel_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({Station.Msg("_0073") & "Arithmetic" & Station.Msg("_0072")}, msg.Texts)
+            End Using
+            Assert.Equal({"Air Temperature"}, Stored("SensorAliasName"))
+            Assert.Empty(S.Db.Execute("SELECT * FROM tblFormula").Rows)
+            Assert.Equal({"Air Temperature"}, Shown(f, "AliasName"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>"3- Save" writes the sensor file; the module file is the one the scan writes.</summary>
+    <Fact>
+    Public Sub ImportBringsBackTheSavedModulesAndSensors()
+        Sensors("Air Temperature|8|21.5|1", "TempDouble|4|43|1", "TempTriple|4|64|1")
+        S.Db.Execute("UPDATE tblJoinSensorType_LoggerModule SET ChannelName = 'Arithmetic' WHERE JoinSensorType_LoggerModuleID > 1")
+        S.Db.Execute("INSERT INTO tblFormula (JoinSensorType_LoggerModuleID, AliasName, Formula, unit) VALUES (2, 'TempDouble', 'P_Air Temperature *2', '-'), (3, 'TempTriple', 'P_Air Temperature *3', '-')")
+        File.WriteAllLines(Path.Combine(S.Dir, "ConfigModule_40754.txt"), {
+            Fields50("LoggerModuleName", "VendorName", "LoggerModuleModel", "SerialNumber", "HardwareVersion", "SoftwareVersion", "ChannelNumber", "LoggerModuleID", "Wmocode"),
+            Fields50("M1", "VAISALA", "WXT520", "", "", "", "3", "4075400", "40754")})
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btn_Click", Nothing, EventArgs.Empty)
+                Dim saved = {Stored("SensorAliasName"), Stored("ChannelName"), Stored("SensorTypeName")}
+                S.Db.Execute("DELETE FROM tblJoinSensorType_LoggerModule")
+                S.Db.Execute("DELETE FROM tblLoggerModules")
+                Station.Invoke(f, "btnReadFromConfig_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(saved, {Stored("SensorAliasName"), Stored("ChannelName"), Stored("SensorTypeName")})
+                Assert.Equal("WXT520", S.Db.Execute("SELECT LoggerModuleModel FROM tblLoggerModules WHERE LoggerModuleID = 4075400").Rows(0)(0))
+                Assert.Equal(saved(0), Shown(f, "AliasName"))
+                Assert.Equal({Station.Msg("_0069"), Station.Msg("_0075"), Station.Msg("_0066")}, msg.Texts)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>"Scan channel names" fills the channel list from what the logger (stand-in) answers.</summary>
+    <Fact>
+    Public Sub ScanChannelNamesListsTheLoggersChannels()
+        ' As in ScanTests: a serial port on a pseudo-terminal opens only with the logger stand-in's
+        ' mono.config, so this runs again in a runner of its own that has it.
+        Dim config As String = Path.Combine(RepoRoot(), "stubs", "Logger", "mono.config")
+        If Environment.GetEnvironmentVariable("MONO_CONFIG") <> config Then
+            Dim psi As New ProcessStartInfo("mono", """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(SensorSetupTests).Assembly.Location &
+                                            """ -method " & GetType(SensorSetupTests).FullName & ".ScanChannelNamesListsTheLoggersChannels -parallel none -noshadow")
+            psi.UseShellExecute = False
+            psi.RedirectStandardOutput = True
+            psi.EnvironmentVariables("MONO_CONFIG") = config
+            psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(S.Dir, "registry-names")
+            Using p As Process = Process.Start(psi)
+                Dim output As String = p.StandardOutput.ReadToEnd
+                p.WaitForExit()
+                Assert.True(p.ExitCode = 0 AndAlso output.Contains("Total: 1, Errors: 0, Failed: 0"), output)
+            End Using
+            Return
+        End If
+        Sensors("Temp|1|21.5|1")
+        Dim bus As String = Path.Combine(S.Dir, "bus"), logger As String = Path.Combine(S.Dir, "logger")
+        For Each v In {({"COMPort", bus}), ({"BaudRate", "9600"}), ({"Databits", "8"}), ({"Parity", "n"}), ({"RTSENABLED", "False"}), ({"ProtocolID", "45"}), ({"Module_Count", "1"})}
+            SetConfig(v(0), v(1))
+        Next
+        Using socat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & bus & " pty,raw,echo=0,link=" & logger)
+            Dim deadline As Date = Now.AddSeconds(10)
+            Do Until File.Exists(bus) AndAlso File.Exists(logger) OrElse Now > deadline
+                Threading.Thread.Sleep(100)
+            Loop
+            Dim exe As String = Path.Combine(RepoRoot(), "stubs", "Logger", "bin", "Debug", "net48", "Logger.exe")
+            Dim psi As New ProcessStartInfo("mono", """" & exe & """ """ & logger & """ 45 ""Ta=21.4C;Ua=40.2P""")
+            psi.UseShellExecute = False
+            psi.RedirectStandardOutput = True
+            Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+            Using stub As Process = Process.Start(psi), msg As New MsgBoxCatcher
+                Try
+                    stub.BeginOutputReadLine()
+                    f.Show()
+                    Station.Invoke(f, "btnScanChannelName_Click", Nothing, EventArgs.Empty)
+                    Dim channel As ComboBox = Station.Part(f, "cmbchannelName")
+                    Assert.Equal({"Ta", "Ua"}, channel.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+                    Assert.Equal("Ta", channel.Text)
+                    Assert.Equal({Station.Msg("_0559")}, msg.Texts)
+                Finally
+                    f.Dispose()
+                    stub.Kill()
+                    socat.Kill()
+                End Try
+            End Using
+        End Using
+    End Sub
+End Class
