@@ -22,7 +22,7 @@ Partial Public Class frmMain
         Try
             ' A failure to clear the stored name only shows a message, and the shutdown still goes
             ' on.
-            SetRegKey("Software\Lordabex\AWS\Config", "name", "")
+            SetRegKey("Software\Lordabex\AWS\Config", "Username", "")
             tssUsername.Text = ""
         Catch ex As Exception
             ' The message text is looked up in the language saved in the same registry key.

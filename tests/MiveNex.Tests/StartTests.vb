@@ -107,4 +107,24 @@ Public Class StartTests
             Directory.Delete(dir, True)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Exit as a user does it: the main window closed from outside, as the window manager's close
+    ''' button does. FormClosing clears the logged-in user and ends the process.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingTheMainWindowClearsTheUserAndEndsTheProgram()
+        Using db = SqlStandIn.Start()
+            Dim dir As String = SetUp(db, False)
+            SetConfig("Username", "tester")
+            Dim reached, exited As Boolean
+            Dim earlier As List(Of IntPtr) = FindWindows("SYSAVEL-AWS")
+            Dim output As String = RunUntil(Function() File.Exists(Path.Combine(dir, "loaded")) AndAlso CloseWindow("SYSAVEL-AWS", earlier), 120, reached, exited)
+            Assert.True(reached, "The main window was not found loaded. " & output & LogText(dir))
+            Assert.True(exited, "The program did not end. " & output)
+            Assert.Equal("", GetConfig("Username"))
+            Assert.DoesNotContain("Exception", output)
+            Directory.Delete(dir, True)
+        End Using
+    End Sub
 End Class
