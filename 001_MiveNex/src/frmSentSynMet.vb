@@ -342,7 +342,7 @@ Public Class frmSentSynMet
     ''' When checked, this clears and disables every other filter, including the observer combo.
     ''' When cleared, it re-enables them but checks none.
     ''' </summary>
-    Private Sub chbxAuto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chbxAuto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbxAuto.CheckedChanged
         If chbxAuto.Checked = True Then
             chbxAllReport.Checked = False
             chbxSynop.Checked = False

@@ -5,10 +5,10 @@ CREATE PROCEDURE usp_AllReports_Automatic
     @ReportTypeName nvarchar(50) = NULL
 AS
 BEGIN
-    -- The reports the services made by themselves; all types when no type is given.
-    SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
+    -- The reports the services made by themselves; all types when no type (or "-") is given.
+    SELECT ReportContent, ReportID, ReportTypeName, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
     FROM tblReports
     WHERE Auto = 1 AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
-      AND (@ReportTypeName IS NULL OR ReportTypeName = @ReportTypeName)
+      AND (@ReportTypeName IS NULL OR @ReportTypeName = '-' OR ReportTypeName = @ReportTypeName)
     ORDER BY ReportDateTime DESC
 END

@@ -4,7 +4,7 @@ CREATE PROCEDURE usp_AllReports_SelectByUser
     @endsatetime datetime
 AS
 BEGIN
-    SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
+    SELECT ReportContent, ReportID, ReportTypeName, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
     FROM tblReports
     WHERE (@Username = 'all' OR UserName = @Username) AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime
     ORDER BY ReportDateTime DESC

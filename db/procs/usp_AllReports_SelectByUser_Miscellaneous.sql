@@ -4,7 +4,7 @@ CREATE PROCEDURE usp_AllReports_SelectByUser_Miscellaneous
     @endsatetime datetime
 AS
 BEGIN
-    SELECT MiscellaneousID, ReportTypeName, MiscellaneousContent, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
+    SELECT MiscellaneousContent, MiscellaneousID, ReportTypeName, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
     FROM tblMiscellaneous
     WHERE (@Username = 'all' OR Username = @Username) AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime
     ORDER BY MiscellaneousDateTime DESC

@@ -5,7 +5,7 @@ CREATE PROCEDURE usp_tblMiscellaneous_SelectByUser_Miscellaneous
     @ReportTypeName nvarchar(50)
 AS
 BEGIN
-    SELECT MiscellaneousID, ReportTypeName, MiscellaneousContent, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
+    SELECT MiscellaneousContent, MiscellaneousID, ReportTypeName, MiscellaneousDateTime, SendingToSwitch, SentToSwitch, Username
     FROM tblMiscellaneous
     WHERE (@Username = 'all' OR Username = @Username) AND ReportTypeName = @ReportTypeName
       AND MiscellaneousDateTime >= @startsatetime AND MiscellaneousDateTime <= @endsatetime

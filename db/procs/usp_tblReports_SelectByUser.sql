@@ -5,7 +5,7 @@ CREATE PROCEDURE usp_tblReports_SelectByUser
     @ReportTypeName nvarchar(50)
 AS
 BEGIN
-    SELECT ReportID, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
+    SELECT ReportContent, ReportID, ReportTypeName, ReportDateTime, SendingToSwitch, SentToSwitch, UserName, ErrorContent
     FROM tblReports
     WHERE (@Username = 'all' OR UserName = @Username) AND ReportTypeName = @ReportTypeName
       AND ReportDateTime >= @startsatetime AND ReportDateTime <= @endsatetime

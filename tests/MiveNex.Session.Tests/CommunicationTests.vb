@@ -21,6 +21,8 @@ Public Class CommunicationTests
         Dim t As String = Format(Now.AddHours(-2), "yyyy-MM-dd HH:mm:ss")
         F.Db.Execute("INSERT INTO tblReports (ReportID, WMOCode, UserName, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch) VALUES " &
                      "('r-metar', 40754, 'admin', 'METAR', 'METAR OIII 1', '" & t & "', 1, 1), ('r-synop', 40754, 'observer', 'SYNOP', 'AAXX 2', '" & t & "', 1, 1)")
+        F.Db.Execute("INSERT INTO tblReports (ReportID, WMOCode, UserName, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch, Auto) VALUES " &
+                     "('r-auto', 40754, 'service', 'METAR', 'METAR OIII auto', '" & t & "', 1, 1, 1)")
         Open("mnuSubSentSynMet_Click", "frmSentSynMet",
              Sub(frm)
                  Range(frm)
@@ -33,6 +35,13 @@ Public Class CommunicationTests
                  Ctl(Of CheckBox)(frm, "chbxSynop").Checked = True
                  Raise(frm, "Button6_Click")
                  Assert.Equal(New Object() {"AAXX 2"}, Grid(frm).AsEnumerable().Select(Function(r) r("ReportContent")).ToArray())
+                 Raise(frm, "DataGridView1_CellContentClick", New DataGridViewCellEventArgs(0, 0))
+                 Assert.Equal("AAXX 2", Ctl(Of TextBox)(frm, "TextBox1").Text)
+                 ' Automatic: the reports the services made, whatever the other filters say.
+                 Ctl(Of CheckBox)(frm, "chbxAuto").Checked = True
+                 Assert.False(Ctl(Of CheckBox)(frm, "chbxSynop").Checked OrElse Ctl(Of ComboBox)(frm, "ComboBox1").Enabled)
+                 Raise(frm, "Button6_Click")
+                 Assert.Equal(New Object() {"METAR OIII auto"}, Grid(frm).AsEnumerable().Select(Function(r) r("ReportContent")).ToArray())
              End Sub)
     End Sub
 
@@ -48,6 +57,8 @@ Public Class CommunicationTests
                  Ctl(Of CheckBox)(frm, "chbxMetar").Checked = True
                  Raise(frm, "Button6_Click")
                  Assert.Equal(New Object() {"free metar"}, Grid(frm).AsEnumerable().Select(Function(r) r("MiscellaneousContent")).ToArray())
+                 Raise(frm, "DataGridView1_CellContentClick", New DataGridViewCellEventArgs(0, 0))
+                 Assert.Equal("free metar", Ctl(Of TextBox)(frm, "TextBox1").Text)
              End Sub)
     End Sub
 
