@@ -22,8 +22,11 @@ Public Class ScanTests
         Return p
     End Function
 
-    ''' <summary>One scan against a logger answering with these readings (none: no logger); returns the channel names stored.</summary>
-    Private Function Scan(ByVal readings As String) As List(Of String)
+    ''' <summary>
+    ''' One scan (the form's button given, "1- Reconfigure" unless told) against a logger answering with
+    ''' these readings (none: no logger); check sees the form before it closes. Returns the channel names stored.
+    ''' </summary>
+    Private Function Scan(ByVal readings As String, Optional ByVal button As String = "btnScan_Click", Optional ByVal check As Action(Of Form) = Nothing) As List(Of String)
         Dim bus As String = Path.Combine(S.Dir, "bus"), logger As String = Path.Combine(S.Dir, "logger")
         Using socat As Process = Start("socat", "pty,raw,echo=0,link=" & bus & " pty,raw,echo=0,link=" & logger)
             Dim deadline As Date = Now.AddSeconds(10)
@@ -36,7 +39,8 @@ Public Class ScanTests
                     SetConfig("COMPort", bus)
                     Dim f As Form = Station.DefaultForm("frmChannelsSetting")
                     f.Show()
-                    Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+                    Station.Invoke(f, button, Nothing, EventArgs.Empty)
+                    If check IsNot Nothing Then check(f)
                     f.Dispose()
                 Finally
                     stub.Kill()
@@ -51,27 +55,32 @@ Public Class ScanTests
         Return S.Db.Execute("SELECT j.ChannelName FROM tblJoinSensorType_LoggerModule j JOIN tblLoggerModules m ON m.LoggerModuleID = j.FK_LoggerModuleID WHERE m.WMOCode = 40754 ORDER BY j.JoinSensorType_LoggerModuleID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList
     End Function
 
+    ''' <summary>
+    ''' Mono opens a serial port on a pseudo-terminal only with the logger stand-in's mono.config, which
+    ''' it reads at start: without it, the test runs again in a runner of its own that has it (True).
+    ''' </summary>
+    Private Function InOwnRunner(ByVal test As String) As Boolean
+        Dim config As String = Path.Combine(RepoRoot(), "stubs", "Logger", "mono.config")
+        If Environment.GetEnvironmentVariable("MONO_CONFIG") = config Then Return False
+        Dim args As String = """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(ScanTests).Assembly.Location & """ -method " &
+                             GetType(ScanTests).FullName & "." & test & " -parallel none -noshadow"
+        Dim psi As New ProcessStartInfo("mono", args)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.EnvironmentVariables("MONO_CONFIG") = config
+        ' A registry of its own, so the run's settings here stay as they are.
+        psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(S.Dir, "registry-" & test)
+        Using p As Process = Process.Start(psi)
+            Dim output As String = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Assert.True(p.ExitCode = 0 AndAlso output.Contains("Total: 1, Errors: 0, Failed: 0"), output)
+        End Using
+        Return True
+    End Function
+
     <Fact>
     Public Sub ReconfigureStoresTheModulesAndChannelsTheBusAnswers()
-        ' Mono opens a serial port on a pseudo-terminal only with the logger stand-in's mono.config,
-        ' which it reads at start: without it, this test runs again in a runner of its own that has it.
-        Dim config As String = Path.Combine(RepoRoot(), "stubs", "Logger", "mono.config")
-        If Environment.GetEnvironmentVariable("MONO_CONFIG") <> config Then
-            Dim args As String = """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(ScanTests).Assembly.Location & """ -method " &
-                                 GetType(ScanTests).FullName & ".ReconfigureStoresTheModulesAndChannelsTheBusAnswers -parallel none -noshadow"
-            Dim psi As New ProcessStartInfo("mono", args)
-            psi.UseShellExecute = False
-            psi.RedirectStandardOutput = True
-            psi.EnvironmentVariables("MONO_CONFIG") = config
-            ' A registry of its own, so the run's settings here stay as they are.
-            psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(S.Dir, "registry")
-            Using p As Process = Process.Start(psi)
-                Dim output As String = p.StandardOutput.ReadToEnd
-                p.WaitForExit()
-                Assert.True(p.ExitCode = 0 AndAlso output.Contains("Total: 1, Errors: 0, Failed: 0"), output)
-            End Using
-            Return
-        End If
+        If InOwnRunner("ReconfigureStoresTheModulesAndChannelsTheBusAnswers") Then Return
         S.Sensors("Old|1|0|1")
         SetConfig("BaudRate", "9600")
         SetConfig("Databits", "8")
@@ -103,6 +112,25 @@ Public Class ScanTests
             Dim told As Integer = msg.Texts.Count
             Assert.Empty(Scan(Nothing))
             Assert.DoesNotContain(Station.Msg("_0561"), msg.Texts.Skip(told))
+        End Using
+    End Sub
+
+    ''' <summary>"Scan channel names" fills the channel list from what the logger answers.</summary>
+    <Fact>
+    Public Sub ScanChannelNamesListsTheLoggersChannels()
+        If InOwnRunner("ScanChannelNamesListsTheLoggersChannels") Then Return
+        S.Sensors("Temp|1|21.5|1")
+        For Each v In {({"BaudRate", "9600"}), ({"Databits", "8"}), ({"Parity", "n"}), ({"RTSENABLED", "False"}), ({"ProtocolID", "45"}), ({"Module_Count", "1"})}
+            SetConfig(v(0), v(1))
+        Next
+        Using msg As New MsgBoxCatcher
+            Scan("Ta=21.4C;Ua=40.2P", "btnScanChannelName_Click",
+                 Sub(f)
+                     Dim channel As ComboBox = Station.Part(f, "cmbchannelName")
+                     Assert.Equal({"Ta", "Ua"}, channel.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+                     Assert.Equal("Ta", channel.Text)
+                 End Sub)
+            Assert.Equal({Station.Msg("_0559")}, msg.Texts)
         End Using
     End Sub
 End Class

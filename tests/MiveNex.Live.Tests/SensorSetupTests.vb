@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Sensor setup on the logger configuration of an automatic station (frmChannelsSetting): manual
-''' inputs, virtual and physical sensors, delete, import from the saved config files and the scan
-''' of channel names. The station's module is stored as the scan stores it (WMO code, "0", index).
+''' inputs, virtual and physical sensors, delete, import from the saved config files. The station's
+''' module is stored as the scan stores it (WMO code, "0", index).
 ''' </summary>
 <Collection("Live")>
 Public Class SensorSetupTests
@@ -158,58 +158,5 @@ Public Class SensorSetupTests
         Finally
             f.Dispose()
         End Try
-    End Sub
-
-    ''' <summary>"Scan channel names" fills the channel list from what the logger (stand-in) answers.</summary>
-    <Fact>
-    Public Sub ScanChannelNamesListsTheLoggersChannels()
-        ' As in ScanTests: a serial port on a pseudo-terminal opens only with the logger stand-in's
-        ' mono.config, so this runs again in a runner of its own that has it.
-        Dim config As String = Path.Combine(RepoRoot(), "stubs", "Logger", "mono.config")
-        If Environment.GetEnvironmentVariable("MONO_CONFIG") <> config Then
-            Dim psi As New ProcessStartInfo("mono", """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(SensorSetupTests).Assembly.Location &
-                                            """ -method " & GetType(SensorSetupTests).FullName & ".ScanChannelNamesListsTheLoggersChannels -parallel none -noshadow")
-            psi.UseShellExecute = False
-            psi.RedirectStandardOutput = True
-            psi.EnvironmentVariables("MONO_CONFIG") = config
-            psi.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(S.Dir, "registry-names")
-            Using p As Process = Process.Start(psi)
-                Dim output As String = p.StandardOutput.ReadToEnd
-                p.WaitForExit()
-                Assert.True(p.ExitCode = 0 AndAlso output.Contains("Total: 1, Errors: 0, Failed: 0"), output)
-            End Using
-            Return
-        End If
-        Sensors("Temp|1|21.5|1")
-        Dim bus As String = Path.Combine(S.Dir, "bus"), logger As String = Path.Combine(S.Dir, "logger")
-        For Each v In {({"COMPort", bus}), ({"BaudRate", "9600"}), ({"Databits", "8"}), ({"Parity", "n"}), ({"RTSENABLED", "False"}), ({"ProtocolID", "45"}), ({"Module_Count", "1"})}
-            SetConfig(v(0), v(1))
-        Next
-        Using socat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & bus & " pty,raw,echo=0,link=" & logger)
-            Dim deadline As Date = Now.AddSeconds(10)
-            Do Until File.Exists(bus) AndAlso File.Exists(logger) OrElse Now > deadline
-                Threading.Thread.Sleep(100)
-            Loop
-            Dim exe As String = Path.Combine(RepoRoot(), "stubs", "Logger", "bin", "Debug", "net48", "Logger.exe")
-            Dim psi As New ProcessStartInfo("mono", """" & exe & """ """ & logger & """ 45 ""Ta=21.4C;Ua=40.2P""")
-            psi.UseShellExecute = False
-            psi.RedirectStandardOutput = True
-            Dim f As Form = Station.DefaultForm("frmChannelsSetting")
-            Using stub As Process = Process.Start(psi), msg As New MsgBoxCatcher
-                Try
-                    stub.BeginOutputReadLine()
-                    f.Show()
-                    Station.Invoke(f, "btnScanChannelName_Click", Nothing, EventArgs.Empty)
-                    Dim channel As ComboBox = Station.Part(f, "cmbchannelName")
-                    Assert.Equal({"Ta", "Ua"}, channel.Items.Cast(Of Object).Select(Function(o) CStr(o)))
-                    Assert.Equal("Ta", channel.Text)
-                    Assert.Equal({Station.Msg("_0559")}, msg.Texts)
-                Finally
-                    f.Dispose()
-                    stub.Kill()
-                    socat.Kill()
-                End Try
-            End Using
-        End Using
     End Sub
 End Class
