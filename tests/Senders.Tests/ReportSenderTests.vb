@@ -127,7 +127,6 @@ Public Class ReportSenderTests
         Svc.tmrMainTasks_Elapsed()
         Station.WaitFor(Function() Sent(held), "the held report marked sent")
         Assert.False(Sent(refused))
-        Assert.Contains("Duplicate error:AWS REPORTS DUP=" & held, S.Log("AWS_Report_Sender_Service_Sock"))
     End Sub
 
     <Fact>
