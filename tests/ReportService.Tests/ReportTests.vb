@@ -53,8 +53,8 @@ Public Class ReportTests
     Public Sub MinMax_StoresExtremesOfTheWindow()
         Using run As New ServiceRun
             For h As Integer = 1 To 20
-                run.Sample(1, h * 60, 10 + h / 2)
-                run.Sample(2, h * 60, 30 + h)
+                run.Sample(1, h * 60 - 30, 10 + h / 2)
+                run.Sample(2, h * 60 - 30, 30 + h)
             Next
             run.Service.MinMax()
 

@@ -85,7 +85,7 @@ Public Class ReportSenderTests
         Connect()
         Svc.tick_count = 7
         Svc.tmrMainTasks_Elapsed()
-        Station.WaitFor(Function() Sent(id), "the BUFR report marked sent")
+        Station.WaitFor(Function() Sent(id) AndAlso S.Query("SELECT * FROM tblSendAndReceiveLogs").Rows.Count > 0, "the BUFR report marked sent and its file recorded")
         Assert.Equal(Text_Bytes(bufr), File.ReadAllBytes(Path.Combine(S.Folder, "LOGS", id & ".BUFR")))
         Assert.Equal("ftp://127.0.0.1/LOGS/" & id & ".BUFR", S.Held(Station.WMO, "REPORTS", "METAR_BUFR", id & ".txt"))
         Dim f As DataTable = S.Query("SELECT FileType, FileNameAndAddress, HasSentToSwitch, FileSize FROM tblSendAndReceiveLogs")
