@@ -10,9 +10,12 @@ Public Class WindTests
         Me.S = s
     End Sub
 
+    ' One clock for a test's readings: a speed and its direction of one moment share their second.
+    Private ReadOnly Started As Date = Date.Now
+
     Private Sub Reading(ByVal table As String, ByVal sensor As Integer, ByVal value As Double, ByVal minutesAgo As Integer)
         Dim column As String = If(table = "tblFRC", "FRCDateTime", "SampleDateTime")
-        S.Db.Execute("INSERT INTO " & table & " (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, " & column & ") VALUES (40754, " & sensor & ", " & value.ToString(Globalization.CultureInfo.InvariantCulture) & ", DATEADD(minute, -" & minutesAgo & ", GETDATE()))")
+        S.Db.Execute("INSERT INTO " & table & " (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, " & column & ") VALUES (40754, " & sensor & ", " & value.ToString(Globalization.CultureInfo.InvariantCulture) & ", '" & Started.AddMinutes(-minutesAgo).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "')")
     End Sub
 
     <Fact>

@@ -122,7 +122,9 @@ Public Class StartTests
             Dim output As String = RunUntil(Function() File.Exists(Path.Combine(dir, "loaded")) AndAlso CloseWindow("SYSAVEL-AWS", earlier), 120, reached, exited)
             Assert.True(reached, "The main window was not found loaded. " & output & LogText(dir))
             Assert.True(exited, "The program did not end. " & output)
-            Assert.Equal("", GetConfig("Username"))
+            ' the program wrote it in its own process: read from the key's file
+            Dim saved As XElement = XElement.Load(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", "software", "lordabex", "aws", "config", "values.xml"))
+            Assert.Equal("", saved.Elements("value").Single(Function(v) v.@name = "Username").Value)
             Assert.DoesNotContain("Exception", output)
             Directory.Delete(dir, True)
         End Using

@@ -7,6 +7,16 @@ Imports Microsoft.Win32
 Public Module TestRegistry
     Public Const ConfigKey As String = "Software\Lordabex\AWS\Config"
 
+    ' Mono reads a key's file again whenever the key is opened while no handle to it is open, and a
+    ' file that a program in another test domain is rewriting at that moment reads as empty. This
+    ' handle stays open for the run, so every thread here keeps one copy of the Config values and a
+    ' value written in another process is not seen (read its values.xml instead).
+    Private ReadOnly Held As RegistryKey
+
+    Sub New()
+        Held = Registry.LocalMachine.CreateSubKey(ConfigKey)
+    End Sub
+
     Public Sub SetConfig(ByVal Name As String, ByVal Value As Object, Optional ByVal SubKey As String = "")
         Dim k As RegistryKey = Registry.LocalMachine.CreateSubKey(ConfigKey & If(SubKey = "", "", "\" & SubKey))
         k.SetValue(Name, Value)
