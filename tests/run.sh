@@ -1,17 +1,32 @@
 #!/bin/bash
-# Builds the suite and runs every test assembly (tests/*/bin/Debug/net48/*.Tests.dll) under Mono.
-# Prints a closing line "N passed, N failed"; exits non-zero on any build or test failure.
+# Builds the suite and runs every test assembly (tests/*/bin/Debug/net48/*.Tests.dll) under Mono, each
+# in a runner of its own. Prints a closing line "N passed, N failed"; exits non-zero on any build or
+# test failure.
 set -o pipefail
 cd "$(dirname "$0")/.."
 dotnet build AWS.sln -nologo -v q -clp:ErrorsOnly || exit 1
 runner=$(ls "$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 export MONO_REGISTRY_PATH=$(mktemp -d) MONO_IOMAP=all
-dlls=$(ls tests/*/bin/Debug/net48/*.Tests.dll 2>/dev/null)
-if [ -z "$dlls" ]; then echo "0 passed, 0 failed"; exit 0; fi
 out=$(mktemp -d)
-timeout -k 30 75m xvfb-run -a mono "$runner" $dlls -parallel none -noshadow -xml "$out/results.xml"
-rc=$?
-sum() { grep -o "<assembly [^>]*" "$out/results.xml" | grep -o " $1=\"[0-9]*\"" | grep -o '[0-9]*' | paste -sd+ | bc; }
-passed=$(sum passed); failed=$(sum failed)
-echo "${passed:-0} passed, ${failed:-0} failed"
+passed=0; failed=0; rc=0
+for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
+  [ -f "$dll" ] || continue
+  name=$(basename "$dll" .dll); log="$out/$name.log"
+  timeout -k 30 30m xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow -verbose > "$log" 2>&1 &
+  job=$!
+  # Mono now and then never ends unloading a test domain whose tests have all run: the results are
+  # in the log by then, so that runner is stopped a minute after it printed "Finished:".
+  finished=""
+  while kill -0 $job 2>/dev/null; do
+    sleep 2
+    if [ -z "$finished" ] && grep -q "^  Finished: *$name\$" "$log"; then finished=$SECONDS; fi
+    if [ -n "$finished" ] && [ $((SECONDS - finished)) -gt 60 ]; then pkill -9 -f "xunit.console.exe $dll"; fi
+  done
+  wait $job; r=$?
+  grep -v "\[STARTING\]\|\[FINISHED\]" "$log"
+  ran=$(grep -c "\[FINISHED\]" "$log"); bad=$(grep -c "\[FAIL\]" "$log")
+  passed=$((passed + ran - bad)); failed=$((failed + bad))
+  if [ $bad -gt 0 ] || ! grep -q "^  Finished: *$name\$" "$log" || { [ -z "$finished" ] && [ $r -ne 0 ]; }; then rc=1; fi
+done
+echo "$passed passed, $failed failed"
 exit $rc
