@@ -80,13 +80,14 @@ Public Class ScanTests
                                                  End SyncLock
                                              End Sub
             p.BeginOutputReadLine()
-            Dim finished As Date = Nothing
-            Do Until p.WaitForExit(500)
-                SyncLock output
-                    If finished = Nothing AndAlso output.ToString.Contains("Finished:") Then finished = Now
-                End SyncLock
-                If finished <> Nothing AndAlso Now > finished.AddSeconds(30) AndAlso Not p.HasExited Then p.Kill()
+            Dim printed = Function(what As String)
+                              SyncLock output
+                                  Return output.ToString.Contains(what)
+                              End SyncLock
+                          End Function
+            Do Until p.WaitForExit(500) OrElse printed("Finished:")
             Loop
+            If Not p.WaitForExit(30000) Then p.Kill()
             p.WaitForExit()
             Dim text As String = output.ToString
             Assert.True(text.Contains("Finished:") AndAlso Not text.Contains("[FAIL]"), text)

@@ -146,7 +146,7 @@ Public Class SecondInstanceTests
     <Fact>
     Public Sub SecondCopyStopsBeforeTheStationTypeWindow()
         ' frmStart records the program's version when it loads; the registry folder shows it.
-        Dim versions As String = Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", "software", "lordabex", "aws", "config", "versions", "values.xml")
+        Dim versions As String = ConfigFile("Versions")
         If File.Exists(versions) Then File.Delete(versions)
         ' Any copy of the program counts, also one another run left: wait until none is running.
         Dim free As DateTime = Now.AddSeconds(90)

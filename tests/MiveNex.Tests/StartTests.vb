@@ -123,7 +123,7 @@ Public Class StartTests
             Assert.True(reached, "The main window was not found loaded. " & output & LogText(dir))
             Assert.True(exited, "The program did not end. " & output)
             ' the program wrote it in its own process: read from the key's file
-            Dim saved As XElement = XElement.Load(Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", "software", "lordabex", "aws", "config", "values.xml"))
+            Dim saved As XElement = XElement.Load(ConfigFile())
             Assert.Equal("", saved.Elements("value").Single(Function(v) v.@name = "Username").Value)
             Assert.DoesNotContain("Exception", output)
             Directory.Delete(dir, True)

@@ -10,7 +10,7 @@ Public Module TestRegistry
     ' Mono reads a key's file again whenever the key is opened while no handle to it is open, and a
     ' file that a program in another test domain is rewriting at that moment reads as empty. This
     ' handle stays open for the run, so every thread here keeps one copy of the Config values and a
-    ' value written in another process is not seen (read its values.xml instead).
+    ' value written in another process is not seen (read ConfigFile instead).
     Private ReadOnly Held As RegistryKey
 
     Sub New()
@@ -29,6 +29,11 @@ Public Module TestRegistry
         Dim v As Object = k.GetValue(Name)
         k.Close()
         Return v
+    End Function
+
+    ''' <summary>The file Mono keeps the Config key (or one of its subkeys) in.</summary>
+    Public Function ConfigFile(Optional ByVal SubKey As String = "") As String
+        Return IO.Path.Combine(Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH"), "LocalMachine", (ConfigKey & If(SubKey = "", "", "\" & SubKey)).ToLower.Replace("\", "/"), "values.xml")
     End Function
 
     ''' <summary>The folder that holds AWS.sln, found upward from the test assembly.</summary>
