@@ -237,6 +237,7 @@ Public Class frmWMOCode
             ' combo at load.
             SetRegKey("Software\Lordabex\AWS\Config", "WMOCode", stWmocode)
             SetRegKey("Software\Lordabex\AWS\Config", "StationName", stName)
+            SetRegKey("Software\Lordabex\AWS\Config", "IKAOID", stIKoCode)
 
         Catch ex As Exception
 

@@ -66,4 +66,18 @@ Public Class StationTests
             F.Db.Execute("UPDATE tblStations SET Active = CASE WHEN WMOCODE = 40754 THEN 1 ELSE 0 END")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ChoosingTheSecondListedStationStoresItsIcaoCode()
+        F.Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID, FK_TypeOfCommunicationID) " &
+                     "VALUES (40831, 'OIAA', 'Abadan', '48.25', '30.37', 6.6, 1, 1)")
+        F.Db.Execute("UPDATE tblStations SET Active = 0")
+        ' Abadan is listed first and shown when the dialog opens; Tehran (40754) is chosen.
+        Open("mnuSubStation_Click", "frmWMOCode", Sub(frm)
+                                                     Ctl(Of ComboBox)(frm, "cboWMOCOde").SelectedItem = "40754"
+                                                     Raise(frm, "btnOK_Click")
+                                                 End Sub)
+        Assert.Equal("40754", CStr(GetConfig("WMOCode")))
+        Assert.Equal("OIII", GetConfig("IKAOID"))
+    End Sub
 End Class
