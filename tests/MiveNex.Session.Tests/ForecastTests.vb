@@ -22,7 +22,11 @@ Public Class ForecastTests
         WriteGz(Path.Combine(products, "DailyFile.TXT.gz"), "code,time,t,rh,ws,wd,rain,vis,min,max,weather",
                 "40754,2026-12-15 06:00:00,12.5,40,3,270,1.2,10000,5.1,15.3,2")
         WriteGz(Path.Combine(products, "Forecast24.TXT.gz"), "code,time,min,max,ws1,wc1,ws2,wc2,ws3,wc3,ws4,wc4,ws5,wc5,ws6,weather",
-                "40754,2026-12-15 00:00:00,4,16,Sunny,and,Windy,then,Cloudy,,,,,,,1")
+                "40754,2026-12-15 00:00:00,4,16,Sunny,and,Windy,then,Cloudy,with,Rain,later,Snow,and,Fog,1")
+        ' An older 48-hour forecast is replaced by the file's.
+        F.Db.Execute("INSERT INTO tblForecastWeathers (WMOCode, Term_Of_Forecast, WS1) VALUES (40754, 48, 'Old')")
+        WriteGz(Path.Combine(products, "Forecast48.TXT.gz"), "code,time,min,max,ws1,wc1,ws2,wc2,ws3,wc3,ws4,wc4,ws5,wc5,ws6,weather",
+                "40754,2026-12-16 00:00:00,3,14,Fog,then,Clear,and,Calm,with,Frost,later,Breeze,and,Haze,1")
         F.Db.Execute("INSERT INTO tblProvinces (ProvinceID, ProvinceCode, ProvinceName) VALUES (130, 'OIII', 'Tehran')")
         F.Db.Execute("INSERT INTO tblRegions (RegionName, FK_ProvinceID) VALUES ('North', 130)")
         F.Db.Execute("UPDATE tblStations SET FK_RegionID = (SELECT RegionID FROM tblRegions WHERE RegionName = 'North') WHERE WMOCODE = 40754")
@@ -35,7 +39,8 @@ Public Class ForecastTests
                  Assert.Equal("Tehran", Ctl(Of ComboBox)(frm, "cboWMOCOde").SelectedItem)
                  Assert.Equal("16", Ctl(Of Label)(frm, "lblMaxT24").Text)
                  Assert.Equal("4", Ctl(Of Label)(frm, "lblMinT24").Text)
-                 Assert.StartsWith("Sunny and Windy then", Ctl(Of Label)(frm, "lbl24").Text)
+                 Assert.Equal("Sunny and Windy then" & vbNewLine & "Cloudy with Rain later" & vbNewLine & "Snow and Fog", Ctl(Of Label)(frm, "lbl24").Text)
+                 Assert.Equal("Fog then Clear and" & vbNewLine & "Calm with Frost later" & vbNewLine & "Breeze and Haze", Ctl(Of Label)(frm, "lbl48").Text)
                  Assert.Equal("12.5", Ctl(Of Label)(frm, "lblTemp").Text)
                  Assert.Equal("15.3", Ctl(Of Label)(frm, "lblMaxTemp24").Text)
                  Assert.NotNull(Ctl(Of PictureBox)(frm, "PictureBoxnow").Image)
