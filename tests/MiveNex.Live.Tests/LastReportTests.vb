@@ -40,4 +40,19 @@ Public Class LastReportTests
             Station.Part(f, "tmrLastReportSent").Enabled = False
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TheLastReportOnFrmMainLiesWithinTheWindow()
+        Report("40754201512150610", "SYNOP", "ZCZC" & vbCrLf & "AAXX 15061" & vbCrLf & "40754 41460 72508 10150 20050 30010 40120 56012 76162 333 10200=")
+        ' frmMain's own start shows the last report.
+        Using f As New frmMain
+            f.Show()
+            CType(Station.GetField("mdlConfig", "_tmrAlarmSynMet"), Timers.Timer).Enabled = False
+            f.tmrUpdateValue.Enabled = False
+            Dim lbl As Label = Station.Part(f, "lbllastreport")
+            Dim shown As Rectangle = f.RectangleToClient(lbl.RectangleToScreen(lbl.ClientRectangle))
+            Assert.Contains("SYNOP", lbl.Text)
+            Assert.True(f.ClientRectangle.Contains(shown) AndAlso lbl.Parent.ClientRectangle.Contains(lbl.Bounds), shown.ToString)
+        End Using
+    End Sub
 End Class
