@@ -337,7 +337,11 @@ Public Class Updater
 
     Private Function FindService(ByVal servicename As String) As ServiceController
         Dim sc() As ServiceController
-        sc = ServiceProcess.ServiceController.GetServices
+        Try
+            sc = ServiceProcess.ServiceController.GetServices
+        Catch ex As Exception
+            Return Nothing
+        End Try
         For Each t As ServiceController In sc
             If t.ServiceName = servicename Then Return t
         Next

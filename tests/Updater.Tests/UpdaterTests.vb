@@ -107,11 +107,35 @@ Public Class UpdaterTests
             Dim stamp As String = CStr(TestRegistry.GetConfig("LastUpdateTime"))
             Assert.Equal(stamp, Cell(f, r, "UpdateStatus"))
             Assert.Equal("93.0912.1|93.0912.2|" & stamp, TestRegistry.GetConfig("AWS Plus.exe", "UpdateStatus"))
-            ' a service: its ServiceController stop throws on this platform, the code's error path
-            Assert.Equal("could not stop service", Cell(f, RowOf(f, "AWS_Main_Service.exe"), "UpdateStatus"))
+            ' a service that isn't installed here: its zip is unpacked into its folder; no service to start again
+            Assert.Equal("hello" & vbLf, IO.File.ReadAllText(Folder("main") & "a.txt"))
+            Assert.Equal("could not start service", Cell(f, RowOf(f, "AWS_Main_Service.exe"), "UpdateStatus"))
             Assert.Equal("Don't need Update.", Cell(f, RowOf(f, "AWS_Sender_Service.exe"), "UpdateStatus"))
             Assert.Equal("steps finished.", f.Controls.Find("lblWait", True)(0).Text)
             Assert.DoesNotContain("Access to the server is not Possible.", box.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartUpdate_RunsScriptPackage_AndKeepsVersionOfFailedDownload()
+        Dim sql As String = Path.Combine(Work, "sp01.sql")
+        IO.File.WriteAllText(sql, "CREATE TABLE tblUpdScript (ID int)" & vbCrLf & "GO" & vbCrLf & "INSERT INTO tblUpdScript (ID) VALUES (7)" & vbCrLf & "GO" & vbCrLf)
+        AddPackage("script", "sp01", "sp01.sql", sql)
+        ' the server links a file it doesn't serve: the download fails
+        Dim pk As String = AddPackage("AWS_Sender_Service.exe", "1.1", "AWS#Sender.exe", sql)
+        TestRegistry.SetConfig("AWS Plus.exe", "9|" & Folder("aws"), "Versions")
+        TestRegistry.SetConfig("AWS_Sender_Service.exe", "1.0|" & Folder("sender"), "Versions")
+        TestRegistry.SetConfig("script", "sp00|", "Versions")
+        Using db = SqlStandIn.Start(), srv As New UpdateServer.Server(pk, Port), box As New MsgBoxCatcher, f As New Luncher.Updater
+            TestRegistry.SetConfig("ICSDBConnectionString", db.ConnectionString)
+            f.Show()
+            Click(f, "Button1")
+            Assert.DoesNotContain("Access to the server is not Possible.", box.Texts)
+            Assert.Equal(7, db.Execute("SELECT ID FROM tblUpdScript").Rows(0)("ID"))
+            Assert.Equal("sp01.sql|", TestRegistry.GetConfig("script", "Versions"))
+            Assert.Equal("sp00|sp01|script read", TestRegistry.GetConfig("script", "UpdateStatus"))
+            Assert.Equal("Download Error 5", Cell(f, RowOf(f, "AWS_Sender_Service.exe"), "UpdateStatus"))
+            Assert.Equal("1.0|" & Folder("sender"), TestRegistry.GetConfig("AWS_Sender_Service.exe", "Versions"))
         End Using
     End Sub
 
