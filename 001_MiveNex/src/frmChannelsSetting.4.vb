@@ -106,6 +106,7 @@ Partial Public Class frmChannelsSetting
         Try
             DGRDModules.Rows.Clear()
             DGRD.Rows.Clear()
+            cmbModule.Items.Clear()
 
         Catch ex
         End Try
@@ -220,7 +221,9 @@ Partial Public Class frmChannelsSetting
                             DGRDModules.Rows(sensor_i).Cells("HardwareVersion").Value = temptbl.Rows(sensor_i)("HardwareVersion").ToString
                             DGRDModules.Rows(sensor_i).Cells("SoftwareVersion").Value = temptbl.Rows(sensor_i)("SoftwareVersion").ToString
                             DGRDModules.Rows(sensor_i).Cells("ChannelNumber").Value = temptbl.Rows(sensor_i)("ChannelNumber").ToString
+                            cmbModule.Items.Add(temptbl.Rows(sensor_i)("LoggerModuleName"))
                         Next
+                        cmbModule.SelectedIndex = 0
                     Catch ex
                         MsgBox("define fill" & ex.Message)
                     End Try

@@ -217,6 +217,7 @@ Partial Class frmChannelsSettingSonati
             DGRDModules.Rows.Clear()
 
             DGRD.Rows.Clear()
+            cmbModule.Items.Clear()
 
         Catch ex As Exception
 
@@ -252,7 +253,9 @@ Partial Class frmChannelsSettingSonati
                 DGRDModules.Rows(ii).Cells("HardwareVersion").Value = tblAdd.Rows(ii)("HardwareVersion").ToString
                 DGRDModules.Rows(ii).Cells("SoftwareVersion").Value = tblAdd.Rows(ii)("SoftwareVersion").ToString
                 DGRDModules.Rows(ii).Cells("ChannelNumber").Value = tblAdd.Rows(ii)("ChannelNumber").ToString
+                cmbModule.Items.Add(tblAdd.Rows(ii)("LoggerModuleName"))
             Next
+            cmbModule.SelectedIndex = 0
         Catch ex As Exception
         End Try
         Try

@@ -132,6 +132,25 @@ Public Class ScanTests
         End Using
     End Sub
 
+    ''' <summary>On a new station, the manual inputs ticked after "1- Reconfigure" go to the scanned module and show.</summary>
+    <Fact>
+    Public Sub ManualInputsAfterReconfigureShowOnTheScannedModule()
+        If InOwnRunner("ManualInputsAfterReconfigureShowOnTheScannedModule") Then Return
+        S.Sensors()
+        S.Db.Execute("DELETE FROM tblLoggerModules")
+        For Each v In {({"BaudRate", "9600"}), ({"Databits", "8"}), ({"Parity", "n"}), ({"RTSENABLED", "False"}), ({"ProtocolID", "45"}), ({"Module_Count", "1"}), ({"ManualInpit", "False"})}
+            SetConfig(v(0), v(1))
+        Next
+        Using msg As New MsgBoxCatcher
+            Scan("Ta=21.4C", check:=Sub(f)
+                                        CType(Station.Part(f, "chbxManualInpit"), CheckBox).Checked = True
+                                        Dim rows = CType(Station.Part(f, "DGRD"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+                                        Assert.Equal({"Ta"}.Concat(Enumerable.Repeat("Phenomenon", 4)), rows.Select(Function(r) CStr(r.Cells("SenName").Value)))
+                                        Assert.Single(rows.Select(Function(r) r.Cells("SenOwner").Value).Distinct)
+                                    End Sub)
+        End Using
+    End Sub
+
     ''' <summary>"Scan channel names" fills the channel list from what the logger answers.</summary>
     <Fact>
     Public Sub ScanChannelNamesListsTheLoggersChannels()

@@ -46,4 +46,36 @@ Public Class SonatiSettingsTests
             f.Dispose()
         End Try
     End Sub
+
+    ''' <summary>After "Reconfigure", a virtual sensor made with the formula builder is stored on the new module with its formula.</summary>
+    <Fact>
+    Public Sub VirtualSensorAfterReconfigureIsStoredWithItsFormula()
+        S.Sensors("Old|1|0|1")
+        S.Db.Execute("DELETE FROM tblFormula")
+        S.Db.Execute("DELETE FROM tblSavedFormula")
+        S.Db.Execute("INSERT INTO tblSavedFormula (Name, FormulaContent) VALUES ('TempDouble', 'P_Temp *2')")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+                Station.Invoke(f, "btnAddformula_Click", Nothing, EventArgs.Empty)
+                Dim builder As Form = Station.DefaultForm("frmFormula")
+                CType(Station.Part(builder, "txtFormula"), TextBox).Text = "P_Temp *2"
+                Station.Invoke(builder, "btnAdd_Click", Nothing, EventArgs.Empty)
+                CType(Station.Part(f, "cmbaliasname"), ComboBox).SelectedItem = "TempDouble"
+                CType(Station.Part(f, "txtChanelName"), TextBox).Text = "Arithmetic"
+                Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim stored = S.Db.Execute("SELECT m.LoggerModuleName, j.SensorAliasName, f.Formula FROM tblFormula f JOIN tblJoinSensorType_LoggerModule j ON j.JoinSensorType_LoggerModuleID = f.JoinSensorType_LoggerModuleID JOIN tblLoggerModules m ON m.LoggerModuleID = j.FK_LoggerModuleID")
+            Assert.Equal({"ScreenBox|TempDouble|P_Temp *2"}, stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+            Dim grid As DataGridView = Station.Part(f, "DGRD")
+            Assert.Equal("P_Temp *2", grid.Rows(0).Cells("formula").Value)
+        Finally
+            For Each name In {"frmFormula", "frmChannelsSetting"}
+                Station.DefaultForm(name).Dispose()
+            Next
+            f.Dispose()
+        End Try
+    End Sub
 End Class
