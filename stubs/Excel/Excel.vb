@@ -2,12 +2,14 @@
 ' the types and members the report forms call. It keeps the cells (values and SUM/AVERAGE/MAX/MIN/COUNT
 ' formulas), sheets and chart series written; Workbook.SaveAs writes them as text to the file named;
 ' Application.Visible = True stands for showing them: each open workbook is saved into the folder named by
-' the environment variable EXCEL_STUB_DIR, where it is set. Printing and print preview are logged no-ops.
+' the environment variable EXCEL_STUB_DIR, where it is set, and saved again there a moment after anything
+' is written while an Excel is shown. Printing and print preview are logged no-ops.
 
 ''' <summary>Excel itself; CreateObject("Excel.Application") and New both make one.</summary>
 <System.Runtime.InteropServices.ProgId("Excel.Application")>
 Public Class Application
     Private Shared ReadOnly m_Instances As New List(Of Application)
+    Private Shared m_Keep As Threading.Timer
     Private m_Visible As Boolean
 
     Public Sub New()
@@ -35,15 +37,44 @@ Public Class Application
         Set(ByVal value As Boolean)
             m_Visible = value
             If Not value Then Return
-            Dim dir As String = Environment.GetEnvironmentVariable("EXCEL_STUB_DIR")
             Log("shown, " & Workbooks.Count & " workbook(s)")
-            If String.IsNullOrEmpty(dir) Then Return
-            Directory.CreateDirectory(dir)
-            For Each wb As Workbook In Workbooks.List
-                wb.SaveAs(Path.Combine(dir, wb.Name & ".txt"))
-            Next
+            Keep()
         End Set
     End Property
+
+    Private Sub Keep()
+        Dim dir As String = Environment.GetEnvironmentVariable("EXCEL_STUB_DIR")
+        If String.IsNullOrEmpty(dir) Then Return
+        Directory.CreateDirectory(dir)
+        For Each wb As Workbook In Workbooks.List
+            wb.SaveAs(Path.Combine(dir, wb.Name & ".txt"))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A workbook, sheet, cell or series written: while an Excel is shown, what it shows is saved again
+    ''' once nothing has been written for a moment (a program fills a workbook after showing Excel).
+    ''' </summary>
+    Friend Shared Sub Changed()
+        SyncLock m_Instances
+            If Not m_Instances.Any(Function(a) a.m_Visible) Then Return
+            If m_Keep Is Nothing Then m_Keep = New Threading.Timer(AddressOf KeepShown)
+            m_Keep.Change(300, Threading.Timeout.Infinite)
+        End SyncLock
+    End Sub
+
+    Private Shared Sub KeepShown(ByVal state As Object)
+        Try
+            For Each app As Application In Instances
+                If app.m_Visible Then app.Keep()
+            Next
+        Catch ex As InvalidOperationException
+            ' written to while saving: saved again after the next pause
+            Changed()
+        Catch ex As Exception
+            Log("not saved: " & ex.Message)
+        End Try
+    End Sub
 
     Public Sub Quit()
         Log("quit")
@@ -73,6 +104,7 @@ Public Class Workbooks
             wb.Worksheets.Add()
         Next
         List.Add(wb)
+        Application.Changed()
         Return wb
     End Function
 
@@ -145,6 +177,7 @@ Public Class Sheets
         Dim sheet As Object
         If m_Charts Then sheet = New Chart("Chart" & (List.Count + 1)) Else sheet = New Worksheet("Sheet" & (List.Count + 1))
         List.Add(sheet)
+        Application.Changed()
         Return sheet
     End Function
 
@@ -370,6 +403,7 @@ Public Class Range
                     cd.Formula = Nothing
                 Next
             Next
+            Application.Changed()
         End Set
     End Property
 
@@ -401,6 +435,7 @@ Public Class Range
                     cd.Value = Nothing
                 Next
             Next
+            Application.Changed()
         End Set
     End Property
 
@@ -472,6 +507,7 @@ Public Class SeriesCollection
     Public Function NewSeries() As Series
         Dim s As New Series With {.Name = "Series" & (List.Count + 1)}
         List.Add(s)
+        Application.Changed()
         Return s
     End Function
 

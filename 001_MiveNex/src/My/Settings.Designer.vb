@@ -62,7 +62,7 @@ Namespace My
         ''' </summary>
         <Global.System.Configuration.UserScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
         Public Property SomeReports() As Boolean
             Get
                 Return CType(Me("SomeReports"), Boolean)
