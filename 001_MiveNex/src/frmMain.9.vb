@@ -301,7 +301,7 @@ Partial Public Class frmMain
         frmMonthlyShamsiptr.Show()
     End Sub
 
-    Private Sub tsbtnChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbtnChart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnChart.Click
         frmReportBySensorNameCHARTptr = New frmReportBySensorNameCHART
         frmReportBySensorNameCHARTptr.Show()
     End Sub
