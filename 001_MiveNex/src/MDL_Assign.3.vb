@@ -135,7 +135,9 @@ Partial Module MDL_Assign
             WriteLog(" synop PressureTendencyChange_ppp" & ex.Message)
         End Try
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters._3_hour_pressure_change_307080_302031_302001_010061, frmSynopptr.txtPressureChangeValue.Text.Trim, 1, True)
+            ' BUFR takes the change in pascals, signed: a tendency a of 5 to 8 means lower than 3
+            ' hours ago, so 1.2 with a = 7 is sent as -120.
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters._3_hour_pressure_change_307080_302031_302001_010061, frmSynopptr.txtPressureChangeValue.Text * IIf(Val(frmSynopptr.txtPressureChange.Text) >= 5, -100, 100), 1, True)
         Catch ex As Exception
             WriteLog("bufr synop 4" & ex.Message)
         End Try
@@ -225,7 +227,7 @@ Partial Module MDL_Assign
 
         End Try
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Dew_point_temperature___scale_2___307080_302035_302032_012103, frmSynopptr.txtDewPoint.Text, 1, True)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Dew_point_temperature___scale_2___307080_302035_302032_012103, frmSynopptr.txtDewPoint.Text + 273.15, 1, True)
         Catch ex As Exception
             WriteLog("bufr synop 11" & ex.Message)
         End Try
@@ -258,7 +260,8 @@ Partial Module MDL_Assign
         ' Bufr Synop Parameters :
         '      14, Horizontal_visibility_307080_302035_302033_020001
         Try
-            ' Vertical and horizontal visibility go to the SYNOP as typed, with no range limits.
+            ' Vertical and horizontal visibility go to the SYNOP in metres (Km is scaled), with no
+            ' range limits.
             If frmSynopptr.txtVerticalVisibility.Enabled Then mysyn.SetParameter(SynopParameters.VerticalVisibility, frmSynopptr.txtVerticalVisibility.Text)
 
         Catch ex As Exception
@@ -266,14 +269,14 @@ Partial Module MDL_Assign
 
         End Try
         Try
-            If frmSynopptr.txtHorizontalVisibility.Enabled Then mysyn.SetParameter(SynopParameters.HorizontalVisibility, frmSynopptr.txtHorizontalVisibility.Text)
+            If frmSynopptr.txtHorizontalVisibility.Enabled Then mysyn.SetParameter(SynopParameters.HorizontalVisibility, frmSynopptr.txtHorizontalVisibility.Text * IIf(frmSynopptr.CmbVisibility.SelectedItem = "Km", 1000, 1))
 
         Catch ex As Exception
             WriteLog(" synop 66" & ex.Message)
 
         End Try
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Horizontal_visibility_307080_302035_302033_020001, frmSynopptr.txtHorizontalVisibility.Text, 1, True)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Horizontal_visibility_307080_302035_302033_020001, frmSynopptr.txtHorizontalVisibility.Text * IIf(frmSynopptr.CmbVisibility.SelectedItem = "Km", 1000, 1), 1, True)
         Catch ex As Exception
             WriteLog("bufr synop 14" & ex.Message)
         End Try

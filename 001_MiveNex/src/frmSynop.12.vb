@@ -96,7 +96,7 @@ Partial Public Class frmSynop
         Try
             Dim bufr As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(IIf(radio3.Checked, MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_3, MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4))
             _assign_bufr_parameters_synop(bufr)
-            Dim synid As String = Mid(idsyn, Len(stWmocode) + 3)
+            Dim synid As String = Mid(idsyn, Len(CStr(stWmocode)) + 3)
             Dim uid As String = GetRegKey("Software\Lordabex\AWS\Config", "Username")
             If uid = "" Then uid = " "
             DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
