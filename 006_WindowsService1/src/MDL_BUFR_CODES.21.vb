@@ -418,9 +418,10 @@ Partial Public Module MDL_BUFR_CODES
             ' Element and sequence meanings in this message are read against master table version
             ' 14.
             _bufr.Section_1.Version_Number_Of_Master_Table = 14
-            ' Only the last two digits of the year are stored. For example, 2024 is stored as 24.
-            ' This field is set whatever edition was passed in.
+            ' Edition 3 stores the last two digits of the year (2024 as 24), edition 4 all four;
+            ' each setter writes only under its own edition.
             _bufr.Section_1.Year_Of_Century_Edition3_Only = Now.Year Mod 100
+            _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
             ' Now is local machine time, so the month, day, hour and minute follow the host's time
             ' zone rather than UTC.
             _bufr.Section_1.Month = Now.Month

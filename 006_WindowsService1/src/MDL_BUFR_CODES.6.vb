@@ -375,6 +375,7 @@ Partial Public Module MDL_BUFR_CODES
             ' Year Mod 100 keeps only the last two digits (for example, 2024 gives 24), so the
             ' value always fits in a byte.
             _bufr.Section_1.Year_Of_Century_Edition3_Only = CByte(Now.Year Mod 100)
+            _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
             ' The header time comes from the local clock when the object is built (Now), not from
             ' the observation date set through the element properties.
             _bufr.Section_1.Month = CByte(Now.Month)

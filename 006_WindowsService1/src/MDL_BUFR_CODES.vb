@@ -548,9 +548,9 @@ Partial Public Module MDL_BUFR_CODES
       _bufr = New CLS_BUFR_CODEC(edition)
       _bufr.Section_1.Originating_Or_Generating_Centre = 117
       _bufr.Section_1.Version_Number_Of_Master_Table = 16
-      ' This setter applies only to edition 3. For edition 4 it has no effect, and no 4-digit year
-      ' is written here.
+      ' Each year setter applies to its own edition only.
       _bufr.Section_1.Year_Of_Century_Edition3_Only = CByte(Now.Year Mod 100)
+      _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
       _bufr.Section_1.Month = CByte(Now.Month)
       _bufr.Section_1.Day = CByte(Now.Day)
       _bufr.Section_1.Hour = CByte(Now.TimeOfDay.Hours)

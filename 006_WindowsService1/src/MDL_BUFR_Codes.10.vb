@@ -236,6 +236,7 @@ Partial Public Module MDL_BUFR_CODES
                 ' Mod 100 keeps only the last two digits of the current year, as the edition-3
                 ' field name calls for. A year ending in 05 is stored as 5.
                 _bufr.Section_1.Year_Of_Century_Edition3_Only = Now.Year Mod 100
+                _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
 
                 ' Now is local machine time, so the Section 1 month, day, hour and minute follow
                 ' the server clock and time zone at the moment this object is built, not the

@@ -36,6 +36,20 @@ Public Class EncoderTests
     End Sub
 
     <Fact>
+    Public Sub EveryMessage_CarriesTheCurrentYear()
+        Dim e4 = MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4
+        For Each message As Byte() In {New MDL_BUFR_CODES.CLS_SYNOP_BUFR(e4).ToBinary(), New MDL_BUFR_CODES.CLS_METAR_BUFR(e4).ToBinary(),
+                                       New MDL_BUFR_CODES.CLS_CLIMAT_BUFR(e4).ToBinary(), New MDL_BUFR_CODES.CLS_BUOY_BUFR(e4).ToBinary()}
+            Dim file As String = Path.GetTempFileName()
+            IO.File.WriteAllBytes(file, message)
+            Dim p As Process = Process.Start(New ProcessStartInfo("bufr_get", "-p typicalYear " & file) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal(CStr(Now.Year), p.StandardOutput.ReadToEnd().Trim)
+            p.WaitForExit()
+            IO.File.Delete(file)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub UnknownSequence_Throws()
         Assert.ThrowsAny(Of Exception)(Function() MDL_BUFR_CODES.CLS_BUFR_CODEC.Create_Descriptor(3, 99, 999))
     End Sub
