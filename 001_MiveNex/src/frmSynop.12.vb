@@ -67,20 +67,9 @@ Partial Public Class frmSynop
             If cloudNo > 4 OrElse amountText.Trim = "" OrElse listIndex <= 0 OrElse code = "" OrElse heightText.Trim = "" Then Exit Sub
             Dim Ns As Integer = IIf(amountText = "TR", 1, Val(amountText))
             If Ns < amount AndAlso code <> "9" Then Exit Sub
-            Dim h As Double = Val(heightText)
-            Dim hshs As Integer
-            Select Case h
-                Case 0 To 1799
-                    hshs = Math.Min(50, h \ 30)
-                Case 1800 To 10499
-                    hshs = Math.Min(80, 50 + h \ 300)
-                Case 10500 To 21000
-                    hshs = Math.Min(88, 74 + h \ 1500)
-                Case Else
-                    hshs = 89
-            End Select
             Dim group As ISYNOP_IR.cSECTION3.c8NsChshs = Choose(cloudNo, mysyn._8NsChshs_1, mysyn._8NsChshs_2, mysyn._8NsChshs_3, mysyn._8NsChshs_4)
-            group.AutoFill(Ns, code, Format(hshs, "00"))
+            ' AutoFill codes the height in metres as hshs itself.
+            group.AutoFill(Ns, code, heightText)
             cloudNo += 1
             amount = Choose(cloudNo, 1, 3, 5, 9, 9)
         Catch ex As Exception

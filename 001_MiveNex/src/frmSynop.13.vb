@@ -197,4 +197,75 @@ Partial Public Class frmSynop
         f.ShowDialog()
         f.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' The cloud entries open as their amount or code is given, as on the METAR form: Nh opens the
+    ''' CL, CM and CH codes of group 8, the first low layer's amount its type and height, and a CM
+    ''' or CH code the medium or high layer's type and height; a picked total amount or base height
+    ''' refreshes them too. all_EnabledChanged clears what closes. Mono raises no TextChanged for a
+    ''' pick in a fixed list, hence combo_CL1's pick as well.
+    ''' </summary>
+    Private Sub combo_CL1_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _
+        combo_CL1.TextChanged, combo_CL1.SelectedIndexChanged, combo8Nh.TextChanged, combo8Nh.SelectedIndexChanged, _
+        combo8CM.SelectedIndexChanged, combo8CH.SelectedIndexChanged, comboCloudAmount.SelectedIndexChanged, comboCloudBaseHeight.SelectedIndexChanged
+        Dim nh As Boolean = combo8Nh.Text.Trim <> ""
+        Dim cl As Boolean = combo_CL1.Text <> "" AndAlso combo_CL1.Text <> "0"
+        combo8CL.Enabled = nh
+        combo8CM.Enabled = nh
+        combo8CH.Enabled = nh
+        comboCL1.Enabled = cl
+        txtCLh1.Enabled = cl
+        comboCM.Enabled = combo8CM.SelectedIndex > 0
+        txtCMh.Enabled = combo8CM.SelectedIndex > 0
+        comboCH.Enabled = combo8CH.SelectedIndex > 0
+        txtCHh.Enabled = combo8CH.SelectedIndex > 0
+    End Sub
+
+    ''' <summary>
+    ''' Typing in the code boxes and lists keeps to what they hold, as on the METAR form: "t" picks
+    ''' TR in a list that has it; digits, backspace and, in a list that has it, "/" pass; any other
+    ''' key is dropped.
+    ''' </summary>
+    Private Sub comboCloudAmount_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles _
+        comboCloudAmount.KeyPress, comboCloudBaseHeight.KeyPress, combo8Nh.KeyPress, combo_CL1.KeyPress, comboTime.KeyPress, _
+        txtIR.KeyPress, txtIx.KeyPress, txtPresentWeather.KeyPress
+        Dim list As ComboBox = TryCast(sender, ComboBox)
+        If e.KeyChar = "t" AndAlso list IsNot Nothing AndAlso list.Items.Contains("TR") Then
+            e.KeyChar = Nothing
+            list.SelectedItem = "TR"
+        ElseIf Not (Asc(e.KeyChar) >= Asc("0") And Asc(e.KeyChar) <= Asc("9") Or e.KeyChar = Chr(8) _
+                    Or e.KeyChar = "/" AndAlso list IsNot Nothing AndAlso list.Items.Contains("/")) Then
+            e.KeyChar = Nothing
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A click on the report hour or on Nh drops its list down, as the METAR form's hour does.
+    ''' </summary>
+    Private Sub comboTime_Click(ByVal sender As Object, ByVal e As EventArgs) Handles comboTime.Click, combo8Nh.Click
+        sender.DroppedDown = True
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the dew point, or the wet-bulb temperature it is derived from, with a dew point above
+    ''' the air temperature shows _0557 and the focus returns, as on the METAR form. Val reads only
+    ''' the leading number; a blank box skips the check.
+    ''' </summary>
+    Private Sub txtDewPoint_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtDewPoint.Leave, txtWetTemperature.Leave
+        If txtAirTemperature.Text.Trim <> "" AndAlso txtDewPoint.Text.Trim <> "" AndAlso Val(txtDewPoint.Text) > Val(txtAirTemperature.Text) Then
+            MsgBox(mdlMSGBox.GetMsgByCode_Lang("_0557", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
+            sender.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the ground minimum temperature gives the report's own check at once: _0567 when it
+    ''' is not below the minimum temperature or more than 6 degrees below it. Information only.
+    ''' </summary>
+    Private Sub txtSurfaceTemp_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtSurfaceTemp.Leave
+        If txtSurfaceTemp.Text.Trim = "" OrElse txtMinTemperature.Text.Trim = "" Then Exit Sub
+        If Val(txtSurfaceTemp.Text) >= Val(txtMinTemperature.Text) OrElse Val(txtMinTemperature.Text) - Val(txtSurfaceTemp.Text) > 6 Then
+            MsgBox(mdlMSGBox.GetMsgByCode_Lang("_0567", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
+        End If
+    End Sub
 End Class

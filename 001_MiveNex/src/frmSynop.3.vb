@@ -111,7 +111,7 @@ Partial Public Class frmSynop
     ''' change reach the observer. Typing "3" matches no case, while the next digit making "30"
     ''' does.
     ''' </summary>
-    Private Sub TextBox11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPresentWeather.TextChanged
+    Private Sub TextBox11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPresentWeather.TextChanged, txtWindSpeed.Leave, txtHorizontalVisibility.Leave
         Call _chk_phenomena_and_visibility()
     End Sub
 End Class

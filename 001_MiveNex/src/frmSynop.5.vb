@@ -144,7 +144,7 @@ Partial Public Class frmSynop
         End Try
         Return True
     End Function
-    Private Sub ComboBox3_TextChanged(sender As Object, e As EventArgs) Handles comboCloudBaseHeight.TextChanged
+    Private Sub ComboBox3_TextChanged(sender As Object, e As EventArgs) Handles comboCloudBaseHeight.TextChanged, txtCLh1.Leave, txtCLh2.Leave, txtCLh3.Leave, txtCMh.Leave
         _check_clouds()
 
         If comboCloudAmount.SelectedItem = "8" Or comboCloudAmount.SelectedItem = "1" Or comboCloudAmount.SelectedItem = "2" Or comboCloudAmount.SelectedItem = "3" Or comboCloudAmount.SelectedItem = "4" Or comboCloudAmount.SelectedItem = "5" Or comboCloudAmount.SelectedItem = "6" Or comboCloudAmount.SelectedItem = "7" Or comboCloudAmount.SelectedItem = "TR" Or comboCloudAmount.Text = "8" Or comboCloudAmount.Text = "1" Or comboCloudAmount.Text = "2" Or comboCloudAmount.Text = "3" Or comboCloudAmount.Text = "4" Or comboCloudAmount.Text = "5" Or comboCloudAmount.Text = "6" Or comboCloudAmount.Text = "7" Or comboCloudAmount.Text = "TR" Then
@@ -153,7 +153,7 @@ Partial Public Class frmSynop
         End If
 
     End Sub
-    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnSnowHeight.Click, txtSnowHeight.DoubleClick
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btnSnowHeight.Click, txtSnowHeight.DoubleClick, btnSnowFresh.Click
         Dim f As New frmBarf
         f.ShowDialog()
         ' The dialog is disposed after it closes, since ShowDialog does not dispose it.

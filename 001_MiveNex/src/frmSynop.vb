@@ -18,7 +18,7 @@ Partial Public Class frmSynop
     Friend WithEvents Label67 As System.Windows.Forms.Label
 
     'Hazer
-    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, txtPresentWeather.Click
         ' The past-weather button becomes usable as soon as the present-weather picker has been
         ' opened, whatever is chosen there.
         Button5.Enabled = True
