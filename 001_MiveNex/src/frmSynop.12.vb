@@ -18,7 +18,7 @@ Partial Public Class frmSynop
     Private Sub DateTimePicker2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
         Try
             Dim t As Date = DateTimePicker2.Value
-            comboTime.Text = Format(((t.Hour * 60 + t.Minute + 88) \ 180 * 3) Mod 24, "00")
+            comboTime.Text = Format((((t.Hour * 60 + t.Minute + 88) \ 180) * 3) Mod 24, "00")
         Catch ex As Exception
             WriteLog("DateTimePicker2_ValueChanged: " & ex.Message)
         End Try

@@ -49,6 +49,15 @@ Public Class SynopEntryTests
     End Sub
 
     <Fact>
+    Public Sub TheClockPicksTheNearestSynopticHour()
+        OnSynop(Sub(f, catcher)
+                    CType(Station.Part(f, "Timer1"), Timer).Stop()
+                    CType(Station.Part(f, "DateTimePicker2"), DateTimePicker).Value = Today.AddHours(5)
+                    Assert.Equal("06", CType(Station.Part(f, "comboTime"), ComboBox).Text)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FreshSnowButtonOpensTheSnowHelp()
         OnSynop(Sub(f, catcher)
                     ' The 06 report, after a snow ground state is picked.
