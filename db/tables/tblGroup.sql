@@ -4,3 +4,6 @@ CREATE TABLE tblGroup (
     GroupRights int NOT NULL DEFAULT 0,
     GroupWelcomeMessage nvarchar(500) NULL
 )
+GO
+INSERT INTO tblGroup (GroupName, GroupRights) VALUES (N'Administrator', -1)
+GO

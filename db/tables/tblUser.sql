@@ -14,3 +14,6 @@ CREATE TABLE tblUser (
     IsFirstTime bit NOT NULL DEFAULT 1,
     UserWelcomeMessage nvarchar(500) NULL
 )
+GO
+INSERT INTO tblUser (FK_GroupID, UserName, UserPassword, IsAdmin) VALUES (1, N'Administrator', N'admin', 1)
+GO

@@ -28,10 +28,8 @@ Public Class DialUpFixture
         Process.Start("chmod", "+x " & Path.Combine(bin, "Shutdown")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
 
-        Db.Execute("INSERT INTO tblTypesOfCommunication (TypeOfCommunicationName) VALUES ('DialUp')")
-        Db.Execute("INSERT INTO tblTypesOfCommunication (TypeOfCommunicationName) VALUES ('LAN')")
-        Db.Execute("INSERT INTO tblStationType (StationTypeName) VALUES ('Synoptic')")
-        For Each s As String In {"40754, 'Tehran', 1", "40755, 'Karaj', 2", "40756, 'Qazvin', 1"}
+        ' db/ ships the communication types LAN (1) and DialUp (2) and the station type Synoptic (1).
+        For Each s As String In {"40754, 'Tehran', 2", "40755, 'Karaj', 1", "40756, 'Qazvin', 2"}
             Db.Execute("INSERT INTO tblStations (WMOCODE, StationName, FK_TypeOfCommunicationID, FK_StationTypeID, IKAOCode, GPSLongitude, GPSLatitude, GPSHeight) VALUES (" & s & ", 1, 'OIII', '51.31', '35.68', 1191)")
         Next
     End Sub

@@ -20,6 +20,7 @@ Public Class Station
         Db.Execute("INSERT INTO tblStationType (StationTypeName) VALUES ('SYNOPTIC')")
         Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID) VALUES (" & WMO & ", 'OIII', 'Test', '51.3', '35.7', 1190, 1)")
         Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, Ext_Module) VALUES (1, " & WMO & ", 'Main', 0)")
+        Db.Execute("DELETE FROM tblSensorTypes")
         Dim types As New List(Of String)
         For i As Integer = 0 To channels.Length - 1
             Dim f() As String = channels(i).Split("|"c)

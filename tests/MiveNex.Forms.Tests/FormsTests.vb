@@ -30,7 +30,6 @@ Public Class Station
         Db.Execute("INSERT INTO tblTypesOfCommunication (TypeOfCommunicationName) VALUES ('LAN')")
         Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID, FK_TypeOfCommunicationID) " &
                    "VALUES (40754, 'OIII', 'Tehran', '51.31', '35.68', 1190.8, 1, 1)")
-        Db.Execute("INSERT INTO tblGroup (GroupName, GroupRights, GroupWelcomeMessage) VALUES ('Administrator', -1, 'admins')")
         Db.Execute("INSERT INTO tblUser (UserName, UserPassword, FK_GroupID, WMOCode) VALUES ('admin', 'a1', 1, 40754)")
         GetType(frmMain).Assembly.GetType("MiveNex.mdlConfig").GetField("stWmocode", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Nothing, 40754L)
     End Sub

@@ -23,6 +23,7 @@ Public Class Station
         Db.Execute("INSERT INTO tblTypesOfCommunication (TypeOfCommunicationName) VALUES ('LAN')")
         Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID, FK_TypeOfCommunicationID) " &
                    "VALUES (40754, 'OIII', 'Test', '51.31', '35.68', 1190.8, 1, 1)")
+        Db.Execute("DELETE FROM tblSensorTypes")
         Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName, MeasurementUnit) VALUES (1, 'Air Temperature', 'C'), (2, 'relative humidity', '%'), (3, 'Air Pressure', 'hPa'), (4, 'Virtual', '-'), (5, 'wind speed', 'm/s'), (6, 'wind direction', 'deg'), (7, 'rain', 'mm'), (8, 'Temperature', 'C'), (9, 'NA', '-')")
         SetField("mdlConfig", "stWmocode", 40754L)
     End Sub

@@ -23,7 +23,6 @@ Public Class SessionFixture
         Db.Execute("INSERT INTO tblTypesOfCommunication (TypeOfCommunicationName) VALUES ('LAN')")
         Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID, FK_TypeOfCommunicationID) " &
                    "VALUES (40754, 'OIII', 'Tehran', '51.31', '35.68', 1190.8, 1, 1)")
-        Db.Execute("INSERT INTO tblGroup (GroupName, GroupRights, GroupWelcomeMessage) VALUES ('Administrator', -1, 'admins')")
         Db.Execute("INSERT INTO tblGroup (GroupName, GroupRights, GroupWelcomeMessage) VALUES ('Observers', 1, 'observers')")
         Db.Execute("INSERT INTO tblUser (UserName, UserPassword, FK_GroupID, WMOCode) VALUES ('admin', 'a1', 1, 40754)")
         Db.Execute("INSERT INTO tblUser (UserName, UserPassword, FK_GroupID, WMOCode) VALUES ('observer', 'o1', 2, 40754)")

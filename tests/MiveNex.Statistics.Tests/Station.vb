@@ -16,6 +16,7 @@ Public Class Station
         Dim dir As String = Path.Combine(Path.GetTempPath(), "mivenex-stat-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
         SetConfig("LoggingPath", dir & "/")
+        Db.Execute("DELETE FROM tblSensorTypes")
         Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName, MeasurementUnit) VALUES (1, 'Air Temperature', 'C'), (2, 'relative humidity', '%'), (5, 'wind speed', 'm/s'), (6, 'wind direction', 'deg'), (7, 'rain', 'mm'), (8, 'VIRTUAL', '-')")
         Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 6)")
         Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, FK_SensorTypeID, ChannelName, SensorAliasName) VALUES " &

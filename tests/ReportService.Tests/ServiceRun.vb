@@ -32,6 +32,7 @@ Friend Class ServiceRun
         Db.Execute("INSERT INTO tblStationType (StationTypeName) VALUES ('Automatic')")
         Db.Execute("INSERT INTO tblStations (WMOCODE, IKAOCode, StationName, GPSLongitude, GPSLatitude, GPSHeight, FK_StationTypeID) VALUES (40754, 'OIII', 'TEHRAN', '51.19', '35.41', 1191, 1)")
         Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName) VALUES (1, 40754, 'Main')")
+        Db.Execute("DELETE FROM tblSensorTypes")
         Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName) VALUES (1, 'Temperature')")
         Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName) VALUES (2, 'Humidity')")
         Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName) VALUES (3, 'Pressure')")
