@@ -4,5 +4,6 @@ CREATE TABLE tblFRC (
     Fk_JoinSensorType_LoggerModuleID bigint NOT NULL,
     Value float NULL,
     MonthNum int NULL,
-    FRCDateTime datetime NOT NULL
+    FRCDateTime datetime NOT NULL,
+    CONSTRAINT PK_tblFRC PRIMARY KEY (WMOCode, Fk_JoinSensorType_LoggerModuleID, FRCDateTime)
 )

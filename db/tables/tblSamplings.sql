@@ -4,5 +4,6 @@ CREATE TABLE tblSamplings (
     Fk_JoinSensorType_LoggerModuleID bigint NOT NULL,
     Value float NULL,
     MonthNum int NULL,
-    SampleDateTime datetime NOT NULL
+    SampleDateTime datetime NOT NULL,
+    CONSTRAINT PK_tblSamplings PRIMARY KEY (WMOCode, Fk_JoinSensorType_LoggerModuleID, SampleDateTime)
 )
