@@ -5,7 +5,7 @@ BEGIN
     SELECT TOP 1 ReportID, ReportTypeName, ReportContent, ReportDateTime
     FROM tblReports
     WHERE WMOCode = @WMOCode
-      AND SentToSwitch = 0
+      AND SendingToSwitch = 1 AND SentToSwitch = 0
       AND ReportDateTime >= DATEADD(hour, -1, GETDATE())
     ORDER BY ReportDateTime DESC
 END

@@ -75,8 +75,8 @@ Public Class DialUpServiceTests
         GetType(Global.AWS_DialUp_Service.AWS_DialUp_Service).GetMethod("tmrstartOperation_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Svc, {Nothing, EventArgs.Empty})
     End Sub
 
-    Private Sub AddReport(ByVal WMOCode As Integer, ByVal MinutesAgo As Integer, ByVal Sent As Integer)
-        F.Db.Execute("INSERT INTO tblReports (ReportID, WMOCode, ReportTypeName, ReportContent, ReportDateTime, SentToSwitch) VALUES ('" & Guid.NewGuid().ToString("N").Substring(0, 20) & "', " & WMOCode & ", 'METAR', 'METAR OIII', DATEADD(minute, -" & MinutesAgo & ", GETDATE()), " & Sent & ")")
+    Private Sub AddReport(ByVal WMOCode As Integer, ByVal MinutesAgo As Integer, ByVal Sent As Integer, Optional ByVal Sending As Integer = 1)
+        F.Db.Execute("INSERT INTO tblReports (ReportID, WMOCode, ReportTypeName, ReportContent, ReportDateTime, SendingToSwitch, SentToSwitch) VALUES ('" & Guid.NewGuid().ToString("N").Substring(0, 20) & "', " & WMOCode & ", 'METAR', 'METAR OIII', DATEADD(minute, -" & MinutesAgo & ", GETDATE()), " & Sending & ", " & Sent & ")")
     End Sub
 
     <Fact>
@@ -142,6 +142,15 @@ Public Class DialUpServiceTests
         Dim waiting As New DataTable
         Call New clsDataBase(F.Db.ConnectionString).usp_tblReports_Select_TOP_1LastHour(waiting)
         Assert.Equal(1, waiting.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AReportNotFlaggedForSendingLeavesTheServiceIdle()
+        F.Db.Execute("DELETE FROM tblReports")
+        AddReport(40754, 5, 0, Sending:=0)
+        LoadStation("40754")
+        Svc.tmrDialUp_Tick(Nothing, EventArgs.Empty)
+        Assert.True(Svc.tmrDialUp.Enabled)
     End Sub
 
     <Fact>
