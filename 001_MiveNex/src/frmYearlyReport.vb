@@ -159,6 +159,9 @@ Public Class frmYearlyReport
                             If Not IsDBNull(tblSensors_Main_Ref.Rows(intRow).Item("WSMax")) Then
                                 objWorksheet.Cells(tblSensors_Main_Ref.Rows(intRow).Item("MONTHs") + 4, 9) = Math.Round(tblSensors_Main_Ref.Rows(intRow).Item("WSMax"))
                             End If
+                            If Not IsDBNull(tblSensors_Main_Ref.Rows(intRow).Item("Evaporation")) Then
+                                objWorksheet.Cells(tblSensors_Main_Ref.Rows(intRow).Item("MONTHs") + 4, 11) = Math.Round(tblSensors_Main_Ref.Rows(intRow).Item("Evaporation"), 1)
+                            End If
 
                             Try
                                 Dim maxWD As Single
@@ -478,6 +481,9 @@ Public Class frmYearlyReport
                             End If
                             If Not IsDBNull(tblSensors_Main_Ref.Rows(intRow).Item("WSMax")) Then
                                 objWorksheet.Cells(tblSensors_Main_Ref.Rows(intRow).Item("MONTHs") + 4, 9) = Math.Round(tblSensors_Main_Ref.Rows(intRow).Item("WSMax"))
+                            End If
+                            If Not IsDBNull(tblSensors_Main_Ref.Rows(intRow).Item("Evaporation")) Then
+                                objWorksheet.Cells(tblSensors_Main_Ref.Rows(intRow).Item("MONTHs") + 4, 11) = Math.Round(tblSensors_Main_Ref.Rows(intRow).Item("Evaporation"), 1)
                             End If
 
                             Try
