@@ -4,5 +4,5 @@ CREATE PROCEDURE usp_tblDaily_selectall
 AS
 BEGIN
     SELECT * FROM tblDaily
-    WHERE WMOCode = @WMOCode AND DateTimeMilady >= CONVERT(datetime, @DateTime) AND DateTimeMilady < DATEADD(day, 1, CONVERT(datetime, @DateTime))
+    WHERE WMOCode = @WMOCode AND DATEDIFF(day, DateTimeMilady, CONVERT(datetime, @DateTime)) = 0
 END
