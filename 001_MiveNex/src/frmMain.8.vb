@@ -31,7 +31,7 @@ Partial Public Class frmMain
                     GaugeBox3.Refresh()
                     ' Each gauge update waits 300 ms, so refreshing ten gauges holds this call for
                     ' about 3 seconds.
-                    delay(300)
+                    Thread.Sleep(300)
                     WriteLog("update selected gauge")
                 Catch ex As Exception
                     WriteLog("can not update selected gauge" & ex.Message)
@@ -51,10 +51,10 @@ Partial Public Class frmMain
                         ElseIf tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Virtual" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Evaporation" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "WindRun" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Manual Input" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Sun Shine" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Visibility" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "Dewpoint" Or tblSensors_Main_Gauge.Rows(i)("SensorTypeName") = "SnowHeight" Then
                             gaugepanel.Gauge(tblSensors_Main_Gauge.Rows(i)("SensorAliasName")).Value = (tblSensors_Main_Gauge.Rows(i)("SensorValue"))
                             gaugepanel.Refresh()
-                            delay(300)
+                            Thread.Sleep(300)
                         Else : gaugepanel.Gauge(tblSensors_Main_Gauge.Rows(i)("SensorAliasName")).Value = (tblSensors_Main_Gauge.Rows(i)("SensorValue"))
                             gaugepanel.Refresh()
-                            delay(300)
+                            Thread.Sleep(300)
                         End If
                     Next
 
