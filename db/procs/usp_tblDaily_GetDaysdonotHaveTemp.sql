@@ -6,5 +6,5 @@ AS
 BEGIN
     SELECT COUNT(*) AS tempCount
     FROM tblDaily
-    WHERE (@wmocode IS NULL OR WMOCode = @wmocode) AND DATEPART(month, DateTimeMilady) = @Month AND DATEPART(year, DateTimeMilady) = @YearNum AND AirTemperatureAvg IS NULL
+    WHERE (@wmocode IS NULL OR WMOCode = @wmocode) AND DATEPART(month, DateTimeMilady) = @Month AND DATEPART(year, DateTimeMilady) = @YearNum AND AirTemperatureAvg IS NOT NULL
 END

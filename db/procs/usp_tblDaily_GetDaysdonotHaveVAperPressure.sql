@@ -6,5 +6,5 @@ AS
 BEGIN
     SELECT COUNT(*) AS vaperCount
     FROM tblDaily
-    WHERE (@wmocode IS NULL OR WMOCode = @wmocode) AND DATEPART(month, DateTimeMilady) = @Month AND DATEPART(year, DateTimeMilady) = @YearNum AND WaperPressure IS NULL
+    WHERE (@wmocode IS NULL OR WMOCode = @wmocode) AND DATEPART(month, DateTimeMilady) = @Month AND DATEPART(year, DateTimeMilady) = @YearNum AND WaperPressure IS NOT NULL
 END
