@@ -42,7 +42,6 @@ Public Class GaugeRefreshTests
 
     <Fact>
     Public Sub EveryReportIsSavedWhileTheGaugesRefresh()
-        S.Db.Execute("INSERT INTO tblSensorTypes (SensorTypeID, SensorTypeName, MeasurementUnit) VALUES (1, 'Air Temperature', 'C')")
         S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 40)")
         For i As Integer = 1 To 40
             S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, FK_SensorTypeID, ChannelName, SensorAliasName, SensorValue, LastValueUpdatedDateTime) VALUES (" & i & ", 1, 1, 'CH" & i & "', 'T" & i & "', 20, GETDATE())")
@@ -83,7 +82,6 @@ Public Class GaugeRefreshTests
         Finally
             S.Db.Execute("DELETE FROM tblJoinSensorType_LoggerModule")
             S.Db.Execute("DELETE FROM tblLoggerModules")
-            S.Db.Execute("DELETE FROM tblSensorTypes")
         End Try
     End Sub
 End Class
