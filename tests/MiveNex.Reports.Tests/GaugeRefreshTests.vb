@@ -32,11 +32,7 @@ Public Class GaugeRefreshTests
         If {"frmClimatptr", "frmBuoyptr"}.Contains(pointer) Then
             Station.Modal(Sub() Station.Invoke(main, menu, Nothing, EventArgs.Empty), pointer, body)
         Else
-            Station.Invoke(main, menu, Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField(pointer).GetValue(Nothing), Form)
-            body(f)
-            f.Close()
-            f.Dispose()
+            Station.OnForm(main, menu, pointer, body)
         End If
     End Sub
 

@@ -11,9 +11,7 @@ Public Class KmVisibilityBufrTests
     <Fact>
     Public Sub SynopInKmGivesVVAndItsBufrTheValuesThatWentIn()
         Using catcher As New MsgBoxCatcher, main As New frmMain
-            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
-            Try
+            Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
                 CType(Station.Part(f, "CmbVisibility"), ComboBox).SelectedItem = "Km"
                 Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
                                 "txtAirPressure", "884.1", "txtQFF", "1015.2", "txtPressure3h", "885.3", "txtHorizontalVisibility", "10")
@@ -35,19 +33,14 @@ Public Class KmVisibilityBufrTests
                 Assert.Equal("278.15", Station.Value(decoded, "dewpointTemperature"))
                 Assert.Equal("-120", Station.Value(decoded, "3HourPressureChange"))
                 Assert.Equal("8000", Station.Value(decoded, "horizontalVisibility"))
-            Finally
-                f.Close()
-                f.Dispose()
-            End Try
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Public Sub MetarInKmGoesIntoItsBufrInMetres()
         Using catcher As New MsgBoxCatcher, main As New frmMain
-            Station.Invoke(main, "tsMetar_Click", Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("MetarFrmptr").GetValue(Nothing), Form)
-            Try
+            Station.OnForm(main, "tsMetar_Click", "MetarFrmptr", Sub(f)
                 CType(Station.Part(f, "radioMetar"), RadioButton).Checked = True
                 CType(Station.Part(f, "CmbVisibility"), ComboBox).SelectedItem = "Km"
                 Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed_mps", "5", "txtHVisibility", "8", "txtAirTemp", "15.2",
@@ -59,10 +52,7 @@ Public Class KmVisibilityBufrTests
                 Dim bufr As DataRow = S.Report("METAR_BUFR")
                 Assert.True(bufr IsNot Nothing, String.Join("|", catcher.Texts) & S.Logs())
                 Assert.Equal("8000", Station.Value(Station.Decode(CType(bufr("BufrContent"), Byte())), "prevailingHorizontalVisibility"))
-            Finally
-                f.Close()
-                f.Dispose()
-            End Try
+            End Sub)
         End Using
     End Sub
 End Class

@@ -14,11 +14,7 @@ Public Class SaveQuestionTests
             For Each ask As String() In {({"فارسی", "گزارش ذخیره و ارسال شود؟"}), ({"English", "Save and send the report?"})}
                 SetConfig("language", ask(0))
                 Using catcher As New MsgBoxCatcher, main As New frmMain
-                    Station.Invoke(main, "mnuSubMaxMin_Click", Nothing, EventArgs.Empty)
-                    Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmMinmaxptr").GetValue(Nothing), Form)
-                    Station.Click(f, "btnSendSyn")
-                    f.Close()
-                    f.Dispose()
+                    Station.OnForm(main, "mnuSubMaxMin_Click", "frmMinmaxptr", Sub(f) Station.Click(f, "btnSendSyn"))
                     Assert.Equal(ask(1), catcher.Texts.FirstOrDefault)
                 End Using
             Next

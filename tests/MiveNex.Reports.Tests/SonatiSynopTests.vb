@@ -16,9 +16,7 @@ Public Class SonatiSynopTests
         S.Db.Execute("INSERT INTO tblDaily (WMOCode, DateTimeMilady, AirTemperatureMax, AirTemperatureMin) VALUES (40754, '" & Today.ToString("yyyy-MM-dd") & "', 20, 12)")
         Try
             Using catcher As New MsgBoxCatcher, main As New frmMainSonati
-                Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
-                Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
-                Try
+                Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
                     Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "25", "txtDewPoint", "5.0",
                                     "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtMinTemperature", "11")
                     Station.Click(f, "btnSynop")
@@ -27,10 +25,7 @@ Public Class SonatiSynopTests
                     Station.Click(f, "btnSendSyn")
                     Dim day As DataRow = S.Db.Execute("SELECT AirTemperatureMax, AirTemperatureMin FROM tblDaily WHERE WMOCode = 40754").Rows.Cast(Of DataRow).Single()
                     Assert.Equal({25.0, 11.0}, {CDbl(day(0)), CDbl(day(1))})
-                Finally
-                    f.Close()
-                    f.Dispose()
-                End Try
+                End Sub)
             End Using
         Finally
             SetConfig("rbSonati", "False")

@@ -102,6 +102,19 @@ Public Class Station
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Opens a report form through the main window's menu handler, which shows it and sets
+    ''' its mdlConfig pointer; runs body on it, then closes and disposes it.</summary>
+    Public Shared Sub OnForm(ByVal main As Form, ByVal menu As String, ByVal pointer As String, ByVal body As Action(Of Form))
+        Invoke(main, menu, Nothing, EventArgs.Empty)
+        Dim f As Form = CType(ProgramType("mdlConfig").GetField(pointer).GetValue(Nothing), Form)
+        Try
+            body(f)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Runs open (which shows a form modally, as the main window's handler does) and, once the
     ''' form named by its pointer (or, with none, by its name) is up, body on it; then closes and

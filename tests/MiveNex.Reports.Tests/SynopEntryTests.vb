@@ -10,14 +10,7 @@ Public Class SynopEntryTests
 
     Private Shared Sub OnSynop(ByVal body As Action(Of Form, MsgBoxCatcher))
         Using catcher As New MsgBoxCatcher, main As New frmMain
-            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
-            Try
-                body(f, catcher)
-            Finally
-                f.Close()
-                f.Dispose()
-            End Try
+            Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f) body(f, catcher))
         End Using
     End Sub
 
