@@ -486,7 +486,7 @@ Partial Module MDL_Assign
             End If
             If mdlConfig.MetarFrmptr.txtHVisibility.Enabled Then
                 ' With "over 10 km" ticked, mymetar gets 10000 in place of the textbox. The BUFR
-                ' prevailing visibility below still takes the textbox, in metres.
+                ' prevailing visibility below takes the textbox in metres, 10000 for 10 km or more.
                 Call mymetar.SetParameter(cMETAR.Parameters.HorisontalVisibility, IIf(mdlConfig.MetarFrmptr.chkOver10k.Checked = True, 10000, mdlConfig.MetarFrmptr.txtHVisibility.Text))
             End If
 
@@ -495,7 +495,7 @@ Partial Module MDL_Assign
         End Try
         '37
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Prevailing_visibility_307051_307046_020060, mdlConfig.MetarFrmptr.txtHVisibility.Text * IIf(mdlConfig.MetarFrmptr.CmbVisibility.SelectedItem = "Km", 1000, 1), 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Prevailing_visibility_307051_307046_020060, Math.Min(10000, CDbl(mdlConfig.MetarFrmptr.txtHVisibility.Text * IIf(mdlConfig.MetarFrmptr.CmbVisibility.SelectedItem = "Km", 1000, 1))), 1)
         Catch ex As Exception
             WriteLog("bufr Metar 34 " & ex.Message)
         End Try

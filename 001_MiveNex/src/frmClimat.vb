@@ -162,9 +162,9 @@ Partial Public Class frmClimat
     Dim tblcount As DataTable
     ''' <summary>
     ''' clsCLIMATSSSS is a plain field, not WithEvents, so no Handles clause can subscribe to events
-    ''' from it; any event wiring must use AddHandler. It is Nothing until assigned.
+    ''' from it; any event wiring must use AddHandler. Generate replaces it with a new one.
     ''' </summary>
-    Dim clsCLIMATSSSS As clsCLIMAT
+    Dim clsCLIMATSSSS As New clsCLIMAT
     ''' <summary>
     ''' Const with no access modifier is Private here. Its value is fixed at compile time, so
     ''' changing it takes a rebuild and affects every use in this class at once. Being Integer, a

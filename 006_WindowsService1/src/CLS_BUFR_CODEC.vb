@@ -9,6 +9,7 @@ Partial Public Module MDL_BUFR_CODES
         Private _section_5 As CLS_Section_5
 
         Private _descriptors As New List(Of CLS_Descriptor)
+        Private _built As Byte()
 
         Public ReadOnly Property Edition() As BUFR_Edition
             Get
@@ -100,7 +101,8 @@ Partial Public Module MDL_BUFR_CODES
             Dim _binary As New List(Of Byte)
 
             ' Descriptors go into section 3 before the data goes into section 4. Both are appended
-            ' to the existing octets, so a codec builds its message once.
+            ' to the existing octets, so a codec builds its message once and later calls return it.
+            If _built IsNot Nothing Then Return _built
             Call _add_Descriptors()
             Call _add_Data(_descriptors, _section_3.Number_Of_Data_Subsets)
 
@@ -129,7 +131,8 @@ Partial Public Module MDL_BUFR_CODES
             _binary.AddRange(_section_4.ToBinary)
             _binary.AddRange(_section_5.ToBinary)
 
-            Return _binary.ToArray
+            _built = _binary.ToArray
+            Return _built
         End Function
 
         Private Sub _add_Descriptors()

@@ -9,7 +9,7 @@ Public Class ClimatDaysTests
     End Sub
 
     <Fact>
-    Public Sub AMonthWithEveryDayHasNoMissingDays()
+    Public Sub AMonthWithEveryDayHasNoMissingDaysAndItsSunshine()
         Dim first As Date = Today.AddDays(1 - Today.Day).AddMonths(-1)
         For d As Integer = 0 To Date.DaysInMonth(first.Year, first.Month) - 1
             S.Db.Execute("INSERT INTO tblDaily (WMOCode, DateTimeMilady, AirTemperatureMax, AirTemperatureMin, AirTemperatureAvg, RainSum, SunShine, AirPressureAvg, QFFAvg, WaperPressure) " &
@@ -25,6 +25,7 @@ Public Class ClimatDaysTests
                         Station.Click(f, "Button1")
                         Dim text As String = CType(Station.Part(f, "txtClimat"), TextBox).Text
                         Assert.True(text.Contains(" 111 18853 20152 30124") AndAlso text.Contains(" 8000000 9000000 "), text)
+                        Assert.Contains(" 7" & (7 * Date.DaysInMonth(first.Year, first.Month)).ToString("000"), text)
                     End Sub)
             End Using
         Finally

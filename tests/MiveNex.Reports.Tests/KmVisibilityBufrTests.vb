@@ -1,4 +1,4 @@
-''' <summary>Visibility typed in Km, and the SYNOP BUFR stored beside its bulletin.</summary>
+''' <summary>Visibility typed in Km, the SYNOP and METAR BUFR stored beside their bulletins.</summary>
 <Collection("Reports")>
 Public Class KmVisibilityBufrTests
     Private ReadOnly S As Station
@@ -38,7 +38,7 @@ Public Class KmVisibilityBufrTests
     End Sub
 
     <Fact>
-    Public Sub MetarInKmGoesIntoItsBufrInMetres()
+    Public Sub MetarInKmGoesIntoItsBufrInMetresAndASecondSaveStoresTheSameMessage()
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.OnForm(main, "tsMetar_Click", "MetarFrmptr", Sub(f)
                 CType(Station.Part(f, "radioMetar"), RadioButton).Checked = True
@@ -52,6 +52,15 @@ Public Class KmVisibilityBufrTests
                 Dim bufr As DataRow = S.Report("METAR_BUFR")
                 Assert.True(bufr IsNot Nothing, String.Join("|", catcher.Texts) & S.Logs())
                 Assert.Equal("8000", Station.Value(Station.Decode(CType(bufr("BufrContent"), Byte())), "prevailingHorizontalVisibility"))
+                Dim first As Byte() = CType(bufr("BufrContent"), Byte())
+                Station.Click(f, "Button7")
+                Station.Click(f, "Button7")
+                Assert.Equal(first, CType(S.Report("METAR_BUFR")("BufrContent"), Byte()))
+
+                Station.SetText(f, "txtHVisibility", "30")
+                Station.Click(f, "btnReport")
+                Station.Click(f, "Button7")
+                Assert.Equal("10000", Station.Value(Station.Decode(CType(S.Report("METAR_BUFR")("BufrContent"), Byte())), "prevailingHorizontalVisibility"))
             End Sub)
         End Using
     End Sub
