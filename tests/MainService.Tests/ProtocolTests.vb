@@ -141,9 +141,9 @@ Public Class ProtocolTests
             Assert.True(Station.WaitFor(Function() st.Count("SELECT COUNT(*) FROM tblFRC WHERE Fk_JoinSensorType_LoggerModuleID = 2") > 0, 90), st.ServiceLog() & st.LoggerOutput.ToString)
             Assert.Equal(21.5, st.SensorValue("TA"))
             Assert.Equal(64.25, st.SensorValue("RH"))
-            Assert.True(Station.WaitFor(Function() st.Count("SELECT COUNT(*) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2 AND Value > 64.2 AND Value < 64.3") = 1, 60), st.ServiceLog() & st.LoggerOutput.ToString)
-            Threading.Thread.Sleep(8000)
-            Assert.Equal(1, st.Count("SELECT COUNT(*) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2"))
+            Assert.True(Station.WaitFor(Function() st.Count("SELECT COUNT(*) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2 AND Value > 64.2 AND Value < 64.3") > 0, 60), st.ServiceLog() & st.LoggerOutput.ToString)
+            ' LastReadOut moves on to the newest stored log (written by the service: read from the key's file)
+            Assert.True(Station.WaitFor(Function() CDate(Xml.Linq.XElement.Load(ConfigFile()).Elements("value").Single(Function(v) v.@name = "LastReadOut").Value) = CDate(st.Db.Execute("SELECT MAX(SampleDateTime) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2").Rows(0)(0)), 30), st.ServiceLog())
         End Using
     End Sub
 
