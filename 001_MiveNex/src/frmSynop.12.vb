@@ -13,12 +13,12 @@ Partial Public Class frmSynop
 
     ''' <summary>
     ''' The picked clock time selects the nearest 3-hourly SYNOP term, as FillSynopText does: for
-    ''' example 14:10 gives "15" and 01:31 gives "00".
+    ''' example 14:10 gives "15", 01:31 gives "00", and from 21:32 on it is the coming "00".
     ''' </summary>
     Private Sub DateTimePicker2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
         Try
             Dim t As Date = DateTimePicker2.Value
-            comboTime.Text = Format((((t.Hour * 60 + t.Minute + 88) \ 180) * 3) Mod 24, "00")
+            comboTime.Text = Format(If(t.Hour * 60 + t.Minute > 1291, 0, ((t.Hour * 60 + t.Minute + 88) \ 180) * 3), "00")
         Catch ex As Exception
             WriteLog("DateTimePicker2_ValueChanged: " & ex.Message)
         End Try

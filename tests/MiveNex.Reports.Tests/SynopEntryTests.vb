@@ -47,6 +47,9 @@ Public Class SynopEntryTests
                     CType(Station.Part(f, "Timer1"), Timer).Stop()
                     CType(Station.Part(f, "DateTimePicker2"), DateTimePicker).Value = Today.AddHours(5)
                     Assert.Equal("06", CType(Station.Part(f, "comboTime"), ComboBox).Text)
+                    ' from 21:32 on, as FillSynopText, the coming 00 report
+                    CType(Station.Part(f, "DateTimePicker2"), DateTimePicker).Value = Today.AddHours(22)
+                    Assert.Equal("00", CType(Station.Part(f, "comboTime"), ComboBox).Text)
                 End Sub)
     End Sub
 
