@@ -139,9 +139,9 @@ Partial Public Class frmSynop
                             DatabaseLayer.tblReports_Update(idsyn, "SYNOP", StationID, txtSynop.Text, Date.Now, True, False, uid, False, qccheck)
                             'insert
                             MsgBox(GetMsgByCode_Lang("_0019", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                            ' The creation key is today's date plus the synop hour. It uses
-                            ' today's date even when the 00 term was dated tomorrow above.
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
+                            ' The creation key is the report id's day and synop hour, so a 00 term
+                            ' dated tomorrow above is keyed as tomorrow's 00.
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Mid(synid, 1, 10))
                             ' tmrSendSyn runs at 5000 ms with its counter cleared. This happens
                             ' only when sending is ticked; the unticked path stores the report
                             ' without starting the timer.
@@ -160,7 +160,7 @@ Partial Public Class frmSynop
                     Else
                         'insert
                         MsgBox(GetMsgByCode_Lang("_0026", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Mid(synid, 1, 10))
                         tmrSendSyn.Interval = 5000
                         tmrSendSyn.Enabled = True
                         tmrSendSynCounter = 0
@@ -184,7 +184,7 @@ Partial Public Class frmSynop
                             DatabaseLayer.tblReports_Update(idsyn, "SYNOP", StationID, txtSynop.Text, Date.Now, False, False, uid, False, qccheck)
                             'insert
                             MsgBox(GetMsgByCode_Lang("_0019", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Mid(synid, 1, 10))
                         Else
                             'insert
                             MsgBox(GetMsgByCode_Lang("_0017", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
@@ -195,7 +195,7 @@ Partial Public Class frmSynop
                     Else
                         'insert
                         MsgBox(GetMsgByCode_Lang("_0026", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbInformation)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Format(Now, "yyyyMMdd" & Format(CInt(mysyn.Time), "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeSYNOP", Mid(synid, 1, 10))
 
 
                     End If

@@ -23,7 +23,7 @@ Public Class SonatiSynopTests
                     CType(Station.Part(f, "chbxSending"), CheckBox).Checked = False
                     CType(Station.Part(f, "chbxBufr"), CheckBox).Checked = False
                     Station.Click(f, "btnSendSyn")
-                    Dim day As DataRow = S.Db.Execute("SELECT AirTemperatureMax, AirTemperatureMin FROM tblDaily WHERE WMOCode = 40754").Rows.Cast(Of DataRow).Single()
+                    Dim day As DataRow = S.Db.Execute("SELECT AirTemperatureMax, AirTemperatureMin FROM tblDaily WHERE WMOCode = 40754 AND DateTimeMilady = '" & Today.ToString("yyyy-MM-dd") & "'").Rows.Cast(Of DataRow).Single()
                     Assert.Equal({25.0, 11.0}, {CDbl(day(0)), CDbl(day(1))})
                 End Sub)
             End Using
