@@ -76,7 +76,7 @@ Partial Public Class frmBuoy
                     Dim ss As Date
                     ss = Now.AddDays(1)
                     idrep_Send = Format(ss, "yyyyMMdd") & "00" & cor
-                    idbouy = stWmocode & "01" & Format(ss, "yyyyMMdd") & "00" & cor
+                    idbouy = stWmocode & "05" & Format(ss, "yyyyMMdd") & "00" & cor
                 Else
                     idrep_Send = Format(Now, "yyyyMMdd") & Format(CInt(cmbUTC.SelectedItem), "00") & cor
                     idbouy = stWmocode & "05" & Format(Now, "yyyyMMdd") & Format(CInt(cmbUTC.SelectedItem), "00") & cor
@@ -87,7 +87,7 @@ Partial Public Class frmBuoy
                     Dim ss As Date
                     ss = Now.AddDays(1)
                     idrep_Send = Format(ss, "yyyyMMdd") & "00" & cor
-                    idbouy = stWmocode & "01" & Format(ss, "yyyyMMdd") & "00" & cor
+                    idbouy = stWmocode & "05" & Format(ss, "yyyyMMdd") & "00" & cor
                 Else
                     idrep_Send = Format(Now, "yyyyMMdd") & Format(CInt(cmbUTC.SelectedItem), "00") & cor
 
