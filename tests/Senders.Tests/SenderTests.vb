@@ -51,7 +51,7 @@ Public Class SenderTests
 
     <Fact>
     Public Sub Writes_uploads_and_records_a_back_fill_log_for_the_collectors_last_sample_time()
-        Dim t1 As Date = Now.Date.AddHours(1), t2 As Date = Now.Date.AddHours(2)
+        Dim t1 As Date = Now.Date.AddDays(-1).AddHours(1), t2 As Date = Now.Date.AddDays(-1).AddHours(2)
         For Each row As Object() In {({11, 10.5, t1}), ({12, 1.5, t1}), ({13, 50, t1}), ({11, 11.5, t2}), ({12, 2.5, t2})}
             S.Exec("INSERT INTO tblSamplings (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, SampleDateTime) VALUES (40754, @p0, @p1, @p2)", row(0), row(1), row(2))
         Next
