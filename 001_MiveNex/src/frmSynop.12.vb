@@ -17,8 +17,8 @@ Partial Public Class frmSynop
     ''' </summary>
     Private Sub DateTimePicker2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
         Try
-            Dim t As Date = DateTimePicker2.Value
-            comboTime.Text = Format(If(t.Hour * 60 + t.Minute > 1291, 0, ((t.Hour * 60 + t.Minute + 88) \ 180) * 3), "00")
+            Dim m As Integer = DateTimePicker2.Value.Hour * 60 + DateTimePicker2.Value.Minute
+            comboTime.Text = Format(If(m > 21 * 60 + 31, 0, ((m + 88) \ 180) * 3), "00")
         Catch ex As Exception
             WriteLog("DateTimePicker2_ValueChanged: " & ex.Message)
         End Try
