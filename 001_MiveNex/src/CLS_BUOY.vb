@@ -240,12 +240,12 @@ Public Class CLS_BUOY
                     ' Example: -1.5 gives "515/".
                     Me.Section_3.Salinity.Add(New CLS_Section_3.CLS_Salinity With {
                                               .znznznzn_SelectedDepths = Format(MyMath.round(Val(arrSalinity(0)), 0, CType(2, MidpointRounding)), "0000"),
-                                              .TnTnTnTn_TemperatureAtSelectedDepths = IIf(CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").Length - CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").IndexOf(".") > 2 AndAlso CType(arrSalinity(1), String).IndexOf(".") >= 0, Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 100, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 5000, 0), "////"), Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 10, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 500, 0), "000") + "/"),
+                                              .TnTnTnTn_TemperatureAtSelectedDepths = IIf(CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").Length - CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").IndexOf(".") > 2 AndAlso CType(arrSalinity(1), String).IndexOf(".") >= 0, Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 100, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 5000, 0), "0000"), Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 10, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 500, 0), "000") + "/"),
                                               .SnSnSnSn_SalinityAtSelectedDepths = "////"})
                 Else
                     Me.Section_3.Salinity.Add(New CLS_Section_3.CLS_Salinity With {
                                               .znznznzn_SelectedDepths = Format(MyMath.round(Val(arrSalinity(0)), 0, CType(2, MidpointRounding)), "0000"),
-                                              .TnTnTnTn_TemperatureAtSelectedDepths = IIf(CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").Length - CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").IndexOf(".") > 2 AndAlso CType(arrSalinity(1), String).IndexOf(".") >= 0, Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 100, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 5000, 0), "////"), Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 10, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 500, 0), "000") + "/"),
+                                              .TnTnTnTn_TemperatureAtSelectedDepths = IIf(CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").Length - CType(arrSalinity(1), String).Replace("+", "").Replace("-", "").IndexOf(".") > 2 AndAlso CType(arrSalinity(1), String).IndexOf(".") >= 0, Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 100, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 5000, 0), "0000"), Format(Math.Abs(MyMath.round(Val(arrSalinity(1)) * 10, 0, CType(2, MidpointRounding))) + IIf(Val(arrSalinity(1)) < 0, 500, 0), "000") + "/"),
                                               .SnSnSnSn_SalinityAtSelectedDepths = Format(MyMath.round(Val(arrSalinity(2)) * 100, 0, CType(2, MidpointRounding)), "0000")})
                 End If
             Case Parameters.S3_DurationAndTimeOfCurrentMeasurement : Me.Section_3.k3_DurationAndTimeOfCurrentMeasurement = value
@@ -345,7 +345,7 @@ Public Class CLS_BUOY
             If Me.Section_1.dd_WindDirection = "" And Me.Section_1.ff_WindSpeed = "" Then
             Else
                 ' Zero speed (calm) forces the direction to "00".
-                If Me.Section_1.ff_WindSpeed = 0 Or Me.Section_1.ff_WindSpeed = "00" Then Me.Section_1.dd_WindDirection = "00"
+                If (Me.Section_1.ff_WindSpeed <> "" AndAlso Val(Me.Section_1.ff_WindSpeed) = 0) Or Me.Section_1.ff_WindSpeed = "00" Then Me.Section_1.dd_WindDirection = "00"
                 ' Padding and the two-character cut turn a stored "360" into "36".
                 strSection_1 = strSection_1 + " " + "0" + (Me.Section_1.dd_WindDirection + "//").Substring(0, 2) + (Me.Section_1.ff_WindSpeed + "//").Substring(0, 2)
             End If
@@ -383,18 +383,19 @@ Public Class CLS_BUOY
             If Me.Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" Then
 
                 Me.Section_1.a_PressureTendencyOverThePastThreeHours = "4"
-                If Val(Me.Section_1.P0P0P0P0_StationLevelPressure) > Val(Me.PressureAtStationLevel_ThreeHoursAgo) Then Me.Section_1.a_PressureTendencyOverThePastThreeHours = "2"
-                If Val(Me.Section_1.P0P0P0P0_StationLevelPressure) < Val(Me.PressureAtStationLevel_ThreeHoursAgo) Then Me.Section_1.a_PressureTendencyOverThePastThreeHours = "7"
+                If PressureDifference(Val(Me.Section_1.P0P0P0P0_StationLevelPressure), Val(Me.PressureAtStationLevel_ThreeHoursAgo)) > 0 Then Me.Section_1.a_PressureTendencyOverThePastThreeHours = "2"
+                If PressureDifference(Val(Me.Section_1.P0P0P0P0_StationLevelPressure), Val(Me.PressureAtStationLevel_ThreeHoursAgo)) < 0 Then Me.Section_1.a_PressureTendencyOverThePastThreeHours = "7"
 
             End If
 
-            ' A missing amount is the absolute difference of the two four-digit tenths strings.
+            ' A missing amount is the absolute difference of the two four-digit tenths strings,
+            ' taken across the modulo-10000 wrap.
             ' Example: "0132" and "0118" give "014". Any failed conversion (for instance an empty
             ' P0P0P0P0) is swallowed and the amount stays empty.
             If Me.Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation.Replace("/", "").Trim = "" Then
                 If Not Me.PressureAtStationLevel_ThreeHoursAgo = "" Then
                     Try
-                        Me.Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation = Format(Math.Abs((Me.Section_1.P0P0P0P0_StationLevelPressure - Me.PressureAtStationLevel_ThreeHoursAgo)), "000").Substring(0, 3)
+                        Me.Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation = Format(Math.Abs(PressureDifference(CDbl(Me.Section_1.P0P0P0P0_StationLevelPressure), CDbl(Me.PressureAtStationLevel_ThreeHoursAgo))), "000").Substring(0, 3)
                     Catch ex As Exception
 
                     End Try
@@ -514,6 +515,11 @@ Public Class CLS_BUOY
         strFinal = strFinal + "=" + vbCrLf + "NNNN"
 
         Return strFinal
+    End Function
+
+    ' Signed difference of two tenths values stored modulo 10000, taking the shorter way round.
+    Private Function PressureDifference(ByVal now As Double, ByVal before As Double) As Double
+        Return ((now - before) Mod 10000 + 15000) Mod 10000 - 5000
     End Function
 #End Region
 

@@ -45,4 +45,12 @@ Public Class BuoyTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StationPressureRisingAcross1000hPaCodesARise()
+        Dim buoy As New CLS_BUOY
+        buoy.SetParameter(CLS_BUOY.Parameters.S1_StationLevelPressure, "1001.0")
+        buoy.SetParameter(CLS_BUOY.Parameters.PressureAtStationLevel_ThreeHoursAgo, "998.7")
+        Assert.Contains(" 52023", buoy.GenerateReport())
+    End Sub
 End Class
