@@ -286,12 +286,13 @@ Public Class CLS_DUN
                 Marshal.PtrToStructure(buffer, rasDevInfo(i))
                 ' Each step moves forward by the managed structure size, which must match the size
                 ' of one native entry.
-                buffer = CType(buffer.ToInt32() + Marshal.SizeOf(rasDevInfo(i)), IntPtr)
+                buffer = New IntPtr(buffer.ToInt64() + Marshal.SizeOf(rasDevInfo(i)))
             Next i
             ' ptr still holds the start of the block because buffer is advanced inside the loop.
             Marshal.FreeHGlobal(ptr)
             Return rasDevInfo
         Else
+            Marshal.FreeHGlobal(ptr)
             Return Nothing
         End If
     End Function
@@ -320,7 +321,7 @@ Public Class CLS_DUN
         If iPos > 1 Then
             VBRASErrorHandler = Left(sBuffer, iPos - 1)
         Else
-            Return "rtn"
+            Return rtn.ToString()
         End If
     End Function
 
@@ -441,7 +442,7 @@ Public Class CLS_DUN
         Dim start_ticks As Long = Now.Ticks
 
         While (My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(TargetIP, 500))
-            Shell(String.Format("DUN-Disc.bat"), AppWinStyle.Hide)
+            Shell(My.Application.Info.DirectoryPath & "\" & "DUN-Disc.bat", AppWinStyle.Hide)
             ' DoEvents keeps the form's message loop running while this loop waits.
             Application.DoEvents()
             ' One second is 10,000,000 ticks, so the default 30 s is 300,000,000 ticks.
@@ -476,10 +477,13 @@ Public Class CLS_DUN
     ''' <summary>
     ''' The timer is created stopped, and its callback ignores the state argument. Callbacks run on
     ''' thread-pool threads, so handlers of these events must marshal to the UI thread before
-    ''' touching controls. A pass can ping three times at up to 500 ms each, so passes may overlap.
+    ''' touching controls. A pass can ping three times at up to 500 ms each; a tick that comes while
+    ''' a pass still runs is skipped.
     ''' </summary>
     Private _timer As New System.Threading.Timer(AddressOf _check_local_IP_list, _timer, Timeout.Infinite, Timeout.Infinite)
+    Private ReadOnly _pass_lock As New Object
     Private Sub _check_local_IP_list(ByVal state As Object)
+        If Not Monitor.TryEnter(_pass_lock) Then Return
         Try
 
             ' The first answered ping while not Connected switches to Connected and keeps the
@@ -534,10 +538,13 @@ Public Class CLS_DUN
             ' Any exception in a pass, such as one from Ping, is logged, and the timer keeps
             ' running.
             WriteLog("Dial up han problem u should change your communication type mode")
+        Finally
+            Monitor.Exit(_pass_lock)
         End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
         MyBase.Finalize()
     End Sub
     ''' <summary>
