@@ -108,7 +108,7 @@ Public Class CLS_Windrose
         Dim extraPercLines As Single = PercentLines
 
         ' Calculate the frequencies for each wind speed range
-        Dim directionsSum = Enumerable.Range(0, 360 \ WidthAngle).Select(Function(i) New With {.The_Direction = i * WidthAngle, .Samples_Percent = WindDirs.Where(Function(angleNumber) (angleNumber + WidthAngle / 2) Mod 360 >= i * WidthAngle AndAlso (angleNumber + WidthAngle / 2) Mod 360 < (i + 1) * WidthAngle OrElse ((angleNumber + 1) * WidthAngle = 360 AndAlso angleNumber + WidthAngle / 2 = 360)).Count() / CDbl(WindDirs.Count), .Wind_Speeds = Divs.Skip(1).Select(Function(minSpeed, divIndex) WindSpds.Where(Function(windSpeed, windSpeedCounter) (WindDirs(windSpeedCounter) + WidthAngle / 2) Mod 360 >= i * WidthAngle AndAlso (WindDirs(windSpeedCounter) + WidthAngle / 2) Mod 360 < (i + 1) * WidthAngle OrElse ((i + 1) * WidthAngle = 360 AndAlso WindDirs(windSpeedCounter) + WidthAngle / 2 = 360)).Where(Function(windSpeed) windSpeed > Divs(divIndex) AndAlso windSpeed <= minSpeed OrElse windSpeed = 0 AndAlso minSpeed = 0).Count() / CDbl(WindDirs.Count))})
+        Dim directionsSum = Enumerable.Range(0, 360 \ WidthAngle).Select(Function(i) New With {.The_Direction = i * WidthAngle, .Samples_Percent = WindDirs.Where(Function(angleNumber) (angleNumber + WidthAngle / 2) Mod 360 >= i * WidthAngle AndAlso (angleNumber + WidthAngle / 2) Mod 360 < (i + 1) * WidthAngle OrElse ((angleNumber + 1) * WidthAngle = 360 AndAlso angleNumber + WidthAngle / 2 = 360)).Count() / CDbl(WindDirs.Count), .Wind_Speeds = Divs.Skip(1).Select(Function(minSpeed, divIndex) WindSpds.Where(Function(windSpeed, windSpeedCounter) (WindDirs(windSpeedCounter) + WidthAngle / 2) Mod 360 >= i * WidthAngle AndAlso (WindDirs(windSpeedCounter) + WidthAngle / 2) Mod 360 < (i + 1) * WidthAngle).Where(Function(windSpeed) windSpeed > Divs(divIndex) AndAlso windSpeed <= minSpeed OrElse windSpeed = 0 AndAlso minSpeed = 0).Count() / CDbl(WindDirs.Count))})
 
         ' Draw the image
         Dim windrose_diameter As Integer
@@ -143,9 +143,9 @@ Public Class CLS_Windrose
         Empty = 0
 
         ' Draw the percentile lines
-        Dim extraPercent As Integer = Math.Ceiling(Enumerable.Max(directionsSum, Function(directionsSum_) directionsSum_.Wind_Speeds.Skip(1).Sum() + Empty) * 100 / extraPercLines) * extraPercLines
+        Dim extraPercent As Integer = Math.Max(Math.Ceiling(Enumerable.Max(directionsSum, Function(directionsSum_) directionsSum_.Wind_Speeds.Skip(1).Sum() + Empty) * 100 / extraPercLines) * extraPercLines, extraPercLines)
         ' extraPercent is the largest non-calm share of any sector, in percent, rounded up to a
-        ' multiple of extraPercLines; for example, 13.7% becomes 14. Ring i is drawn at i /
+        ' multiple of extraPercLines and never below extraPercLines; for example, 13.7% becomes 14. Ring i is drawn at i /
         ' extraPercent of the outer ring.
         Dim penVisjuZilam_ As New Pen(Brushes.DimGray, 1)
         Dim brushDzeltenTumsha As New SolidBrush(Color.DimGray)
@@ -279,6 +279,13 @@ Public Class CLS_Windrose
         ' bound must be restored here, or later calls would bin speeds against it.
         Divs(Divs.Count - 1) = divs_
 
+        penVisjuZilam_.Dispose()
+        brushDzeltenTumsha.Dispose()
+        fon.Dispose()
+        fnt2.Dispose()
+        fnt.Dispose()
+        SelectedNamesFont.Dispose()
+        dzAlignment_.Dispose()
         gw.Dispose()
         Return bmp
     End Function
