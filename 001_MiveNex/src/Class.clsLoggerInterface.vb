@@ -60,6 +60,7 @@ Partial Public Class clsLoggerInterface
                         ' The last piece after the split is skipped. It is the text after the
                         ' final line break.
                         For J = 0 To pars.Count - 2
+                          Try
                             Tmp = pars(J)
                             If ColName_2 = "GPS.TXT" Then
                                 ' One pass of this only shortens runs of spaces, so field indices
@@ -72,8 +73,8 @@ Partial Public Class clsLoggerInterface
 
                             End If
                             ' A line shorter than 19 characters, or with an unparsable time,
-                            ' throws here. The error handler around the file then drops the rest
-                            ' of that file.
+                            ' throws here. The error handler around the line then skips that line
+                            ' only.
                             TMPTIME = CDate(Tmp.Substring(0, 19).Replace("T", " "))
 
                             ' Adjust the time deviation 
@@ -94,14 +95,13 @@ Partial Public Class clsLoggerInterface
                                 ' 10+15 and the time 8+17: two 25-character columns, the width
                                 ' every column in the row uses.
                                 TmpAllRes = TMPTIME.ToString("yyyy/MM/dd" & Space(15)) & TMPTIME.ToString("HH:mm:ss" & Space(17))
-                                Number_of_Read_Values += 1
                                 ' Columns follow the sensors of the first logger only. A sensor
                                 ' that doesn't match gets 25 blanks.
                                 For K As Integer = 0 To dataloggers(0).Sensors.Count - 1
                                     If dataloggers(0).Sensors.Item(K).Sensor_Name.ToUpper = ColName_1 Then
                                         If ColName_2 = ".HIS" Then
                                             ' A value longer than 25 characters makes Space throw,
-                                            ' and the rest of the file is dropped.
+                                            ' and that line is skipped.
                                             TmpAllRes &= Val(SnsParts(17)) & Space(25 - Len((Val(SnsParts(17))).ToString))
                                         ElseIf ColName_2 = ".HIW" Then
                                             TmpAllRes &= Val(SnsParts(9)) & Space(25 - Len((Val(SnsParts(9))).ToString)) & Val(SnsParts(8)) & Space(25 - Len((Val(SnsParts(8))).ToString))
@@ -119,11 +119,15 @@ Partial Public Class clsLoggerInterface
 
                                 Next
                                 Logs.Add(TmpAllRes)
+                                Number_of_Read_Values += 1
                             End If
+                          Catch ex_ln As Exception
+                            WriteLogs(ex_ln.Message)
+                          End Try
                         Next
 
                     Catch ex As Exception
-
+                        WriteLogs(ex.Message)
                     End Try
 
                 Else
@@ -151,8 +155,10 @@ Partial Public Class clsLoggerInterface
             Dim TMPTIME As DateTime
             Dim Data As Single
             Dim MinTune As Long
+            Dim FileStart As Long
             For I = 0 To files.Count - 1
                 If files(I).ToUpper Like "*OCEANOR-????????????.TXT" Then
+                    FileStart = ReadCounter
                     Try
                         Str1 = New StreamReader(files(I))
                         TMPRes = Str1.ReadToEnd()
@@ -204,16 +210,18 @@ Partial Public Class clsLoggerInterface
                     Catch ex_fl As Exception
                         WriteLogs("3422:" & ex_fl.Message)
                     End Try
-                End If
 
-                Try
                     ' Renaming to .READ stops the file matching the pattern on later calls. This
-                    ' runs for every file in the folder, matched or not, and the new name is the
+                    ' runs only for a matched file that gave rows, and the new name is the
                     ' upper-cased path.
-                    Rename(files(I), files(I).ToUpper.Replace(".TXT", ".READ"))
-                Catch ex As Exception
-                    WriteLogs("3423:" & ex.Message)
-                End Try
+                    If ReadCounter > FileStart Then
+                        Try
+                            Rename(files(I), files(I).ToUpper.Replace(".TXT", ".READ"))
+                        Catch ex As Exception
+                            WriteLogs("3423:" & ex.Message)
+                        End Try
+                    End If
+                End If
             Next
 
             Return ReadCounter
