@@ -11,13 +11,13 @@ Partial Public Class clsLoggerInterface
                 System.Windows.Forms.Application.DoEvents()
             Loop
             busy_logfile = True
-            dirpath = Format(Now, "yyyyMMdd")
-            ' LoggingPath is joined directly to the folder name, so it must end with a path
-            ' separator.
-            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath) Then
-                System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath)
-            End If
             Try
+                dirpath = Format(Now, "yyyyMMdd")
+                ' LoggingPath is joined directly to the folder name, so it must end with a path
+                ' separator.
+                If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath) Then
+                    System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath)
+                End If
                 Dim flog As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath & "\AWS_Main_Service_Port_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 flog.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 flog.Close()
@@ -44,11 +44,11 @@ Partial Public Class clsLoggerInterface
                 System.Windows.Forms.Application.DoEvents()
             Loop
             busy_logfile = True
-            dirpath = Format(Now, "yyyyMMdd")
-            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath) Then
-                System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath)
-            End If
             Try
+                dirpath = Format(Now, "yyyyMMdd")
+                If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath) Then
+                    System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath)
+                End If
                 Dim flog As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath & "\AWS_Main_Service_Port_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 If ShowDatetime Then
                     flog.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
