@@ -118,11 +118,12 @@ Partial Public Class frmClimat
 
                         ' Takes characters 3 and 4 of the third group on the second line; for a
                         ' group "12345" this gives "34". If the text is too short, message _0034
-                        ' is shown and saving still continues.
+                        ' is shown and the text report is not stored.
                         id_iko = Mid(array_groups(2), 3, 2)
 
                     Catch ex As Exception
                         MsgBox(GetMsgByCode_Lang("_0034", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+                        Throw
                     End Try
 
                     Dim snd_word As String
@@ -174,6 +175,7 @@ Partial Public Class frmClimat
                         End If
 
                     Else
+                        idclimat = stWmocode & "06" & Format(Now, "yyyyMMdd" & id_iko & "00")
                         flag_unam = DatabaseLayer.tblReports_Insert(stWmocode, Format(Now, "yyyyMMdd" & id_iko & "00"), "CLIMAT", id_icao, strData1, System.DateTime.Now, False, False, snd_word, False, "NO Error")
                         If flag_unam = 2 Then
                             If Trim(txtClimat.Text) = "" Then
@@ -238,7 +240,7 @@ Partial Public Class frmClimat
                     WriteLog("Climat bufr: ")
                 ElseIf id_bufr = 3 Then
                     minute = Format(System.DateTime.Now().Minute, "00")
-                    DatabaseLayer.tblReports_Update_BUFR(stWmocode, Format(Now, "yyyyMMddHH") & minute, "CLIMAT_BUFR", id_icao, bufrmsg.ToFullReport(stIKoCode, 1), System.DateTime.Now, True, False, snd_word, False, "NO Error")
+                    DatabaseLayer.tblReports_Update_BUFR(stWmocode, Format(Now, "yyyyMMddHH01"), "CLIMAT_BUFR", id_icao, bufrmsg.ToFullReport(stIKoCode, 1), System.DateTime.Now, True, False, snd_word, False, "NO Error")
                     WriteLog(GetMsgByCode_Lang("_0041", GetRegKey("Software\Lordabex\AWS\Config", "language")))
                 Else
                     WriteLog(GetMsgByCode_Lang("_0047", GetRegKey("Software\Lordabex\AWS\Config", "language")))
