@@ -43,11 +43,12 @@ Partial Public Class frmMainSonati
                 ' Starts at 1 rather than 0 because Arr(0) is the empty text before the first
                 ' space.
                 For i As Integer = 1 To Arr.Count - 1
-                    ' A 7 group only counts once a 5 or 6 group has been seen. This skips earlier
-                    ' groups that start with 7, such as a cloud-cover-and-wind group with 7 oktas.
+                    ' A 7 group only counts after the cloud-cover-and-wind group in Arr(2), or once a
+                    ' 5 or 6 group has been seen. This skips earlier groups that start with 7, such
+                    ' as a cloud-cover-and-wind group with 7 oktas.
                     If Mid(Arr(i), 1, 1) = "5" Or Mid(Arr(i), 1, 1) = "6" Then
                         IsFirst = True
-                    ElseIf Mid(Arr(i), 1, 1) = "7" And IsFirst Then
+                    ElseIf Mid(Arr(i), 1, 1) = "7" And (IsFirst Or i > 2) Then
                         ' If more than one such group follows, the last one wins. Characters 2 and
                         ' 3 are the ww digits.
                         str444 = Mid(Arr(i), 2, 2)
