@@ -296,16 +296,16 @@ Partial Module MDL_Assign
 
         End Try
         Try
-            ' The speed textbox is written to the knots element as typed, with no unit conversion
+            ' The speed textbox is written to the m/s element as typed, with no unit conversion
             ' in this method.
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_speed___knots_____see_Note_5___307051_307045_011084, mdlConfig.MetarFrmptr.txtWindSpeed_mps.Text, 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_speed___m_or_s_____see_Note_5___307051_307045_011002, mdlConfig.MetarFrmptr.txtWindSpeed_mps.Text, 1)
         Catch ex As Exception
             WriteLog("bufr Metar 21 " & ex.Message)
         End Try
 
         '22
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_speed___m_or_s_____see_Note_5___307051_307045_011002, , 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Wind_speed___knots_____see_Note_5___307051_307045_011084, , 1)
         Catch ex As Exception
             WriteLog("bufr Metar 22 " & ex.Message)
         End Try
@@ -338,17 +338,27 @@ Partial Module MDL_Assign
             If mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Enabled Then
                 ' Gust limits are not looked up again. tblminmax still holds the "wind speed" row
                 ' loaded for step 21, so that step must keep running first. If that lookup failed,
-                ' tblminmax has no rows and Rows(0) throws. The catch then skips both this mymetar
-                ' call and the BUFR gust element below it.
+                ' tblminmax has no rows and Rows(0) throws. The catch then retries with 0 to 60.
                 Call mymetar.SetParameter(cMETAR.Parameters.GustyWindSpeed_mps, mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Text, tblminmax.Rows(0).Item("MonthlySensormin"), tblminmax.Rows(0).Item("MonthlySensormax"))
             End If
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Maximum_wind_speed___gusts_____knots_____see_Note_6___307051_307045_011086, mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Text, 1)
+        Catch ex As Exception
+            WriteLog("bufr Metar 25 " & ex.Message)
+            Try
+                If mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Enabled Then
+                    Call mymetar.SetParameter(cMETAR.Parameters.GustyWindSpeed_mps, mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Text, 0, 60)
+                End If
+            Catch ex2 As Exception
+
+            End Try
+        End Try
+        Try
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Maximum_wind_speed___gusts_____knots_____see_Note_6___307051_307045_011086, , 1)
         Catch ex As Exception
             WriteLog("bufr Metar 25 " & ex.Message)
         End Try
         '26
         Try
-            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Maximum_wind_speed___gusts_____m_or_s_____see_Note_6___307051_307045_011041, , 1)
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_METAR_BUFR.Parameters.Maximum_wind_speed___gusts_____m_or_s_____see_Note_6___307051_307045_011041, mdlConfig.MetarFrmptr.txtGustWindSpeed_mps.Text, 1)
         Catch ex As Exception
             WriteLog("bufr Metar 26 " & ex.Message)
         End Try
@@ -717,6 +727,10 @@ Partial Module MDL_Assign
             If mdlConfig.MetarFrmptr.txtSeaTemp.Enabled Then
                 Call mymetar.SetParameter(cMETAR.Parameters.SeaTemperature, mdlConfig.MetarFrmptr.txtSeaTemp.Text)
             End If
+        Catch ex As Exception
+            WriteLog(" Metar txtSeaTemp " & ex.Message)
+        End Try
+        Try
             ' Sea state is stored only for index 1 or above, shifted down by one, so index 1
             ' stores 0.
             If mdlConfig.MetarFrmptr.comboSeaState.Enabled AndAlso mdlConfig.MetarFrmptr.comboSeaState.SelectedIndex >= 1 Then
@@ -724,7 +738,7 @@ Partial Module MDL_Assign
             End If
 
         Catch ex As Exception
-
+            WriteLog(" Metar comboSeaState " & ex.Message)
         End Try
 
 

@@ -42,6 +42,8 @@ Public Class MetarTests
                 Assert.Contains(New KeyValuePair(Of String, String)("altimeterSettingQnh", "101500"), decoded)
                 Assert.Contains(New KeyValuePair(Of String, String)("prevailingHorizontalVisibility", "8000"), decoded)
                 Assert.Contains(New KeyValuePair(Of String, String)("windDirection", "270"), decoded)
+                ' The speed in m/s goes into the m/s element (third after km/h and knots).
+                Assert.Equal({"null", "null", "5"}, decoded.Where(Function(k) k.Key = "windSpeed").Take(3).Select(Function(k) k.Value).ToArray())
                 Assert.True(Station.TurnsGreen(S, CType(Station.Part(f, "lblstatus"), Label)), "status label not green")
             Finally
                 f.Close()
