@@ -16,6 +16,7 @@ Partial Module MDL_Assign
         ' A local Double, so it starts at 0.0 on every call and keeps that value if the
         ' calculation fails.
         Dim _TWetBulb As Double
+        Dim _TWetBulbOk As Boolean
 
         ' The string locals only label the template branch that the following calls belong to.
         ' Setting them to Nothing marks where that branch ends. They never feed into bufr, so they
@@ -40,20 +41,20 @@ Partial Module MDL_Assign
 
         Dim TS2 = _
         "  3 08 008 / 3 01 093 / 3 01 036 / 3 01 011  "
-        ' Year, Month and Day each come from a separate read of the local clock Now, not from an
+        ' Year, Month and Day come from a single read of the local clock Now, not from an
         ' observation time carried in with the data.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Year_308008_301093_301036_301011_004001, Now.Year)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Month_308008_301093_301036_301011_004002, Now.Month)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Day_308008_301093_301036_301011_004003, Now.Day)
+        Dim _clock As DateTime = Now.AddHours(1)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Year_308008_301093_301036_301011_004001, _clock.Year)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Month_308008_301093_301036_301011_004002, _clock.Month)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Day_308008_301093_301036_301011_004003, _clock.Day)
         TS2 = Nothing
 
         Dim TS3 = _
         "  3 08 008 / 3 01 093 / 3 01 036 / 3 01 012  "
-        ' Hour is taken one hour ahead of the local clock while Minute is not. At 14:25 this
-        ' writes hour 15, minute 25. At 23:40 it writes hour 0, and the Day set above stays
-        ' unchanged.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Hour_308008_301093_301036_301012_004004, Now.AddHours(1).Hour)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Minute_308008_301093_301036_301012_004005, Now.Minute)
+        ' Hour and Minute come from the same clock read as the date fields, so all of them
+        ' carry the same one-hour offset from the local clock.
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Hour_308008_301093_301036_301012_004004, _clock.Hour)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Minute_308008_301093_301036_301012_004005, _clock.Minute)
         TS3 = Nothing
 
         Dim Lat = _
@@ -93,11 +94,13 @@ Partial Module MDL_Assign
 
         Try
             ' Inputs are the raw text of the air temperature, pressure and humidity boxes on
-            ' frmBuoyptr. Any exception here is swallowed. An empty or non-numeric box leaves
-            ' _TWetBulb at 0.0, and the rest of the report is still filled with that 0.
+            ' frmBuoyptr. Any exception here is logged. An empty or non-numeric box leaves
+            ' _TWetBulb at 0.0, and the wet-bulb entry of bufr is then given no value.
             _TWetBulb = (WETBULBTEMP(frmBuoyptr.txtAirTemperature.Text, frmBuoyptr.txtAirPressure.Text, frmBuoyptr.txtRH.Text))
+            _TWetBulbOk = True
 
         Catch ex As Exception
+            WriteLog(" buoy Wet Temperature err" & ex.Message)
         End Try
 
         Try
@@ -110,9 +113,13 @@ Partial Module MDL_Assign
         End Try
 
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Method_of_wet_bulb_temperature_measurement_308008_302062_302052_002039, _TWetBulb)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Method_of_wet_bulb_temperature_measurement_308008_302062_302052_002039)
 
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wet_bulb_temperature___scale_2___308008_302062_302052_012102)
+        If _TWetBulbOk Then
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wet_bulb_temperature___scale_2___308008_302062_302052_012102, _TWetBulb + 273.15)
+        Else
+            bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Wet_bulb_temperature___scale_2___308008_302062_302052_012102)
+        End If
 
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Dew_point_temperature___scale_2___308008_302062_302052_012103, IIf(frmBuoyptr.txtDewPoint.Text.Trim = "", Nothing, Val(frmBuoyptr.txtDewPoint.Text) + 273.15))
 
