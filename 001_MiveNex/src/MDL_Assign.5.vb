@@ -56,21 +56,21 @@ Partial Module MDL_Assign
         Dim t005 As String = "  3 07 073 / 3 07 071 / 3 01 090 / 3 01 011  "
         'Year, month, day
         bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Year_307073_307071_301090_301011_004001, Now.AddMonths(-1).Year, 1, True)
-        ' The year above and this month both come from Now.AddMonths(-1), so the report covers the
-        ' previous calendar month. A run in month 1 therefore gives month 12 and the year before,
-        ' and a run in month 7 gives month 6 of the same year.
+        ' The year above, this month and the day below all come from Now.AddMonths(-1), so the
+        ' report covers the previous calendar month. A run in month 1 therefore gives month 12 and
+        ' the year before, and a run on 31 March gives 28 or 29 February.
         bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Month_307073_307071_301090_301011_004002, Now.AddMonths(-1).Month, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Day_307073_307071_301090_301011_004003, Now.Day, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Day_307073_307071_301090_301011_004003, Now.AddMonths(-1).Day, 1, True)
         t005 = Nothing
 
         'Synoptic climat data section: time
         Dim t006 As String = "  3 07 073 / 3 07 071 / 3 01 090 / 3 01 012  "
-        ' Now reads the local machine clock, so the hour and minute here are local clock values
-        ' taken at the moment of the run. They are not converted in this method.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Hour_307073_307071_301090_301012_004004, Now.Hour, 1, True)
-        ' The minute is read from a separate call to Now, apart from the hour above. Both are
-        ' integers taken straight from the clock.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Minute_307073_307071_301090_301012_004005, Now.Minute, 1, True)
+        ' DateTime.UtcNow reads the machine clock in UTC, so the hour and minute here are UTC
+        ' values taken at the moment of the run.
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Hour_307073_307071_301090_301012_004004, DateTime.UtcNow.Hour, 1, True)
+        ' The minute is read from a separate call to DateTime.UtcNow, apart from the hour above.
+        ' Both are integers taken straight from the clock.
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_CLIMAT_BUFR.Parameters.Minute_307073_307071_301090_301012_004005, DateTime.UtcNow.Minute, 1, True)
         t006 = Nothing
 
         'Synoptic climat data section: Geographical location
