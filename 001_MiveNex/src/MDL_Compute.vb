@@ -117,7 +117,7 @@ Module MDL_Compute
 
             Dim Lat As Double = Latitude_to_decimal(Lat_degrees, Lat_Minutes, Lat_Seconds)
             ' At 45° the cosine term is zero, giving 9.80616.
-            Gravity = 9.80616 * (1 - 0.00263373 * Cos(2 * Lat * PI / 180) + 0.0000059 * Cos(2 * Lat * PI / 180) ^ 2)
+            Gravity = 9.80616 * (1 - 0.0026373 * Cos(2 * Lat * PI / 180) + 0.0000059 * Cos(2 * Lat * PI / 180) ^ 2)
         End Function
 
         ''' <summary>
@@ -126,7 +126,7 @@ Module MDL_Compute
         ''' </summary>
         Public Shared Function Gravity(Latitude_DD_MMSS As Double) As Double
             'Gravity
-            Return Gravity(CInt(Truncate(Latitude_DD_MMSS)), CInt(100 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS))), CInt(10000 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS)) Mod 100))
+            Return Gravity(CInt(Truncate(Latitude_DD_MMSS)), CInt(10000 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS))) \ 100, CInt(10000 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS)) Mod 100))
 
         End Function
 
@@ -143,7 +143,7 @@ Module MDL_Compute
             Dim humidity_correction As Double = -read_pressure * (alpha - beta) * assigned_temperature / (1 + alpha * assigned_temperature) - 1.333224 * k_over_m * (alpha - 3 * gamma) * assigned_temperature
 
             Dim lat_degrees As Double = Truncate(latitude)
-            Dim lat_minutes As Double = Abs(latitude - lat_degrees)
+            Dim lat_minutes As Double = CInt(10000 * Abs(latitude - lat_degrees)) \ 100
             Dim lat_radians As Double = CLS_Compute.Latitude_to_decimal(CInt(lat_degrees), CInt(lat_minutes)) * PI / 180
             Dim g_latitude_correction As Double = (0.99995003390556408 * (1 - 0.0026373 * Cos(2 * lat_radians) + 0.0000059 * Cos(2 * lat_radians) * Cos(2 * lat_radians)) - 1) * read_pressure
             Dim g_height_correction As Double = -0.0000002007 * station_height * read_pressure
@@ -165,7 +165,7 @@ Module MDL_Compute
             Dim T0 As Double = 288.15 '[K]
 
             Dim Lat_degree As Double = Truncate(Latitude)
-            Dim Lat_minutes As Double = Abs(Latitude - Lat_degree)
+            Dim Lat_minutes As Double = CInt(10000 * Abs(Latitude - Lat_degree)) \ 100
             g0 = CDbl(Gravity(CInt(Lat_degree), CInt(Lat_minutes)))
             Dim M0 As Double = 0.0289644 '[kg/mol]
             Dim R As Double = 8.31447 '[J/(K.mol)]
