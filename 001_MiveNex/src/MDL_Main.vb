@@ -281,10 +281,10 @@ Module MDL_Main
                 End If
             Next
 
-            Dim search_text As String = text
+            Dim search_text As String = text.Replace("[", "[[]")
 
-            ' The typed text is used as a Like pattern, so "*", "?", "#" and "[" in it act as
-            ' wildcards. Empty text matches every literal.
+            ' The typed text is used as a Like pattern, so "*", "?" and "#" in it act as
+            ' wildcards; "[" is matched literally. Empty text matches every literal.
             match_count = _
                      literals.Where( _
                              Function(s As String) s.ToLower Like "*" & search_text.ToLower & "*" _
