@@ -12,7 +12,7 @@ Partial Public Class MetarFrm
     ''' </summary>
     Private Sub _calc(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRH.TextChanged, txtAssignetTemp.TextChanged, txtWetTemperature.TextChanged, txtReadPressure.TextChanged, txtQFE.TextChanged, txtAirTemp.TextChanged
 
-        Dim run_ As Boolean = False
+        Static run_ As Boolean = False
 
         Try
 
@@ -205,9 +205,7 @@ Partial Public Class MetarFrm
             ' decimal, or two for vapour pressure and inches.
             DEWPOINT_OLD = MyMath.round(DewPoint, 1, CType(2, MidpointRounding))
 
-            If AIRTEMP_OLD <> -9999 Then
-                AIRTEMP_OLD = MyMath.round(AirTemp, 1, CType(2, MidpointRounding))
-            End If
+            AIRTEMP_OLD = MyMath.round(AirTemp, 1, CType(2, MidpointRounding))
 
             QFE_OLD = MyMath.round(QFE, 1, CType(2, MidpointRounding))
             RH_OLD = MyMath.round(RH, 1, CType(2, MidpointRounding))
@@ -218,19 +216,13 @@ Partial Public Class MetarFrm
 
             WETTEMPERATURE_OLD = MyMath.round(WetTemperature, 1, CType(2, MidpointRounding))
 
-            If QHeight_OLD <> -9999 Then
-                QHeight_OLD = MyMath.round(QHeight, 2, CType(2, MidpointRounding))
-            End If
+            QHeight_OLD = MyMath.round(QHeight, 2, CType(2, MidpointRounding))
 
             VAPORPRESSURE_OLD = MyMath.round(VAPORPRESSURE, 2, CType(2, MidpointRounding))
 
-            If READPRESSURE_OLD <> -9999 Then
-                READPRESSURE_OLD = MyMath.round(READPRESSURE, 1, CType(2, MidpointRounding))
-            End If
+            READPRESSURE_OLD = MyMath.round(READPRESSURE, 1, CType(2, MidpointRounding))
 
-            If ASSIGNETTEMP_OLD <> -9999 Then
-                ASSIGNETTEMP_OLD = MyMath.round(ASSIGNETTEMP, 1, CType(2, MidpointRounding))
-            End If
+            ASSIGNETTEMP_OLD = MyMath.round(ASSIGNETTEMP, 1, CType(2, MidpointRounding))
 
             QNH_OLD = MyMath.round(QNH, 1, CType(2, MidpointRounding))
             QNH_inch_OLD = MyMath.round(QNH_inch, 2, CType(2, MidpointRounding))
@@ -276,6 +268,7 @@ Partial Public Class MetarFrm
             run_ = False
 
         Catch ex As Exception
+            run_ = False
 
         End Try
 
