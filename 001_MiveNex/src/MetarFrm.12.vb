@@ -189,13 +189,13 @@ Partial Public Class MetarFrm
                 ' before anything is saved.
                 _ID = tblSensors_Main_Refff.Rows(0).Item("StationID").ToString()
                 Dim ff As Integer = DatabaseLayer.tblReports_Insert_Bufr(stWmocode, DateStr, "METAR_BUFR", _ID,
-                            _bufrMetar.ToFullReport(stWmocode, radioSpeci.Checked, 1), Date.Now, True, False, username,
+                            _bufrMetar.ToFullReport(stIKoCode, radioSpeci.Checked, 1), Date.Now, True, False, username,
                             False, "NO Error")
                 If ff = 2 Then
                     WriteLog("metar bufr: ")
                 ElseIf ff = 3 Then
                     DatabaseLayer.tblReports_Update_BUFR(stWmocode, DateStr, "METAR_BUFR", _ID,
-                            _bufrMetar.ToFullReport(stWmocode, radioSpeci.Checked, 1), Date.Now, True, False, username,
+                            _bufrMetar.ToFullReport(stIKoCode, radioSpeci.Checked, 1), Date.Now, True, False, username,
                             False, "NO Error")
                     WriteLog(GetMsgByCode_Lang("_0037", GetRegKey("Software\Lordabex\AWS\Config", "language")))
                 Else

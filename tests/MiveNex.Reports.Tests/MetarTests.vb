@@ -37,6 +37,7 @@ Public Class MetarTests
                 Assert.StartsWith("4075402", row("ReportID").ToString)
                 Dim bufr As DataRow = S.Report("METAR_BUFR")
                 Assert.True(bufr IsNot Nothing, S.Logs())
+                Assert.Contains(" OIII ", System.Text.Encoding.ASCII.GetString(CType(bufr("BufrContent"), Byte())))
                 Dim decoded = Station.Decode(CType(bufr("BufrContent"), Byte()))
                 Assert.Contains(New KeyValuePair(Of String, String)("temperature", "15"), decoded)
                 Assert.Contains(New KeyValuePair(Of String, String)("altimeterSettingQnh", "101500"), decoded)
