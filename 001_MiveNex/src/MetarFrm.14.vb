@@ -115,16 +115,16 @@ Partial Public Class MetarFrm
             txtDewPoint.Text = Math.Round(CSng(tblValue.Rows(0)("SensorValue")), 2)
             WriteLog(" MetarDewPoint :" & tblValue.Rows(0)("SensorValue"))
         Catch ex As Exception
-            ' The fallback runs only when the message contains this English text, which the
-            ' DataRow indexer raises when the Dewpoint table is empty. Any other failure skips the
+            ' The fallback runs only for the IndexOutOfRangeException, which the rows
+            ' indexer raises when the Dewpoint table is empty. Any other failure skips the
             ' fallback and leaves the field as it was.
-            bln = ex.Message.Contains("There is no row at position 0")
+            bln = TypeOf ex Is IndexOutOfRangeException
             If bln Then
                 Try
                     DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueRH, stWmocode, "rel. Humidity")
                     DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
                 Catch ex2 As Exception
-                    WriteLog("rel. Humidity& Temp :" & ex.Message)
+                    WriteLog("rel. Humidity& Temp :" & ex2.Message)
                 End Try
                 WriteLog("rel. Humidity& Temp cont :" & tblValueRH.Rows.Count & tblValueT.Rows.Count)
                 ' Or evaluates both counts. If either table is empty the dew point is left blank
@@ -136,7 +136,7 @@ Partial Public Class MetarFrm
                         txtDewPoint.Text = ""
                         WriteLog(" MetarDewPoint1 :" & tblValue.Rows(0)("SensorValue"))
                     Catch ex2 As Exception
-                        WriteLog("MetarDewPoint2 :" & ex.Message)
+                        WriteLog("MetarDewPoint2 :" & ex2.Message)
                     End Try
                 Else
                     Try
@@ -147,9 +147,9 @@ Partial Public Class MetarFrm
                         txtDewPoint.Text = Math.Round(CSng(DEWPOINT(tblValueT.Rows(0)("SensorValue"),
                         VAPORPRESSURE(tblValueT.Rows(0)("SensorValue"),
                                       tblValueRH.Rows(0)("SensorValue")))), 2)
-                        WriteLog(" MetarDewPoint3 :" & tblValue.Rows(0)("SensorValue"))
+                        WriteLog(" MetarDewPoint3 :" & txtDewPoint.Text)
                     Catch ex2 As Exception
-                        WriteLog("MetarDewPoint4 :" & ex.Message)
+                        WriteLog("MetarDewPoint4 :" & ex2.Message)
                     End Try
                 End If
             End If
