@@ -306,6 +306,7 @@ Partial Public Class MetarFrm
             ' Skip(1) drops the code, so grid row i - 1 shows list row i.
             _g.Rows.Add(_lookups(lookup_name)(i) _
                         .Skip(1).ToArray)
+            _g.Rows(i - 1).Tag = i
             ' Odd i means grid rows 0, 2, 4 and so on get shaded.
             If i Mod 2 <> 0 Then
                 _g.Rows(i - 1).DefaultCellStyle _
@@ -330,9 +331,9 @@ Partial Public Class MetarFrm
         If _form.ShowDialog = _
             Windows.Forms.DialogResult.OK Then
             If _g.SelectedRows.Count > 0 Then
-                ' The +1 steps past the header row back to the list index.
+                ' The row's Tag holds its list index, which stays valid after a column sort.
                 _R = _lookups(lookup_name) _
-                        (_g.SelectedRows(0).Index + 1)(0)
+                        (CInt(_g.SelectedRows(0).Tag))(0)
             End If
         End If
 
@@ -353,7 +354,9 @@ Partial Public Class MetarFrm
         _cancel.Dispose()
         _ok.Dispose()
         _g.Dispose()
+        Dim _font As Drawing.Font = _form.Font
         _form.Dispose()
+        _font.Dispose()
 
         Return _R
 
