@@ -162,8 +162,8 @@ Partial Public Class MetarFrm
           Me.comboVisibilityDirection.SelectedIndex = 0
           Me.comboGustWindSpeedUnit.SelectedIndex() = 0
           Me.comboWindSpeedUnit.SelectedIndex() = 0
-        Catch
-
+        Catch ex As Exception
+          mduMain.WriteLog("MetarFrm_Load lookups err" & ex.Message)
         End Try
 
         Try
@@ -204,7 +204,7 @@ Partial Public Class MetarFrm
               DatabaseLayer.InserttblDailyFirstTime(stWmocode, Now.Date)
             End If
           Catch ex As Exception
-
+            mduMain.WriteLog("InserttblDailyFirstTime err" & ex.Message)
           End Try
         Else
           btnRefresh.Enabled = True
