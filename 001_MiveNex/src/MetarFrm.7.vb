@@ -107,11 +107,13 @@ Partial Public Class MetarFrm
 
         End Try
         Dim _cc As String = Nothing
-        ' If this fails, _cc stays Nothing and the header steps below still run.
+        ' If this fails, the error is shown and no bulletin is built.
         Try
             _cc = mymetar.GenerateReport(0)
         Catch ex As Exception
+            MsgBox(ex.Message)
             MetarFrmptr.btnReport.Enabled = True
+            Exit Sub
         End Try
 
         If radioMetar.Checked = True Then
