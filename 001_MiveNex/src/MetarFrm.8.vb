@@ -256,15 +256,15 @@ Partial Public Class MetarFrm
 
         Try
             ' Writing "9999" raises txtHVisibility_TextChanged, which keeps this box ticked and
-            ' vertical visibility off. Unticking, including by that handler, empties the
-            ' visibility box.
+            ' vertical visibility off. Unticking empties the visibility box only while it still
+            ' holds that "9999".
             If chkOver10k.Checked Then
                 Vis = "9999"
                 txtHVisibility.Text = "9999"
                 txtVVisibility.Enabled = False
             Else
                 Vis = ""
-                txtHVisibility.Text = ""
+                If txtHVisibility.Text.Trim = "9999" Then txtHVisibility.Text = ""
             End If
         Catch ex As Exception
 
@@ -390,7 +390,7 @@ Partial Public Class MetarFrm
             comboGustWindSpeedUnit.SelectedIndex = 0
             comboWindSpeedUnit.SelectedIndex = 0
         Catch ex As Exception
-
+            WriteLog("Refresh: " & ex.Message)
         End Try
 
         Try
