@@ -258,24 +258,26 @@ Partial Public Class MetarFrm
                         Dim time As String = (Mid$(Header(2), 3, 2))
 
                         ' After minute 45 the hour is rounded up to the next one, so 14:50 gives
-                        ' "15". The date part still comes from Now. This replaces the hour read
-                        ' from the header above.
-                        If Now.Minute > 45 Then
-                            Dim Curtime As Date = Now.AddHours(1)
+                        ' "15". The date part comes from the same rounded time. This replaces the
+                        ' hour read from the header above.
+                        Dim RepTime As Date = Now
+                        If RepTime.Minute > 45 Then
+                            Dim Curtime As Date = RepTime.AddHours(1)
                             time = Curtime.Hour
+                            RepTime = Curtime
                         Else
-                            Dim Curtime As Date = Now
+                            Dim Curtime As Date = RepTime
                             time = Curtime.Hour
                         End If
 
                         If chkCOR.Checked Then
                             ' time holds an hour number such as 9. CInt and "00" pad it to "09"
                             ' before it goes into the pattern as literal digits.
-                            wmono = Format(Now(), "yyyyMMdd" + Format(CInt(time), "00") + CorS)
+                            wmono = Format(RepTime, "yyyyMMdd" + Format(CInt(time), "00") + CorS)
 
                             idSpeci = CStr(stWmocode) + "04" + wmono
                         Else
-                            wmono = Format(Now(), "yyyyMMdd" + Format(CInt(time), "00") + CorS)
+                            wmono = Format(RepTime, "yyyyMMdd" + Format(CInt(time), "00") + CorS)
                             idSpeci = CStr(stWmocode) + "04" + wmono
                         End If
 
@@ -368,19 +370,21 @@ Partial Public Class MetarFrm
 
                         Dim time As String = (Mid$(Header(2), 3, 2))
 
-                        If Now.Minute > 45 Then
-                            Dim Curtime As Date = Now.AddHours(1)
+                        Dim RepTime As Date = Now
+                        If RepTime.Minute > 45 Then
+                            Dim Curtime As Date = RepTime.AddHours(1)
                             time = Curtime.Hour
+                            RepTime = Curtime
                         Else
-                            Dim Curtime As Date = Now
+                            Dim Curtime As Date = RepTime
                             time = Curtime.Hour
                         End If
                         If chkCOR.Checked Then
-                            wmono = Format(Now(), "yyyyMMdd" + Format(CInt(time), "00") + CorS)
+                            wmono = Format(RepTime, "yyyyMMdd" + Format(CInt(time), "00") + CorS)
 
                             idMetarHalf = CStr(stWmocode) + "03" + wmono
                         Else
-                            wmono = Format(Now(), "yyyyMMdd" + Format(CInt(time), "00") + CorS)
+                            wmono = Format(RepTime, "yyyyMMdd" + Format(CInt(time), "00") + CorS)
 
                             idMetarHalf = CStr(stWmocode) + "03" + wmono
                         End If
@@ -490,11 +494,11 @@ Partial Public Class MetarFrm
                 If mdlConfig.MetarFrmptr.CmbVisibility.SelectedItem = "m" Then
                 ElseIf mdlConfig.MetarFrmptr.CmbVisibility.SelectedItem = "Km" Then
                     ' Kilometres are stored as metres: "1.5" Km becomes 1500. If the conversion
-                    ' fails, V keeps the raw trimmed text, and that text is written below.
+                    ' fails, V is cleared, and nothing is written below.
                     V = CDbl(V) * 1000
                 End If
             Catch ee As Exception
-
+                V = ""
             End Try
 
 
