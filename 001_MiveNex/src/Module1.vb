@@ -31,6 +31,7 @@ Module Module1
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             ' Both a missing value and a missing key give 0.
             lngTemp = Val(Key.GetValue("DataEncode", "0"))
+            Key.Close()
             ans = lngTemp
         Catch
             Return 0
@@ -45,10 +46,11 @@ Module Module1
             Dim Key As RegistryKey
             Dim lngTemp As Long
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
-            ' A missing value gives "5", but a missing key gives "9600" from the Catch, so callers
-            ' can receive either form. The parsed number is turned back into text, so a stored
+            ' A missing value and a missing key both give "9600". The parsed number is turned
+            ' back into text, so a stored
             ' "9600 baud" returns "9600".
-            lngTemp = Val(Key.GetValue("BaudRate", "5"))
+            lngTemp = Val(Key.GetValue("BaudRate", "9600"))
+            Key.Close()
             ans = lngTemp
         Catch
             ans = "9600"
@@ -67,6 +69,7 @@ Module Module1
             ' The value is not range-checked, so any stored number is returned unchanged. A
             ' missing value or key gives 3.
             lngTemp = Val(Key.GetValue("DataBits", "3"))
+            Key.Close()
             ans = lngTemp
         Catch
             Return 3
@@ -82,6 +85,7 @@ Module Module1
             Dim lngTemp As Long
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             lngTemp = Val(Key.GetValue("StopBits", "1"))
+            Key.Close()
             ans = lngTemp
         Catch
             ' Val("1") is 1, the same as the registry default.
@@ -99,6 +103,7 @@ Module Module1
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             ' The value is not range-checked. A missing value and a missing key both give 2.
             lngTemp = Val(Key.GetValue("Parity", "2"))
+            Key.Close()
             ans = lngTemp
         Catch
             Return 2
@@ -117,6 +122,7 @@ Module Module1
         Try
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             lngTemp = Val(Key.GetValue("HandShaking", "0"))
+            Key.Close()
             ans = lngTemp
             ' Only 0 to 3 pass through unchanged. Any other number, including a negative one,
             ' returns 0 with "None". strRes is set on every path, including a read failure.
@@ -149,6 +155,7 @@ Module Module1
         Try
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             lngTemp = Val(Key.GetValue("RTS", "1"))
+            Key.Close()
             ans = lngTemp
             ' Only 0 and 1 pass through unchanged. Any other number and any read failure give 1
             ' with "RTS Disable", the opposite default from DTR.
@@ -176,6 +183,7 @@ Module Module1
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             ' Returns "" when the key or the value is missing.
             ans = Key.GetValue("ServerNUM", "")
+            Key.Close()
         Catch ex As Exception
             ans = ""
         End Try
@@ -189,6 +197,7 @@ Module Module1
             ' Returns "" when no port is configured or the key is missing, so callers must check
             ' for the empty string before opening a port.
             ans = Key.GetValue("Port", "")
+            Key.Close()
         Catch ex As Exception
 
             ans = ""
@@ -205,6 +214,7 @@ Module Module1
         Try
             Key = Registry.LocalMachine.OpenSubKey("Software\Lordabex\AWS\Config\GSM")
             lngTemp = Val(Key.GetValue("DTR", "0"))
+            Key.Close()
             ans = lngTemp
             ' Only 0 and 1 pass through unchanged. Any other number and any read failure give 0
             ' with "DTR Enable".
