@@ -227,7 +227,7 @@ Public Module ModuleWS
 #Region "Virtua Temperature   for  obstacle winform"
     Public Function Virtual_Temperature(ByVal AIRTEMPERATURE As Double, ByVal AIRTEMPERATURE_12 As Double, ByVal PRESSURE As Double, ByVal RH As Double, ByVal QFE As Double) As Double
         Try
-            Return AIRTEMPERATURE / (1 - 0.37802 * (mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH) / QFE))
+            Return (AIRTEMPERATURE + 273.15) / (1 - 0.37802 * (mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH) / QFE)) - 273.15
         Catch ex As Exception
             Return 0
         End Try
@@ -355,7 +355,7 @@ Public Module ModuleWS
     ''' </summary>
     Public Function Gravity(ByVal Lat_degrees As Integer, ByVal Lat_Minutes As Integer, Optional ByVal Lat_Seconds As Integer = 0) As Decimal
         Dim Latitude_DD_MMSS As Decimal = Latitude_to_decimal(Lat_degrees, Lat_Minutes, Lat_Seconds)
-        Return 9.80616 * (1 - 0.00263373 * Math.Cos(2 * Latitude_DD_MMSS * Math.PI / 180) + 0.0000059 * Math.Pow(Math.Cos(2 * Latitude_DD_MMSS * Math.PI / 180), 2))
+        Return 9.80616 * (1 - 0.0026373 * Math.Cos(2 * Latitude_DD_MMSS * Math.PI / 180) + 0.0000059 * Math.Pow(Math.Cos(2 * Latitude_DD_MMSS * Math.PI / 180), 2))
     End Function
     ''' <summary>
     ''' Splits DD.MMSS the same way. 35.4230 gives d=35, m=42, s=30, and the decimal latitude is
@@ -363,7 +363,7 @@ Public Module ModuleWS
     ''' </summary>
     Public Function Gravity(ByVal Latitude_DD_MMSS As Decimal) As Decimal
         Dim d As Integer = CInt(Math.Truncate(Latitude_DD_MMSS))
-        Dim m As Integer = CInt(100 * (Latitude_DD_MMSS - Math.Truncate(Latitude_DD_MMSS)))
+        Dim m As Integer = CInt(Math.Truncate(100 * (Latitude_DD_MMSS - Math.Truncate(Latitude_DD_MMSS))))
         Dim s As Integer = CInt((10000 * (Latitude_DD_MMSS - Math.Truncate(Latitude_DD_MMSS))) Mod 100)
 
         Return Gravity(d, m, s)
@@ -391,8 +391,8 @@ Public Module ModuleWS
         Dim X9 As Double
         X9 = -read_pressure * (TT - e1) * assigned_temperature / (1 + TT * assigned_temperature) - 1.333224 * E2 * (TT - 3 * e11) * assigned_temperature
         A3 = Math.Truncate(latitude)
-        A4 = Math.Abs(latitude - A3)
-        x0 = Latitude_to_decimal(A3, A4) * Math.PI / 180
+        A4 = Math.Abs(latitude - A3) * 100
+        x0 = (A3 + A4 / 60) * Math.PI / 180
         fi = (0.9999500339055641 * (1 - 0.0026373 * Math.Cos(2 * x0) + 0.0000059 * Math.Cos(2 * x0) * Math.Cos(2 * x0)) - 1) * read_pressure
         x1 = -0.0000002007 * station_height * read_pressure
         x2 = -1.1399999999999999E-07 * (station_height / 2) * read_pressure
@@ -576,8 +576,7 @@ Public Module ModuleWS
                     param = ""
                     Return Db_val
                 End If
-                param = parameter.Replace("DB", "")
-                param += Mid(param, i, 1)
+                param += Mid(parameter, i, 1)
 
             Catch ex As Exception
                 Return ""
@@ -641,6 +640,7 @@ Public Module ModuleWS
                     param1 = ""
                     param1 = Param_Discover(parameter)
                 Catch ex As Exception
+                    Return ex.Message
                 End Try
             End While
             parameter = Replace(parameter, "stHeight", stHeight, 1, -1, CompareMethod.Text)
@@ -667,7 +667,7 @@ Public Module ModuleWS
                 func = "MAX"
             ElseIf spl1(1).Contains("AVG") Then
                 func = "AVG"
-            ElseIf spl1(1).Contains("Min") Then
+            ElseIf spl1(1).StartsWith("MIN", StringComparison.OrdinalIgnoreCase) Then
                 func = "Min"
             ElseIf spl1(1).Contains("SUM") Then
                 func = "SUM"
@@ -689,8 +689,6 @@ Public Module ModuleWS
                     Else
                         changed2 = tblSensors_Main_Ref.Rows(0)("val").ToString
                     End If
-
-                    parameter = Replace(parameter, "Minutes", "", 1, -1, CompareMethod.Text)
 
                     parameter = Replace(parameter, "DB_" + func + "(" + sensor + "," + hour + "Minutes" + ")", changed2, 1, -1, CompareMethod.Text)
                     parameter = Replace(parameter, "DB_" + func + "(" + sensor + "," + hour + ")", changed2, 1, -1, CompareMethod.Text)
@@ -758,7 +756,7 @@ Public Module ModuleWS
 
         ElseIf Mid(Phenomena, 1, 1) = "V" Then
             PhenomenaToNumbercase("VC")       'Except from phenomena Vicinity 
-            For i As Integer = 2 To Phenomena.Length - 1 Step 2
+            For i As Integer = 3 To Phenomena.Length - 1 Step 2
                 symbol = Mid(Phenomena, i, 2)
                 PhenomenaToNumbercase(symbol)
             Next
@@ -1012,11 +1010,11 @@ Public Module ModuleWS
                     ' Eot is in minutes. LSAT adds 4 minutes per degree between the zone meridian
                     ' and the station longitude.
                     Eot = (9.87 * Math.Sin(2 * K * J)) - (7.53 * Math.Cos(K * J)) - (1.5 * Math.Sin(K * J))
-                    LSAT = (4 * (LoCt - mdlConfig.stLongtude)) + Eot
+                    LSAT = (4 * (mdlConfig.stLongtude - LoCt)) + Eot
                     LST = GMT + (LSAT / 60)
                     ' HRA is the hour angle, 15 degrees per hour away from local solar noon.
                     HRA = 15 * (LST - 12)
-                    SNA = Math.Abs(Math.Sin((Math.Sin(DR)) * Math.Sin(mdlConfig.stLattittude) + Math.Cos(DR) * Math.Cos(mdlConfig.stLattittude) * Math.Cos(HRA)))
+                    SNA = Math.Abs(Math.Sin(DR * J) * Math.Sin(mdlConfig.stLattittude * J) + Math.Cos(DR * J) * Math.Cos(mdlConfig.stLattittude * J) * Math.Cos(HRA * J))
 
                     Dim SHIDT As Double
                     SHIDT = Math.Round(((RAD - DIff) / SNA), 2)

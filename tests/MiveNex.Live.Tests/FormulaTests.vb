@@ -57,6 +57,25 @@ Public Class FormulaTests
             Next
         End Try
     End Sub
+    ''' <summary>Initialize puts stored aggregates over a minutes window (DB_) into the formula.</summary>
+    <Fact>
+    Public Sub StoredAggregatesOverMinutesGoIntoTheFormula()
+        S.Sensors("Temp|1|21.5|1")
+        S.Db.Execute("DELETE FROM tblSamplings")
+        For Each v In {2, 3}
+            S.Db.Execute("INSERT INTO tblSamplings (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, SampleDateTime) VALUES (40754, 1, " & v & ", '" & Date.Now.AddMinutes(-v).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "')")
+        Next
+        Dim sonati As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Try
+            sonati.Show()
+            CType(Station.Part(sonati, "txtFormula"), TextBox).Text = "DB_SUM(Temp,10Minutes) + DB_AVG(Temp,10Minutes)"
+            Station.Invoke(sonati, "Button2_Click", Nothing, EventArgs.Empty)
+            Station.Invoke(sonati, "btnEvaluate_Click", Nothing, EventArgs.Empty)
+            Assert.EndsWith("5 + 2.5   = 7.5", CType(Station.Part(sonati, "txtFormula"), TextBox).Text)
+        Finally
+            sonati.Dispose()
+        End Try
+    End Sub
     ''' <summary>A virtual sensor needs an alias and a channel name, and an alias the station has not used.</summary>
     <Fact>
     Public Sub AVirtualSensorWithoutChannelOrWithATakenAliasIsRefused()

@@ -74,6 +74,7 @@ Public Class CalculatorTests
         Assert.InRange(CDbl(Box(frm, "txtdewpointtemp").Text), 9.0, 9.6)
         Assert.InRange(CDbl(Box(frm, "txtSpecific").Text), 7.0, 7.4)
         Assert.InRange(CDbl(Box(frm, "txtWet").Text), 13.0, 14.5)
+        Assert.InRange(CDbl(Box(frm, "txtVirtual").Text), 21.0, 21.6)
         Assert.Equal("1190", GetConfig("CalcHeight"))
         Assert.Equal("35.7", GetConfig("CalcLatt"))
         frm.Close()
