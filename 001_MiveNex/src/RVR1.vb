@@ -308,6 +308,7 @@ Public Class RVR1
     Private Sub _redraw()
         ' The new frame is assigned before the old one is disposed, so the PictureBox never holds
         ' a disposed image.
+        If PictureBox1.ClientSize.Width < 1 OrElse PictureBox1.ClientSize.Height < 1 Then Return
         Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = GetFrame(PictureBox1.ClientSize.Width, PictureBox1.ClientSize.Height)
         If oldImage IsNot Nothing Then oldImage.Dispose()
