@@ -89,6 +89,8 @@ Public Class RVR2
     End Function
 
     Public Function GetFrame(ByVal width As Integer, ByVal height As Integer) As Bitmap
+        width = Math.Max(width, 1)
+        height = Math.Max(height, 1)
         Dim b1 As New Bitmap(width, height)
         ' Radius is 0.55 of the smaller side, so 110 for a 200 x 200 frame. pegBottom at twice the
         ' radius (220 here) runs the far end of the strip off the frame.
