@@ -51,6 +51,7 @@ Public Class UC_Details
     Public Sub New()
 
         InitializeComponent()
+        AddHandler PictureBox1.SizeChanged, Sub(sender, e) _redraw()
     End Sub
 
     Public Sub AddDetail(ByVal detail As CLS_Detail)
@@ -80,7 +81,7 @@ Public Class UC_Details
     Public Function GetFrame(ByVal width As Integer, ByVal height As Integer) As Bitmap
         ' Returns Nothing unless the size can hold all boxes and there is at least one detail.
         ' This also keeps the division below from dividing by a zero count.
-        If width > _gap * 3 AndAlso height > _gap * _details.Count * 2 AndAlso _details.Count > 0 Then
+        If width > _gap * 3 AndAlso height > _gap * _details.Count * 2 AndAlso _details.Count > 0 AndAlso height - (_gap * (_details.Count + 1)) > _details.Count Then
             Dim frame As New Bitmap(width, height)
             Dim _graphics As Graphics = Graphics.FromImage(frame)
             _graphics.SmoothingMode = SmoothingMode.AntiAlias
