@@ -796,7 +796,9 @@ Public Class cMETAR
             Else
                 ' North is coded 360, never 000, so any direction that rounds to 0 tens, such as
                 ' 3°, prints 360. Other directions round to the nearest 10°: 354° prints 350.
-                If (MyMath.round(Math.Abs(WindDirection) / 10, 0, CType(2, MidpointRounding)) * 10 = 0) Then
+                If WindDirection = -1 Then
+                    result &= " " & "///"
+                ElseIf (MyMath.round(Math.Abs(WindDirection) / 10, 0, CType(2, MidpointRounding)) * 10 = 0) Then
                     result &= " " & "360"
                 Else
                     result &= " " & Format((Math.Abs(MyMath.round(WindDirection / 10, 0, CType(2, MidpointRounding))) * 10), "000")
@@ -924,7 +926,7 @@ Public Class cMETAR
                     Else
                         minimumVisibility = 9999
                     End If
-                    result &= " " & Format(CInt(minimumVisibility), "0000") & _minimumVisibilityDirection.ToString
+                    result &= " " & Format(CInt(minimumVisibility), "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                 Else
                     result &= " " & "////"
                 End If
@@ -955,7 +957,7 @@ Public Class cMETAR
                         Else
                             hvisibility = 9999
                         End If
-                        result &= " " & Format(CInt(hvisibility), "0000") & _minimumVisibilityDirection.ToString
+                        result &= " " & Format(CInt(hvisibility), "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                     End If
                 Catch ex As Exception
                 End Try
@@ -1008,7 +1010,7 @@ Public Class cMETAR
         End If
         result &= " "
         If _airTemperature = -9999 Then
-            result &= "//" & ""
+            result &= "//" & "/"
         Else
             ' The sign is taken before rounding, so -0.4 °C prints M00.
             If _airTemperature < 0 Then result &= "M"
@@ -1323,7 +1325,7 @@ Public Class cMETAR
                 If TypeOf lvalue Is String Then
                     ' The list holds two spellings per direction in EightDirections order, so the
                     ' match index \ 2 is the enum value: "SW" at index 10 gives 5 (SW).
-                    Me.MinimumVisibilityDirection = Array.FindIndex(Of String)("N,NN,NE,EN,E,EE,SE,ES,S,SS,SW,WS,W,WW,NW,WN".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 2
+                    Me.MinimumVisibilityDirection = (Array.FindIndex(Of String)("N,NN,NE,EN,E,EE,SE,ES,S,SS,SW,WS,W,WW,NW,WN".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 2) \ 2 - 1
                 Else
                     Me.MinimumVisibilityDirection = lvalue
                 End If
@@ -1335,7 +1337,7 @@ Public Class cMETAR
                     ' The list holds three spellings per code in ParallelRunways value order
                     ' (Center 0, Left 1, Right 2, LL 3, RR 4), so the match index \ 3 is the enum
                     ' value: "RIGHT" at index 7 gives 2. Groups must stay exactly three long.
-                    Me.RunwayParallelCode_1 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.RunwayParallelCode_1 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.RunwayParallelCode_1 = lvalue
                 End If
@@ -1360,7 +1362,7 @@ Public Class cMETAR
                 Me.RunwayNumber_2 = CStr(lvalue).Trim
             Case Parameters.RunwayParallelCode_2
                 If TypeOf lvalue Is String Then
-                    Me.RunwayParallelCode_2 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.RunwayParallelCode_2 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.RunwayParallelCode_2 = lvalue
                 End If
@@ -1385,7 +1387,7 @@ Public Class cMETAR
                 Me.RunwayNumber_3 = CStr(lvalue).Trim
             Case Parameters.RunwayParallelCode_3
                 If TypeOf lvalue Is String Then
-                    Me.RunwayParallelCode_3 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.RunwayParallelCode_3 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.RunwayParallelCode_3 = lvalue
                 End If
@@ -1410,7 +1412,7 @@ Public Class cMETAR
                 Me.RunwayNumber_4 = CStr(lvalue).Trim
             Case Parameters.RunwayParallelCode_4
                 If TypeOf lvalue Is String Then
-                    Me.RunwayParallelCode_4 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.RunwayParallelCode_4 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.RunwayParallelCode_4 = lvalue
                 End If
@@ -1598,7 +1600,7 @@ Public Class cMETAR
                 Me.WindShearRunwayNumber_1 = CStr(lvalue).Trim
             Case Parameters.WindShearRunwayParallelCode_1
                 If TypeOf lvalue Is String Then
-                    Me.WindShearRunwayParallelCode_1 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.WindShearRunwayParallelCode_1 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.WindShearRunwayParallelCode_1 = lvalue
                 End If
@@ -1606,7 +1608,7 @@ Public Class cMETAR
                 Me.WindShearRunwayNumber_2 = CStr(lvalue).Trim
             Case Parameters.WindShearRunwayParallelCode_2
                 If TypeOf lvalue Is String Then
-                    Me.WindShearRunwayParallelCode_2 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.WindShearRunwayParallelCode_2 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.WindShearRunwayParallelCode_2 = lvalue
                 End If
@@ -1615,7 +1617,7 @@ Public Class cMETAR
                 Me.WindShearRunwayNumber_3 = CStr(lvalue).Trim
             Case Parameters.WindShearRunwayParallelCode_3
                 If TypeOf lvalue Is String Then
-                    Me.WindShearRunwayParallelCode_3 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.WindShearRunwayParallelCode_3 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.WindShearRunwayParallelCode_3 = lvalue
                 End If
@@ -1624,7 +1626,7 @@ Public Class cMETAR
                 Me.WindShearRunwayNumber_4 = CStr(lvalue).Trim
             Case Parameters.WindShearRunwayParallelCode_4
                 If TypeOf lvalue Is String Then
-                    Me.WindShearRunwayParallelCode_4 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.WindShearRunwayParallelCode_4 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.WindShearRunwayParallelCode_4 = lvalue
                 End If
@@ -1647,7 +1649,7 @@ Public Class cMETAR
                 Me.StateOfRunwayNumber_1 = CStr(lvalue).Trim
             Case Parameters.StateOfRunwayParallelCode_1
                 If TypeOf lvalue Is String Then
-                    Me.StateOfRunwayParallelCode_1 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.StateOfRunwayParallelCode_1 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.StateOfRunwayParallelCode_1 = lvalue
                 End If
@@ -1688,7 +1690,7 @@ Public Class cMETAR
                 Me.StateOfRunwayNumber_2 = CStr(lvalue).Trim
             Case Parameters.StateOfRunwayParallelCode_2
                 If TypeOf lvalue Is String Then
-                    Me.StateOfRunwayParallelCode_2 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.StateOfRunwayParallelCode_2 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.StateOfRunwayParallelCode_2 = lvalue
                 End If
@@ -1730,7 +1732,7 @@ Public Class cMETAR
                 Me.StateOfRunwayNumber_3 = CStr(lvalue).Trim
             Case Parameters.StateOfRunwayParallelCode_3
                 If TypeOf lvalue Is String Then
-                    Me.StateOfRunwayParallelCode_3 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.StateOfRunwayParallelCode_3 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.StateOfRunwayParallelCode_3 = lvalue
                 End If
@@ -1772,7 +1774,7 @@ Public Class cMETAR
                 Me.StateOfRunwayNumber_4 = CStr(lvalue).Trim
             Case Parameters.StateOfRunwayParallelCode_4
                 If TypeOf lvalue Is String Then
-                    Me.StateOfRunwayParallelCode_4 = Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) \ 3
+                    Me.StateOfRunwayParallelCode_4 = (Array.FindIndex(Of String)("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper) + 3) \ 3 - 1
                 Else
                     Me.StateOfRunwayParallelCode_4 = lvalue
                 End If
