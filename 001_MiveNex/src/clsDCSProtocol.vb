@@ -269,9 +269,9 @@ Public Class clsDCSProtocol
     ''' </summary>
     Public Function Data_To_File(ByVal FileName As String, ByVal Data As Object, ByVal Path As String) As Long
         ' save data to file for transmission by ftp
+        Dim bw As BinaryWriter = Nothing
+        Dim fs As FileStream = Nothing
         Try
-            Dim bw As BinaryWriter = Nothing
-            Dim fs As FileStream = Nothing
 
             ' Overwrite the existing file.
             fs = New FileStream(Path & FileName & ".BUFR", FileMode.Create, FileAccess.Write)
@@ -282,7 +282,11 @@ Public Class clsDCSProtocol
             fs.Close()
             Return (0)
         Catch ex As Exception
+            WriteLog("Data_To_File:" & ex.Message)
             Return (1)
+        Finally
+            If bw IsNot Nothing Then bw.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Function
 
@@ -441,12 +445,15 @@ Public Class clsDCSProtocol
                 RaiseEvent DCS_Memory_Logs_Response_Arrival()
             ElseIf TCPBuffer.Contains("AWS REPORTS=") = True Then
                 ' An "AWS REPORTS=" reply must carry the confirmation ID on its second line, after
-                ' the first "=". If that line has no "=", indexing Res(1) throws, and nothing in
-                ' this handler catches it.
+                ' the first "=". If that line has no "=", the reply is logged and dropped.
                 Reslines = Split(TCPBuffer, vbCrLf)
                 Res = Split(Reslines(1), "=")
-                Dim SYN_ConfirmationID As String = Trim(Res(1))
-                RaiseEvent DCS_Reports_Received(SYN_ConfirmationID)
+                If UBound(Res) >= 1 Then
+                    Dim SYN_ConfirmationID As String = Trim(Res(1))
+                    RaiseEvent DCS_Reports_Received(SYN_ConfirmationID)
+                Else
+                    WriteLog("AWS REPORTS reply without confirmation ID:" & Reslines(1))
+                End If
             Else
                 ' Any other reply is treated as a command response and needs at least three lines.
                 ' Its second and third lines are passed on, each ending in CRLF.
