@@ -212,7 +212,7 @@ Public Class clsLocalRoutine
     Public Sub CloudLayerMerge(ByRef C As List(Of clsCloud))
         ' Any exception ends the merge quietly and keeps the changes made so far.
         Try
-            For D As Integer = 0 To C.Count - 2
+            For D As Integer = C.Count - 2 To 0 Step -1
                 If Val(C.Item(D).CloudHeight) = Val(C.Item(D + 1).CloudHeight) Then
                     ' Equal-height neighbours are combined into one layer, with TR counting as 0:
                     ' 2 + 3 gives 5, and TR + 3 gives 3. CB wins over TCU, and TCU wins over any
@@ -349,6 +349,9 @@ Public Class clsLocalRoutine
     Public Function SurfaceWindGetResult() As String
         Dim Sec As String = ""
         Dim Str As String = "WIND "
+        Dim Speed As String = m_Wind_Speed
+        Dim Max_Speed As String = m_Wind_Max_Speed
+        Dim Min_Speed As String = m_Wind_Min_Speed
         If m_Wind_Speed.Length > 0 Then 'Prevailing wind
             ' Directions are rounded to the nearest 10 degrees and written back to the fields, so
             ' the next call starts from the rounded value. Math.Round sends halves to the even
@@ -361,29 +364,29 @@ Public Class clsLocalRoutine
             ' MPS speeds over 49 become ABV49. A speed of 0 ends the wind group with CALM and
             ' prints no direction.
             If m_WindSpeedUnit = "MPS" Then
-                If Val(m_Wind_Speed) > 49 Then
-                    m_Wind_Speed = "ABV49"
-                ElseIf Val(m_Wind_Speed) = 0 Then
+                If Val(Speed) > 49 Then
+                    Speed = "ABV49"
+                ElseIf Val(Speed) = 0 Then
                     Str = Str & "CALM " : Return Str
                 End If
             ElseIf m_WindSpeedUnit = "KT" Then
-                ' For KT the stored speeds are doubled and written back: a stored 7 prints as
+                ' For KT the stored speeds are doubled for printing: a stored 7 prints as
                 ' 14KT. Only MPS produces CALM, so a KT speed of 0 prints as 0KT.
-                m_Wind_Speed = (2 * Val(m_Wind_Speed))
-                If m_Wind_Max_Speed.Length > 0 Then m_Wind_Max_Speed = (2 * Val(m_Wind_Max_Speed))
-                If m_Wind_Min_Speed.Length > 0 Then m_Wind_Min_Speed = (2 * Val(m_Wind_Min_Speed))
+                Speed = (2 * Val(m_Wind_Speed))
+                If m_Wind_Max_Speed.Length > 0 Then Max_Speed = (2 * Val(m_Wind_Max_Speed))
+                If m_Wind_Min_Speed.Length > 0 Then Min_Speed = (2 * Val(m_Wind_Min_Speed))
                 ' This check runs after doubling, so a stored 50 already gives ABV99.
-                If Val(m_Wind_Speed) > 99 Then m_Wind_Speed = "ABV99"
+                If Val(Speed) > 99 Then Speed = "ABV99"
             End If
 
             'VRB
             If m_Wind_Direction = "VRB" Then
                 If m_Wind_Max_Direction.Length = 0 Then
-                    Str = Str + "VRB" + IIf(m_WindSpeedUnit = "MPS", m_Wind_Speed & "MPS", m_Wind_Speed & "KT") & " "
+                    Str = Str + "VRB" + IIf(m_WindSpeedUnit = "MPS", Speed & "MPS", Speed & "KT") & " "
 
                 Else
                     ' Example output: "VRB BTN 350/ AND 030/5MPS ".
-                    Str = Str & "VRB BTN " & Val(m_Wind_Max_Direction).ToString("00#") & "/" + " " & "AND " & Val(m_Wind_Min_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", m_Wind_Speed & "MPS ", m_Wind_Speed & "KT") & " "
+                    Str = Str & "VRB BTN " & Val(m_Wind_Max_Direction).ToString("00#") & "/" + " " & "AND " & Val(m_Wind_Min_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Speed & "MPS ", Speed & "KT") & " "
                 End If
 
             Else
@@ -391,12 +394,12 @@ Public Class clsLocalRoutine
                 ' A direction range takes precedence over MAX/MNM speeds. MAX/MNM is written only
                 ' when both min and max speeds are set.
                 If m_Wind_Max_Direction.Length > 0 And m_Wind_Min_Direction.Length > 0 Then
-                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", m_Wind_Speed & "MPS " & " ", m_Wind_Speed & "KT " & " ") & "VRB BTN " & Val(m_Wind_Max_Direction).ToString("00#") & "/" & " " & "AND " & Val(m_Wind_Min_Direction).ToString("00#") & "/"
+                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Speed & "MPS " & " ", Speed & "KT " & " ") & "VRB BTN " & Val(m_Wind_Max_Direction).ToString("00#") & "/" & " " & "AND " & Val(m_Wind_Min_Direction).ToString("00#") & "/"
 
                 ElseIf m_Wind_Min_Speed.Length > 0 And m_Wind_Max_Speed.Length > 0 Then
-                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", m_Wind_Speed & "MPS " & " ", m_Wind_Speed & "KT " & " ") & "MAX" & m_Wind_Max_Speed & " MNM" & m_Wind_Min_Speed & " "
+                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Speed & "MPS " & " ", Speed & "KT " & " ") & "MAX" & Max_Speed & " MNM" & Min_Speed & " "
                 Else
-                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", m_Wind_Speed & "MPS " & " ", m_Wind_Speed & "KT " & " ")
+                    Str = Str & Val(m_Wind_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Speed & "MPS " & " ", Speed & "KT " & " ")
 
                 End If
 
@@ -417,34 +420,37 @@ Public Class clsLocalRoutine
                 If IsNumeric(Wind.Wind_Rwy_Direction) Then Wind.Wind_Rwy_Direction = (Math.Round(Val(Wind.Wind_Rwy_Direction) / 10, 0) * 10)
                 If IsNumeric(Wind.Wind_Rwy_Max_Direction) Then Wind.Wind_Rwy_Max_Direction = (Math.Round(Val(Wind.Wind_Rwy_Max_Direction) / 10, 0) * 10)
                 If IsNumeric(Wind.Wind_Rwy_Min_Direction) Then Wind.Wind_Rwy_Min_Direction = (Math.Round(Val(Wind.Wind_Rwy_Min_Direction) / 10, 0) * 10)
+                Dim Rwy_Speed As String = Wind.Wind_Rwy_Speed
+                Dim Rwy_Max_Speed As String = Wind.Wind_Rwy_Max_Speed
+                Dim Rwy_Min_Speed As String = Wind.Wind_Rwy_Min_Speed
                 If m_WindSpeedUnit = "MPS" Then
                     ' The jump skips only the CALM check; the speed has already been replaced.
-                    If Val(Wind.Wind_Rwy_Speed) > 49 Then Wind.Wind_Rwy_Speed = "ABV49" : GoTo 2
+                    If Val(Rwy_Speed) > 49 Then Rwy_Speed = "ABV49" : GoTo 2
                     ' A calm runway section gets CALM and moves on to the next entry without a
                     ' direction.
-                    If Val(Wind.Wind_Rwy_Speed) = 0 Then Str = Str & "CALM " : Continue For
+                    If Val(Rwy_Speed) = 0 Then Str = Str & "CALM " : Continue For
                 ElseIf m_WindSpeedUnit = "KT" Then
-                    Wind.Wind_Rwy_Speed = (2 * Val(Wind.Wind_Rwy_Speed))
-                    If Wind.Wind_Rwy_Max_Speed.Length > 0 Then Wind.Wind_Rwy_Max_Speed = (2 * Val(Wind.Wind_Rwy_Max_Speed))
-                    If Wind.Wind_Rwy_Min_Speed.Length > 0 Then Wind.Wind_Rwy_Min_Speed = (2 * Val(Wind.Wind_Rwy_Min_Speed))
-                    If Val(Wind.Wind_Rwy_Speed) > 99 Then Wind.Wind_Rwy_Speed = "ABV99"
+                    Rwy_Speed = (2 * Val(Rwy_Speed))
+                    If Rwy_Max_Speed.Length > 0 Then Rwy_Max_Speed = (2 * Val(Rwy_Max_Speed))
+                    If Rwy_Min_Speed.Length > 0 Then Rwy_Min_Speed = (2 * Val(Rwy_Min_Speed))
+                    If Val(Rwy_Speed) > 99 Then Rwy_Speed = "ABV99"
                 End If
 
 2:              If Wind.Wind_Rwy_Direction = "0" Then Wind.Wind_Rwy_Direction = "360"
                 If Wind.Wind_Rwy_Direction = "VRB" Then
                     If Wind.Wind_Rwy_Max_Direction.Length = 0 Then
-                        Str = Str + "VRB" + IIf(m_WindSpeedUnit = "MPS", Wind.Wind_Rwy_Speed & "MPS", Wind.Wind_Rwy_Speed & "KT") & " "
+                        Str = Str + "VRB" + IIf(m_WindSpeedUnit = "MPS", Rwy_Speed & "MPS", Rwy_Speed & "KT") & " "
                     Else
-                        Str = Str & "VRB BTN " & Val(Wind.Wind_Rwy_Max_Direction).ToString("00#") & "/" + " " & "AND " & Val(Wind.Wind_Rwy_Min_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Wind.Wind_Rwy_Speed & "MPS ", Wind.Wind_Rwy_Speed & "KT") & " "
+                        Str = Str & "VRB BTN " & Val(Wind.Wind_Rwy_Max_Direction).ToString("00#") & "/" + " " & "AND " & Val(Wind.Wind_Rwy_Min_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Rwy_Speed & "MPS ", Rwy_Speed & "KT") & " "
                     End If
 
                 Else
                     If Wind.Wind_Rwy_Max_Direction.Length > 0 And Wind.Wind_Rwy_Min_Direction.Length > 0 Then
-                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Wind.Wind_Rwy_Speed & "MPS " & " ", Wind.Wind_Rwy_Speed & "KT " & " ") & "VRB BTN " & Val(Wind.Wind_Rwy_Max_Direction).ToString("00#") & "/ AND " & Val(Wind.Wind_Rwy_Min_Direction).ToString("00#") & "/"
-                    ElseIf Wind.Wind_Rwy_Min_Speed.Length > 0 And Wind.Wind_Rwy_Max_Speed.Length > 0 Then
-                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Wind.Wind_Rwy_Speed & "MPS " & " ", Wind.Wind_Rwy_Speed & "KT " & " ") & "MAX" & Wind.Wind_Rwy_Max_Speed & " MNM" & Wind.Wind_Rwy_Min_Speed & " "
+                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Rwy_Speed & "MPS " & " ", Rwy_Speed & "KT " & " ") & "VRB BTN " & Val(Wind.Wind_Rwy_Max_Direction).ToString("00#") & "/ AND " & Val(Wind.Wind_Rwy_Min_Direction).ToString("00#") & "/"
+                    ElseIf Rwy_Min_Speed.Length > 0 And Rwy_Max_Speed.Length > 0 Then
+                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Rwy_Speed & "MPS " & " ", Rwy_Speed & "KT " & " ") & "MAX" & Rwy_Max_Speed & " MNM" & Rwy_Min_Speed & " "
                     Else
-                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Wind.Wind_Rwy_Speed & "MPS " & " ", Wind.Wind_Rwy_Speed & "KT " & " ")
+                        Str = Str & Val(Wind.Wind_Rwy_Direction).ToString("00#") & "/" & IIf(m_WindSpeedUnit = "MPS", Rwy_Speed & "MPS " & " ", Rwy_Speed & "KT " & " ")
                     End If
 
                 End If
