@@ -370,13 +370,13 @@ Partial Public Class clsLoggerInterface
                     intRes = 3
                 End If
                 Bus_Busy = False
-                ' Unlike the other cases, a count mismatch here only logs, and neither event is
-                ' raised.
+                ' A count mismatch here is logged and then raises the error event.
                 If Logger_Count <> m_mod_count Then
                     WriteLogs("###")
+                    RaiseEvent Primary_Initilization_Error(intRes)
                 Else
                     WriteLogs("dataloggers.Count:" & dataloggers.Count)
-                    WriteLogs("dataloggers.Sensor Count:" & dataloggers(0).Sensors.Count & " " & dataloggers(0).Logger_ChannelNo)
+                    If dataloggers.Count > 0 Then WriteLogs("dataloggers.Sensor Count:" & dataloggers(0).Sensors.Count & " " & dataloggers(0).Logger_ChannelNo)
                     RaiseEvent Primary_Initilization_Terminated(dataloggers)
                 End If
             Case 5
@@ -484,8 +484,8 @@ Partial Public Class clsLoggerInterface
                                 ' First channel layout: name in bytes 663-702 (40 characters, one
                                 ' per byte via Chr), unit in 399-400, Min, Max and Offset as
                                 ' Singles in 402-405, 406-409 and 410-413, and AVG as a UInt32 in
-                                ' 440-443. Trim removes spaces but not Chr(0), so a name padded
-                                ' with zero bytes still counts as active.
+                                ' 440-443. Trim removes spaces but not Chr(0), so zero bytes are
+                                ' removed before the active test.
                                 For i = 663 To 702 Step 1
                                     t1list.Add(TempRecive(i))
                                 Next
@@ -516,7 +516,7 @@ Partial Public Class clsLoggerInterface
                                 Next
                                 channel.AVG = BitConverter.ToUInt32(t1list.ToArray, 0)
                                 channel.Index = templist2.Count
-                                channel.Active = IIf(channel.Channel_Name.Trim.Length > 0, True, False)
+                                channel.Active = IIf(channel.Channel_Name.Replace(vbNullChar, "").Trim.Length > 0, True, False)
                                 If channel.Min = 4 Then channel.Min = 0
                                 templist2.Add(channel)
                                 channel = New clsChannel_Details
@@ -558,7 +558,7 @@ Partial Public Class clsLoggerInterface
                                 Next
                                 channel.AVG = BitConverter.ToUInt32(t1list.ToArray, 0)
                                 channel.Index = templist2.Count
-                                channel.Active = IIf(channel.Channel_Name.Trim.Length > 0, True, False)
+                                channel.Active = IIf(channel.Channel_Name.Replace(vbNullChar, "").Trim.Length > 0, True, False)
                                 If channel.Min = 4 Then channel.Min = 0
                                 templist2.Add(channel)
                                 ' This replaces the type byte stored above with the type name from
@@ -638,18 +638,24 @@ Partial Public Class clsLoggerInterface
                                 End If
                             End If
                         Else
-                            ' This path and the two below only set Logger_Count and intRes; case 5
-                            ' raises no event when its scan fails.
+                            ' This path and the two below set Logger_Count and intRes and raise
+                            ' the error event when the scan fails.
                             Logger_Count = 0
                             intRes = 3
+                            Bus_Busy = False
+                            RaiseEvent Primary_Initilization_Error(intRes)
                         End If
                     Else
                         Logger_Count = 0
                         intRes = 4
+                        Bus_Busy = False
+                        RaiseEvent Primary_Initilization_Error(intRes)
                     End If
                 Catch ex As Exception
                     Logger_Count = 0
                     intRes = 5
+                    Bus_Busy = False
+                    RaiseEvent Primary_Initilization_Error(intRes)
                 Finally
                     ' Bus_Busy is cleared here on every path, including exceptions.
                     Bus_Busy = False
@@ -1274,10 +1280,10 @@ Partial Public Class clsLoggerInterface
                         If Buff_Ready Then
                             Try
                                 strSpil = Split(res_buffer, vbCrLf, -1, CompareMethod.Binary)
-                                While Not strSpil(lngRes1).Contains("Instantaneous") And lngRes1 < strSpil.Count
+                                While lngRes1 < strSpil.Count AndAlso Not strSpil(lngRes1).Contains("Instantaneous")
                                     lngRes1 += 1
                                 End While
-                                While Not strSpil(lngRes2).Contains("END") And lngRes2 < strSpil.Count
+                                While lngRes2 < strSpil.Count AndAlso Not strSpil(lngRes2).Contains("END")
                                     lngRes2 += 1
                                 End While
                                 WriteLogs("start_loc_1:" & lngRes1 & "end_loc_1:" & lngRes2 & " strSpil.Count:" & strSpil.Count)
@@ -1379,10 +1385,10 @@ Partial Public Class clsLoggerInterface
                             'Channel List
                             Try
                                 strSpil = Split(res_buffer, vbCrLf, -1, CompareMethod.Binary)
-                                While Not strSpil(lngRes1).Contains("Momentane") And lngRes1 < strSpil.Count
+                                While lngRes1 < strSpil.Count AndAlso Not strSpil(lngRes1).Contains("Momentane")
                                     lngRes1 += 1
                                 End While
-                                While Not strSpil(lngRes2).Contains("END") And lngRes2 < strSpil.Count
+                                While lngRes2 < strSpil.Count AndAlso Not strSpil(lngRes2).Contains("END")
                                     lngRes2 += 1
                                 End While
                                 WriteLogs("start_loc_1:" & lngRes1 & "end_loc_1:" & lngRes2 & " strSpil.Count:" & strSpil.Count)
@@ -1468,10 +1474,9 @@ Partial Public Class clsLoggerInterface
                             For i = 40 To 75
                                 templist.Add(ms.DB1(i))
                             Next
-                            ' 36 bytes always decode to a non-empty string, so the configured
-                            ' station name set just above is never kept. An all-zero field ends as
-                            ' an empty name after the Replace.
-                            tstr1 = IIf(System.Text.Encoding.Default.GetString(templist.ToArray).Length > 0, System.Text.Encoding.Default.GetString(templist.ToArray), myLogger.Logger_Name)
+                            ' Zero bytes are removed before the length test, so an all-zero field
+                            ' keeps the configured station name set just above.
+                            tstr1 = IIf(System.Text.Encoding.Default.GetString(templist.ToArray).Replace(vbNullChar, "").Length > 0, System.Text.Encoding.Default.GetString(templist.ToArray), myLogger.Logger_Name)
                             myLogger.Logger_Name = tstr1.Replace(vbNullChar, "")
                             Dim tUshort As UInt32 = 0
                             templist.Clear()
@@ -1543,7 +1548,7 @@ Partial Public Class clsLoggerInterface
                                                     ' appended and channel 12 gets "12".
                                                     mysensor.Sensor_Name = tstr1.Replace(vbNullChar, "") & i.ToString("0#")
                                                 Catch ex As Exception
-                                                    myLogger.Logger_ChannelNo = 0
+                                                    myLogger.Logger_ChannelNo = myLogger.Sensors.Count
                                                 Finally
                                                     LastIndex = 0
                                                 End Try
@@ -1565,7 +1570,7 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                             End Try
                             dataloggers.Add(myLogger)
-                            Logger_Count = 1
+                            If intRes = 0 Then Logger_Count = 1
                         Else
                             intRes = 4
                             Logger_Count = 0
@@ -1761,10 +1766,8 @@ Partial Public Class clsLoggerInterface
                                 templist.Add(RecivedSnap(0).DB1(k))
                             Next
                             Chan_Unit = System.Text.Encoding.Default.GetString(templist.ToArray).Trim
-                            ' Chan_Name must keep at least three characters after Trim, or
-                            ' Substring throws and the whole scan ends in error 77. Names starting
-                            ' with "---" are skipped.
-                            If Not Chan_Name.Substring(0, 3) = "---" Then
+                            ' Names starting with "---" are skipped.
+                            If Not Chan_Name.StartsWith("---", StringComparison.Ordinal) Then
                                 Dim MyTTTSEN As New TPSSEN
                                 MyTTTSEN.Name = Chan_Name
                                 MyTTTSEN.Type = Chan_Type
