@@ -35,7 +35,12 @@ Partial Public Class clsLoggerInterface
                 ' The buffer is cleared before writing, so only bytes received after this request
                 ' count as the reply.
                 res_buffer = ""
-                SPort.Write("0R0" & Chr(13) & Chr(10))
+                Try
+                    SPort.Write("0R0" & Chr(13) & Chr(10))
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error:" & ex.Message)
+                    Waiting_timeout = True
+                End Try
 
                 ' This loop has no limit of its own. It ends only when the receive side sets
                 ' Buff_Ready or the 3 s timeout sets Waiting_timeout.
@@ -725,7 +730,7 @@ End_1:
                         WriteLogs("Could not catch error in event Good_Time_For_Synch():" & ex.Message)
                     End Try
                 Catch ex As Exception
-
+                    WriteLogs("ReadChannels() Error:" & ex.Message)
                 Finally
                     Bus_Busy = False
 
@@ -759,7 +764,12 @@ End_1:
                 Me.Buff_Ready = False
                 Me.tmrWaitingTimeout.Interval = 3000
                 tmrWaitingTimeout.Enabled = True
-                SPort.Write(Chr(2) & "MM" & Chr(3))
+                Try
+                    SPort.Write(Chr(2) & "MM" & Chr(3))
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error:" & ex.Message)
+                    Waiting_timeout = True
+                End Try
                 WriteLogs("Waiting for MM...")
                 Do While Buff_Ready = False And Waiting_timeout = False
                     Application.DoEvents()
@@ -987,7 +997,7 @@ End_1:
                         End Try
 
                     Catch ex As Exception
-
+                        WriteLogs("ReadChannels() Error:" & ex.Message)
                     Finally
                         res_buffer = ""
                         Bus_Busy = False
@@ -1071,7 +1081,7 @@ End_1:
                             WriteLogs("Could not catch error in event Good_Time_For_Synch():" & ex.Message)
                         End Try
                     Catch ex As Exception
-
+                        WriteLogs("ReadChannels() Error:" & ex.Message)
                     Finally
                         res_buffer = ""
                         Bus_Busy = False
@@ -1109,7 +1119,12 @@ End_1:
                 tmrWaitingTimeout.Enabled = True
                 res_buffer = ""
                 Visala_Rec_Status = 0
-                SPort.Write("rep " & strPartoCommand & Chr(13) & Chr(10))
+                Try
+                    SPort.Write("rep " & strPartoCommand & Chr(13) & Chr(10))
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error:" & ex.Message)
+                    Waiting_timeout = True
+                End Try
                 Do While Buff_Ready = False And Waiting_timeout = False
                     Application.DoEvents()
                 Loop
@@ -1431,8 +1446,11 @@ End_1:
                 End Try
 
         End Select
-        ' This runs once after every case, whichever branch was taken.
-        read_chan_counter = read_chan_counter - 1
+        ' This runs once after every case that increments the counter at its start.
+        Select Case m_ProtocolID
+            Case 45, 1, 11, 111, 2, 21, 3, 4, 31, 32
+                read_chan_counter = read_chan_counter - 1
+        End Select
     End Sub
 
 #End Region
