@@ -158,7 +158,7 @@ Partial Public Class clsLoggerInterface
                     Cureent_readout = log_id_dfco + log_id_dfck + log_id_dfgp
 
                     If Cureent_readout > 0 Then
-                        ReDim Preserve res(Cureent_readout)
+                        ReDim Preserve res(Cureent_readout - 1)
                         For i = 0 To Cureent_readout - 1
                             Try
                                 res(i) = lstLines(i)
@@ -208,7 +208,7 @@ Partial Public Class clsLoggerInterface
                     End Try
 
                     If Cureent_readout > 0 Then
-                        ReDim Preserve res(Cureent_readout)
+                        ReDim Preserve res(Cureent_readout - 1)
                         For i = 0 To Cureent_readout - 1
                             Try
                                 res(i) = lstLines(i)
@@ -248,7 +248,7 @@ Partial Public Class clsLoggerInterface
                     RessCount = Check_Gdp_Folder_For_LOGS(GdpFolder, lines)
 
                     If RessCount > 0 Then
-                        ReDim Preserve res(RessCount)
+                        ReDim Preserve res(RessCount - 1)
                         For i = 0 To RessCount - 1
                             Try
                                 ' The first comma field is a 14-digit yyyyMMddHHmmss stamp,
@@ -270,15 +270,17 @@ Partial Public Class clsLoggerInterface
                                     If IsNumeric(strspil(j)) Then
                                         tmp = tmp & Trim(strspil(j)).ToString & Space(25 - Trim(strspil(j)).ToString.Length)
                                     Else
-                                        tmp = tmp & "99999" & Space(21)
+                                        tmp = tmp & "99999" & Space(20)
                                     End If
                                 Next
                             Catch ex As Exception
                                 WriteLogs("Error 937:" & ex.Message)
+                                LOG = ""
+                                tmp = ""
                             End Try
 
                             ' This assignment sits outside the inner Try, so a line that failed
-                            ' part-way is still stored with whatever LOG and tmp hold.
+                            ' part-way is stored as an empty string.
                             res(i) = LOG & tmp
                             WriteLogs(res(i))
                         Next
@@ -776,13 +778,16 @@ Partial Public Class clsLoggerInterface
                             ldateTime = CDate(date_time_header)
                             Dim subkey As RegistryKey
                             subkey = reg.OpenSubKey(RegPath, True)
-                            If (ldateTime.Year = 2020) And (Now.Year <> 2020) Then
-                                WriteLogs("LastReadOut has 2020 error thus Not Changed.")
-                            Else
-                                subkey.SetValue("LastReadOut", date_time_header)
-                                WriteLogs("LastReadOut:" & date_time_header)
-                                subkey.Close()
-                            End If
+                            Try
+                                If (ldateTime.Year = 2020) And (Now.Year <> 2020) Then
+                                    WriteLogs("LastReadOut has 2020 error thus Not Changed.")
+                                Else
+                                    subkey.SetValue("LastReadOut", date_time_header)
+                                    WriteLogs("LastReadOut:" & date_time_header)
+                                End If
+                            Finally
+                                If subkey IsNot Nothing Then subkey.Close()
+                            End Try
 
                         Catch ex As Exception
                             WriteLogs("LastReadOut has error thus Not Changed:" & date_time_header)
@@ -1133,7 +1138,7 @@ Partial Public Class clsLoggerInterface
                                                 'end inner loop
                                             Next
                                             ' A channel missing from the reply is marked NA and
-                                            ' left out of the line below, so it takes no column.
+                                            ' written as 99999 in the line below, so it keeps its column.
                                             If found = False Then strspil(i + 3) = "NA"
                                         Next
                                     Catch ex As Exception
@@ -1162,10 +1167,15 @@ Partial Public Class clsLoggerInterface
                                         If strspil(i) <> "NA" Then
                                             strSpil2 = Split(strspil(i), ":")
                                             tmp = tmp & Trim(strSpil2(1)) & Space(25 - Trim(strSpil2(1)).Length)
+                                        Else
+                                            tmp = tmp & "99999" & Space(20)
                                         End If
                                     Next
                                 Catch ex As Exception
                                     WriteLogs("LOG MSG ERROR2:" & ex.Message & " i=" & i.ToString)
+                                    ReDim Preserve res(0)
+                                    res(0) = ""
+                                    Return res
                                 End Try
                             Else
                                 Bus_Busy = False
@@ -1181,8 +1191,8 @@ Partial Public Class clsLoggerInterface
                             WriteLogs("Track-1")
                             res(0) = LOG & tmp
                             WriteLogs("Track-2")
-                            ' This line is also reached after an inner parse error was logged, so
-                            ' a failed slot is not requested again.
+                            ' A parse error logged as ERROR2 returns before this line, so that
+                            ' slot is requested again on the next call.
                             Old_LogID = log_id_visala
 
                             WriteLogs("Track-3")
