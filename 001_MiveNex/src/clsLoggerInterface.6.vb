@@ -57,17 +57,16 @@ Partial Public Class clsLoggerInterface
                 LastReadCount = SPort.Read(Me.TempRecive, LastIndex, 1024 * 1000 - LastIndex)
                 LastIndex = LastIndex + LastReadCount
                 If CommandType = 0 Then
-                    ' The reply is complete when its last five bytes repeat its first five. A
-                    ' reply of exactly five bytes matches itself, so it counts as complete at
-                    ' once.
-                    If LastIndex >= 5 AndAlso TempRecive(0) = TempRecive(LastIndex - 5) AndAlso TempRecive(1) = TempRecive(LastIndex - 4) AndAlso TempRecive(2) = TempRecive(LastIndex - 3) AndAlso TempRecive(3) = TempRecive(LastIndex - 2) AndAlso TempRecive(4) = TempRecive(LastIndex - 1) Then
+                    ' The reply is complete when its last five bytes repeat its first five. The
+                    ' two groups of five must not overlap, so at least ten bytes are needed.
+                    If LastIndex >= 10 AndAlso TempRecive(0) = TempRecive(LastIndex - 5) AndAlso TempRecive(1) = TempRecive(LastIndex - 4) AndAlso TempRecive(2) = TempRecive(LastIndex - 3) AndAlso TempRecive(3) = TempRecive(LastIndex - 2) AndAlso TempRecive(4) = TempRecive(LastIndex - 1) Then
                         Buff_Ready = True
                         tmrWaitingTimeout.Enabled = False
                     End If
                 ElseIf CommandType = 1 Then
                     If TempRecive(0) = &H24 AndAlso TempRecive(1) = &H3F AndAlso TempRecive(2) = &H45 AndAlso TempRecive(3) = 168 AndAlso TempRecive(4) = 0 Then
                         If TempRecive(5) = &H24 AndAlso TempRecive(6) = &H3F AndAlso TempRecive(7) = &H45 AndAlso TempRecive(8) = 209 AndAlso TempRecive(9) = &H2 AndAlso TempRecive(10) = 123 AndAlso TempRecive(11) = 1 Then
-                            If LastIndex >= 102 Then
+                            If LastIndex > 102 Then
                                 Data = New List(Of Byte)()
                                 Data.Add(TempRecive(101))
                                 Data.Add(TempRecive(102))
