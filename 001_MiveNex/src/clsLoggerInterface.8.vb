@@ -580,7 +580,7 @@ Partial Public Class clsLoggerInterface
                             Sensors.Add(Sen)
                         Next
                     Else
-                        OCEANOR_ParamDetector = -700
+                        Return -700
                     End If
 
                     Exit For
