@@ -296,7 +296,7 @@ Partial Public Class clsLoggerInterface
         Dim TMP As Single
         Dim RDMS As String
 
-        TLat = DD
+        TLat = Math.Abs(DD)
         degrees = Int(TLat)
         'get decimal part of degrees
         nd = TLat - degrees
@@ -311,9 +311,11 @@ Partial Public Class clsLoggerInterface
         ns = TMP - seconds
         ' Rounding on the fractional second absorbs Single error. For example, 44.9999 becomes 45.
         seconds = seconds + IIf(ns >= 0.5, 1, 0)
+        If seconds >= 60 Then seconds -= 60 : minutes += 1
+        If minutes >= 60 Then minutes -= 60 : degrees += 1
         'make sure the string will look pretty
 
-        RDMS = Format(degrees, "00") & "." & Format(minutes, "00") & Format(seconds, "00")
+        RDMS = IIf(DD < 0, "-", "") & Format(degrees, "00") & "." & Format(minutes, "00") & Format(seconds, "00")
 
         DD2DMS = RDMS
         Return RDMS
