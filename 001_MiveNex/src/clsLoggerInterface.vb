@@ -232,7 +232,7 @@ Partial Public Class clsLoggerInterface
                             While Not strSpil(start_loc_2).Contains("Instantaneous") And start_loc_2 < strSpil.Count
                                 start_loc_2 += 1
                             End While
-                            While Not strSpil(end_loc_2).Contains("END") And end_loc_2 < strSpil.Count
+                            While end_loc_2 < strSpil.Count AndAlso Not strSpil(end_loc_2).Contains("END")
                                 end_loc_2 += 1
                             End While
 
@@ -356,10 +356,10 @@ Partial Public Class clsLoggerInterface
                                 Secondasg = Convert.ToInt64(Seconds)
                                 NewSensorDateTime = NewSensorDateTime.AddSeconds(Secondasg)
                                 Bus_Busy = False
-                                ' In a custom format, "/" and ":" are the current culture's date
-                                ' and time separators. The result can therefore differ from the
-                                ' literal slashes the other protocols build.
-                                Return (NewSensorDateTime.ToString("yyyy/MM/dd HH:mm:ss"))
+                                ' The invariant culture keeps "/" and ":" as written and the
+                                ' calendar Gregorian, matching the literal slashes the other
+                                ' protocols build.
+                                Return (NewSensorDateTime.ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture))
 
                             Else
                                 LastIndex = 0
