@@ -140,10 +140,9 @@ Public Class clsModule_Details
 			Return _Channels
 		End Get
 		Set(ByVal value As List(Of clsChannel_Details))
-			' Assigning appends to the existing channels and does not replace them. Assigning
-			' the same list twice duplicates every entry, and assigning Nothing throws
-			' ArgumentNullException.
-			_Channels.AddRange(value)
+			' Assigning replaces the existing channels with a copy of the given list, and
+			' assigning Nothing throws ArgumentNullException.
+			_Channels = New List(Of clsChannel_Details)(value)
 		End Set
 	End Property
 	''' <summary>
