@@ -209,13 +209,13 @@ Public Class clsSEC1
             If m_QFF_Monthly_Average = "" Then Return ""
             ' Comparing text with 1000 converts it to Double. Non-numeric text throws and is
             ' caught as " 2////".
-            If m_QFF_Monthly_Average > 1000 Then
-                ' Overwrites the field with the tenths value so Mid can drop its leading digit.
+            If m_QFF_Monthly_Average >= 1000 Then
+                ' Takes the tenths value as text so Mid can drop its leading digit.
                 ' For example, 1013.2 becomes "10132", then "0132", giving " 20132".
-                m_QFF_Monthly_Average = m_QFF_Monthly_Average * 10
-                Return " 2" & Format(CInt(Mid(m_QFF_Monthly_Average, 2, m_QFF_Monthly_Average.Length - 1)), "0000")
+                Dim strTenths As String = m_QFF_Monthly_Average * 10
+                Return " 2" & Format(CInt(Mid(strTenths, 2, strTenths.Length - 1)), "0000")
             Else
-                ' Values up to 1000 are coded in tenths as they are, e.g. 998.7 gives " 29987".
+                ' Values below 1000 are coded in tenths as they are, e.g. 998.7 gives " 29987".
                 Return " 2" & Format(CInt(m_QFF_Monthly_Average * 10), "0000")
             End If
         Catch ex As Exception
@@ -228,9 +228,9 @@ Public Class clsSEC1
             If m_QFE_Monthly_Average = "" Then Return ""
             ' Same coding as PPPP with leading digit 1. For example, 1003.4 becomes "10034" and
             ' gives " 10034".
-            If m_QFE_Monthly_Average > 1000 Then
-                m_QFE_Monthly_Average = (m_QFE_Monthly_Average * 10).ToString()
-                Return " 1" & Format(CInt(Mid(m_QFE_Monthly_Average, 2, m_QFE_Monthly_Average.Length - 1)), "0000")
+            If m_QFE_Monthly_Average >= 1000 Then
+                Dim strTenths As String = (m_QFE_Monthly_Average * 10).ToString()
+                Return " 1" & Format(CInt(Mid(strTenths, 2, strTenths.Length - 1)), "0000")
             Else
                 Return " 1" & Format(CInt(m_QFE_Monthly_Average * 10), "0000")
             End If
@@ -293,8 +293,8 @@ Public Class clsSEC1
                 SnTxTxTxSnTnTnTn = " 4////"
             End Try
         End If
-        ' For the minimum, "-" stands in for a missing value and writes four slashes.
-        If m_AirTemp_Min_Monthly_Average = "-" Then
+        ' For the minimum, "-" or "1111" stands in for a missing value and writes four slashes.
+        If m_AirTemp_Min_Monthly_Average = "-" Or m_AirTemp_Min_Monthly_Average = "1111" Then
             SnTxTxTxSnTnTnTn = SnTxTxTxSnTnTnTn & "////"
         Else
             Try
@@ -327,9 +327,9 @@ Public Class clsSEC1
             ' An empty total returns early, so neither the Rd digit nor the rainy-day digits are
             ' written.
             If m_Rain_Amount_Monthly_Sum = "" Then Return ""
-            ' Only the exact text "0" codes as 0000. "0.0" falls to the under-1 branch and codes
+            ' Any zero value, such as "0" or "0.0", codes as 0000. Other totals under 1 code
             ' as 9999.
-            If m_Rain_Amount_Monthly_Sum = "0" Then
+            If CDbl(m_Rain_Amount_Monthly_Sum) = 0 Then
                 Functionresult = " 60000"
             ElseIf CDbl(m_Rain_Amount_Monthly_Sum) < 1 Then
                 Functionresult = " 69999"
@@ -352,9 +352,9 @@ Public Class clsSEC1
         Catch ex As Exception
             Functionresult = Functionresult & "/"
         End Try
-        ' "-" appends nothing, leaving the group without its two rainy-day digits.
+        ' "-" marks the rainy-day count as missing and writes two slashes.
         If m_Rainy_Days_Number = "-" Then
-            Functionresult = Functionresult & ""
+            Functionresult = Functionresult & "//"
         Else
             Try
                 If m_Rainy_Days_Number = "" Then
