@@ -260,8 +260,8 @@ Public Class clsSEC2
             ' At 1000 or above, the leading thousands digit is dropped to keep four digits: 1013.2
             ' becomes 10132, then "0132", giving " 20132".
             If CDbl(m_QFF_Monthly_Average) >= 1000 Then
-                m_QFF_Monthly_Average = (CDbl(m_QFF_Monthly_Average) * 10).ToString()
-                Return " 2" & Format(CInt(Microsoft.VisualBasic.Mid(m_QFF_Monthly_Average, 2, m_QFF_Monthly_Average.Length - 1)), "0000")
+                Dim QFF As String = (CDbl(m_QFF_Monthly_Average) * 10).ToString()
+                Return " 2" & Format(CInt(Microsoft.VisualBasic.Mid(QFF, 2, QFF.Length - 1)), "0000")
             Else
                 Return " 2" & Format(CInt(CDbl(m_QFF_Monthly_Average) * 10), "0000")
             End If
@@ -279,8 +279,8 @@ Public Class clsSEC2
                 Return ""
             End If
             If CDbl(m_QFE_Monthly_Average) >= 1000 Then
-                m_QFE_Monthly_Average = (CDbl(m_QFE_Monthly_Average) * 10).ToString()
-                Return " 1" & Format(CInt(Microsoft.VisualBasic.Mid(m_QFE_Monthly_Average, 2, m_QFE_Monthly_Average.Length - 1)), "0000")
+                Dim QFE As String = (CDbl(m_QFE_Monthly_Average) * 10).ToString()
+                Return " 1" & Format(CInt(Microsoft.VisualBasic.Mid(QFE, 2, QFE.Length - 1)), "0000")
             Else
                 Return " 1" & Format(CInt(CDbl(m_QFE_Monthly_Average) * 10), "0000")
             End If
