@@ -230,12 +230,9 @@ Partial Public Class frmBuoy
     End Sub
 
     Private Sub ListView1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.LostFocus
-        ' Focus here is a method call, not a property read. It tries to move focus onto the remove
-        ' button and returns whether that worked. The button is disabled only when focus could not
-        ' go to it, so a click on it still finds it enabled.
-        If btnRemoveSalinity.Focus = False Then
-            btnRemoveSalinity.Enabled = False
-        End If
+        ' Checked once focus has settled: the button is disabled only when focus did not go to
+        ' it, so a click on it still finds it enabled.
+        BeginInvoke(New MethodInvoker(Sub() If btnRemoveSalinity.Focused = False Then btnRemoveSalinity.Enabled = False))
     End Sub
 
     ''' <summary>
@@ -247,9 +244,7 @@ Partial Public Class frmBuoy
     End Sub
 
     Private Sub ListView2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.LostFocus
-        If btnRemoveCurrent.Focus = False Then
-            btnRemoveCurrent.Enabled = False
-        End If
+        BeginInvoke(New MethodInvoker(Sub() If btnRemoveCurrent.Focused = False Then btnRemoveCurrent.Enabled = False))
     End Sub
 
     ''' <summary>

@@ -53,4 +53,24 @@ Public Class BuoyTests
         buoy.SetParameter(CLS_BUOY.Parameters.PressureAtStationLevel_ThreeHoursAgo, "998.7")
         Assert.Contains(" 52023", buoy.GenerateReport())
     End Sub
+
+    <Fact>
+    Public Sub LeavingTheSalinityListMovesFocusWhereTheUserWent()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
+                Sub(f)
+                    Dim list = CType(Station.Part(f, "ListView1"), ListView)
+                    Dim remove = CType(Station.Part(f, "btnRemoveSalinity"), Button)
+                    list.Items.Add(New ListViewItem(New String() {"5", "20", "35"}))
+                    list.Focus() : Application.DoEvents()
+                    list.Items(0).Selected = True : Application.DoEvents()
+                    remove.Focus() : Application.DoEvents()
+                    Assert.True(remove.Enabled, "the remove button was disabled as focus moved onto it")
+                    list.Focus() : Application.DoEvents()
+                    CType(Station.Part(f, "txtTemp"), Control).Focus() : Application.DoEvents()
+                    Assert.Equal("txtTemp", f.ActiveControl.Name)
+                    Assert.False(remove.Enabled)
+                End Sub)
+        End Using
+    End Sub
 End Class
