@@ -252,18 +252,18 @@ Partial Public Class frmBuoy
                 WriteLog("_bufrBouy err " & ex.Message)
             End Try
         Catch ex As Exception
-
+            WriteLog("Bouy report " & ex.Message)
         End Try
 
     End Sub
     Private Sub txtDepth_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDepth.SelectedIndexChanged
         ' The salinity row can only be added once a depth has been picked.
-        btnAddSalinity.Enabled = cmbDepth.SelectedItem >= 0
+        btnAddSalinity.Enabled = cmbDepth.SelectedIndex >= 0
     End Sub
 
     Private Sub txtDepth2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDepth2.SelectedIndexChanged
         ' The current row can only be added once a depth has been picked.
-        btnAddCurrent.Enabled = cmbDepth2.SelectedItem >= 0
+        btnAddCurrent.Enabled = cmbDepth2.SelectedIndex >= 0
 
     End Sub
 
