@@ -219,7 +219,7 @@ Partial Public Class frmBuoy
 
         ' Each ListView1 row gives one sea temperature and one salinity reading, both named by the
         ' row's position.
-        For i = 0 To ListView1.Items.Count
+        For i = 0 To ListView1.Items.Count - 1
             ' + binds tighter than &, so i + 1 is added before joining. Row 0 becomes "Sea
             ' Temperature 1", not "Sea Temperature 01".
             Dim SensorParam As String = "Sea Temperature" & " " & i + 1
@@ -243,7 +243,7 @@ Partial Public Class frmBuoy
 
         ' Each ListView2 row gives a current speed from sub-item 1 and a current direction from
         ' sub-item 2.
-        For i = 0 To ListView2.Items.Count
+        For i = 0 To ListView2.Items.Count - 1
             Dim SensorParam As String = "Current Speed" & "  " & i + 1
             Try
                 DatabaseLayer.usp_tblSamplings_Insert_For_Station_Sonati(mdlConfig.stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), Me.ListView2.Items(i).SubItems(1).Text, SensorParam)
