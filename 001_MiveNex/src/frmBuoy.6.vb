@@ -48,10 +48,10 @@ Partial Public Class frmBuoy
             Try
                 DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
                 stationId = tblSensors_Main_Refff.Rows(0).Item("StationID").ToString
-                strNewQtime = Format(Now(), "yyyyMMdd" & cmbUTC.SelectedItem & strIsCorrected)
+                strNewQtime = Format(Now(), "yyyyMMddHH" & strIsCorrected)
                 ' The insert key uses the current hour. A return of 3 switches to an update under
-                ' strNewQtime, which is built from the date and the selected UTC item instead.
-                IntId = DatabaseLayer.tblReports_Insert_Bufr(stWmocode, Format(Now(), "yyyyMMddHH" & strIsCorrected), "BOUY_BUFR", stationId, _
+                ' the same key, strNewQtime.
+                IntId = DatabaseLayer.tblReports_Insert_Bufr(stWmocode, strNewQtime, "BOUY_BUFR", stationId, _
                          _bufrBouy.ToFullReport(stIKoCode, 0), Date.Now, True, False, Author, False, "NO Error")
 
                 If IntId = 2 Then
@@ -142,19 +142,20 @@ Partial Public Class frmBuoy
         Catch ex As Exception
             ' Dew point is worked out from air temperature and humidity only when the Dewpoint
             ' query returned no row. Any other error leaves the box as it was.
-            If ex.Message.Contains("There is no row at position 0") Then
+            If TypeOf ex Is IndexOutOfRangeException Then
                 Try
                     Try
                         DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueRH, stWmocode, "rel. Humidity")
                         DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
                     Catch Ex1 As Exception
-                        WriteLog("rel. Humidity & temp:" & ex.Message)
+                        WriteLog("rel. Humidity & temp:" & Ex1.Message)
+                        Throw
                     End Try
                     txtDewPoint.Text = Math.Round(DEWPOINT(tblValueT.Rows(0).Item("SensorValue"), VAPORPRESSURE(tblValueT.Rows(0).Item("SensorValue"), tblValueRH.Rows(0).Item("SensorValue"))), 1)
 
 
                 Catch ex0 As Exception
-                    WriteLog("SynopDewPoint :" & ex.Message)
+                    WriteLog("SynopDewPoint :" & ex0.Message)
                 End Try
 
             End If
@@ -245,16 +246,16 @@ Partial Public Class frmBuoy
         Try
             DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "GPS Longitude") 'Long
 
-            ' ".00" is added to the GPS position before it is kept both in the registry and in the
-            ' global value that QFF reads on the next refresh.
+            ' ".00" is added to the GPS position kept in the registry, which holds D.MM.SS; the
+            ' global value that QFF reads on the next refresh keeps the plain number.
             SetRegKey("Software\Lordabex\AWS\Config", "Long", tblValue.Rows(0).Item("SensorValue") & ".00")
-            stLongtude = (tblValue.Rows(0).Item("SensorValue") & ".00")
+            stLongtude = tblValue.Rows(0).Item("SensorValue")
         Catch ex As Exception
 
         End Try
         Try
             DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "GPS latitude") 'Lat
-            stLattittude = (tblValue.Rows(0).Item("SensorValue") & ".00")
+            stLattittude = tblValue.Rows(0).Item("SensorValue")
             SetRegKey("Software\Lordabex\AWS\Config", "Lat", tblValue.Rows(0).Item("SensorValue") & ".00")
         Catch ex As Exception
 

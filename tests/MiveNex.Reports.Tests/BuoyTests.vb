@@ -55,6 +55,40 @@ Public Class BuoyTests
     End Sub
 
     <Fact>
+    Public Sub GpsPositionFromTheSensorsKeepsQffAndTheReportPosition()
+        For Each kv As String() In {({"ID", "OIBB"}), ({"BoyeA1bw", "23"}), ({"BoyeNum", "5"}), ({"Mogheyat", "1"}), ({"Lat", "27.30.00"}), ({"Long", "52.36.00"}), ({"WSUnit", "1"})}
+            SetConfig(kv(0), kv(1))
+        Next
+        S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 5)")
+        S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, FK_SensorTypeID, ChannelName, SensorAliasName, SensorValue, LastValueUpdatedDateTime) " &
+                     "VALUES (1, 1, 1, 'CH1', 'Air Pressure', 1010.3, GETDATE()), (2, 1, 1, 'CH2', 'Air Temperature', 15.2, GETDATE()), (3, 1, 1, 'CH3', 'rel. Humidity', 50, GETDATE()), " &
+                     "(4, 1, 1, 'CH4', 'GPS latitude', 27.45, GETDATE()), (5, 1, 1, 'CH5', 'GPS Longitude', 52.15, GETDATE())")
+        S.Db.Execute("INSERT INTO tblFRC (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, FRCDateTime) VALUES (40754, 2, 14.0, DATEADD(hour, -12, GETDATE()))")
+        Dim lat As Object = Station.ProgramType("mdlConfig").GetField("stLattittude").GetValue(Nothing)
+        Dim lng As Object = Station.ProgramType("mdlConfig").GetField("stLongtude").GetValue(Nothing)
+        Try
+            Using catcher As New MsgBoxCatcher, main As New frmMain
+                Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
+                    Sub(f)
+                        ' The form's load read the GPS sensors; a refresh computes QFF with that latitude.
+                        Dim qff = CType(Station.Part(f, "txtQFF"), TextBox)
+                        qff.Text = ""
+                        Station.Click(f, "btnRefresh")
+                        Assert.True(IsNumeric(qff.Text), qff.Text & S.Logs())
+                        Station.Click(f, "Button1")
+                        Assert.Contains(" 127750 052250 ", CType(Station.Part(f, "txtReport"), TextBox).Text)
+                    End Sub)
+            End Using
+        Finally
+            S.Db.Execute("DELETE FROM tblFRC")
+            S.Db.Execute("DELETE FROM tblJoinSensorType_LoggerModule")
+            S.Db.Execute("DELETE FROM tblLoggerModules")
+            Station.SetField("mdlConfig", "stLattittude", lat)
+            Station.SetField("mdlConfig", "stLongtude", lng)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LeavingTheSalinityListMovesFocusWhereTheUserWent()
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
