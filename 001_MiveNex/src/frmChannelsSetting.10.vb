@@ -30,9 +30,9 @@ Partial Public Class frmChannelsSetting
         Catch ex As Exception
         End Try
 
-        ' 7 is the No result of MsgBox. Any other value, including the 0 left when the prompt
-        ' throws, goes on to the deletion.
-        If b = 7 Then
+        ' 7 is the No result of MsgBox. It, or the 0 left when the prompt throws, stops before
+        ' the deletion.
+        If b = 7 Or b = 0 Then
             Exit Sub
 
 
@@ -100,6 +100,7 @@ Partial Public Class frmChannelsSetting
                 End Try
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Application.Info.AssemblyName)
         End Try
         Try
             For j As Integer = 0 To tblSensor.Rows.Count - 1
@@ -154,6 +155,9 @@ Partial Public Class frmChannelsSetting
                 Catch ex As Exception
                 End Try
             Catch ex As Exception
+            Finally
+                sw.Close()
+                fs.Dispose()
             End Try
         Catch ex As Exception
         End Try
