@@ -49,42 +49,42 @@ Partial Public Class frmChannelsSetting
                 If DatabaseLayer.ISSensorExist("Thunder Storme") = True Then
                 Else
                     tblManualInpit.Rows.Add()
-                    tblManualInpit.Rows(1).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
-                    tblManualInpit.Rows(1).Item("SensorTypeName") = "Manual Input"
-                    tblManualInpit.Rows(1).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    tblManualInpit.Rows(1).Item("SensorValue") = Nothing
-                    tblManualInpit.Rows(1).Item("SensorAliasName") = "Thunder Storme"
-                    tblManualInpit.Rows(1).Item("ChannelName") = "Phenomenon"
-                    tblManualInpit.Rows(1).Item("IsSendingAlarm") = 0
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorTypeName") = "Manual Input"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorValue") = Nothing
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorAliasName") = "Thunder Storme"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("ChannelName") = "Phenomenon"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("IsSendingAlarm") = 0
                 End If
                 'Snow Depth
                 If DatabaseLayer.ISSensorExist("Snow Depth") = True Then
                 Else
                     tblManualInpit.Rows.Add()
-                    tblManualInpit.Rows(2).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
-                    tblManualInpit.Rows(2).Item("SensorTypeName") = "Manual Input"
-                    tblManualInpit.Rows(2).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    tblManualInpit.Rows(2).Item("SensorValue") = Nothing
-                    tblManualInpit.Rows(2).Item("SensorAliasName") = "Snow Depth"
-                    tblManualInpit.Rows(2).Item("ChannelName") = "Phenomenon"
-                    tblManualInpit.Rows(2).Item("IsSendingAlarm") = 0
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorTypeName") = "Manual Input"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorValue") = Nothing
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorAliasName") = "Snow Depth"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("ChannelName") = "Phenomenon"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("IsSendingAlarm") = 0
                 End If
                 'Visibility
                 If DatabaseLayer.ISSensorExist("Visibility") = True Then
                 Else
                     tblManualInpit.Rows.Add()
-                    tblManualInpit.Rows(3).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
-                    tblManualInpit.Rows(3).Item("SensorTypeName") = "Manual Input"
-                    tblManualInpit.Rows(3).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    tblManualInpit.Rows(3).Item("SensorValue") = Nothing
-                    tblManualInpit.Rows(3).Item("SensorAliasName") = "Visibility"
-                    tblManualInpit.Rows(3).Item("ChannelName") = "Phenomenon"
-                    tblManualInpit.Rows(3).Item("IsSendingAlarm") = 0
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("FK_LoggerModuleID") = stWmocode.ToString() & "0" & cmbModule.Items.Count - 1
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorTypeName") = "Manual Input"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorValue") = Nothing
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("SensorAliasName") = "Visibility"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("ChannelName") = "Phenomenon"
+                    tblManualInpit.Rows(tblManualInpit.Rows.Count - 1).Item("IsSendingAlarm") = 0
                 End If
             Catch ex As Exception
-                ' Errors while building rows are logged, and the save below still runs with
-                ' whatever rows were built.
+                ' Errors while building rows are logged, and nothing is saved.
                 WriteLog("Save_Sensors_Of_Station manual input err1" & ex.Message)
+                Exit Sub
             End Try
 
             'Insert in DB
@@ -101,10 +101,10 @@ Partial Public Class frmChannelsSetting
                     ' The grid is emptied first so that new grid row Ci lines up with table row Ci
                     ' in the loop below.
                     DGRD.Rows.Clear()
-                    ' Load errors are ignored. The loop then reads whatever tblSensor holds.
+                    ' If loading fails, the grid is left empty.
                     DatabaseLayer.GetSensors_Of_Staion(tblSensor, stWmocode)
                 Catch ex As Exception
-
+                    Exit Sub
                 End Try
 
                 For Ci As Integer = 0 To tblSensor.Rows.Count - 1
@@ -128,8 +128,8 @@ Partial Public Class frmChannelsSetting
                     ' unit replaces MeasurementUnit, and only the first returned row is read.
                     If (tblSensor.Rows(Ci).Item("ChannelName") = "Arithmetic") = True Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(Ci).Item("JoinSensorType_LoggerModuleID"))
-                        DGRD.Rows(Ci).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-                        DGRD.Rows(Ci).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                        DGRD.Rows(Ci).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(Ci).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
                     Else
                         DGRD.Rows(Ci).Cells("formula").Value = "-"
                     End If
@@ -143,7 +143,7 @@ Partial Public Class frmChannelsSetting
             End Try
 
             Try
-                For Ci As Integer = 0 To tblManualInpit.Rows.Count - 1
+                For Ci As Integer = 0 To tblSensor.Rows.Count - 1
                     AliasNameComboAndOthers(tblSensor.Rows(Ci).Item("SensorTypeName"), Ci, tblSensor.Rows(Ci).Item("SensorAliasName"))
                 Next
             Catch ex As Exception
@@ -163,13 +163,12 @@ Partial Public Class frmChannelsSetting
 
             Try
                 ' The text comes from message code _0074 in the language stored in the registry.
-                ' Only an explicit No stops the deletion. If the prompt throws, res stays 0 and
-                ' deletion goes ahead.
+                ' No stops the deletion, and so does a prompt that throws and leaves res at 0.
                 res = MsgBox(GetMsgByCode_Lang("_0074", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.YesNo, My.Application.Info.AssemblyName)
             Catch ex As Exception
             End Try
 
-            If res = vbNo Then Exit Sub
+            If res = vbNo Or res = 0 Then Exit Sub
 
             Try
                 ' Only a failure here, or one that escapes the reload below, shows the failure
@@ -181,7 +180,7 @@ Partial Public Class frmChannelsSetting
                         DGRD.Rows.Clear()
                         DatabaseLayer.GetSensors_Of_Staion(tblSensor, stWmocode)
                     Catch ex As Exception
-
+                        Exit Sub
                     End Try
 
 
@@ -202,9 +201,9 @@ Partial Public Class frmChannelsSetting
 
                         If (tblSensor.Rows(Ci).Item("ChannelName") = "Arithmetic") = True Then
                             DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(Ci).Item("JoinSensorType_LoggerModuleID"))
-                            DGRD.Rows(Ci).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
+                            DGRD.Rows(Ci).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
 
-                            DGRD.Rows(Ci).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                            If tblSensor1.Rows.Count > 0 Then DGRD.Rows(Ci).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
                         Else
                             DGRD.Rows(Ci).Cells("formula").Value = "-"
                         End If

@@ -56,6 +56,22 @@ Public Class SensorSetupTests
         End Try
     End Sub
 
+    ''' <summary>With Hail already stored, ticking manual input adds the other three phenomena.</summary>
+    <Fact>
+    Public Sub ManualInputWithHailStoredAddsTheOtherThree()
+        Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                CType(Station.Part(f, "chbxManualInpit"), CheckBox).Checked = True
+                Assert.Equal({"Air Temperature", "Hail", "Thunder Storme", "Snow Depth", "Visibility"}, Stored("SensorAliasName"))
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub VirtualSensorsKeepTheirFormulasAPhysicalOneIsAddedAndBadAddsAreRefused()
         Sensors("Temp|1|21.5|1")
