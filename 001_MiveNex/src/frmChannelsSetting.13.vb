@@ -150,12 +150,12 @@ Partial Public Class frmChannelsSetting
                 ' The language value is read from the registry and compared case-insensitively
                 ' with "English".
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    Me.cmbaliasname.SelectedItem = "Avg Wind Speed 10"
-                    Me.cmbaliasname.SelectedItem = "Max Wind Speed 1"
-                    Me.cmbaliasname.SelectedItem = "Max Wind Speed 10"
-                    Me.cmbaliasname.SelectedItem = "Avg Wind Speed 2"
-                    Me.cmbaliasname.SelectedItem = "Min Veering Speed 10"
-                    Me.cmbaliasname.SelectedItem = "Max Veering Speed 10"
+                    Me.cmbaliasname.Items.Add("Avg Wind Speed 10")
+                    Me.cmbaliasname.Items.Add("Max Wind Speed 1")
+                    Me.cmbaliasname.Items.Add("Max Wind Speed 10")
+                    Me.cmbaliasname.Items.Add("Avg Wind Speed 2")
+                    Me.cmbaliasname.Items.Add("Min Veering Speed 10")
+                    Me.cmbaliasname.Items.Add("Max Veering Speed 10")
 
                 End If
 
@@ -170,12 +170,12 @@ Partial Public Class frmChannelsSetting
                 Me.cmbaliasname.Items.Add("Wind Direction")
                 Me.cmbaliasname.SelectedItem = "Wind Direction"
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    Me.cmbaliasname.SelectedItem = "Avg Wind Direction 10"
-                    Me.cmbaliasname.SelectedItem = "Max Wind Direction 1"
-                    Me.cmbaliasname.SelectedItem = "Max Wind Direction 10"
-                    Me.cmbaliasname.SelectedItem = "Avg Wind Direction 2"
-                    Me.cmbaliasname.SelectedItem = "Min Veering Direction 10"
-                    Me.cmbaliasname.SelectedItem = "Max Veering Direction 10"
+                    Me.cmbaliasname.Items.Add("Avg Wind Direction 10")
+                    Me.cmbaliasname.Items.Add("Max Wind Direction 1")
+                    Me.cmbaliasname.Items.Add("Max Wind Direction 10")
+                    Me.cmbaliasname.Items.Add("Avg Wind Direction 2")
+                    Me.cmbaliasname.Items.Add("Min Veering Direction 10")
+                    Me.cmbaliasname.Items.Add("Max Veering Direction 10")
 
                 End If
 
@@ -208,6 +208,11 @@ Partial Public Class frmChannelsSetting
                 Me.cmbaliasname.SelectedItem = "Evaporation"
 
             Case "NA"
+                Try
+                    Me.cmbaliasname.Items.Clear()
+
+                Catch ex As Exception
+                End Try
                 Me.cmbaliasname.Items.Add("NA")
                 Me.cmbaliasname.SelectedItem = "NA"
             Case "MANUAL INPUT"
@@ -353,6 +358,11 @@ Partial Public Class frmChannelsSetting
 
 
             Case Else
+                Try
+                    Me.cmbaliasname.Items.Clear()
+
+                Catch ex As Exception
+                End Try
 
                 Me.cmbaliasname.Items.Add("-")
                 Me.cmbaliasname.SelectedItem = "-"
