@@ -17,9 +17,10 @@ Partial Public Class frmChannelsSetting
             Dim sc2 As ServiceController = FindService("AWS Main Service")
             If Not sc2 Is Nothing Then
                 If sc2.Status = ServiceProcess.ServiceControllerStatus.Running Then
-                    ' Stop only requests the stop and returns. Refresh updates the cached Status,
-                    ' and nothing here waits for the Stopped state before the port is set up.
+                    ' Stop only requests the stop and returns. WaitForStatus blocks until the
+                    ' Stopped state is reached before the port is set up, and Refresh updates the cached Status.
                     sc2.Stop()
+                    sc2.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
                     sc2.Refresh()
 
                 End If
