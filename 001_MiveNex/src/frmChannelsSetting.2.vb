@@ -16,13 +16,14 @@ Partial Public Class frmChannelsSetting
             Dim swMainServiceController As ServiceController
 
             Try
-                ' Each service step has its own Try with an empty Catch. A lookup or control
-                ' failure is swallowed, and the remaining steps and the notices still run.
+                ' Each service step has its own Try. A lookup or control failure is caught (and
+                ' logged for the restart step), and the remaining steps and the notices still run.
                 swMainServiceController = FindService("AWS Main Service")
                 If (Not swMainServiceController Is Nothing) Then
                     'If the main service already exists then stop and restart service
                     If (swMainServiceController.Status = ServiceControllerStatus.Running) Then
                         swMainServiceController.Stop()
+                        swMainServiceController.WaitForStatus(ServiceControllerStatus.Stopped)
                         ' Refresh reloads the cached Status. ServiceController.Stop only sends the
                         ' request and returns without waiting for the service to finish stopping.
                         swMainServiceController.Refresh()
@@ -31,8 +32,8 @@ Partial Public Class frmChannelsSetting
                 End If
             Catch ex As Exception
             End Try
-            ' This pause gives the stop time to complete before the Stopped check below. If the
-            ' service is still stopping after it, the restart is skipped.
+            ' This pause follows the wait above for the stop to complete, before the Stopped check
+            ' below.
             delay(2000)
             Try
                 ' The service is looked up again so that Status is read fresh. Start runs whenever
@@ -45,6 +46,7 @@ Partial Public Class frmChannelsSetting
                     WriteLog("aws main servise restart")
                 End If
             Catch ex As Exception
+                WriteLog("aws main servise restart failed: " & ex.Message)
             End Try
 
             Try
