@@ -53,8 +53,9 @@ Partial Public Class frmChannelsSetting
         mduMain.DatabaseLayer.Update_Sensors_Definition(dt)
 
         'for updateing Grid we have 2 parameters : aliasname ridefined is such a flag
-        Try
-            For i = 0 To (dt.Rows.Count - 1)
+        Dim rowError As Exception = Nothing
+        For i = 0 To (dt.Rows.Count - 1)
+            Try
                 Try
                     ' An alias equal to 1 refreshes with an empty alias. Non-numeric or null text
                     ' makes the conversion throw, and the inner Catch also uses an empty alias.
@@ -66,11 +67,16 @@ Partial Public Class frmChannelsSetting
                 Catch ex As Exception
                     AliasNameComboAndOthers(CStr(dt.Rows(CInt(i))("SensorTypeName")), CInt(i), "")
                 End Try
-            Next
-        Catch ex As Exception
-
-        End Try
+            Catch ex As Exception
+                rowError = ex
+            End Try
+        Next
         Me.tmrBlinkButton2.Enabled = True
+
+        If rowError IsNot Nothing Then
+            MsgBox(rowError.Message, MsgBoxStyle.Critical)
+            Return
+        End If
 
         ' With no rows, the save still runs on an empty table but no confirmation is shown.
         If DGRD.Rows.Count = 0 Then Return
