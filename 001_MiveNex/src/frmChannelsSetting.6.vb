@@ -22,6 +22,9 @@ Partial Public Class frmChannelsSetting
 				c1.Items.Add("Air Temperature")
 				c1.Items.Add("wet Temperature")
 				c1.Value = "Air Temperature"
+				If AliasName <> "" AndAlso c1.Items.Contains(AliasName) Then
+					c1.Value = AliasName
+				End If
 			Case "HUMIDITY"
 				Dim c2 As New DataGridViewComboBoxCell()
 				c2 = DGRD.Rows(i).Cells(5)
@@ -37,10 +40,10 @@ Partial Public Class frmChannelsSetting
 			Case "QFF"
 				Dim c4 As New DataGridViewComboBoxCell()
 				c4 = DGRD.Rows(i).Cells(5)
-				' No Value is set here. Clearing Items does not clear Value, so the cell keeps
-				' whatever value it held before.
+				' Clearing Items does not clear Value, so Value is set to the only item.
 				c4.Items.Clear()
 				c4.Items.Add("QFF")
+				c4.Value = "QFF"
 			Case "AIR PRESSURE"
 				Dim c5 As New DataGridViewComboBoxCell()
 				c5 = DGRD.Rows(i).Cells(5)
@@ -148,12 +151,15 @@ Partial Public Class frmChannelsSetting
 				' The language setting is read from the registry each time a wind-speed row is
 				' filled.
 				If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-					c11.Value = "Avg Wind Speed 10"
-					c11.Value = "Max Wind Speed 1"
-					c11.Value = "Max Wind Speed 10"
-					c11.Value = "Avg Wind Speed 2"
-					c11.Value = "Min Veering Speed 10"
-					c11.Value = "Max Veering Speed 10"
+					c11.Items.Add("Avg Wind Speed 10")
+					c11.Items.Add("Max Wind Speed 1")
+					c11.Items.Add("Max Wind Speed 10")
+					c11.Items.Add("Avg Wind Speed 2")
+					c11.Items.Add("Min Veering Speed 10")
+					c11.Items.Add("Max Veering Speed 10")
+				End If
+				If AliasName <> "" AndAlso c11.Items.Contains(AliasName) Then
+					c11.Value = AliasName
 				End If
 			Case "WIND DIRECTION"
 				Dim c12 As New DataGridViewComboBoxCell()
@@ -162,12 +168,12 @@ Partial Public Class frmChannelsSetting
 				c12.Items.Add("Wind Direction")
 				c12.Value = "Wind Direction"
 				If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-					c12.Value = "Avg Wind Direction 10"
-					c12.Value = "Max Wind Direction 1"
-					c12.Value = "Max Wind Direction 10"
-					c12.Value = "Avg Wind Direction 2"
-					c12.Value = "Min Veering Direction 10"
-					c12.Value = "Max Veering Direction 10"
+					c12.Items.Add("Avg Wind Direction 10")
+					c12.Items.Add("Max Wind Direction 1")
+					c12.Items.Add("Max Wind Direction 10")
+					c12.Items.Add("Avg Wind Direction 2")
+					c12.Items.Add("Min Veering Direction 10")
+					c12.Items.Add("Max Veering Direction 10")
 				End If
 			Case "SURFACE TEMPERATURE"
 				Dim c14 As New DataGridViewComboBoxCell()
@@ -199,10 +205,13 @@ Partial Public Class frmChannelsSetting
 				c18 = DGRD.Rows(i).Cells(5)
 				c18.Items.Clear()
 				c18.Items.Add("Hail")
-				' As with QFF, no Value is set, so the cell keeps its earlier value.
+				' The earlier value is kept only if it is one of these items; otherwise the first is selected.
 				c18.Items.Add("Thunder Storme")
 				c18.Items.Add("Snow Depth")
 				c18.Items.Add("Visibility")
+				If c18.Value Is Nothing OrElse Not c18.Items.Contains(c18.Value) Then
+					c18.Value = "Hail"
+				End If
 			Case "WindRun"
 				Dim c20 As New DataGridViewComboBoxCell()
 				c20 = DGRD.Rows(i).Cells(5)
