@@ -178,8 +178,8 @@ Partial Public Class frmChannelsSetting
 
                     cboAlias.Items.Clear()
                     cboAlias.Items.Add("Wind Speed")
-                    ' The saved AliasName is not applied for wind speed; the row always starts on
-                    ' "Wind Speed".
+                    ' The row starts on "Wind Speed"; a saved AliasName found in the list is
+                    ' selected once the list is complete.
                     cboAlias.Value = "Wind Speed"
                     ' The extra averaged and maximum names are offered only when the registry
                     ' language value equals "English", compared without regard to case. Any other
@@ -192,6 +192,9 @@ Partial Public Class frmChannelsSetting
                         cboAlias.Items.Add("Min Veering Speed 10")
                         cboAlias.Items.Add("Max Veering Speed 10")
                     End If
+                    If AliasName <> "" AndAlso cboAlias.Items.Contains(AliasName) Then
+                        cboAlias.Value = AliasName
+                    End If
 
                 Case "WIND DIRECTION"
                     '-------------------- new part (alias name part)
@@ -200,8 +203,7 @@ Partial Public Class frmChannelsSetting
 
                     cboAlias.Items.Clear()
                     cboAlias.Items.Add("Wind Direction")
-                    ' As with wind speed, AliasName is ignored and "Wind Direction" is always
-                    ' selected.
+                    ' AliasName is ignored and "Wind Direction" is always selected.
                     cboAlias.Value = "Wind Direction"
                     ' Same language rule as the wind speed list: the extra direction names appear
                     ' only for "English".
@@ -314,11 +316,11 @@ Partial Public Class frmChannelsSetting
                     Dim cbo As New DataGridViewComboBoxCell
                     Try
                         Dim dt As New DataTable
-                        ' The formula table is loaded before the cell is cast, so a database error
-                        ' skips the cast and the list clear as well.
-                        DatabaseLayer.usp_tblSavedFormula_SelectAll(dt)
+                        ' The cell is cast and its list cleared before the formula table is loaded,
+                        ' so a database error still leaves the alias below on the grid cell.
                         cbo = DirectCast(DGRD.Rows(i).Cells(5), DataGridViewComboBoxCell)
                         cbo.Items.Clear()
+                        DatabaseLayer.usp_tblSavedFormula_SelectAll(dt)
                         ' With no saved formulas the loop does not run, and the cell gets only the
                         ' entry added below.
                         For j As Integer = 0 To dt.Rows.Count - 1
