@@ -37,7 +37,9 @@ Partial Public Class frmChannelsSetting
          DatabaseLayer.GetSensors_Of_Staion(tblSensor, stWmocode)
 
          ' A station with no sensors makes Rows(0) throw. The Catch then leaves the grid empty.
-         cmbModule.Items.Add(tblSensor.Rows(0).Item("LoggerModuleName"))
+         If Not cmbModule.Items.Contains(tblSensor.Rows(0).Item("LoggerModuleName")) Then
+            cmbModule.Items.Add(tblSensor.Rows(0).Item("LoggerModuleName"))
+         End If
 
          cmbModule.SelectedIndex = 0
 
@@ -70,10 +72,9 @@ Partial Public Class frmChannelsSetting
             If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
                DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
 
-               ' Only the first formula row is used. If no row exists, the exception ends the fill
-               ' loop at this channel.
-               DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-               DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+               ' Only the first formula row is used. If no row exists, the formula shows as "-".
+               DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+               If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
             Else
                DGRD.Rows(i).Cells("formula").Value = "-"
             End If
@@ -145,6 +146,9 @@ Partial Public Class frmChannelsSetting
 
          Catch ex As Exception
 
+         Finally
+            writer.Close()
+            Str.Dispose()
          End Try
       Catch ex As Exception
 
