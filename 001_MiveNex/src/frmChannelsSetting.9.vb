@@ -47,6 +47,7 @@ Partial Public Class frmChannelsSetting
             Catch ex As Exception
 
             End Try
+            Dim sensorSaved As Boolean = False
             Try
                 tblAddSensors.Rows.Add()
                 tblAddSensors.Rows(0).Item("ChannelName") = cmbchannelName.Text
@@ -63,6 +64,7 @@ Partial Public Class frmChannelsSetting
                 tblAddSensors.Rows(0).Item("WMOCode") = mdlConfig.stWmocode
                 WriteLog("cmbchannelName.Text=" + cmbchannelName.Text & cmbaliasname.Text & Val(mdlConfig.stWmocode.ToString & (cmbModule.Items.Count - 1.ToString)) & tbl.Rows(0).Item("LoggerModuleID"))
                 DatabaseLayer.Save_Sensors_Of_Station(tblAddSensors)
+                sensorSaved = True
             Catch ex As Exception
                 WriteLog("err1:" + ex.Message)
             End Try
@@ -73,9 +75,11 @@ Partial Public Class frmChannelsSetting
 
             End Try
             Try
-                ' Runs even if the sensor save failed. It stores txtFinalFormoola, while only
+                ' Runs only if the sensor save succeeded. It stores txtFinalFormoola, while only
                 ' txtFormula was checked for emptiness.
-                DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, cmbunit.SelectedItem)
+                If sensorSaved Then
+                    DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, cmbunit.SelectedItem)
+                End If
             Catch ex As Exception
                 MsgBox("خطا در افزودن فرمول" & ex.Message)
             End Try
@@ -100,13 +104,12 @@ Partial Public Class frmChannelsSetting
                     DGRD.Rows(i).Cells("SenUnit").Value = tblSensor.Rows(i).Item("MeasurementUnit")
 
                     ' For "Arithmetic" channels, the formula and unit come from a second query and
-                    ' replace MeasurementUnit. A missing formula row throws here, ends the loop
-                    ' for the remaining rows, and logs "err2".
+                    ' replace MeasurementUnit. A missing formula row shows the formula as "-".
                     If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
 
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, mdlConfig.stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
 
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
@@ -117,12 +120,6 @@ Partial Public Class frmChannelsSetting
                 WriteLog("err2:" + ex.Message)
             End Try
             Try
-                tblSensor.Rows.Clear()
-            Catch ex As Exception
-
-            End Try
-
-            Try
 
                 For i As Integer = 0 To tblSensor.Rows.Count - 1
                     AliasNameCombo(tblSensor.Rows(i).Item("SensorTypeName"), i, tblSensor.Rows(i).Item("SensorAliasName"))
@@ -130,6 +127,12 @@ Partial Public Class frmChannelsSetting
                 Next i
             Catch ex As Exception
                 WriteLog("err3:" + ex.Message)
+            End Try
+
+            Try
+                tblSensor.Rows.Clear()
+            Catch ex As Exception
+
             End Try
 
         Else
@@ -199,8 +202,8 @@ Partial Public Class frmChannelsSetting
                     If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
 
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, mdlConfig.stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
 
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
