@@ -36,9 +36,9 @@ Partial Public Class frmChannelsSettingEXT
 
         End Try
 
-        ' Only an explicit No stops here. YesNo starts at 0 and keeps that value if the lookup or
-        ' the prompt throws, so the deletes below still run in that case.
-        If YesNo = MsgBoxResult.No Then
+        ' No stops here. YesNo starts at 0 and keeps that value if the lookup or the prompt
+        ' throws, so the deletes below do not run in that case either.
+        If YesNo = MsgBoxResult.No Or YesNo = 0 Then
             Exit Sub
         End If
 
@@ -143,6 +143,9 @@ Partial Public Class frmChannelsSettingEXT
                     fs.Dispose()
                 Catch ex As Exception
 
+                Finally
+                    sw.Close()
+                    fs.Dispose()
                 End Try
 
 
