@@ -24,8 +24,9 @@ Partial Public Class frmChannelsSettingEXT
             If Not (srv Is Nothing) Then
                 If srv.Status = ServiceProcess.ServiceControllerStatus.Running Then
                     srv.Stop()
-                    ' Refresh only reloads the cached Status value. Stop does not wait here for
-                    ' the service to reach Stopped.
+                    ' Refresh only reloads the cached Status value. WaitForStatus blocks until the
+                    ' service reaches Stopped, so the port is free before it is opened below.
+                    srv.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
                     srv.Refresh()
                 End If
             End If
