@@ -17,8 +17,8 @@ Partial Public Class frmChannelsSettingEXT
         If flagchange = True Then
 
             ' Each service step has its own Try, so a failure stopping, restarting or starting one
-            ' service does not block the later steps. The exceptions are discarded and the form
-            ' still closes.
+            ' service does not block the later steps. The exceptions are discarded, except that a
+            ' failed restart is logged, and the form still closes.
             Try
                 Dim s As ServiceController
                 s = FindService("AWS Main Service Ext.")
@@ -40,7 +40,10 @@ Partial Public Class frmChannelsSettingEXT
                 Dim s As ServiceController
                 s = FindService("AWS Main Service Ext.")
                 ' Stop only requests the stop and does not wait for it. If the service is still
-                ' stopping after the pause, the status is not Stopped and the restart is skipped.
+                ' stopping after the pause, wait until it reaches Stopped before restarting.
+                If s.Status = ServiceProcess.ServiceControllerStatus.StopPending Then
+                    s.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
+                End If
                 If s.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
                     s.Start()
                     s.Refresh()
@@ -48,6 +51,7 @@ Partial Public Class frmChannelsSettingEXT
                 End If
 
             Catch ex As Exception
+                WriteLog_ConfigExt("aws main servise restart failed: " & ex.Message)
             End Try
             Try
                 Dim s2 As ServiceController
