@@ -62,7 +62,7 @@ Partial Public Class frmChannelsSettingEXT
         Try
             For i = 0 To dt.Rows.Count - 1
                 Try
-                    If CStr(dt.Rows(i).Item("SensorAliasName")) = 1 Then
+                    If CStr(dt.Rows(i).Item("SensorAliasName")) = "1" Then
                         AliasNameComboAndOthers(CStr(dt.Rows(i).Item("SensorTypeName")), i, "")
                     Else
                         AliasNameComboAndOthers(CStr(dt.Rows(i).Item("SensorTypeName")), i, CStr(dt.Rows(i).Item("SensorAliasName")))
