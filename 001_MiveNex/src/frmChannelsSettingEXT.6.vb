@@ -41,6 +41,7 @@ Partial Public Class frmChannelsSettingEXT
                 Ch_AliasName = DGRD.Rows(i).Cells(5)
                 Ch_AliasName.Items.Clear()
                 Ch_AliasName.Items.Add("QFF")
+                Ch_AliasName.Value = "QFF"
             ' The Air Pressure type offers QFF and QNH next to its own name and defaults to "Air
             ' Pressure". The QFF type above offers only "QFF".
             Case UCase("Air Pressure")
@@ -166,12 +167,12 @@ Partial Public Class frmChannelsSettingEXT
                 End Try
 
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    Ch_AliasName.Value = "Avg Wind Speed 10"
-                    Ch_AliasName.Value = "Max Wind Speed 1"
-                    Ch_AliasName.Value = "Max Wind Speed 10"
-                    Ch_AliasName.Value = "Avg Wind Speed 2"
-                    Ch_AliasName.Value = "Min Veering Speed 10"
-                    Ch_AliasName.Value = "Max Veering Speed 10"
+                    Ch_AliasName.Items.Add("Avg Wind Speed 10")
+                    Ch_AliasName.Items.Add("Max Wind Speed 1")
+                    Ch_AliasName.Items.Add("Max Wind Speed 10")
+                    Ch_AliasName.Items.Add("Avg Wind Speed 2")
+                    Ch_AliasName.Items.Add("Min Veering Speed 10")
+                    Ch_AliasName.Items.Add("Max Veering Speed 10")
                 End If
             Case UCase("WIND DIRECTION")
                 Dim Ch_AliasName As New DataGridViewComboBoxCell
@@ -180,12 +181,12 @@ Partial Public Class frmChannelsSettingEXT
                 Ch_AliasName.Items.Add("Wind Direction")
                 Ch_AliasName.Value = "Wind Direction"
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    Ch_AliasName.Value = "Avg Wind Direction 10"
-                    Ch_AliasName.Value = "Max Wind Direction 1"
-                    Ch_AliasName.Value = "Max Wind Direction 10"
-                    Ch_AliasName.Value = "Avg Wind Direction 2"
-                    Ch_AliasName.Value = "Min Veering Direction 10"
-                    Ch_AliasName.Value = "Max Veering Direction 10"
+                    Ch_AliasName.Items.Add("Avg Wind Direction 10")
+                    Ch_AliasName.Items.Add("Max Wind Direction 1")
+                    Ch_AliasName.Items.Add("Max Wind Direction 10")
+                    Ch_AliasName.Items.Add("Avg Wind Direction 2")
+                    Ch_AliasName.Items.Add("Min Veering Direction 10")
+                    Ch_AliasName.Items.Add("Max Veering Direction 10")
                 End If
             Case UCase("SURFACE TEMPERATURE")
                 Dim Ch_AliasName As New DataGridViewComboBoxCell
