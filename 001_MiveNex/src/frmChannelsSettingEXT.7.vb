@@ -182,12 +182,18 @@ Partial Public Class frmChannelsSettingEXT
                     winddirection = DirectCast(DGRD.Rows(i).Cells(5), DataGridViewComboBoxCell)
                     winddirection.Items.Clear()
                     winddirection.Items.Add("Wind Direction")
-                    ' The saved alias is ignored here. The selection is always "Wind
-                    ' Direction", even if an English-only item below was saved.
-                    winddirection.Value = "Wind Direction"
+                    ' The saved alias is selected; an empty alias selects "Wind Direction".
+                    Try
+                        If AliasName = "" Then
+                            winddirection.Value = "Wind Direction"
+                        Else
+                            winddirection.Value = AliasName
+                        End If
+                    Catch ex As Exception
+                        winddirection.Value = "Wind Direction"
+                    End Try
 
-                    ' Same language rule as for wind speed. These items can be picked by hand,
-                    ' but are never preselected.
+                    ' Same language rule as for wind speed.
                     If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
                         winddirection.Items.Add("Avg Wind Direction 10")
                         winddirection.Items.Add("Max Wind Direction 1")
@@ -276,18 +282,17 @@ Partial Public Class frmChannelsSettingEXT
                     Dim VIRTUAL As New DataGridViewComboBoxCell
                     Try
                         Dim FormulaTable As New DataTable
-                        ' If this query throws, VIRTUAL still refers to the cell created on
-                        ' the line above, not the grid's cell. The next Try block then works
-                        ' on that cell and leaves the row as it was.
-                        DatabaseLayer.usp_tblSavedFormula_SelectAll(FormulaTable)
+                        ' The grid's cell is taken and cleared before the query, so if the
+                        ' query throws, the next Try block still works on the row's own cell.
                         VIRTUAL = DirectCast(DGRD.Rows(i).Cells(5), DataGridViewComboBoxCell)
                         VIRTUAL.Items.Clear()
+                        DatabaseLayer.usp_tblSavedFormula_SelectAll(FormulaTable)
                         For n As Integer = 0 To FormulaTable.Rows.Count - 1
                             VIRTUAL.Items.Add(FormulaTable.Rows(n).Item("Name"))
                             VIRTUAL.Value = AliasName
                         Next
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
                     End Try
                     ' The saved alias is always added as its own item, so it stays selectable
                     ' even when no formula of that name was returned. If a formula has the
