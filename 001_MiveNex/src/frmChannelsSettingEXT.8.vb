@@ -16,6 +16,7 @@ Partial Public Class frmChannelsSettingEXT
         ' The timer is stopped so that blinking does not overwrite the black color set above.
         tmrBlinkButton2.Enabled = False
         Dim _Count As Long
+        Dim reloadFailed As Boolean = False
         Dim tblInsert As New DataTable
         tblInsert.Columns.Add("JoinSensorType_LoggerModuleID")
         tblInsert.Columns.Add("SensorAliasName")
@@ -46,10 +47,11 @@ Partial Public Class frmChannelsSettingEXT
             DGRD.Rows.Clear()
             DatabaseLayer.usp_GetSensorsOfStation_ByMainExt(tblSensor, stWmocode, True)
 
-            ' Each save adds another module entry to cmbModule without clearing it first. If
-            ' tblSensor is empty, Rows(0) throws, the combo is left as it was, and the grid stays
-            ' empty.
-            cmbModule.Items.Add(tblSensor.Rows(0)("LoggerModuleName"))
+            ' The module entry is added only if the combo does not hold it yet. If tblSensor is
+            ' empty, Rows(0) throws, the combo is left as it was, and the grid stays empty.
+            If Not cmbModule.Items.Contains(tblSensor.Rows(0)("LoggerModuleName")) Then
+                cmbModule.Items.Add(tblSensor.Rows(0)("LoggerModuleName"))
+            End If
             cmbModule.SelectedIndex = 0
 
         Catch ex As Exception
@@ -108,7 +110,8 @@ Partial Public Class frmChannelsSettingEXT
 
 
         Catch ex As Exception
-
+            reloadFailed = True
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Try
             Dim servic As System.ServiceProcess.ServiceController
@@ -128,7 +131,7 @@ Partial Public Class frmChannelsSettingEXT
         ' still runs.
         If DGRD.Rows.Count = 0 Then Exit Sub
 
-        MsgBox(GetMsgByCode_Lang("_0069", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+        If Not reloadFailed Then MsgBox(GetMsgByCode_Lang("_0069", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
 
         Try
             DatabaseLayer.usp_GetSensorsOfStation_config(dgdSensors, stWmocode)
@@ -160,12 +163,18 @@ Partial Public Class frmChannelsSettingEXT
                     filesen.Dispose()
 
                 Catch ex As Exception
+                    WriteLog_ConfigExt(" Export to text file sensor1" & ex.Message)
                 End Try
 
             Catch ex As Exception
+                WriteLog_ConfigExt(" Export to text file sensor2" & ex.Message)
+            Finally
+                sws.Close()
+                filesen.Dispose()
             End Try
 
         Catch ex As Exception
+            WriteLog_ConfigExt(" Export to text file sensor3" & ex.Message)
         End Try
         '==========================================================================================
         Dim tblmdl As New DataTable
