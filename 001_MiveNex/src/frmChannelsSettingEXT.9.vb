@@ -155,6 +155,7 @@ Partial Public Class frmChannelsSettingEXT
             End Try
 
 
+            Dim sensorSaved As Boolean = False
             Try
                 tblAddSensors.Rows.Add()
                 tblAddSensors.Rows(0)("ChannelName") = cmbchannelName.Text
@@ -165,15 +166,17 @@ Partial Public Class frmChannelsSettingEXT
                 tblAddSensors.Rows(0)("LastValueUpdatedDateTime") = Date.Now
                 tblAddSensors.Rows(0)("SensorTypeName") = "Virtual"
                 ' Replaces the value set above with the module ID found by name. If that lookup
-                ' returned no rows, Rows(0) throws, the error is only logged, and the sensor is
-                ' not saved.
+                ' returned no rows, Rows(0) throws, the error is logged and shown, and the sensor
+                ' is not saved.
                 tblAddSensors.Rows(0)("FK_LoggerModuleID") = tbl.Rows(0)("LoggerModuleID")
 
                 tblAddSensors.Rows(0)("WMOCode") = stWmocode
                 WriteLog_ConfigExt("cmbchannelName.Text=" & cmbchannelName.Text & cmbaliasname.Text & Val(stWmocode.ToString & cmbModule.Items.Count - 1.ToString) & tbl.Rows(0)("LoggerModuleID"))
                 DatabaseLayer.Save_Sensors_Of_Station(tblAddSensors)
+                sensorSaved = True
             Catch ex As Exception
                 WriteLog_ConfigExt("err1:" & ex.Message)
+                MsgBox("tblAddSensors" & ex.Message)
             End Try
 
             Try
@@ -184,9 +187,8 @@ Partial Public Class frmChannelsSettingEXT
             End Try
 
             Try
-                ' Runs even when the sensor save above failed, because that failure was only
-                ' logged. The formula is keyed by alias name.
-                DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, CStr(cmbunit.SelectedItem))
+                ' Runs only when the sensor save above succeeded. The formula is keyed by alias name.
+                If sensorSaved Then DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, CStr(cmbunit.SelectedItem))
             Catch ex As Exception
                 MsgBox("خطا در افزودن فرمول" & ex.Message)
             End Try
@@ -227,17 +229,17 @@ Partial Public Class frmChannelsSettingEXT
             End Try
 
             Try
-                tblSensor.Rows.Clear()
-            Catch ex As Exception
-
-            End Try
-
-            Try
                 For i As Integer = 0 To tblSensor.Rows.Count - 1
                     AliasNameCombo(tblSensor.Rows(i).Item("SensorTypeName"), i, tblSensor.Rows(i).Item("SensorAliasName"))
                 Next
             Catch ex As Exception
                 WriteLog_ConfigExt("err3:" & ex.Message)
+            End Try
+
+            Try
+                tblSensor.Rows.Clear()
+            Catch ex As Exception
+
             End Try
         Else
             ' This branch requires no formula. Its database calls sit outside any Try, so a
@@ -272,10 +274,9 @@ Partial Public Class frmChannelsSettingEXT
                 tblSensors.Rows(0)("SensorValue") = Nothing
                 tblSensors.Rows(0)("SensorAliasName") = Me.cmbaliasname.Text
                 tblSensors.Rows(0)("ChannelName") = cmbchannelName.Text
-                ' The key is the WMO code, then "0", then the selected module index. For example,
-                ' code 40754 with index 2 gives "4075402". With no module selected the index is
-                ' -1, giving "407540-1".
-                tblSensors.Rows(0)("FK_LoggerModuleID") = mdlConfig.stWmocode.ToString & "0" & cmbModule.SelectedIndex.ToString
+                ' The key is the module ID found by name above. If that lookup returned no rows,
+                ' Rows(0) throws and the error is shown.
+                tblSensors.Rows(0)("FK_LoggerModuleID") = tbl.Rows(0)("LoggerModuleID")
                 tblSensors.Rows(0)("IsSendingAlarm") = 0
                 DatabaseLayer.Save_Sensors_Of_Station(tblSensors)
             Catch ex As Exception
