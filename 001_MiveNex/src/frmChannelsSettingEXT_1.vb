@@ -6,7 +6,7 @@ Partial Public Class frmChannelsSettingEXT
 
     ''' <summary>
     ''' Rebuilds the alias list whenever the sensor type changes and preselects a default alias.
-    ''' Every branch except NA and Case Else clears the list first.
+    ''' Every branch clears the list first.
     ''' </summary>
     Private Sub cmbSentype_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSentype.SelectedIndexChanged
         ' Re-enabled on every change because the VIRTUAL branch disables it; without this, leaving
@@ -130,12 +130,12 @@ Partial Public Class frmChannelsSettingEXT
                 ' This string comparison is case-insensitive under Option Compare Text, so a
                 ' registry value of "english" also matches.
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    cmbaliasname.SelectedItem = "Avg Wind Speed 10"
-                    cmbaliasname.SelectedItem = "Max Wind Speed 1"
-                    cmbaliasname.SelectedItem = "Max Wind Speed 10"
-                    cmbaliasname.SelectedItem = "Avg Wind Speed 2"
-                    cmbaliasname.SelectedItem = "Min Veering Speed 10"
-                    cmbaliasname.SelectedItem = "Max Veering Speed 10"
+                    cmbaliasname.Items.Add("Avg Wind Speed 10")
+                    cmbaliasname.Items.Add("Max Wind Speed 1")
+                    cmbaliasname.Items.Add("Max Wind Speed 10")
+                    cmbaliasname.Items.Add("Avg Wind Speed 2")
+                    cmbaliasname.Items.Add("Min Veering Speed 10")
+                    cmbaliasname.Items.Add("Max Veering Speed 10")
                 End If
 
             Case "WIND DIRECTION"
@@ -146,12 +146,12 @@ Partial Public Class frmChannelsSettingEXT
                 cmbaliasname.Items.Add("Wind Direction")
                 cmbaliasname.SelectedItem = "Wind Direction"
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                    cmbaliasname.SelectedItem = "Avg Wind Direction 10"
-                    cmbaliasname.SelectedItem = "Max Wind Direction 1"
-                    cmbaliasname.SelectedItem = "Max Wind Direction 10"
-                    cmbaliasname.SelectedItem = "Avg Wind Direction 2"
-                    cmbaliasname.SelectedItem = "Min Veering Direction 10"
-                    cmbaliasname.SelectedItem = "Max Veering Direction 10"
+                    cmbaliasname.Items.Add("Avg Wind Direction 10")
+                    cmbaliasname.Items.Add("Max Wind Direction 1")
+                    cmbaliasname.Items.Add("Max Wind Direction 10")
+                    cmbaliasname.Items.Add("Avg Wind Direction 2")
+                    cmbaliasname.Items.Add("Min Veering Direction 10")
+                    cmbaliasname.Items.Add("Max Veering Direction 10")
                 End If
             Case "SURFACE TEMPERATURE"
                 Try
@@ -176,6 +176,10 @@ Partial Public Class frmChannelsSettingEXT
                 cmbaliasname.Items.Add("Evaporation")
                 cmbaliasname.SelectedItem = "Evaporation"
             Case "NA"
+                Try
+                    cmbaliasname.Items.Clear()
+                Catch ex As Exception
+                End Try
                 cmbaliasname.Items.Add("NA")
                 cmbaliasname.SelectedItem = "NA"
             Case "MANUAL INPUT"
@@ -295,6 +299,10 @@ Partial Public Class frmChannelsSettingEXT
                 ' it again at the top of this handler.
                 cmbchannelName.Enabled = False
             Case Else
+                Try
+                    cmbaliasname.Items.Clear()
+                Catch ex As Exception
+                End Try
                 cmbaliasname.Items.Add("-")
                 cmbaliasname.SelectedItem = "-"
         End Select
