@@ -122,12 +122,12 @@ Partial Public Class frmChannelsSettingSonati
                 ' the registry matches too.
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
 
-                    cmbaliasname.SelectedItem = "Avg Wind Speed 10"
-                    cmbaliasname.SelectedItem = "Max Wind Speed 1"
-                    cmbaliasname.SelectedItem = "Max Wind Speed 10"
-                    cmbaliasname.SelectedItem = "Avg Wind Speed 2"
-                    cmbaliasname.SelectedItem = "Min Veering Speed 10"
-                    cmbaliasname.SelectedItem = "Max Veering Speed 10"
+                    cmbaliasname.Items.Add("Avg Wind Speed 10")
+                    cmbaliasname.Items.Add("Max Wind Speed 1")
+                    cmbaliasname.Items.Add("Max Wind Speed 10")
+                    cmbaliasname.Items.Add("Avg Wind Speed 2")
+                    cmbaliasname.Items.Add("Min Veering Speed 10")
+                    cmbaliasname.Items.Add("Max Veering Speed 10")
                 End If
             Case "WIND DIRECTION"
                 Try
@@ -138,12 +138,12 @@ Partial Public Class frmChannelsSettingSonati
                 cmbaliasname.SelectedItem = "Wind Direction"
                 If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
 
-                    cmbaliasname.SelectedItem = "Avg Wind Direction 10"
-                    cmbaliasname.SelectedItem = "Max Wind Direction 1"
-                    cmbaliasname.SelectedItem = "Max Wind Direction 10"
-                    cmbaliasname.SelectedItem = "Avg Wind Direction 2"
-                    cmbaliasname.SelectedItem = "Min Veering Direction 10"
-                    cmbaliasname.SelectedItem = "Max Veering Direction 10"
+                    cmbaliasname.Items.Add("Avg Wind Direction 10")
+                    cmbaliasname.Items.Add("Max Wind Direction 1")
+                    cmbaliasname.Items.Add("Max Wind Direction 10")
+                    cmbaliasname.Items.Add("Avg Wind Direction 2")
+                    cmbaliasname.Items.Add("Min Veering Direction 10")
+                    cmbaliasname.Items.Add("Max Veering Direction 10")
                 End If
             Case "SURFACE TEMPERATURE"
                 Try
@@ -167,6 +167,10 @@ Partial Public Class frmChannelsSettingSonati
                 cmbaliasname.Items.Add("Evaporation")
                 cmbaliasname.SelectedItem = "Evaporation"
             Case "NA"
+                Try
+                    cmbaliasname.Items.Clear()
+                Catch ex As Exception
+                End Try
                 cmbaliasname.Items.Add("NA")
                 cmbaliasname.SelectedItem = "NA"
             Case "MANUAL INPUT"
@@ -276,6 +280,10 @@ Partial Public Class frmChannelsSettingSonati
                 Catch
                 End Try
             Case Else
+                Try
+                    cmbaliasname.Items.Clear()
+                Catch ex As Exception
+                End Try
                 cmbaliasname.Items.Add("-")
                 cmbaliasname.SelectedItem = "-"
         End Select
