@@ -34,7 +34,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows.Clear()
             DatabaseLayer.GetSensors_Of_Staion(tblSensor, stWmocode)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
         Try
             For x = 0 To tblSensor.Rows.Count - 1
@@ -54,15 +55,15 @@ Partial Public Class frmChannelsSettingSonati
                 ' qualifies.
                 If tblSensor.Rows.Item(x).Item("ChannelName") = "Arithmetic" Then
                     DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows.Item(x).Item("JoinSensorType_LoggerModuleID"))
-                    ' If the formula query returns no rows, Rows(0) throws. The catch below then
-                    ' ends the fill loop, and later sensors stay out of the grid.
-                    DGRD.Rows.Item(x).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
+                    ' If the formula query returns no rows, the formula shows as "-".
+                    DGRD.Rows.Item(x).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
                 Else
                     DGRD.Rows.Item(x).Cells("formula").Value = "-"
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
         ' With no rows loaded, the message and the log file are both skipped.
         If DGRD.Rows.Count = 0 Then
@@ -83,8 +84,7 @@ Partial Public Class frmChannelsSettingSonati
                 Try
                     For I As Int32 = 0 To dgdSensors.Rows.Count - 1
                         ' A value longer than 30 characters gives Space a negative count, which
-                        ' throws ArgumentException. The catch then leaves the file partly written
-                        ' and its stream open.
+                        ' throws ArgumentException. The catch then leaves the file partly written.
                         logg.WriteLine(stWmocode & Space(30 - stWmocode.ToString.Length) & dgdSensors.Rows(I).Item("FK_LoggerModuleID") & Space(30 - dgdSensors.Rows(I).Item("FK_LoggerModuleID").ToString.Length) & dgdSensors.Rows(I).Item("ChannelName").ToString & Space(30 - dgdSensors.Rows(I).Item("ChannelName").ToString.Length) & dgdSensors.Rows(I).Item("LastValueUpdatedDateTime").ToString & Space(30 - dgdSensors.Rows(I).Item("LastValueUpdatedDateTime").ToString.Length) & dgdSensors.Rows(I).Item("SensorAliasName").ToString & Space(30 - dgdSensors.Rows(I).Item("SensorAliasName").ToString.Length) & dgdSensors.Rows(I).Item("MonthlySensorMin").ToString & Space(30 - dgdSensors.Rows(I).Item("MonthlySensorMin").ToString.Length) & dgdSensors.Rows(I).Item("MonthlySensorMax").ToString & Space(30 - dgdSensors.Rows(I).Item("MonthlySensorMax").ToString.Length) & dgdSensors.Rows(I).Item("MeasurementUnit").ToString & Space(30 - dgdSensors.Rows(I).Item("MeasurementUnit").ToString.Length) & dgdSensors.Rows(I).Item("FK_SensorTypeID").ToString & Space(30 - dgdSensors.Rows(I).Item("FK_SensorTypeID").ToString.Length) & dgdSensors.Rows(I).Item("ValueQuality").ToString & Space(30 - dgdSensors.Rows(I).Item("ValueQuality").ToString.Length) & dgdSensors.Rows(I).Item("IsSendingAlarm").ToString & Space(30 - dgdSensors.Rows(I).Item("IsSendingAlarm").ToString.Length) & dgdSensors.Rows(I).Item("JoinSensorType_LoggerModuleID").ToString & Space(30 - dgdSensors.Rows(I).Item("JoinSensorType_LoggerModuleID").ToString.Length) & dgdSensors.Rows(I).Item("SensorValue").ToString & Space(30 - dgdSensors.Rows(I).Item("SensorValue").ToString.Length))
                     Next
                     logg.Flush()
@@ -95,6 +95,8 @@ Partial Public Class frmChannelsSettingSonati
                 End Try
             Catch ex As Exception
 
+            Finally
+                logg.Dispose()
             End Try
         Catch ex As Exception
 
