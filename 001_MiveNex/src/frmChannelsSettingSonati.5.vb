@@ -10,6 +10,7 @@ Partial Public Class frmChannelsSettingSonati
     Private Sub btnAddVirtual_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddVirtual.Click
         Dim i As Integer
         Dim combo As DataGridViewComboBoxCell
+        Dim sensorSaved As Boolean = False
         If cmbSentype.SelectedItem = "Virtual" Then
             Try
                 ' Alias and channel name are both required. Messages come in the language set in
@@ -44,8 +45,9 @@ Partial Public Class frmChannelsSettingSonati
                 tblAddSensors.Rows(0)("FK_LoggerModuleID") = tbl.Rows(0)("LoggerModuleID")
                 tblAddSensors.Rows(0)("WMOCode") = stWmocode
                 DatabaseLayer.Save_Sensors_Of_Station(tblAddSensors)
+                sensorSaved = True
             Catch ex As Exception
-
+                MsgBox("tblSensors" & ex.Message)
             End Try
             Try
 
@@ -56,7 +58,7 @@ Partial Public Class frmChannelsSettingSonati
             End Try
 
             Try
-                DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, cmbunit.SelectedItem)
+                If sensorSaved Then DatabaseLayer.tblFormula_Insert(cmbaliasname.Text, txtFinalFormoola.Text, cmbunit.SelectedItem)
 
             Catch ex As Exception
                 MsgBox("خطا در افزودن فرمول" & ex.Message)
@@ -84,9 +86,8 @@ Partial Public Class frmChannelsSettingSonati
                     If tblSensor.Rows(i)("ChannelName") = "Arithmetic" Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
 
-                        ' Only the first formula row is shown. If none comes back, Rows(0) throws
-                        ' and the catch ends the loop, leaving the later sensors off the grid.
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                        ' Only the first formula row is shown. If none comes back, "-" is shown.
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
                     End If
@@ -161,7 +162,7 @@ Partial Public Class frmChannelsSettingSonati
                         If tblSensor.Rows(i)("ChannelName") = "Arithmetic" Then
                             DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
 
-                            DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                            DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                         Else
                             DGRD.Rows(i).Cells("formula").Value = "-"
                         End If
@@ -255,6 +256,9 @@ Partial Public Class frmChannelsSettingSonati
                 F.Dispose()
             Catch ex As Exception
 
+            Finally
+                W.Dispose()
+                F.Dispose()
             End Try
             '----------------------------------------------- Saving Configs in file
 
