@@ -30,9 +30,16 @@ Partial Public Class frmChannelsSettingSonati
                 cmb.Items.Clear()
                 cmb.Items.Add("Air Temperature")
                 cmb.Items.Add("wet Temperature")
-                ' AliasName is not consulted here, so every call resets the row to Air
-                ' Temperature, even if "wet Temperature" had been chosen.
-                cmb.Value = "Air Temperature"
+                ' A blank alias selects Air Temperature; otherwise the saved choice is restored.
+                Try
+                    If AliasName = "" Then
+                        cmb.Value = "Air Temperature"
+                    Else
+                        cmb.Value = AliasName
+                    End If
+                Catch ex As Exception
+                    cmb.Value = "Air Temperature"
+                End Try
 
             Case "HUMIDITY"
                 Dim cmb As New DataGridViewComboBoxCell
@@ -52,9 +59,9 @@ Partial Public Class frmChannelsSettingSonati
                 Dim cmb As New DataGridViewComboBoxCell
                 cmb = DGRD.Rows(i).Cells(5)
                 cmb.Items.Clear()
-                ' No Value is assigned, and clearing Items does not reset it, so the cell keeps
-                ' whatever it held before.
+                ' Clearing Items does not reset Value, so the only entry is assigned explicitly.
                 cmb.Items.Add("QFF")
+                cmb.Value = "QFF"
 
             Case "AIR PRESSURE"
                 Dim cmb As New DataGridViewComboBoxCell
