@@ -171,15 +171,18 @@ Partial Public Class frmChannelsSettingSonati
                     Cellx = DGRD.Rows(i).Cells(5)
                     Cellx.Items.Clear()
                     Cellx.Items.Add("Wind Speed")
-                    ' Wind speed ignores the stored alias, and the selected value is fixed here.
+                    ' A saved alias found in the list is selected once the list is complete.
                     Cellx.Value = "Wind Speed"
                     If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                        Cellx.Value = "Avg Wind Speed 10"
-                        Cellx.Value = "Max Wind Speed 1"
-                        Cellx.Value = "Max Wind Speed 10"
-                        Cellx.Value = "Avg Wind Speed 2"
-                        Cellx.Value = "Min Veering Speed 10"
-                        Cellx.Value = "Max Veering Speed 10"
+                        Cellx.Items.Add("Avg Wind Speed 10")
+                        Cellx.Items.Add("Max Wind Speed 1")
+                        Cellx.Items.Add("Max Wind Speed 10")
+                        Cellx.Items.Add("Avg Wind Speed 2")
+                        Cellx.Items.Add("Min Veering Speed 10")
+                        Cellx.Items.Add("Max Veering Speed 10")
+                    End If
+                    If AliasName <> "" AndAlso Cellx.Items.Contains(AliasName) Then
+                        Cellx.Value = AliasName
                     End If
 
                 Case "WIND DIRECTION"
@@ -191,12 +194,12 @@ Partial Public Class frmChannelsSettingSonati
                     ' here.
                     Cellx.Value = "Wind Direction"
                     If GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
-                        Cellx.Value = "Avg Wind Direction 10"
-                        Cellx.Value = "Max Wind Direction 1"
-                        Cellx.Value = "Max Wind Direction 10"
-                        Cellx.Value = "Avg Wind Direction 2"
-                        Cellx.Value = "Min Veering Direction 10"
-                        Cellx.Value = "Max Veering Direction 10"
+                        Cellx.Items.Add("Avg Wind Direction 10")
+                        Cellx.Items.Add("Max Wind Direction 1")
+                        Cellx.Items.Add("Max Wind Direction 10")
+                        Cellx.Items.Add("Avg Wind Direction 2")
+                        Cellx.Items.Add("Min Veering Direction 10")
+                        Cellx.Items.Add("Max Veering Direction 10")
                     End If
 
                 Case "SURFACE TEMPERATURE"
