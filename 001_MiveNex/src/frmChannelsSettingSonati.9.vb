@@ -239,7 +239,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(17).Cells("SenName").Value = "Soil Humidity 5cm"
         DGRD.Rows(17).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(17).Cells("SenValue").Value = 0
-        DGRD.Rows(17).Cells("SenUnit").Value = "C"
+        DGRD.Rows(17).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(18).Cells("SenID").Value = Val(stWmocode.ToString & "019")
@@ -250,7 +250,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(18).Cells("SenName").Value = "Soil Humidity 10cm"
         DGRD.Rows(18).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(18).Cells("SenValue").Value = 0
-        DGRD.Rows(18).Cells("SenUnit").Value = "C"
+        DGRD.Rows(18).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(19).Cells("SenID").Value = Val(stWmocode.ToString & "020")
@@ -261,7 +261,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(19).Cells("SenName").Value = "Soil Humidity 20cm"
         DGRD.Rows(19).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(19).Cells("SenValue").Value = 0
-        DGRD.Rows(19).Cells("SenUnit").Value = "C"
+        DGRD.Rows(19).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(20).Cells("SenID").Value = Val(stWmocode.ToString & "021")
@@ -272,7 +272,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(20).Cells("SenName").Value = "Soil Humidity 30cm"
         DGRD.Rows(20).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(20).Cells("SenValue").Value = 0
-        DGRD.Rows(20).Cells("SenUnit").Value = "C"
+        DGRD.Rows(20).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(21).Cells("SenID").Value = Val(stWmocode.ToString & "022")
@@ -283,7 +283,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(21).Cells("SenName").Value = "Soil Humidity 50cm"
         DGRD.Rows(21).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(21).Cells("SenValue").Value = 0
-        DGRD.Rows(21).Cells("SenUnit").Value = "C"
+        DGRD.Rows(21).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(22).Cells("SenID").Value = Val(stWmocode.ToString & "023")
@@ -294,7 +294,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(22).Cells("SenName").Value = "Soil Humidity 70cm"
         DGRD.Rows(22).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(22).Cells("SenValue").Value = 0
-        DGRD.Rows(22).Cells("SenUnit").Value = "C"
+        DGRD.Rows(22).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(23).Cells("SenID").Value = Val(stWmocode.ToString & "024")
@@ -305,7 +305,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(23).Cells("SenName").Value = "Soil Humidity 100cm"
         DGRD.Rows(23).Cells("SenType").Value = "Soil Moisture"
         DGRD.Rows(23).Cells("SenValue").Value = 0
-        DGRD.Rows(23).Cells("SenUnit").Value = "C"
+        DGRD.Rows(23).Cells("SenUnit").Value = "%"
 
         DGRD.Rows.Add()
         DGRD.Rows(24).Cells("SenID").Value = Val(stWmocode.ToString & "025")
@@ -353,7 +353,7 @@ Partial Public Class frmChannelsSettingSonati
         DGRD.Rows(27).Cells("SenName").Value = "QNH Inch"
         DGRD.Rows(27).Cells("SenType").Value = "Virtual"
         DGRD.Rows(27).Cells("SenValue").Value = 0
-        DGRD.Rows(27).Cells("SenUnit").Value = "hPa"
+        DGRD.Rows(27).Cells("SenUnit").Value = "inHg"
 
         DGRD.Rows.Add()
         DGRD.Rows(28).Cells("SenID").Value = Val(stWmocode.ToString & "029")
