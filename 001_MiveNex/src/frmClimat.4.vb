@@ -32,7 +32,7 @@ Partial Public Class frmClimat
                 ' The caret position is not checked. Once a digit follows the point, every key
                 ' except backspace is refused, including digits meant for the whole part.
                 ' Backspace always passes, so the user can shorten the text and type again.
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     ' Replacing the key with Chr(0) keeps it out of the box.
                     e.KeyChar = Chr(0)
                 End If
@@ -71,7 +71,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2Enheraf.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -95,7 +95,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2YearNoSunShine.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -118,7 +118,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2SumRain.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -135,18 +135,18 @@ Partial Public Class frmClimat
     Private Sub TextBox3_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txt2VaperAvg.KeyPress
 
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = "." Then
-
-        Else
             Dim txt = Split(txt2VaperAvg.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
             Catch ex As Exception
 
             End Try
+
+        Else
             e.KeyChar = Chr(0)
         End If
 
@@ -161,7 +161,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2TempAvg.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -184,7 +184,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2SumSunShine.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -207,7 +207,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2TempAvgMin.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -230,7 +230,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2PressureAvg.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -253,7 +253,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2QFF.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
@@ -276,7 +276,7 @@ Partial Public Class frmClimat
             Dim txt = Split(txt2TempAvgMax.Text, ".")
             Try
 
-                If txt(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (txt(1).Length > 0 Or e.KeyChar = ".") And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                 End If
 
