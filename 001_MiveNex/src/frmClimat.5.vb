@@ -38,7 +38,7 @@ Partial Public Class frmClimat
             Try
                 ' The check ignores the caret position. Once a decimal digit exists, digits cannot
                 ' be inserted before the point either, and only backspace can change the value.
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -81,7 +81,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txt4MaxTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -111,7 +111,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txt4Gasti.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -137,7 +137,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txt4MinAvgTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -167,7 +167,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txt4MaxRain.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -193,7 +193,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txt4MaxAvgTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -215,7 +215,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtAvgQFF.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -233,7 +233,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtAvgPressure.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -248,7 +248,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txtAvgTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -268,7 +268,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtSumSunShine.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -285,7 +285,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txtEnheraf.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -302,7 +302,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txtAvgMaxTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -319,7 +319,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(45) Then
             Dim parts() As String = Split(txtAvgMinTemp.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -340,7 +340,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Or e.KeyChar = Chr(47) Then
             Dim parts() As String = Split(txtPercentSunShine.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -357,7 +357,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtRain1.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -376,7 +376,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtSumRain.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -393,7 +393,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtAvgVaper.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
@@ -413,7 +413,7 @@ Partial Public Class frmClimat
         If (Asc(e.KeyChar) >= Asc(0) And Asc(e.KeyChar) <= Asc(9)) Or e.KeyChar = Chr(8) Or e.KeyChar = Chr(46) Then
             Dim parts() As String = Split(txtNoDaysSunShine.Text, ".")
             Try
-                If parts(1).Length > 0 And e.KeyChar <> Chr(8) Then
+                If (parts(1).Length > 0 Or e.KeyChar = Chr(46)) And e.KeyChar <> Chr(8) Then
                     e.KeyChar = Chr(0)
                     Exit Sub
                 End If
