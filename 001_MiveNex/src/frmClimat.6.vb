@@ -9,15 +9,15 @@ Partial Public Class frmClimat
     Private Sub txtSumSunShine_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSumSunShine.TextChanged
         Try
             ' The registry value is converted to Double by late binding. If the key is missing or
-            ' not numeric, the conversion throws, the catch below swallows it, and the percentage
-            ' field keeps its previous text.
+            ' not numeric, the conversion throws and the catch below clears the percentage
+            ' field.
             Dim edarePySn As Double = GetRegKey("Software\Lordabex\AWS\Config", "Sn")
             ' Example: a sum of 123.4 hours with Sn at 310 gives 123.4 / 310 * 100 = 39.806...,
             ' shown as 39.81. An empty or non-numeric sum also throws on conversion, so clearing
-            ' the sum leaves the old percentage on screen.
+            ' the sum also clears the percentage.
             Me.txtPercentSunShine.Text = Math.Round((txtSumSunShine.Text / edarePySn * 100), 2)
         Catch ex As Exception
-
+            Me.txtPercentSunShine.Text = ""
         End Try
     End Sub
 
