@@ -45,11 +45,12 @@ Partial Public Class frmClimat
                 End Try
                 Try
                     txtSumSunShine.Text = Math.Round(tblss.Rows(0)("sumsunshine"), 2)
-                    ' The report section receives sunshine only when the read succeeds. On failure
-                    ' it keeps whatever value it held before.
+                    ' The report section receives the same text as the box, and is cleared with it
+                    ' on failure.
                     clsCLIMATSSSS.Section1.SunShine = txtSumSunShine.Text
                 Catch ex As Exception
                     txtSumSunShine.Text = ""
+                    clsCLIMATSSSS.Section1.SunShine = txtSumSunShine.Text
 
                 End Try
                 Try
@@ -98,8 +99,7 @@ Partial Public Class frmClimat
                 Try
                     ' The count is compared as text against 1, so VB converts it to a number
                     ' first: "2" > 1 is True. A DBNull count becomes "", which fails to convert
-                    ' and throws. The outer Catch then leaves the day box holding its previous
-                    ' value.
+                    ' and throws. The outer Catch then clears the day box.
                     If tblMoreDay.Rows(0)("AirTemperatureAvgCount").ToString > 1 Then
                         Try
                             DatabaseLayer.usp_tblDaily_GetMaxAvgTempDay(tbls, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, tblss.Rows(0)("maxavgairtemperature"))
@@ -122,7 +122,7 @@ Partial Public Class frmClimat
                         End Try
                     End If
                 Catch ex As Exception
-
+                    txt4MaxAvgTempDay.Text = ""
                 End Try
 
                 Try
@@ -414,33 +414,32 @@ Partial Public Class frmClimat
                 End Try
 
 
-                ' Blocks from here on have empty Catch handlers. A failure leaves the box showing
-                ' the value from the previous refresh rather than clearing it, unlike the blocks
-                ' above.
+                ' As in the blocks above, a failed count clears its box rather than leaving the
+                ' value from the previous refresh.
                 Try
                     DatabaseLayer.usp_tblDaily_AVG_Climat_MoreDay_count(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMax", 25)
                     txt3DayTemp25.Text = tblcount.Rows(0)("AirTemperatureMaxcont")
                 Catch ex As Exception
-
+                    txt3DayTemp25.Text = ""
                 End Try
 
                 Try
                     DatabaseLayer.usp_tblDaily_AVG_Climat_MoreDay_count(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMax", 30)
                     txt3DayTemp30.Text = tblcount.Rows(0)("AirTemperatureMaxcont")
                 Catch ex As Exception
-
+                    txt3DayTemp30.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblDaily_AVG_Climat_MoreDay_count(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMax", 35)
                     txt3DayTemp35.Text = tblcount.Rows(0)("AirTemperatureMaxcont")
                 Catch ex As Exception
-
+                    txt3DayTemp35.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblDaily_AVG_Climat_MoreDay_count(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMax", 40)
                     txt3DayTemp40.Text = tblcount.Rows(0)("AirTemperatureMaxcont")
                 Catch ex As Exception
-
+                    txt3DayTemp40.Text = ""
                 End Try
 
                 Try
@@ -450,19 +449,19 @@ Partial Public Class frmClimat
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count_koochektar(tblcount, 50, stWmocode, "Visibility", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayDid50.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayDid50.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count_koochektar(tblcount, 100, stWmocode, "Visibility", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayDid100.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayDid100.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count_koochektar(tblcount, 1000, stWmocode, "Visibility", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayDid1000.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayDid1000.Text = ""
                 End Try
                 Try
                     ' Snow depth thresholds are 0, 1, 10 and 50. Each query is run separately and
@@ -470,25 +469,25 @@ Partial Public Class frmClimat
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count(tblcount, 0, stWmocode, "Snow Depth", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayBarf0.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayBarf0.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count(tblcount, 1, stWmocode, "Snow Depth", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayBarf1.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayBarf1.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count(tblcount, 10, stWmocode, "Snow Depth", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayBarf10.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayBarf10.Text = ""
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_SensorAlias_Value_Count(tblcount, 50, stWmocode, "Snow Depth", cmbMonth.SelectedItem, cmbYear.SelectedItem)
                     txt3DayBarf50.Text = tblcount.Rows.Count
                 Catch ex As Exception
-
+                    txt3DayBarf50.Text = ""
                 End Try
                 Try
                     ' Wind and rain thresholds use GettblDaily_AVG_Climat_MoreDay rather than the
@@ -497,19 +496,19 @@ Partial Public Class frmClimat
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "WSMax", 10)
                     txt3DayWS10.Text = tblcount.Rows(0)("wsmaxCount")
                 Catch ex As Exception
-
+                    txt3DayWS10.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "WSMax", 20)
                     txt3DayWS20.Text = tblcount.Rows(0)("wsmaxCount")
                 Catch ex As Exception
-
+                    txt3DayWS20.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "WSMax", 30)
                     txt3DayWS30.Text = tblcount.Rows(0)("wsmaxCount")
                 Catch ex As Exception
-
+                    txt3DayWS30.Text = ""
                 End Try
                 Try
                     ' Rain thresholds 1, 5, 10, 50, 100 and 150 pass "RainSumCount" and read back
@@ -517,51 +516,51 @@ Partial Public Class frmClimat
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 1)
                     txt3DayRain1.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain1.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 5)
                     txt3DayRain5.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain5.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 10)
                     txt3DayRain10.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain10.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 50)
                     txt3DayRain50.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain50.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 100)
                     txt3DayRain100.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain100.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "RainSumCount", 150)
                     txt3DayRain150.Text = tblcount.Rows(0)("RainSumCount")
                 Catch ex As Exception
-
+                    txt3DayRain150.Text = ""
                 End Try
                 Try
                     ' CInt rounds to the nearest integer, with halves going to even, so 2.5 shows
-                    ' as 2. A DBNull value throws and leaves the old text in place.
+                    ' as 2. A DBNull value throws and clears the box.
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMinMIN", 0)
                     txt3DayTempMin0.Text = CInt(tblcount.Rows(0)("AirTemperatureMinMIN"))
                 Catch ex As Exception
-
+                    txt3DayTempMin0.Text = ""
                 End Try
                 Try
                     DatabaseLayer.GettblDaily_AVG_Climat_MoreDay(tblcount, cmbMonth.SelectedItem, stWmocode, cmbYear.SelectedItem, "AirTemperatureMaxMAX", 0)
                     txt3DayTempMax0.Text = CInt(tblcount.Rows(0)("AirTemperatureMaxMAX"))
                 Catch ex As Exception
-
+                    txt3DayTempMax0.Text = ""
                 End Try
 
                 ' The update time is written only when no error reached the outer Catch. A stale
