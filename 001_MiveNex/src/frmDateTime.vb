@@ -110,12 +110,17 @@ Public Class frmDateTime
                 MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
             End Try
         Catch ex3 As Exception
+            worksheet = Nothing
+            MsgBox(GetMsgByCode_Lang("_0137", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
         End Try
         Try
             misobj.Visible = True
             ' Excel is shown for the preview and hidden again once PrintPreview returns.
             worksheet.PrintPreview(misobj)
             misobj.Visible = False
+            misobj.DisplayAlerts = False
+            misobj.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(misobj)
         Catch ex5 As Exception
         End Try
     End Sub
@@ -425,11 +430,10 @@ Public Class frmDateTime
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
-            ' Join blocks this handler until prints returns. The form does not respond meanwhile,
-            ' so the button cannot start a second run.
+            ' prints runs on this thread, so the handler waits until it returns. The form does not
+            ' respond meanwhile, so the button cannot start a second run.
             Printthread = New System.Threading.Thread(AddressOf prints)
-            Printthread.Start()
-            Printthread.Join()
+            prints()
         Catch ex As Exception
 
         End Try

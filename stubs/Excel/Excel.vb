@@ -30,6 +30,9 @@ Public Class Application
 
     Public ReadOnly Property Workbooks As Workbooks
 
+    ''' <summary>Whether Excel asks before it discards or overwrites: the stand-in never asks.</summary>
+    Public Property DisplayAlerts As Boolean = True
+
     Public Property Visible As Boolean
         Get
             Return m_Visible
