@@ -15,11 +15,12 @@ Public Class frmEditSomeSynops
         Dim userNameSetting As String = ""
         Try
             Call DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
-            ' If the station lookup fails, _Stationid stays 0 and the reports are still saved with
-            ' that value.
+            ' If the station lookup fails or finds no row, the failure is logged and nothing is
+            ' saved.
             _Stationid = CInt(tblSensors_Main_Refff.Rows(0)("StationID").ToString)
         Catch ex As Exception
-
+            Call WriteLog(GetMsgByCode_Lang("_0177", CStr(GetRegKey("Software\Lordabex\AWS\Config", "language"))) & ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -34,11 +35,14 @@ Public Class frmEditSomeSynops
         End Try
 
         Try
-            ' A failed query is swallowed here, so the insert-or-update choice below goes on
-            ' whatever tblsynopTemp then holds.
-            Call DatabaseLayer.usp_tblReports_Select_Synop_BYDay(tblsynopTemp, stWmocode, Format(DateTimePicker1.Value, "yyyy/MM/dd"))
+            ' A failed query is logged and stops the save, so the insert-or-update choice below
+            ' only goes on a completed query.
+            If DatabaseLayer.usp_tblReports_Select_Synop_BYDay(tblsynopTemp, stWmocode, Format(DateTimePicker1.Value, "yyyy/MM/dd")) <> 0 Then
+                Throw New Exception("usp_tblReports_Select_Synop_BYDay")
+            End If
         Catch ex As System.Exception
-
+            Call WriteLog(GetMsgByCode_Lang("_0177", CStr(GetRegKey("Software\Lordabex\AWS\Config", "language"))) & ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -156,7 +160,9 @@ Public Class frmEditSomeSynops
         Dim Hour_ID As String
 
         Try
-            Call DatabaseLayer.usp_tblReports_Select_Synop_BYDay(tblsynop, stWmocode, Format(DateTimePicker1.Value, "yyyy/MM/dd"))
+            If DatabaseLayer.usp_tblReports_Select_Synop_BYDay(tblsynop, stWmocode, Format(DateTimePicker1.Value, "yyyy/MM/dd")) <> 0 Then
+                Throw New Exception("usp_tblReports_Select_Synop_BYDay")
+            End If
 
             For i = 0 To tblsynop.Rows.Count - 1
 
@@ -204,10 +210,12 @@ Public Class frmEditSomeSynops
 
             Next
 
-
+            btnSaveChanges.Enabled = True
 
         Catch ex As Exception
-
+            btnSaveChanges.Enabled = False
+            Call WriteLog("error in loading synops: " & ex.Message)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
