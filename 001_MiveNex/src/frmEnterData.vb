@@ -51,13 +51,13 @@ Public Class frmEnterData
         Next
         Try
             DGRD.Rows.Clear()
-            ' If this load fails, tblSensor still holds the sensor type list from the call above.
-            ' The loop below would then read columns that list may not contain, and its Try would
-            ' end the row filling.
-            DatabaseLayer.GetKnownSensors_Of_Staion_WithOutNA(tblSensor, stWmocode)
+            ' If this load fails, the error is logged and the sensor type list from the call above
+            ' is cleared, so the loop below adds no rows.
+            If DatabaseLayer.GetKnownSensors_Of_Staion_WithOutNA(tblSensor, stWmocode) <> 0 Then tblSensor.Rows.Clear()
 
         Catch ex As Exception
-
+            WriteLog("Load station sensors err" & ex.Message)
+            tblSensor.Rows.Clear()
         End Try
         Try
             For i As Integer = 0 To tblSensor.Rows.Count - 1
@@ -92,16 +92,22 @@ Public Class frmEnterData
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The seconds are fixed at 00, so saves within the same picked minute share one timestamp.
         Dim DateOfUpdate As String = Format(DateTimePicker.Value, "yyyy/MM/dd HH:mm:00")
+        Dim allSaved As Boolean = True
         Try
             Try
-                ' One Try wraps the whole loop, so the first failing row stops the remaining alias
-                ' updates. The insert loop below still runs.
+                ' Each row's alias update has its own Try, so a failing row is logged and the
+                ' remaining alias updates still run. The insert loop below still runs.
                 For i As Integer = 0 To DGRD.Rows.Count - 1
                     ' An untouched cell holds Nothing, and CStr turns that into "", so such rows
                     ' are skipped.
                     If Not CStr(DGRD.Rows(i).Cells("SenValue").Value) = "" Then
 
-                        DatabaseLayer.tblJoinSensorType_LoggerModule_Update_Sonati(DGRD.Rows(i).Cells("AliasName").Value, DateOfUpdate, DGRD.Rows(i).Cells("SenValue").Value)
+                        Try
+                            DatabaseLayer.tblJoinSensorType_LoggerModule_Update_Sonati(DGRD.Rows(i).Cells("AliasName").Value, DateOfUpdate, DGRD.Rows(i).Cells("SenValue").Value)
+                        Catch ex As Exception
+                            WriteLog("update alias value err" & ex.Message)
+                            allSaved = False
+                        End Try
                     End If
 
                 Next
@@ -116,10 +122,13 @@ Public Class frmEnterData
                     Catch ex As Exception
                         ' Detecting a duplicate by message text means this fallback update runs
                         ' only when the message contains this phrase. Any other insert failure is
-                        ' dropped without a log and the loop moves on to the sampling insert.
+                        ' logged and the loop moves on to the sampling insert.
                         If ex.Message.Contains("Cannot insert duplicate") Then
                             DatabaseLayer.usp_tblFrcs_Update_For_Station_Sonati(stWmocode, DateOfUpdate, DGRD.Rows(i).Cells("SenValue").Value, DGRD.Rows(i).Cells("AliasName").Value)
                             WriteLog("update frcs finish")
+                        Else
+                            WriteLog("insert frcs err" & ex.Message)
+                            allSaved = False
                         End If
                     End Try
                     Try
@@ -130,14 +139,21 @@ Public Class frmEnterData
                         If ex.Message.Contains("Cannot insert duplicate") Then
                             DatabaseLayer.usp_tblSamplings_Update_For_Station_Sonati(stWmocode, DateOfUpdate, DGRD.Rows(i).Cells("SenValue").Value, DGRD.Rows(i).Cells("AliasName").Value)
                             WriteLog("update sampling finish")
+                        Else
+                            WriteLog("insert sampling err" & ex.Message)
+                            allSaved = False
                         End If
                     End Try
 
                 End If
             Next
-            ' Row failures are caught inside the loop, so this message appears even if some rows
-            ' were not saved.
-            MsgBox(GetMsgByCode_Lang("_0173", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+            ' Row failures are caught inside the loop and recorded, so the success message appears
+            ' only if every row was saved.
+            If allSaved Then
+                MsgBox(GetMsgByCode_Lang("_0173", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+            Else
+                MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+            End If
         Catch ex As Exception
             MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
         End Try
@@ -201,16 +217,20 @@ Public Class frmEnterData
             ' stWmocode.
             If DatabaseLayer.IsDateExist(Format(DateTimePicker.Value, "yyyy/MM/dd"), GetRegKey("Software\Lordabex\AWS\Config", "WMOCode")) = False Then
                 DatabaseLayer.InserttblDailyFirstTime(stWmocode, DateTimePicker.Value.Date)
+                ' The insert only logs its own failure, so the row is looked up again.
+                If DatabaseLayer.IsDateExist(Format(DateTimePicker.Value, "yyyy/MM/dd"), GetRegKey("Software\Lordabex\AWS\Config", "WMOCode")) = False Then Throw New Exception("InserttblDailyFirstTime")
 
             End If
 
 
         Catch ex As Exception
-
+            WriteLog("Insert enter data daily row err" & ex.Message)
+            MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
+            Exit Sub
         End Try
         Try
             DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(DateTimePicker.Value, "yyyy/MM/dd HH:mm:00"), "SunShine", txtSunshine.Text)
-            DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(DateTime.Now, "yyyy/MM/dd HH:mm:00"), "ISComplete", 0)
+            DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(DateTimePicker.Value, "yyyy/MM/dd HH:mm:00"), "ISComplete", 0)
         Catch ex As Exception
             WriteLog("Update enter data sunshine err" & ex.Message)
         End Try
