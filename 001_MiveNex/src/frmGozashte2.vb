@@ -119,7 +119,7 @@ Public Class frmGozashte2
         ' The code is taken from the start of the tooltip text, not from the index, so messages
         ' and pictures must keep the same offset. Double-clicking picture 8 gives code 7. The
         ' choice goes straight into the report form's field, not through DialogResult.
-        frmSynopptr.txtPastWeather2.Text = Replace(Mid(array_picmessage(index), 1, 3), """", "")
+        frmSynopptr.txtPastWeather2.Text = Replace(Mid(array_picmessage(index), 1, 1), """", "")
         Me.Close()
     End Sub
 #Region "تغییر زبان"
