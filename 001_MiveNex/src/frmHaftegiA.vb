@@ -88,10 +88,10 @@ Public Class frmHaftegiA
                     Dim tblDaily_DailyReport_Shamsi As New DataTable
 
                     ' Only the time of day is taken from the DateTimePicker, because it shows time
-                    ' only. The date comes from the Persian picker text. CDate parses the joined
-                    ' text under the current culture.
-                    Dim start As DateTime = CDate(ShamsiCalendarPicker1.Text & " " & Format(DateTimePicker1.Value, "HH:mm:ss"))
-                    Dim stop1 As DateTime = CDate(ShamsiCalendarPicker2.Text & " " & Format(DateTimePicker2.Value, "HH:mm:ss"))
+                    ' only. The date comes from the Persian picker text. The date is read with the
+                    ' Persian calendar whatever the current culture.
+                    Dim start As DateTime = ShamsiToDate(ShamsiCalendarPicker1.Text, DateTimePicker1.Value)
+                    Dim stop1 As DateTime = ShamsiToDate(ShamsiCalendarPicker2.Text, DateTimePicker2.Value)
                     With mduMain.DatabaseLayer
                         ' Fills the table in place. The loop below reads the columns day,
                         ' AirTemperatureMin/Max/Avg, HumidityMin/Max/Avg, SunShine, RainSum, WDMax
@@ -185,9 +185,20 @@ Public Class frmHaftegiA
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
+
+    Private printFromText As String
+    Private printToText As String
+    Private printFromTime As DateTime
+    Private printToTime As DateTime
+
+    Private Function ShamsiToDate(ByVal shamsi As String, ByVal time As DateTime) As DateTime
+        Dim parts() As String = shamsi.Trim().Split("/"c)
+        Dim cal As New PersianCalendar
+        Return cal.ToDateTime(CInt(parts(0)), CInt(parts(1)), CInt(parts(2)), time.Hour, time.Minute, time.Second, 0)
+    End Function
     ''' <summary>
     ''' Builds the same sheet as tsbExporttoExcel_Click and then opens Excel's print preview.
     ''' </summary>
@@ -211,7 +222,7 @@ Public Class frmHaftegiA
                     worksheet.Cells.HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
                     worksheet.Cells.VerticalAlignment = Excel.XlHAlign.xlHAlignCenter
                     worksheet("A3", "K4").Font.Bold = True
-                    worksheet("B1").Value = "گزارش از تاریخ  " & ShamsiCalendarPicker1.Text.ToString() & "تا " & ShamsiCalendarPicker2.Text.ToString()
+                    worksheet("B1").Value = "گزارش از تاریخ  " & printFromText & "تا " & printToText
 
                     worksheet("B3").ColumnWidth = 5
                     worksheet("C3").ColumnWidth = 5
@@ -251,8 +262,8 @@ Public Class frmHaftegiA
 
                     Dim tblDaily_DailyReport_Shamsi As New DataTable
 
-                    Dim start As DateTime = CDate(ShamsiCalendarPicker1.Text & " " & Format(DateTimePicker1.Value, "HH:mm:ss"))
-                    Dim stop1 As DateTime = CDate(ShamsiCalendarPicker2.Text & " " & Format(DateTimePicker2.Value, "HH:mm:ss"))
+                    Dim start As DateTime = ShamsiToDate(printFromText, printFromTime)
+                    Dim stop1 As DateTime = ShamsiToDate(printToText, printToTime)
                     With mduMain.DatabaseLayer
                         .tblDaily_DailyReport_Shamsi(tblDaily_DailyReport_Shamsi, CStr(mdlConfig.stWmocode), CStr(start), CStr(stop1))
                     End With
@@ -326,18 +337,21 @@ Public Class frmHaftegiA
 
                     End Try
                     ' PrintPreview blocks until the user closes the preview. Excel is then hidden,
-                    ' but its workbook is still loaded.
+                    ' its workbook closed unsaved, and Excel quit.
                     Try
                         xlApp.Visible = True
                         worksheet.PrintPreview(xlApp)
                         xlApp.Visible = False
+                        workbook.Close(False)
+                        xlApp.Quit()
+                        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
                     Catch ex As Exception
 
                     End Try
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
@@ -347,6 +361,10 @@ Public Class frmHaftegiA
     ''' </summary>
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
+            printFromText = ShamsiCalendarPicker1.Text
+            printToText = ShamsiCalendarPicker2.Text
+            printFromTime = DateTimePicker1.Value
+            printToTime = DateTimePicker2.Value
             Printthread = New System.Threading.Thread(AddressOf prints)
             Printthread.Start()
             Printthread.Join()

@@ -3,7 +3,8 @@
 ' formulas), sheets and chart series written; Workbook.SaveAs writes them as text to the file named;
 ' Application.Visible = True stands for showing them: each open workbook is saved into the folder named by
 ' the environment variable EXCEL_STUB_DIR, where it is set, and saved again there a moment after anything
-' is written while an Excel is shown. Printing and print preview are logged no-ops.
+' is written while an Excel is shown. Printing and print preview are logged no-ops; Workbook.Close drops a
+' workbook (saving it first when asked to), Quit drops the Excel.
 
 ''' <summary>Excel itself; CreateObject("Excel.Application") and New both make one.</summary>
 <System.Runtime.InteropServices.ProgId("Excel.Application")>
@@ -102,6 +103,7 @@ Public Class Workbooks
     ''' <summary>A new workbook: one worksheet from the xlWBATWorksheet template, else Excel's three.</summary>
     Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
         Dim wb As New Workbook("Book" & (List.Count + 1))
+        wb.Books = Me
         Dim n As Integer = If(Template IsNot Nothing AndAlso Not TypeOf Template Is Global.System.Reflection.Missing AndAlso CInt(Template) = XlWBATemplate.xlWBATWorksheet, 1, 3)
         For i As Integer = 1 To n
             wb.Worksheets.Add()
@@ -128,11 +130,20 @@ Public Class _Workbook
     Public Property Name As String
     Public ReadOnly Property Worksheets As Sheets
     Public ReadOnly Property Charts As Sheets
+    Friend Books As Workbooks
 
     Friend Sub New(ByVal Name As String)
         Me.Name = Name
         Worksheets = New Sheets(False)
         Charts = New Sheets(True)
+    End Sub
+
+    ''' <summary>Closes the workbook: saved first to Filename when SaveChanges is True, else its changes are dropped.</summary>
+    Public Sub Close(Optional ByVal SaveChanges As Object = Nothing, Optional ByVal Filename As Object = Nothing, Optional ByVal RouteWorkbook As Object = Nothing)
+        If SaveChanges IsNot Nothing AndAlso Not TypeOf SaveChanges Is Global.System.Reflection.Missing AndAlso CBool(SaveChanges) AndAlso
+           Filename IsNot Nothing AndAlso Not TypeOf Filename Is Global.System.Reflection.Missing Then SaveAs(Filename)
+        If Books IsNot Nothing Then Books.List.Remove(TryCast(Me, Workbook))
+        Application.Log("closed " & Name)
     End Sub
 
     ''' <summary>Writes every worksheet (tab-separated values, formulas as computed) and chart series.</summary>

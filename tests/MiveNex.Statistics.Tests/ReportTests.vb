@@ -135,6 +135,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub WeeklyReportExportsTheDailyValuesOfThePickedPersianDays()
+        Dim f As frmHaftegiA = Open(Of frmHaftegiA)()
+        Using c As New MsgBoxCatcher
+            ' 2026-11-01 and 2026-11-02 are Aban 10 and 11, 1405.
+            Ctl(Of ShamsiCalendar.ShamsiCalendarPicker)(f, "ShamsiCalendarPicker1").Text = "1405/08/10"
+            Ctl(Of ShamsiCalendar.ShamsiCalendarPicker)(f, "ShamsiCalendarPicker2").Text = "1405/08/11"
+            Range(f, New Date(2026, 1, 1, 0, 0, 0), New Date(2026, 1, 1, 23, 59, 59))
+            Raise(f, "tsbExporttoExcel_Click")
+            Dim x() As String = Excel()
+            Assert.Equal({"5", "15.26", "10", "40", "80", "60", "1.25", "7", "240", "6.3"}, Row(x, 5).Skip(1).ToArray())
+            Assert.Equal({"3", "17", "11"}, Row(x, 6).Skip(1).Take(3).ToArray())
+            Assert.Equal("جمع", Row(x, 7)(0))
+            Assert.Empty(c.Texts)
+        End Using
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub YearlyReportPrintsTwoCopiesOfEachMonthsFigures()
         Dim f As frmYearlyReport = Open(Of frmYearlyReport)()
         Ctl(Of ComboBox)(f, "cmbYear").SelectedItem = "2026"
