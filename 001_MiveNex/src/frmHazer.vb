@@ -351,12 +351,12 @@ Public Class frmHazer
         Me.pic(index).BackColor = Color.Blue
         ' hazer is set before the checks, so it holds the code even when _check refuses it and the
         ' window stays open.
-        hazer = Replace(Mid(array_picmessage(index), 1, 3), Chr(34), "")
+        hazer = Replace(Mid(array_picmessage(index), 1, 2), Chr(34), "")
         If Not _check(index) Then
             Exit Sub
         Else
 
-            frmSynopptr.txtPresentWeather.Text = Replace(Mid(array_picmessage(index), 1, 3), Chr(34), "")
+            frmSynopptr.txtPresentWeather.Text = Replace(Mid(array_picmessage(index), 1, 2), Chr(34), "")
 
         End If
         ' The window closes only after the code has been written. On refusal it stays open for
