@@ -18,8 +18,8 @@ Public Class frmIX
         End Try
 
         DataGridView1.Rows.Clear()
-        ' Row order is the code: row i holds code i+1, and messages _0314 to _0319 follow the same
-        ' order. The selection handlers rely on this to send the row index plus one.
+        ' Row i holds code i+1, and messages _0314 to _0319 follow the same order. The handlers
+        ' send the code cell of the picked row.
         DataGridView1.Rows.Add(6)
         DataGridView1.Rows(0).Cells("code").Value = "1"
         DataGridView1.Rows(1).Cells("code").Value = "2"
@@ -38,14 +38,14 @@ Public Class frmIX
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim indx As Integer = DataGridView1.CurrentCell.RowIndex
-        mdlConfig.frmSynopptr.txtIx.Text = indx + 1
+        mdlConfig.frmSynopptr.txtIx.Text = CStr(DataGridView1.Rows(indx).Cells("code").Value)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The row index stands in for the code, so the third row has index 2 and sends "3".
-        ' Sorting or reordering the rows would send the wrong code.
+        ' The code shown in the selected row's code cell is sent, so the row's position
+        ' does not matter after sorting or reordering the rows.
         Dim indx As Integer = DataGridView1.CurrentCell.RowIndex
-        mdlConfig.frmSynopptr.txtIx.Text = indx + 1
+        mdlConfig.frmSynopptr.txtIx.Text = CStr(DataGridView1.Rows(indx).Cells("code").Value)
         Me.Close()
     End Sub
 
@@ -55,12 +55,12 @@ Public Class frmIX
     ''' </summary>
     Private Sub DataGridView1_CellContentClick_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         Dim indx As Integer = DataGridView1.CurrentCell.RowIndex
-        mdlConfig.frmSynopptr.txtIx.Text = indx + 1
+        mdlConfig.frmSynopptr.txtIx.Text = CStr(DataGridView1.Rows(indx).Cells("code").Value)
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         Dim indx As Integer = DataGridView1.CurrentCell.RowIndex
-        mdlConfig.frmSynopptr.txtIx.Text = indx + 1
+        mdlConfig.frmSynopptr.txtIx.Text = CStr(DataGridView1.Rows(indx).Cells("code").Value)
         Me.Close()
     End Sub
     Private Sub setToEnglish()
