@@ -20,9 +20,8 @@ Public Class frmImportantAirportParam
 
         Catch ex As Exception
         End Try
-        ' These are declared outside the runway loop and never reset. If a runway has no row for a
-        ' parameter, it shows the value left over from the previous runway, or 0 for the first
-        ' one.
+        ' These are declared outside the runway loop and reset to 0 for each runway, so a runway
+        ' with no row for a parameter shows 0.
         Dim direction As Double
         Dim Speedt As Double
         Dim AirTemp As Double
@@ -36,14 +35,17 @@ Public Class frmImportantAirportParam
         Dim p As GroupBox
         Dim I As Integer
 
-        ' Any exception in this block ends the loop silently. Runways already added stay on screen
-        ' and the remaining ones are not built.
+        ' An exception while building a runway is reported, and the loop goes on to the next
+        ' runway. Runways already added stay on screen.
         Try
             DatabaseLayer.usp_tblRunways_Select(tblRunways, stWmocode)
             For I = 0 To tblRunways.Rows.Count - 1
                 If tblRunways.Rows.Count = 0 Then
                     Continue For
                 End If
+                Try
+                direction = 0 : Speedt = 0 : AirTemp = 0 : AirPressure = 0 : Dewpoint = 0
+                PrevilingVisibility = 0 : RVR = 0 : MinimumVisibility = 0 : QNH = 0 : CloudBase = 0
                 ' Replaces the parameter rows for each runway, so tblRunwaysParam only ever holds
                 ' the current runway's rows.
                 DatabaseLayer.usp_tblRunwayParameters_Select(tblRunwaysParam, tblRunways.Rows(I).Item("RunwayID"))
@@ -276,7 +278,7 @@ Public Class frmImportantAirportParam
                         txtSpeedKtMax.Text = "-"
                         txtSpeedMax.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Direction" Then
+                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Speed" Then
                             ' The Kt box shows the rounded value doubled, and the other box shows
                             ' it undoubled. For example, 6.6 rounds to 7, giving 14 and 7. The
                             ' gauge above gets Speedt * 2 without rounding.
@@ -309,7 +311,7 @@ Public Class frmImportantAirportParam
                         txtSpeedKtMin.Text = "-"
                         txtSpeedMin.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Direction" Then
+                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Speed" Then
                             txtSpeedKtMin.Text = CType(Math.Round(tblSampling.Rows(I).Item("minval")) * 2, String)
                             txtSpeedMin.Text = CType(Math.Round(tblSampling.Rows(I).Item("minval")), String)
                         End If
@@ -328,10 +330,14 @@ Public Class frmImportantAirportParam
                     End If
                 Catch ex As Exception
                 End Try
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                End Try
             Next
 
             '------------------------------------------------------------------------------------------------------------
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
