@@ -60,10 +60,10 @@ Public Class frmImportantEXE
     End Sub
 
     Private Sub btnBrows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrows.Click
-        OpenFileDialog1.ShowDialog()
-        If OpenFileDialog1.FileName.Contains("exe") Then
+        If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        If OpenFileDialog1.FileName.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
             If (Strings.Right(OpenFileDialog1.FileName, 1)) <> "\" Then
-                txtExe.Text = OpenFileDialog1.FileName & "\"
+                txtExe.Text = OpenFileDialog1.FileName
             Else
                 txtExe.Text = OpenFileDialog1.FileName
             End If
