@@ -310,7 +310,7 @@ Public Class CLS_DUN
                 Runtime.InteropServices.Marshal.PtrToStructure(lpRasDevInfo, devices(x))
 
                 ' Moves the pointer forward one structure width to reach the next device record.
-                lpRasDevInfo = CType(lpRasDevInfo.ToInt32() + Runtime.InteropServices.Marshal.SizeOf(devices(x)), IntPtr)
+                lpRasDevInfo = New IntPtr(lpRasDevInfo.ToInt64() + Runtime.InteropServices.Marshal.SizeOf(devices(x)))
             Next
 
             Runtime.InteropServices.Marshal.FreeHGlobal(lpa)
@@ -318,6 +318,7 @@ Public Class CLS_DUN
         Else
             ' Any nonzero RAS result yields Nothing, so callers that index the array directly will
             ' throw.
+            Runtime.InteropServices.Marshal.FreeHGlobal(lpa)
             Return Nothing
         End If
     End Function
@@ -348,14 +349,14 @@ Public Class CLS_DUN
         End If
 
         temp = InStr(strHold, vbNullChar)
-        ' A null in the first position means no text was produced. In that case the literal "rtn"
-        ' is returned, not the code.
+        ' A null in the first position means no text was produced. In that case the code itself
+        ' is returned.
         If temp > 1 Then
 
             VBRASErrorHandler = Left(strHold, temp - 1)
         Else
 
-            VBRASErrorHandler = "rtn"
+            VBRASErrorHandler = rtn.ToString()
 
         End If
     End Function
@@ -513,43 +514,50 @@ Public Class CLS_DUN
     Private tick_count As Long
     Private timeout_counter As Long
 
+    Private ReadOnly _pass_lock As New Object
     Private Sub _check_local_IP_list(ByVal state As Object)
-        ' The Connected event is raised only on the transition into Connected. Polling restarts at
-        ' 1 ms and then runs every second.
-        If ((My.Computer.Network.IsAvailable) AndAlso (My.Computer.Network.Ping((TargetIP), 500)) AndAlso (dun_status <> DUN_ST.Connected)) Then
-            _timer.Change(1, 1 * 1000)
-            dun_status = DUN_ST.Connected
-            RaiseEvent Connected(Me, New EventArgs)
-        ElseIf ((dun_status = DUN_ST.Dialing) AndAlso ((Now.Ticks - _starting_ticks) > (TimeOut_Seconds * 10 ^ 7))) Then
-            _timer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
-            RaiseEvent DialingTimedOut(Me, New EventArgs)
-        ElseIf ((My.Computer.Network.IsAvailable) AndAlso Not (My.Computer.Network.Ping((TargetIP), 500)) AndAlso dun_status = DUN_ST.Connected) Then
-            ' A lost link needs 21 consecutive failed ticks per round. Rounds one and two raise
-            ' ConnectionTimedOut, and round three raises Disconnected, so the drop is declared
-            ' after about 63 failed seconds.
-            tick_count += 1
-            If tick_count > 20 Then
-                tick_count = 0
-                timeout_counter += 1
-                If timeout_counter > 2 Then
-                    timeout_counter = 0
-                    _timer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
-                    dun_status = DUN_ST.Disconnected
-                    RaiseEvent Disconnected(Me, New EventArgs)
-                Else
-                    RaiseEvent ConnectionTimedOut(Me, New EventArgs)
+        If Not System.Threading.Monitor.TryEnter(_pass_lock) Then Return
+        Try
+            ' The Connected event is raised only on the transition into Connected. Polling restarts at
+            ' 1 ms and then runs every second.
+            If ((My.Computer.Network.IsAvailable) AndAlso (My.Computer.Network.Ping((TargetIP), 500)) AndAlso (dun_status <> DUN_ST.Connected)) Then
+                _timer.Change(1, 1 * 1000)
+                dun_status = DUN_ST.Connected
+                RaiseEvent Connected(Me, New EventArgs)
+            ElseIf ((dun_status = DUN_ST.Dialing) AndAlso ((Now.Ticks - _starting_ticks) > (TimeOut_Seconds * 10 ^ 7))) Then
+                _timer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
+                RaiseEvent DialingTimedOut(Me, New EventArgs)
+            ElseIf ((My.Computer.Network.IsAvailable) AndAlso Not (My.Computer.Network.Ping((TargetIP), 500)) AndAlso dun_status = DUN_ST.Connected) Then
+                ' A lost link needs 21 consecutive failed ticks per round. Rounds one and two raise
+                ' ConnectionTimedOut, and round three raises Disconnected, so the drop is declared
+                ' after about 63 failed seconds.
+                tick_count += 1
+                If tick_count > 20 Then
+                    tick_count = 0
+                    timeout_counter += 1
+                    If timeout_counter > 2 Then
+                        timeout_counter = 0
+                        _timer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
+                        dun_status = DUN_ST.Disconnected
+                        RaiseEvent Disconnected(Me, New EventArgs)
+                    Else
+                        RaiseEvent ConnectionTimedOut(Me, New EventArgs)
+                    End If
                 End If
+            ElseIf My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping((TargetIP), 500) AndAlso dun_status = DUN_ST.Connected Then
+                ' Any successful ping while connected clears both counters, so only an unbroken run of
+                ' failures counts toward a drop.
+                tick_count = 0
+                timeout_counter = 0
             End If
-        ElseIf My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping((TargetIP), 500) AndAlso dun_status = DUN_ST.Connected Then
-            ' Any successful ping while connected clears both counters, so only an unbroken run of
-            ' failures counts toward a drop.
-            tick_count = 0
-            timeout_counter = 0
-        End If
+        Finally
+            System.Threading.Monitor.Exit(_pass_lock)
+        End Try
     End Sub
 
 #Region "IDisposable Support"
     Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
         MyBase.Finalize()
     End Sub
 
