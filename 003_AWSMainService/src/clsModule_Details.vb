@@ -148,15 +148,15 @@ Public Class clsModule_Details
 
 
     ''' <summary>
-    ''' The getter returns the live list. The setter appends instead of replacing, so assigning
-    ''' twice keeps both sets of channels, and assigning Nothing throws.
+    ''' The getter returns the live list. The setter replaces the channels with a copy of the
+    ''' given list, and assigning Nothing throws.
     ''' </summary>
     Public Property Channels As List(Of clsChannel_Details)
         Get
             Return _Channels
         End Get
         Set(ByVal value As List(Of clsChannel_Details))
-            _Channels.AddRange(value)
+            _Channels = New List(Of clsChannel_Details)(value)
         End Set
     End Property
 
