@@ -342,10 +342,11 @@ Public Class clsDCSProtocol
     End Function
 
     Public Function Data_To_File(ByVal FileName As String, ByVal Data As Object, ByVal Path As String) As Long
-
+        Dim Fs As FileStream = Nothing
+        Dim Bw As BinaryWriter = Nothing
         Try
-            Dim Fs As New FileStream(Path & FileName & ".BUFR", FileMode.Create, FileAccess.Write)
-            Dim Bw As New BinaryWriter(Fs)
+            Fs = New FileStream(Path & FileName & ".BUFR", FileMode.Create, FileAccess.Write)
+            Bw = New BinaryWriter(Fs)
             ' Data is an Object, so the Write overload is picked from its type at run time; a Byte
             ' array is written as raw bytes. FileMode.Create overwrites an existing file of the
             ' same name.
@@ -354,7 +355,11 @@ Public Class clsDCSProtocol
             Fs.Close()
             Return 0
         Catch ex As Exception
+            WriteLogs("Data_To_File:" & ex.Message)
             Return 1
+        Finally
+            If Bw IsNot Nothing Then Bw.Close()
+            If Fs IsNot Nothing Then Fs.Close()
         End Try
 
     End Function
