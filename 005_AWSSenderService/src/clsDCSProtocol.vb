@@ -254,9 +254,10 @@ er1:
     ''' success and 1 on any exception.
     ''' </summary>
     Public Function Data_To_File(ByVal FileName As String, ByVal Data As Object, ByVal Path As String) As Long
-        Dim BW As System.IO.BinaryWriter
+        Dim BW As System.IO.BinaryWriter = Nothing
+        Dim FS As System.IO.FileStream = Nothing
         Try
-            Dim FS = New System.IO.FileStream(Path & FileName & ".BUFR", IO.FileMode.Create, IO.FileAccess.Write)
+            FS = New System.IO.FileStream(Path & FileName & ".BUFR", IO.FileMode.Create, IO.FileAccess.Write)
             BW = New System.IO.BinaryWriter(FS)
 
             BW.Write(Data)
@@ -264,7 +265,11 @@ er1:
             FS.Close()
             Return 0
         Catch ex As Exception
+            WriteLogs("Data_To_File:" & ex.Message)
             Return 1
+        Finally
+            If BW IsNot Nothing Then BW.Close()
+            If FS IsNot Nothing Then FS.Close()
         End Try
     End Function
     ''' <summary>
@@ -476,9 +481,13 @@ er1:
                 Dim tmp_My_Array As String() = Split(TCPBuffer, vbCrLf)
                 ' The confirmation ID is the trimmed text after "=" on the second reply line.
                 Dim tmp_MyArray() As String = Split(tmp_My_Array(1), "=")
-                SYN_ConfirmationID = Trim(tmp_MyArray(1))
                 TCPBuffer = ""
-                RaiseEvent DCS_Reports_Received(SYN_ConfirmationID)
+                If UBound(tmp_MyArray) >= 1 Then
+                    SYN_ConfirmationID = Trim(tmp_MyArray(1))
+                    RaiseEvent DCS_Reports_Received(SYN_ConfirmationID)
+                Else
+                    WriteLogs("AWS REPORTS reply without confirmation ID:" & tmp_My_Array(1))
+                End If
             ElseIf TCPBuffer.ToUpper.Contains("NEWPRODUCTS") Then
                 WriteLogs("NEWPRODUCTS")
                 Dim Files As List(Of String) = New List(Of String)
