@@ -489,7 +489,7 @@ Public Class CLS_BUOY
 
             Else
                 ' Zero speed means calm, which is coded with direction 00.
-                If CDbl(Section_1.ff_WindSpeed) = 0 Or Section_1.ff_WindSpeed = "00" Then Section_1.dd_WindDirection = "00"
+                If (Section_1.ff_WindSpeed <> "" AndAlso Val(Section_1.ff_WindSpeed) = 0) Or Section_1.ff_WindSpeed = "00" Then Section_1.dd_WindDirection = "00"
                 group21 &= " 0" & (Section_1.dd_WindDirection & "//").Substring(0, 2) & (Section_1.ff_WindSpeed & "//").Substring(0, 2)
             End If
         End If
@@ -523,8 +523,8 @@ Public Class CLS_BUOY
                 ' The characteristic comes from comparing the four-digit coded station pressures:
                 ' 2 when higher now, 7 when lower, 4 when equal.
                 Section_1.a_PressureTendencyOverThePastThreeHours = "4"
-                If Val(Section_1.P0P0P0P0_StationLevelPressure) > Val(PressureAtStationLevel_ThreeHoursAgo) Then Section_1.a_PressureTendencyOverThePastThreeHours = "2"
-                If Val(Section_1.P0P0P0P0_StationLevelPressure) < Val(PressureAtStationLevel_ThreeHoursAgo) Then Section_1.a_PressureTendencyOverThePastThreeHours = "7"
+                If PressureDifference(Val(Section_1.P0P0P0P0_StationLevelPressure), Val(PressureAtStationLevel_ThreeHoursAgo)) > 0 Then Section_1.a_PressureTendencyOverThePastThreeHours = "2"
+                If PressureDifference(Val(Section_1.P0P0P0P0_StationLevelPressure), Val(PressureAtStationLevel_ThreeHoursAgo)) < 0 Then Section_1.a_PressureTendencyOverThePastThreeHours = "7"
             End If
             If Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation.Replace("/", "").Trim = "" Then
                 If PressureAtStationLevel_ThreeHoursAgo <> "" Then
@@ -532,7 +532,7 @@ Public Class CLS_BUOY
                         ' The amount is the absolute difference of the coded tenths: "0123" and
                         ' "0108" give 15, written "015". If either string is blank, CDbl throws
                         ' and the amount stays blank.
-                        Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation = Format(Math.Abs(CDbl(Section_1.P0P0P0P0_StationLevelPressure) - CDbl(PressureAtStationLevel_ThreeHoursAgo)), "000").Substring(0, 3)
+                        Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation = Format(Math.Abs(PressureDifference(CDbl(Section_1.P0P0P0P0_StationLevelPressure), CDbl(PressureAtStationLevel_ThreeHoursAgo))), "000").Substring(0, 3)
                     Catch ex As Exception
 
                     End Try
@@ -623,6 +623,11 @@ Public Class CLS_BUOY
         _text &= "=" & vbCrLf & "NNNN"
 
         Return _text
+    End Function
+
+    ' Signed difference of two tenths values stored modulo 10000, taking the shorter way round.
+    Private Function PressureDifference(ByVal now As Double, ByVal before As Double) As Double
+        Return ((now - before) Mod 10000 + 15000) Mod 10000 - 5000
     End Function
 #End Region
 
