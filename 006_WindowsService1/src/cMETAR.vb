@@ -1913,9 +1913,10 @@ Public Class cMETAR
                 result = result & " VRB"
             Else
                 ' Direction is rounded to the nearest 10 degrees, and a result of 0 is written as
-                ' 360. Both 4 and 356 come out as 360. A direction left at -1 also rounds to 0 and
-                ' is written as 360.
-                If MyMath.round(Math.Abs(_windDirection) / 10, 0, MidpointRounding.AwayFromZero) * 10 = 0 Then
+                ' 360. Both 4 and 356 come out as 360. A direction left at -1 is written as ///.
+                If _windDirection = -1 Then
+                    result = result & " ///"
+                ElseIf MyMath.round(Math.Abs(_windDirection) / 10, 0, MidpointRounding.AwayFromZero) * 10 = 0 Then
                     result = result & " 360"
                 Else
                     ' Midpoints round away from zero: 45 degrees is 4.5, which rounds to 5 and
@@ -2039,9 +2040,9 @@ Public Class cMETAR
                     Else
                         v = 9999
                     End If
-                    ' The direction's enum name is appended as it stands, so 1200 with SW gives
-                    ' "1200SW".
-                    result = result & " " & Format(v, "0000") & _minimumVisibilityDirection.ToString
+                    ' The direction's enum name is appended unless it is not set, so 1200 with
+                    ' SW gives "1200SW".
+                    result = result & " " & Format(v, "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                 Else
                     result = result & " ////"
                 End If
@@ -2068,7 +2069,7 @@ Public Class cMETAR
                     Else
                         v = 9999
                     End If
-                    result = result & " " & Format(v, "0000") & _minimumVisibilityDirection.ToString
+                    result = result & " " & Format(v, "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                 End If
             End If
             ' NDV is appended to the last visibility group with no space, giving "9999NDV".
@@ -2434,16 +2435,16 @@ Public Class cMETAR
 
             Case Parameters.MinimumVisibility : MinimumVisibility = Val(inputValue)
             ' Names come in pairs, and index \ 2 gives the EightDirections value. Both orders
-            ' work, so "NE" and "EN" are the same, and "NN" reads as N. An unknown name gives -1 \
-            ' 2 = 0, which is N, not NOT_SET.
-            Case Parameters.MinimumVisibilityDirection : If TypeOf inputValue Is String Then MinimumVisibilityDirection = Array.FindIndex("N,NN,NE,EN,E,EE,SE,ES,S,SS,SW,WS,W,WW,NW,WN".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 2 Else MinimumVisibilityDirection = inputValue
+            ' work, so "NE" and "EN" are the same, and "NN" reads as N. An unknown name gives
+            ' NOT_SET.
+            Case Parameters.MinimumVisibilityDirection : If TypeOf inputValue Is String Then MinimumVisibilityDirection = (Array.FindIndex("N,NN,NE,EN,E,EE,SE,ES,S,SS,SW,WS,W,WW,NW,WN".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 2) \ 2 - 1 Else MinimumVisibilityDirection = inputValue
 
 
             Case Parameters.RunwayNumber_1 : RunwayNumber_1 = CStr(inputValue).Trim
             ' Names come in threes, and index \ 3 gives the ParallelRunways value: 0 is C, 1 is L,
             ' 2 is R, 3 is LL and 4 is RR. The list order must follow the enum numbers. An unknown
-            ' name gives -1 \ 3 = 0, which is Center.
-            Case Parameters.RunwayParallelCode_1 : If TypeOf inputValue Is String Then RunwayParallelCode_1 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else RunwayParallelCode_1 = inputValue
+            ' name gives NOT_SET.
+            Case Parameters.RunwayParallelCode_1 : If TypeOf inputValue Is String Then RunwayParallelCode_1 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else RunwayParallelCode_1 = inputValue
 
             Case Parameters.RunwayVisualRange_mean1st5m_1 : RunwayVisualRange_mean1st5m_1 = Val(inputValue)
             Case Parameters.RunwayVisualRange_mean2nd5m_1 : RunwayVisualRange_mean2nd5m_1 = Val(inputValue)
@@ -2455,7 +2456,7 @@ Public Class cMETAR
             Case Parameters.RunwayVisualRange_maximumDeviceRange_1 : RunwayVisualRange_maximumDeviceRange_1 = Val(inputValue)
 
             Case Parameters.RunwayNumber_2 : RunwayNumber_2 = CStr(inputValue).Trim
-            Case Parameters.RunwayParallelCode_2 : If TypeOf inputValue Is String Then RunwayParallelCode_2 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else RunwayParallelCode_2 = inputValue
+            Case Parameters.RunwayParallelCode_2 : If TypeOf inputValue Is String Then RunwayParallelCode_2 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else RunwayParallelCode_2 = inputValue
 
             Case Parameters.RunwayVisualRange_mean1st5m_2 : RunwayVisualRange_mean1st5m_2 = Val(inputValue)
             Case Parameters.RunwayVisualRange_mean2nd5m_2 : RunwayVisualRange_mean2nd5m_2 = Val(inputValue)
@@ -2467,7 +2468,7 @@ Public Class cMETAR
             Case Parameters.RunwayVisualRange_maximumDeviceRange_2 : RunwayVisualRange_maximumDeviceRange_2 = Val(inputValue)
 
             Case Parameters.RunwayNumber_3 : RunwayNumber_3 = CStr(inputValue).Trim
-            Case Parameters.RunwayParallelCode_3 : If TypeOf inputValue Is String Then RunwayParallelCode_3 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else RunwayParallelCode_3 = inputValue
+            Case Parameters.RunwayParallelCode_3 : If TypeOf inputValue Is String Then RunwayParallelCode_3 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else RunwayParallelCode_3 = inputValue
 
             Case Parameters.RunwayVisualRange_mean1st5m_3 : RunwayVisualRange_mean1st5m_3 = Val(inputValue)
             Case Parameters.RunwayVisualRange_mean2nd5m_3 : RunwayVisualRange_mean2nd5m_3 = Val(inputValue)
@@ -2479,7 +2480,7 @@ Public Class cMETAR
             Case Parameters.RunwayVisualRange_maximumDeviceRange_3 : RunwayVisualRange_maximumDeviceRange_3 = Val(inputValue)
 
             Case Parameters.RunwayNumber_4 : RunwayNumber_4 = CStr(inputValue).Trim
-            Case Parameters.RunwayParallelCode_4 : If TypeOf inputValue Is String Then RunwayParallelCode_4 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else RunwayParallelCode_4 = inputValue
+            Case Parameters.RunwayParallelCode_4 : If TypeOf inputValue Is String Then RunwayParallelCode_4 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else RunwayParallelCode_4 = inputValue
 
             Case Parameters.RunwayVisualRange_mean1st5m_4 : RunwayVisualRange_mean1st5m_4 = Val(inputValue)
             Case Parameters.RunwayVisualRange_mean2nd5m_4 : RunwayVisualRange_mean2nd5m_4 = Val(inputValue)
@@ -2642,16 +2643,16 @@ Public Class cMETAR
                 End If
 
             Case Parameters.WindShearRunwayNumber_1 : WindShearRunwayNumber_1 = CStr(inputValue).Trim
-            Case Parameters.WindShearRunwayParallelCode_1 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_1 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else WindShearRunwayParallelCode_1 = inputValue
+            Case Parameters.WindShearRunwayParallelCode_1 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_1 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else WindShearRunwayParallelCode_1 = inputValue
 
             Case Parameters.WindShearRunwayNumber_2 : WindShearRunwayNumber_2 = CStr(inputValue).Trim
-            Case Parameters.WindShearRunwayParallelCode_2 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_2 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else WindShearRunwayParallelCode_2 = inputValue
+            Case Parameters.WindShearRunwayParallelCode_2 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_2 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else WindShearRunwayParallelCode_2 = inputValue
 
             Case Parameters.WindShearRunwayNumber_3 : WindShearRunwayNumber_3 = CStr(inputValue).Trim
-            Case Parameters.WindShearRunwayParallelCode_3 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_3 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else WindShearRunwayParallelCode_3 = inputValue
+            Case Parameters.WindShearRunwayParallelCode_3 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_3 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else WindShearRunwayParallelCode_3 = inputValue
 
             Case Parameters.WindShearRunwayNumber_4 : WindShearRunwayNumber_4 = CStr(inputValue).Trim
-            Case Parameters.WindShearRunwayParallelCode_4 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_4 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else WindShearRunwayParallelCode_4 = inputValue
+            Case Parameters.WindShearRunwayParallelCode_4 : If TypeOf inputValue Is String Then WindShearRunwayParallelCode_4 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else WindShearRunwayParallelCode_4 = inputValue
             Case Parameters.IsWSALLRWY_windShearInAllRunways : IsWSALLRWY_windShearInAllRunways = CBool(inputValue)
 
 
@@ -2663,7 +2664,7 @@ Public Class cMETAR
 
 
             Case Parameters.StateOfRunwayNumber_1 : StateOfRunwayNumber_1 = CStr(inputValue).Trim
-            Case Parameters.StateOfRunwayParallelCode_1 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_1 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else StateOfRunwayParallelCode_1 = inputValue
+            Case Parameters.StateOfRunwayParallelCode_1 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_1 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else StateOfRunwayParallelCode_1 = inputValue
             ' Deposit, contamination, depth and braking values are parsed the same way: exact
             ' member names as declared, or numbers in text.
             Case Parameters.StateOfRunwayDeposit_1 : If TypeOf inputValue Is String Then StateOfRunwayDeposit_1 = System.Enum.Parse(GetType(RunwayDeposits), CStr(inputValue).Trim) Else StateOfRunwayDeposit_1 = inputValue
@@ -2676,7 +2677,7 @@ Public Class cMETAR
             Case Parameters.StateOfRunway_isCLRD_cleared_1 : StateOfRunway_isCLRD_cleared_1 = CBool(inputValue)
 
             Case Parameters.StateOfRunwayNumber_2 : StateOfRunwayNumber_2 = CStr(inputValue).Trim
-            Case Parameters.StateOfRunwayParallelCode_2 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_2 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else StateOfRunwayParallelCode_2 = inputValue
+            Case Parameters.StateOfRunwayParallelCode_2 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_2 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else StateOfRunwayParallelCode_2 = inputValue
             Case Parameters.StateOfRunwayDeposit_2 : If TypeOf inputValue Is String Then StateOfRunwayDeposit_2 = System.Enum.Parse(GetType(RunwayDeposits), CStr(inputValue).Trim) Else StateOfRunwayDeposit_2 = inputValue
             Case Parameters.StateOfRunwayContamination_2 : If TypeOf inputValue Is String Then StateOfRunwayContamination_2 = System.Enum.Parse(GetType(ExtendOfRunwayContamination), CStr(inputValue).Trim) Else StateOfRunwayContamination_2 = inputValue
             Case Parameters.StateOfRunwayDepthOfDeposit_under100mm_2 : StateOfRunwayDepthOfDeposit_under100mm_2 = Val(inputValue)
@@ -2687,7 +2688,7 @@ Public Class cMETAR
             Case Parameters.StateOfRunway_isCLRD_cleared_2 : StateOfRunway_isCLRD_cleared_2 = CBool(inputValue)
 
             Case Parameters.StateOfRunwayNumber_3 : StateOfRunwayNumber_3 = CStr(inputValue).Trim
-            Case Parameters.StateOfRunwayParallelCode_3 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_3 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else StateOfRunwayParallelCode_3 = inputValue
+            Case Parameters.StateOfRunwayParallelCode_3 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_3 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else StateOfRunwayParallelCode_3 = inputValue
             Case Parameters.StateOfRunwayDeposit_3 : If TypeOf inputValue Is String Then StateOfRunwayDeposit_3 = System.Enum.Parse(GetType(RunwayDeposits), CStr(inputValue).Trim) Else StateOfRunwayDeposit_3 = inputValue
             Case Parameters.StateOfRunwayContamination_3 : If TypeOf inputValue Is String Then StateOfRunwayContamination_3 = System.Enum.Parse(GetType(ExtendOfRunwayContamination), CStr(inputValue).Trim) Else StateOfRunwayContamination_3 = inputValue
             Case Parameters.StateOfRunwayDepthOfDeposit_under100mm_3 : StateOfRunwayDepthOfDeposit_under100mm_3 = Val(inputValue)
@@ -2698,7 +2699,7 @@ Public Class cMETAR
             Case Parameters.StateOfRunway_isCLRD_cleared_3 : StateOfRunway_isCLRD_cleared_3 = CBool(inputValue)
 
             Case Parameters.StateOfRunwayNumber_4 : StateOfRunwayNumber_4 = CStr(inputValue).Trim
-            Case Parameters.StateOfRunwayParallelCode_4 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_4 = Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) \ 3 Else StateOfRunwayParallelCode_4 = inputValue
+            Case Parameters.StateOfRunwayParallelCode_4 : If TypeOf inputValue Is String Then StateOfRunwayParallelCode_4 = (Array.FindIndex("C,CENTER,CENTRE,L,LEFT,LFET,R,RIGHT,RIGHT,LL,LLEFT,LFETLEFT,RR,RRIGHT,RIGHTRIGHT".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper) + 3) \ 3 - 1 Else StateOfRunwayParallelCode_4 = inputValue
             Case Parameters.StateOfRunwayDeposit_4 : If TypeOf inputValue Is String Then StateOfRunwayDeposit_4 = System.Enum.Parse(GetType(RunwayDeposits), CStr(inputValue).Trim) Else StateOfRunwayDeposit_4 = inputValue
             Case Parameters.StateOfRunwayContamination_4 : If TypeOf inputValue Is String Then StateOfRunwayContamination_4 = System.Enum.Parse(GetType(ExtendOfRunwayContamination), CStr(inputValue).Trim) Else StateOfRunwayContamination_4 = inputValue
             Case Parameters.StateOfRunwayDepthOfDeposit_under100mm_4 : StateOfRunwayDepthOfDeposit_under100mm_4 = Val(inputValue)
