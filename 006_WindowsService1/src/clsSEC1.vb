@@ -224,13 +224,13 @@ Public Class clsSEC1
         Else
             Try
                 If m_QFF_Monthly_Average = "" Then Return ""
-                ' The comparison converts the text to a number. Above 1000 the tenths keep only
+                ' The comparison converts the text to a number. From 1000 the tenths keep only
                 ' their last four digits, so 1013.2 becomes 10132 and is written as 0132.
-                If m_QFF_Monthly_Average > 1000 Then
-                    m_QFF_Monthly_Average *= 10
-                    Return " 2" & Format(CInt(Mid(m_QFF_Monthly_Average, 2, m_QFF_Monthly_Average.Length - 1)), "0000")
+                If m_QFF_Monthly_Average >= 1000 Then
+                    Dim QFF As String = m_QFF_Monthly_Average * 10
+                    Return " 2" & Format(CInt(Mid(QFF, 2, QFF.Length - 1)), "0000")
                 Else
-                    ' At or below 1000 the tenths fit in four digits, so 998.5 gives 9985.
+                    ' Below 1000 the tenths fit in four digits, so 998.5 gives 9985.
                     Return " 2" & Format(CInt(CDbl(m_QFF_Monthly_Average) * 10), "0000")
                 End If
             Catch ex As Exception
@@ -248,10 +248,10 @@ Public Class clsSEC1
         Else
             Try
                 If m_QFE_Monthly_Average = "" Then Return ""
-                If m_QFE_Monthly_Average > 1000 Then
+                If m_QFE_Monthly_Average >= 1000 Then
                     ' For example, 1002.4 becomes 10024 and is encoded as 0024.
-                    m_QFE_Monthly_Average = (CDbl(m_QFE_Monthly_Average) * 10).ToString
-                    Return " 1" & Format(CInt(Mid(m_QFE_Monthly_Average, 2, m_QFE_Monthly_Average.Length - 1)), "0000")
+                    Dim QFE As String = (CDbl(m_QFE_Monthly_Average) * 10).ToString
+                    Return " 1" & Format(CInt(Mid(QFE, 2, QFE.Length - 1)), "0000")
                 Else
                     Return " 1" & Format(CInt(CDbl(m_QFE_Monthly_Average) * 10), "0000")
                 End If
@@ -323,8 +323,8 @@ Public Class clsSEC1
             End Try
         End If
 
-        ' Both "-" and an empty value mark the minimum as missing.
-        If m_AirTemp_Min_Monthly_Average = "-" Then
+        ' "-", "1111" and an empty value mark the minimum as missing.
+        If m_AirTemp_Min_Monthly_Average = "-" Or m_AirTemp_Min_Monthly_Average = "1111" Then
             SnTxTxTxSnTnTnTn &= "////"
         Else
             Try
@@ -369,9 +369,9 @@ Public Class clsSEC1
         Else
             Try
                 If m_Rain_Amount_Monthly_Sum = "" Then Return ""
-                ' Only the exact text "0" gives 0000. Any other amount under 1, such as 0.4, gives
-                ' 9999.
-                If m_Rain_Amount_Monthly_Sum = "0" Then
+                ' Any zero value, such as "0" or "0.0", gives 0000. Any other amount under 1, such
+                ' as 0.4, gives 9999.
+                If CDbl(m_Rain_Amount_Monthly_Sum) = 0 Then
                     Operation = " 60000"
                 ElseIf CDbl(m_Rain_Amount_Monthly_Sum) < 1 Then
                     Operation = " 69999"
@@ -395,10 +395,9 @@ Public Class clsSEC1
             Catch ex As Exception
                 Operation &= "/"
             End Try
-            ' A value of "-" appends nothing, so the group ends after Rd. Empty or non-numeric
-            ' text gives "//".
+            ' A value of "-", empty or non-numeric text gives "//".
             If m_Rainy_Days_Number = "-" Then
-                Operation &= ""
+                Operation &= "//"
             Else
                 Try
                     If m_Rainy_Days_Number = "" Then
