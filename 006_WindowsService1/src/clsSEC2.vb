@@ -276,16 +276,13 @@ Public Class clsSEC2
         Try
             If QFF_Monthly_Average() = "" Then
                 sl_Line = ""
-            ElseIf CDbl(QFF_Monthly_Average()) > 1000 Then
-                ' This writes the ten-fold value back into QFF_Monthly_Average, so any later call,
-                ' including the second call Generate makes, starts from the scaled text instead of
-                ' the value that was set.
-                QFF_Monthly_Average = (QFF_Monthly_Average() * 10).ToString()
+            ElseIf CDbl(QFF_Monthly_Average()) >= 1000 Then
+                Dim QFF As String = (QFF_Monthly_Average() * 10).ToString()
                 ' Dropping the first character removes the thousands digit: 1013.2 becomes
                 ' "10132", then "0132".
-                sl_Line = " 2" & Format(CInt(Mid(QFF_Monthly_Average(), 2, QFF_Monthly_Average.Length - 1)), "0000")
+                sl_Line = " 2" & Format(CInt(Mid(QFF, 2, QFF.Length - 1)), "0000")
             Else
-                ' Values up to 1000 keep all four digits of the tenths: 987.6 gives "9876".
+                ' Values below 1000 keep all four digits of the tenths: 987.6 gives "9876".
                 sl_Line = " 2" & Format(CInt(QFF_Monthly_Average() * 10), "0000")
             End If
         Catch ex As Exception
@@ -300,13 +297,11 @@ Public Class clsSEC2
         Try
             If QFE_Monthly_Average() = "" Then
                 sl_Line = ""
-            ElseIf CDbl(QFE_Monthly_Average()) > 1000 Then
-                ' QFE_Monthly_Average is overwritten with its ten-fold value here, the same way
-                ' PPPP does it.
-                QFE_Monthly_Average = (QFE_Monthly_Average() * 10).ToString()
+            ElseIf CDbl(QFE_Monthly_Average()) >= 1000 Then
+                Dim QFE As String = (QFE_Monthly_Average() * 10).ToString()
                 ' Example: 1002.5 becomes "10025", the leading 1 is dropped, and the group is "
                 ' 10025".
-                sl_Line = " 1" & Format(CInt(Mid(QFE_Monthly_Average(), 2, QFE_Monthly_Average.Length - 1)), "0000")
+                sl_Line = " 1" & Format(CInt(Mid(QFE, 2, QFE.Length - 1)), "0000")
             Else
                 sl_Line = " 1" & Format(CInt(QFE_Monthly_Average() * 10), "0000")
             End If
