@@ -210,7 +210,7 @@ GetLeederCommand:
                             While Not strSpil(start_loc).Contains("Instantaneous") And start_loc < strSpil.Count
                                 start_loc += 1
                             End While
-                            While Not strSpil(end_loc).Contains("END") And end_loc < strSpil.Count
+                            While end_loc < strSpil.Count AndAlso Not strSpil(end_loc).Contains("END")
                                 end_loc += 1
                             End While
                             WriteLogs("start_loc_2:" & start_loc & "end_loc_2:" & end_loc & " strSpil.Count:" & strSpil.Count, "Info")
@@ -332,7 +332,7 @@ SynchPakite:
                                 Dim totalSeconds As Int64 = Convert.ToInt64(MODBUSTIME)
                                 achievedTime = baseDate.AddSeconds(totalSeconds)
                                 Bus_Busy = False
-                                Return achievedTime.ToString("yyyy/MM/dd HH:mm:ss")
+                                Return achievedTime.ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
                             Else
                                 LastIndex = 0
                                 Return ""
@@ -390,7 +390,7 @@ SynchPakite:
                             ' day, hour, minute and second follow one byte each. Out-of-range
                             ' values make the DateTime constructor raise, and the Catch below
                             ' turns that into "".
-                            GetDateTime = New DateTime(RecivedSnap(0).DB1(0) + RecivedSnap(0).DB1(1) * 256, RecivedSnap(0).DB1(2), RecivedSnap(0).DB1(3), RecivedSnap(0).DB1(4), RecivedSnap(0).DB1(5), RecivedSnap(0).DB1(6)).ToString("yyyy/MM/dd HH:mm:ss")
+                            GetDateTime = New DateTime(RecivedSnap(0).DB1(0) + RecivedSnap(0).DB1(1) * 256, RecivedSnap(0).DB1(2), RecivedSnap(0).DB1(3), RecivedSnap(0).DB1(4), RecivedSnap(0).DB1(5), RecivedSnap(0).DB1(6)).ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
                         Else
                             ' Throwing here routes the failure through the same logging and empty
                             ' return as any other error.
