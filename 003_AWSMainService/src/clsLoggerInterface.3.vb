@@ -643,12 +643,13 @@ Partial Public Class clsLoggerInterface
 
                 Bus_Busy = False
 
-                ' On a count mismatch this branch only writes "###" to the log.
+                ' A count mismatch is logged and then raises the error event.
                 If Logger_Count <> m_mod_count Then
                     WriteLogs("###", "Info")
+                    RaiseEvent Primary_Initilization_Error(Error_ID)
                 Else
                     WriteLogs("dataloggers.Count:" & CStr(dataloggers.Count), "Info")
-                    WriteLogs("dataloggers.Sensor Count:" & CStr(dataloggers(0).Sensors.Count) & " " & CStr(dataloggers(0).Logger_ChannelNo), "Info")
+                    If dataloggers.Count > 0 Then WriteLogs("dataloggers.Sensor Count:" & CStr(dataloggers(0).Sensors.Count) & " " & CStr(dataloggers(0).Logger_ChannelNo), "Info")
                     RaiseEvent Primary_Initilization_Terminated(dataloggers)
                 End If
                 Exit Sub
@@ -801,7 +802,7 @@ Partial Public Class clsLoggerInterface
                                 temp_channel.Index = Lufft_Channel.Count
                                 ' A channel counts as active only when its trimmed name is not
                                 ' empty. Inactive channels are not turned into sensors below.
-                                temp_channel.Active = IIf(temp_channel.Channel_Name.Trim.Length > 0, True, False)
+                                temp_channel.Active = IIf(temp_channel.Channel_Name.Replace(vbNullChar, "").Trim.Length > 0, True, False)
                                 ' A Min of exactly 4 is stored as 0.
                                 If temp_channel.Min = 4 Then temp_channel.Min = 0
                                 Lufft_Channel.Add(temp_channel)
@@ -839,7 +840,7 @@ Partial Public Class clsLoggerInterface
                                 Next
                                 temp_channel.AVG = BitConverter.ToUInt32(byteSpil.ToArray(), 0)
                                 temp_channel.Index = Lufft_Channel.Count
-                                temp_channel.Active = IIf(temp_channel.Channel_Name.Trim.Length > 0, True, False)
+                                temp_channel.Active = IIf(temp_channel.Channel_Name.Replace(vbNullChar, "").Trim.Length > 0, True, False)
                                 If temp_channel.Min = 4 Then temp_channel.Min = 0
                                 Lufft_Channel.Add(temp_channel)
                                 Lufft_Module_List.Item(intIndex).OpusType = DalaLoggerTypes.Item(intIndex)
@@ -930,21 +931,25 @@ Partial Public Class clsLoggerInterface
                         Else
                             Logger_Count = 0
                             Error_ID = 3
-
+                            Bus_Busy = False
+                            RaiseEvent Primary_Initilization_Error(Error_ID)
                         End If
 
                     Else
                         Logger_Count = 0
                         Error_ID = 4
-
+                        Bus_Busy = False
+                        RaiseEvent Primary_Initilization_Error(Error_ID)
                     End If
 
 
                 Catch ex As Exception
-                    ' Any exception in this branch sets Error_ID 5 and Logger_Count 0. The Finally
-                    ' releases the bus either way.
+                    ' Any exception in this branch sets Error_ID 5 and Logger_Count 0 and raises
+                    ' the error event. The Finally releases the bus either way.
                     Logger_Count = 0
                     Error_ID = 5
+                    Bus_Busy = False
+                    RaiseEvent Primary_Initilization_Error(Error_ID)
                 Finally
                     Bus_Busy = False
                 End Try
@@ -1643,10 +1648,10 @@ Partial Public Class clsLoggerInterface
 
                                 Spil = Split(res_buffer, vbCrLf)
 
-                                While Not Spil(start_loc_1).Contains("Instantaneous") And start_loc_1 < Spil.Count
+                                While start_loc_1 < Spil.Count AndAlso Not Spil(start_loc_1).Contains("Instantaneous")
                                     start_loc_1 = start_loc_1 + 1
                                 End While
-                                While Not Spil(end_loc_1).Contains("END") And end_loc_1 < Spil.Count
+                                While end_loc_1 < Spil.Count AndAlso Not Spil(end_loc_1).Contains("END")
                                     end_loc_1 = end_loc_1 + 1
                                 End While
                                 WriteLogs("start_loc_1:" & start_loc_1 & "end_loc_1:" & end_loc_1 & " strSpil.Count:" & Spil.Count, "Info")
@@ -1759,10 +1764,10 @@ Partial Public Class clsLoggerInterface
                                 ' Same layout as protocol 2, but the start marker is "Momentane"
                                 ' and channel lines begin 3 lines after it. For example, start 2
                                 ' and END at 10 give 10 - 2 - 3 = 5 channels.
-                                While Not Spil(start_loc_1).Contains("Momentane") And start_loc_1 < Spil.Count
+                                While start_loc_1 < Spil.Count AndAlso Not Spil(start_loc_1).Contains("Momentane")
                                     start_loc_1 = start_loc_1 + 1
                                 End While
-                                While Not Spil(end_loc_1).Contains("END") And end_loc_1 < Spil.Count
+                                While end_loc_1 < Spil.Count AndAlso Not Spil(end_loc_1).Contains("END")
                                     end_loc_1 = end_loc_1 + 1
                                 End While
                                 WriteLogs("start_loc_1:" & start_loc_1 & "end_loc_1:" & end_loc_1 & " strSpil.Count:" & Spil.Count, "Info")
@@ -1855,7 +1860,7 @@ Partial Public Class clsLoggerInterface
                             For I = 40 To 75
                                 dataBytes.Add(recSnap.DB1(I))
                             Next
-                            strValue = IIf(System.Text.Encoding.Default.GetString(dataBytes.ToArray).Length > 0, System.Text.Encoding.Default.GetString(dataBytes.ToArray), mylogger.Logger_Name)
+                            strValue = IIf(System.Text.Encoding.Default.GetString(dataBytes.ToArray).Replace(vbNullChar, "").Length > 0, System.Text.Encoding.Default.GetString(dataBytes.ToArray), mylogger.Logger_Name)
                             mylogger.Logger_Name = strValue.Replace(vbNullChar, "")
                             dataBytes.Clear()
                             For I = 76 To 79
@@ -1927,7 +1932,7 @@ Partial Public Class clsLoggerInterface
                                                             strValue = System.Text.Encoding.Default.GetString(dataBytes.ToArray)
                                                             mysensor.Sensor_Name = strValue.Replace(vbNullChar, "") & chanNo.ToString("0#")
                                                         Catch ex As Exception
-                                                            mylogger.Logger_ChannelNo = 0
+                                                            mylogger.Logger_ChannelNo = mylogger.Sensors.Count
                                                         End Try
                                                     Finally
                                                         LastIndex = 0
@@ -1954,7 +1959,7 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                             End Try
                             dataloggers.Add(mylogger)
-                            Logger_Count = 1
+                            If Error_ID = 0 Then Logger_Count = 1
                         Else
                             Error_ID = 4
                             Logger_Count = 0
@@ -2180,10 +2185,8 @@ Partial Public Class clsLoggerInterface
                                 mySpil.Add(RecivedSnap(0).DB1(J))
                             Next
                             Dim strUNIT As String = System.Text.Encoding.Default.GetString(mySpil.ToArray()).Trim
-                            ' Channels whose name starts with "---" are skipped. A name shorter
-                            ' than 3 characters makes Substring throw, which ends the scan with
-                            ' error 77.
-                            If strChannel.Substring(0, 3) <> "---" Then
+                            ' Channels whose name starts with "---" are skipped.
+                            If Not strChannel.StartsWith("---", StringComparison.Ordinal) Then
 
                                 Dim tempSensor As New TPSSEN
                                 tempSensor.Name = strChannel
