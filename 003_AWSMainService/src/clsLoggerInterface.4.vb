@@ -38,7 +38,12 @@ Partial Public Class clsLoggerInterface
                 tmrWaitingTimeout.Interval = 3000
                 tmrWaitingTimeout.Enabled = True
                 res_buffer = ""
-                SPort.Write("0R0" & vbCrLf)
+                Try
+                    SPort.Write("0R0" & vbCrLf)
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error: " & ex.Message, "Error_Log")
+                    Waiting_timeout = True
+                End Try
                 ' The loop ends on either a complete reply or the timeout, whichever is flagged
                 ' first.
                 While Not Buff_Ready And Not Waiting_timeout
@@ -710,6 +715,7 @@ Partial Public Class clsLoggerInterface
                         WriteLogs("Could not catch error in event Good_Time_For_Synch(): " & ex.Message, "Error_Log")
                     End Try
                 Catch ex As Exception
+                    WriteLogs("ReadChannels() Error: " & ex.Message, "Error_Log")
                 Finally
                     Bus_Busy = False
                     If m_auto_sample Then
@@ -809,7 +815,12 @@ Partial Public Class clsLoggerInterface
                 tmrWaitingTimeout.Interval = 3000
                 tmrWaitingTimeout.Enabled = True
                 ' The command is "MM" framed by STX (Chr(2)) and ETX (Chr(3)).
-                SPort.Write(Chr(2) & "MM" & Chr(3))
+                Try
+                    SPort.Write(Chr(2) & "MM" & Chr(3))
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error: " & ex.Message, "Error_Log")
+                    Waiting_timeout = True
+                End Try
                 WriteLogs("Waiting for MM...", "Info")
                 While Not Buff_Ready And Not Waiting_timeout
                     Application.DoEvents()
@@ -969,6 +980,7 @@ Partial Public Class clsLoggerInterface
                             WriteLogs("Could not catch error in event Good_Time_For_Synch(): " & ex.Message, "Error_Log")
                         End Try
                     Catch ex As Exception
+                        WriteLogs("ReadChannels() Error: " & ex.Message, "Error_Log")
                     Finally
                         res_buffer = ""
                         Bus_Busy = False
@@ -1044,6 +1056,7 @@ Partial Public Class clsLoggerInterface
                             WriteLogs("Could not catch error in event Good_Time_For_Synch(): " & ex.Message, "Error_Log")
                         End Try
                     Catch ex As Exception
+                        WriteLogs("ReadChannels() Error: " & ex.Message, "Error_Log")
                     Finally
                         res_buffer = ""
                         Bus_Busy = False
@@ -1075,7 +1088,12 @@ Partial Public Class clsLoggerInterface
                 tmrWaitingTimeout.Enabled = True
                 res_buffer = ""
                 Visala_Rec_Status = 0
-                SPort.Write("rep " & strJalbetecCommand & vbCrLf)
+                Try
+                    SPort.Write("rep " & strJalbetecCommand & vbCrLf)
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error: " & ex.Message, "Error_Log")
+                    Waiting_timeout = True
+                End Try
                 While Not Buff_Ready And Not Waiting_timeout
                     Application.DoEvents()
                 End While
@@ -1383,6 +1401,10 @@ Partial Public Class clsLoggerInterface
                     LastIndex = 0
                 End Try
         End Select
-        read_chan_counter -= 1
+        ' Only the cases that increment the counter at their start take it back.
+        Select Case m_ProtocolID
+            Case 45, 1, 11, 111, 8, 2, 21, 3, 4, 31, 32
+                read_chan_counter -= 1
+        End Select
     End Sub
 End Class
