@@ -158,7 +158,7 @@ Partial Public Class clsLoggerInterface
                     ' index.
                     lngLog_No = lngRes_HIS + lngRes_HIW + lngRes_GPS
                     If lngLog_No > 0 Then
-                        ReDim Preserve LogArr(lngLog_No)
+                        ReDim Preserve LogArr(lngLog_No - 1)
                         For i = 0 To lngLog_No - 1
                             Try
                                 LogArr(i) = tmpColl_his.Item(i)
@@ -207,7 +207,7 @@ Partial Public Class clsLoggerInterface
                     End Try
 
                     If lngLog_No > 0 Then
-                        ReDim Preserve LogArr(lngLog_No)
+                        ReDim Preserve LogArr(lngLog_No - 1)
                         For i = 0 To lngLog_No - 1
                             Try
                                 LogArr(i) = tmpColl_his.Item(i)
@@ -253,7 +253,7 @@ Partial Public Class clsLoggerInterface
                     End Try
 
                     If lngLog_No > 0 Then
-                        ReDim Preserve LogArr(lngLog_No)
+                        ReDim Preserve LogArr(lngLog_No - 1)
                         For i = 0 To lngLog_No - 1
                             Try
                                 LogArr(i) = tmpColl_his.Item(i)
@@ -290,7 +290,7 @@ Partial Public Class clsLoggerInterface
                     'Reading Gantner
                     lngLog_No = Check_Gdp_Folder_For_LOGS(CA.GetConfigItem("Software\Lordabex\AWS\Config", "GDP_OBSV_PATH"), tmpColl)
                     If lngLog_No > 0 Then
-                        ReDim Preserve LogArr(lngLog_No)
+                        ReDim Preserve LogArr(lngLog_No - 1)
                         For j = 0 To lngLog_No - 1
                             Try
                                 strSpil = Split(tmpColl.Item(j), ",")
@@ -312,6 +312,8 @@ Partial Public Class clsLoggerInterface
                                 Next
                             Catch ex As Exception
                                 WriteLogs("Error 937: " & ex.Message, "Error_Log")
+                                strLogHeader = ""
+                                strLogBody = ""
                             End Try
                             LogArr(j) = strLogHeader & strLogBody
                             WriteLogs(LogArr(j))
@@ -900,13 +902,16 @@ Partial Public Class clsLoggerInterface
                             ' The pointer is not moved when the last row carries the hard-coded
                             ' year while the clock says otherwise. A pass with only such rows
                             ' leaves the next request starting from the old pointer.
-                            If (tempDateTime.Year = 2020) And (Now.Year <> 2020) Then
-                                WriteLogs("LastReadOut has 2020 error thus Not Changed.")
-                            Else
-                                objRegKey.SetValue("LastReadOut", last_date_time)   'Writing back the ending time of download to registery
-                                WriteLogs("LastReadOut:" & last_date_time)
-                                objRegKey.Close()
-                            End If
+                            Try
+                                If (tempDateTime.Year = 2020) And (Now.Year <> 2020) Then
+                                    WriteLogs("LastReadOut has 2020 error thus Not Changed.")
+                                Else
+                                    objRegKey.SetValue("LastReadOut", last_date_time)   'Writing back the ending time of download to registery
+                                    WriteLogs("LastReadOut:" & last_date_time)
+                                End If
+                            Finally
+                                If objRegKey IsNot Nothing Then objRegKey.Close()
+                            End Try
                         Catch ex As Exception
                             WriteLogs("LastReadOut has error thus Not Changed:" & last_date_time)
                         End Try
@@ -1230,8 +1235,8 @@ Partial Public Class clsLoggerInterface
                                                     WriteLogs("Error 871:" & ex.Message & " i=" & CStr(i) & " j=" & CStr(j))
                                                 End Try
                                             Next
-                                            ' A channel that is not found is marked NA and adds no
-                                            ' column to the body, so later values move left.
+                                            ' A channel that is not found is marked NA and is
+                                            ' written as 99999 in the body, so it keeps its column.
                                             If Not blnFound Then
                                                 strSpil2(i + 3) = "NA"
                                             End If
@@ -1253,10 +1258,16 @@ Partial Public Class clsLoggerInterface
                                         If strSpil2(i) <> "NA" Then
                                             strSpil = Split(strSpil2(i), ":")
                                             strLogBody = strLogBody & Trim(strSpil(1)) & Space(25 - Trim(strSpil(1)).Length)
+                                        Else
+                                            strLogBody = strLogBody & "99999" & Space(20)
                                         End If
                                     Next
                                 Catch ex As Exception
                                     WriteLogs("LOG MSG ERROR2:" & ex.Message & " i=" & i.ToString)
+                                    Bus_Busy = False
+                                    ReDim Preserve LogArr(0)
+                                    LogArr(0) = ""
+                                    Return LogArr
                                 End Try
                             Else
                                 Bus_Busy = False
