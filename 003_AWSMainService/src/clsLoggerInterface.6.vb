@@ -38,8 +38,8 @@ Partial Public Class clsLoggerInterface
                 LastIndex += l
                 If CommandType = 0 Then
                     ' An info reply is complete when its last five bytes repeat its first five, so
-                    ' no fixed length is needed.
-                    If TempRecive(0) = TempRecive(LastIndex - 5) AndAlso TempRecive(1) = TempRecive(LastIndex - 4) AndAlso TempRecive(2) = TempRecive(LastIndex - 3) AndAlso TempRecive(3) = TempRecive(LastIndex - 2) AndAlso TempRecive(4) = TempRecive(LastIndex - 1) Then
+                    ' no fixed length is needed. The two groups of five must not overlap.
+                    If LastIndex >= 10 AndAlso TempRecive(0) = TempRecive(LastIndex - 5) AndAlso TempRecive(1) = TempRecive(LastIndex - 4) AndAlso TempRecive(2) = TempRecive(LastIndex - 3) AndAlso TempRecive(3) = TempRecive(LastIndex - 2) AndAlso TempRecive(4) = TempRecive(LastIndex - 1) Then
                         Buff_Ready = True
                         tmrWaitingTimeout.Enabled = False
                     End If
@@ -47,7 +47,7 @@ Partial Public Class clsLoggerInterface
                     If TempRecive(0) = 36 AndAlso TempRecive(1) = 63 AndAlso TempRecive(2) = 69 AndAlso TempRecive(3) = 168 AndAlso TempRecive(4) = 0 AndAlso TempRecive(5) = 36 AndAlso TempRecive(6) = 63 AndAlso TempRecive(7) = 69 AndAlso TempRecive(8) = 209 AndAlso TempRecive(9) = 2 AndAlso TempRecive(10) = 123 AndAlso TempRecive(11) = 1 Then
                         'check next block of data is ready or not
                         Dim dsize As Integer
-                        If LastIndex >= 102 Then
+                        If LastIndex > 102 Then
                             dsize = BitConverter.ToUInt16(New List(Of Byte) From {TempRecive(101), TempRecive(102)}.ToArray, 0)
                             ' Each time a whole block of dsize bytes has arrived after the 12-byte
                             ' header, the next block is requested. dsize is read little-endian
