@@ -20,12 +20,12 @@ Partial Public Class clsLoggerInterface
             busy_logfile = True
 
             Dim strDateTime = Format(Now, "yyyyMMdd")
-            ' LoggingPath is joined directly to the yyyyMMdd folder name, so it must end with a
-            ' path separator or the folder becomes a sibling with a merged name.
-            If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime) Then
-                Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime)
-            End If
             Try
+                ' LoggingPath is joined directly to the yyyyMMdd folder name, so it must end with a
+                ' path separator or the folder becomes a sibling with a merged name.
+                If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime) Then
+                    Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime)
+                End If
                 Dim objWriter As New System.IO.StreamWriter(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime & "\AWS_Main_Service_Port_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 objWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 objWriter.Close()
@@ -114,10 +114,10 @@ Partial Public Class clsLoggerInterface
             busy_logfile = True
 
             Dim strDateTime = Format(Now, "yyyyMMdd")
-            If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime) Then
-                Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime)
-            End If
             Try
+                If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime) Then
+                    Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime)
+                End If
                 Dim objWriter As New System.IO.StreamWriter(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDateTime & "\AWS_Main_Service_Port_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 If (ShowDatetime) Then
                     objWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
