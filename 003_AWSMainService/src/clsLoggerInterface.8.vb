@@ -728,7 +728,7 @@ Partial Public Class clsLoggerInterface
                             Sensors.Add(tSen)
                         Next
                     Else
-                        OCEANOR_ParamDetector = -700
+                        Return -700
                     End If
                     ' Only the first matching file is used.
                     Exit For
