@@ -102,7 +102,7 @@ Partial Public Class clsLoggerInterface
         Dim SecondsDD As Integer
         Dim rDD As Double
         Dim tmpDD As Single
-        rDD = DD
+        rDD = Math.Abs(DD)
         ' Example: 43.7836 gives degrees 43. Minutes are 0.7836 × 60 = 47.016, kept as 47. Seconds
         ' are 0.016 × 60 = 0.96, kept as 0 and then rounded up to 1. The result is "43.4701", read
         ' as DD.MMSS, not as decimal degrees.
@@ -114,7 +114,9 @@ Partial Public Class clsLoggerInterface
         tmpDD = tmpDD - SecondsDD
         ' Seconds round half up; the remainder is below one, so at most one is added.
         SecondsDD = SecondsDD + IIf(tmpDD >= 0.5, 1, 0)
-        Return Format(DegreeDD, "00") & "." & Format(MinutesDD, "00") & Format(SecondsDD, "00")
+        If SecondsDD >= 60 Then SecondsDD -= 60 : MinutesDD += 1
+        If MinutesDD >= 60 Then MinutesDD -= 60 : DegreeDD += 1
+        Return IIf(DD < 0, "-", "") & Format(DegreeDD, "00") & "." & Format(MinutesDD, "00") & Format(SecondsDD, "00")
     End Function
 
     Public Function ReadLastLogFrom(ByVal DatawellPath As String, ByVal ChannelName As String, ByVal LastReadout As DateTime, ByVal Logs As List(Of String))
@@ -154,6 +156,7 @@ Partial Public Class clsLoggerInterface
                         ' Stops one short of the end to skip the empty entry after the file's last
                         ' line break.
                         For i = 0 To arrLines.Count - 2
+                          Try
                             Dim strLine As String
                             Dim new_LastUpdate As DateTime
                             strLine = arrLines(i)
@@ -186,13 +189,11 @@ Partial Public Class clsLoggerInterface
                                 ' plus 15 spaces, and the 8-character time plus 17 spaces, make
                                 ' two 25-wide columns, the width every field in a record uses.
                                 str_New_Data = new_LastUpdate.ToString("yyyy/MM/dd" & Space(15)) & new_LastUpdate.ToString("HH:mm:ss" & Space(17))
-                                lngFoundRecords += 1
                                 For j = 0 To dataloggers(0).Sensors.Count - 1
                                     If dataloggers(0).Sensors(j).Sensor_Name.ToUpper = selectedChannel Then
                                         If selectedExt = ".HIS" Then
                                             ' A value longer than 25 characters makes Space
-                                            ' negative and throws. The rest of this file's lines
-                                            ' are then dropped without a log entry.
+                                            ' negative and throws. That line is then skipped.
                                             str_New_Data = str_New_Data & Val(arrCell(17)) & Space(25 - Len(Val(arrCell(17)).ToString)) & Val(arrCell(2)) & Space(25 - Len(Val(arrCell(2)).ToString))
                                         ElseIf selectedExt = ".HIW" Then
                                             str_New_Data = str_New_Data & Val(arrCell(9)) & Space(25 - Len(Val(arrCell(9)).ToString)) & Val(arrCell(8)) & Space(25 - Len(Val(arrCell(8)).ToString))
@@ -211,10 +212,14 @@ Partial Public Class clsLoggerInterface
                                     End If
                                 Next
                                 Logs.Add(str_New_Data)
+                                lngFoundRecords += 1
                             End If
+                          Catch ex As Exception
+                            WriteLogs("ReadLastLogFrom: " & ex.Message, "Error_Log")
+                          End Try
                         Next
                     Catch ex As Exception
-
+                        WriteLogs("ReadLastLogFrom: " & ex.Message, "Error_Log")
                     End Try
                 End If
             Next
@@ -236,6 +241,7 @@ Partial Public Class clsLoggerInterface
             For Each file_name As String In System.IO.Directory.GetFiles(OceanorPath)
                 ' Matches OCEANOR- followed by exactly twelve characters and .TXT.
                 If file_name.ToUpper Like "*OCEANOR-????????????.TXT" Then
+                    Dim FileStart As Long = lngFoundRecords
                     Try
                         Dim sr As System.IO.StreamReader
                         sr = New StreamReader(file_name)
@@ -304,15 +310,16 @@ Partial Public Class clsLoggerInterface
                     Catch ex As Exception
                         WriteLogs("3422: " & ex.Message, "Error_Log")
                     End Try
+                    ' Only an OCEANOR file that gave records is renamed to .READ, which keeps it
+                    ' from matching the pattern on the next pass.
+                    If lngFoundRecords > FileStart Then
+                        Try
+                            Rename(file_name, file_name.ToUpper.Replace(".TXT", ".READ"))
+                        Catch ex As Exception
+                            WriteLogs("3423: " & ex.Message, "Error_Log")
+                        End Try
+                    End If
                 End If
-                ' This runs for every file in the folder, not only OCEANOR files, so any other
-                ' name containing .TXT is renamed to .READ as well. The rename also keeps a read
-                ' file from matching the pattern on the next pass.
-                Try
-                    Rename(file_name, file_name.ToUpper.Replace(".TXT", ".READ"))
-                Catch ex As Exception
-                    WriteLogs("3423: " & ex.Message, "Error_Log")
-                End Try
             Next
             Return lngFoundRecords
         Catch ex As Exception
