@@ -151,20 +151,20 @@ Module MDL_Compute
             Dim Lat As Double = Latitude_to_decimal(Lat_degrees, Lat_Minutes, Lat_Seconds)
 
             ' At 45° cos(90°) = 0, giving exactly 9.80616.
-            Return 9.80616 * (1 - 0.00263373 * Cos((2 * Lat * PI) / 180) + 0.0000059 * Cos((2 * Lat * PI) / 180) ^ 2)
+            Return 9.80616 * (1 - 0.0026373 * Cos((2 * Lat * PI) / 180) + 0.0000059 * Cos((2 * Lat * PI) / 180) ^ 2)
 
         End Function
 
         ''' <summary>
-        ''' Latitude is packed as DD.MMSS. For 45.3030, the 30.30 minutes become 30 through the
-        ''' Integer parameter, and 3030 Mod 100 gives 30 seconds.
+        ''' Latitude is packed as DD.MMSS. For 45.3030, 3030 \ 100 gives 30 minutes and 3030 Mod
+        ''' 100 gives 30 seconds.
         ''' </summary>
         Public Shared Function Gravity(Latitude_DD_MMSS As Double) As Double
 
             Return _
             Gravity(
                     Truncate(Latitude_DD_MMSS),
-                    100 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS)),
+                    CInt(10000 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS))) \ 100,
                     10000 * (Latitude_DD_MMSS - Truncate(Latitude_DD_MMSS)) Mod 100
             )
 
@@ -184,7 +184,7 @@ Module MDL_Compute
             Dim latitude_dd As Double
 
             Dim lat_deg = Truncate(latitude)
-            Dim lat_min = Abs(latitude - lat_deg)
+            Dim lat_min = CInt(10000 * Abs(latitude - lat_deg)) \ 100
 
             latitude_dd = Latitude_to_decimal(lat_deg, lat_min) * PI / 180
 
@@ -213,7 +213,7 @@ Module MDL_Compute
             Dim B As Double = 0.0065
             Dim T0 As Double = 288.15
             Dim lat As Double = Truncate(Latitude)
-            Dim minutes As Double = Abs(Latitude - lat)
+            Dim minutes As Double = CInt(10000 * Abs(Latitude - lat)) \ 100
             Dim g As Double = Gravity(lat, minutes)
 
             Dim M As Double = 0.0289644
