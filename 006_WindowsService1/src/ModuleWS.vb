@@ -120,12 +120,12 @@ Public Module ModuleWS
 
     ''' <summary>
     ''' Latitude is DD.MM, with seconds in the next two digits, so 34.5612 splits into 34 degrees,
-    ''' 56 minutes and 12 seconds. Assigning Double to Integer rounds rather than cutting off.
+    ''' 56 minutes and 12 seconds. The minutes are cut off; the seconds are rounded.
     ''' </summary>
     Public Function Gravity(ByVal latitud As Double) As Double
 
         Dim Lat_degrees As Integer = Math.Truncate(latitud)
-        Dim Lat_Minutes As Integer = 100 * (latitud - Math.Truncate(latitud))
+        Dim Lat_Minutes As Integer = CInt(10000 * (latitud - Math.Truncate(latitud))) \ 100
         Dim Lat_Seconds As Integer = (10000 * (latitud - Math.Truncate(latitud)) Mod 100)
         Dim TTT As Double = Gravity(Lat_degrees, Lat_Minutes, Lat_Seconds)
 
@@ -269,7 +269,7 @@ Public Module ModuleWS
 
     Public Function Virtual_Temperature(ByVal AIRTEMPERATURE As Double, ByVal AIRTEMPERATURE_12 As Double, ByVal PRESSURE As Double, ByVal RH As Double, ByVal QFE As Double) As Double
         Try
-            Virtual_Temperature = AIRTEMPERATURE / (1 - 0.37802 * (mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH) / QFE))
+            Virtual_Temperature = (AIRTEMPERATURE + 273.15) / (1 - 0.37802 * (mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH) / QFE)) - 273.15
         Catch ex As Exception
             Return 0
         End Try
@@ -370,14 +370,14 @@ Public Module ModuleWS
 
         Dim Latitude_DD_MMSS As Decimal
         Latitude_DD_MMSS = Latitude_to_decimal(Lat_degrees, Lat_Minutes, Lat_Seconds)
-        Gravity = 9.80616 * (1 - (0.00263373 * Math.Cos(((2 * Latitude_DD_MMSS) * Math.PI / 180))) + (0.0000059 * (Math.Cos(((2 * Latitude_DD_MMSS) * Math.PI / 180))) ^ 2))
+        Gravity = 9.80616 * (1 - (0.0026373 * Math.Cos(((2 * Latitude_DD_MMSS) * Math.PI / 180))) + (0.0000059 * (Math.Cos(((2 * Latitude_DD_MMSS) * Math.PI / 180))) ^ 2))
         'ERROR IN FORMULA OF BOOK COMPARE LINE 5 .This is the right formula
         'Page5 Paper with Atmospheric temp sensors
 
     End Function
 
     ''' <summary>
-    ''' Same DD.MM split as the Double overload, done in Decimal; CInt rounds, so 34.5612 gives 56
+    ''' Same DD.MM split as the Double overload, done in Decimal, so 34.5612 gives 56
     ''' minutes and 12 seconds.
     ''' </summary>
     Public Function Gravity(ByVal Latitude_DD_MMSS As Decimal) As Decimal 'decimal latitude
@@ -391,7 +391,7 @@ Public Module ModuleWS
         Lat_degrees = CInt(Math.Truncate(Latitude_DD_MMSS))
         substract = Latitude_DD_MMSS - (Math.Truncate(Latitude_DD_MMSS))
         multiply = 100 * substract
-        Lat_Minutes = CInt(multiply)
+        Lat_Minutes = CInt(Math.Truncate(multiply))
         Lat_Seconds = CInt((10000 * (Latitude_DD_MMSS - (System.Math.Truncate(Latitude_DD_MMSS)))) Mod 100)
 
         Gravity = Gravity(Lat_degrees, Lat_Minutes, Lat_Seconds)
@@ -407,7 +407,7 @@ Public Module ModuleWS
         Dim tempCorrection As Double = -read_pressure * (alpha - beta) * assigned_temperature / (1 + alpha * assigned_temperature) - 1.333224 * refLength * (alpha - 3 * gamma) * assigned_temperature
 
         Dim intPart As Double = Math.Truncate(latitude)
-        Dim decPart As Double = Math.Abs(latitude - intPart)
+        Dim decPart As Double = CInt(10000 * Math.Abs(latitude - intPart)) \ 100
         Dim latitude_rad As Double = Latitude_to_decimal(CInt(intPart), CInt(decPart)) * Math.PI / 180
 
         Dim g As Double = (0.9999500339055641 * (1 - 0.0026373 * Math.Cos(2 * latitude_rad) + 0.0000059 * (Math.Cos(2 * latitude_rad) * Math.Cos(2 * latitude_rad))) - 1) * read_pressure
@@ -635,13 +635,13 @@ Public Module ModuleWS
                     ' GMT 3.5 gives a standard meridian of 52.5 degrees.
                     Dim L0m As Double = 15 * GMT
 
-                    Dim H_hour_angle1 As Double = 4 * (L0m - stLongtude) + ET 'H_hour_angle Hours displaced the true local time==SolarTime>>>> Azimuth Angle &Hour angle page12
+                    Dim H_hour_angle1 As Double = 4 * (stLongtude - L0m) + ET 'H_hour_angle Hours displaced the true local time==SolarTime>>>> Azimuth Angle &Hour angle page12
                     Dim SolarTime_X As Double = (18 + GMT) + H_hour_angle1 / 60 'SolarTime_X actual time of solar noon,5 minutes difference with 12,x=processor variable
                     Dim H_hour_angle2 As Double = (SolarTime_X - 12) * 15
                     'why 15degree? because =(1hour×15degree),earth has rotates once a day through 15degree arc/day >>>> 360degree/24conventional hour=15degree/hour
 
                     'Solar Elevation(h) Angle ## Zenith Angle=((90-Elevation_h)#Sun Elevation=Angle of sun from the horizen ,page12
-                    Dim cos_H_angle As Double = Math.Abs(Math.Sin(Math.Sin(SineOfSunsDeclination_DELTA) * Math.Sin(stLattittude) + Math.Cos(SineOfSunsDeclination_DELTA) * Math.Cos(stLattittude) * Math.Cos(H_hour_angle2)))
+                    Dim cos_H_angle As Double = Math.Abs(Math.Sin(SineOfSunsDeclination_DELTA * ȆT) * Math.Sin(stLattittude * ȆT) + Math.Cos(SineOfSunsDeclination_DELTA * ȆT) * Math.Cos(stLattittude * ȆT) * Math.Cos(H_hour_angle2 * ȆT))
 
                     deta = Math.Round((secondread - firstread) / cos_H_angle, 2)
 
