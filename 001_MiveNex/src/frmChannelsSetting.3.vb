@@ -146,11 +146,10 @@ Partial Public Class frmChannelsSetting
 
                         Call DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
 
-                        ' If the formula lookup returns no rows, Rows(0) throws. The outer catch
-                        ' then stops filling every remaining sensor row.
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                        ' If the formula lookup returns no rows, the formula shows as "-".
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                         ' For arithmetic channels, the formula's unit replaces the unit set above.
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("unit")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("unit")
 
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
