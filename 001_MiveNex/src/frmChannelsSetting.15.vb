@@ -44,7 +44,7 @@ Partial Public Class frmChannelsSetting
                 DGRD.Rows(i).Cells("formula").Value = "-"
                 If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
                     DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
-                    DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                    DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                 End If
             Next
             For j As Integer = 0 To tblSensor.Rows.Count - 1
