@@ -128,9 +128,8 @@ Partial Class frmChannelsSettingSonati
                     ' Option Compare Text makes this match case-insensitive.
                     If tblSensor.Rows(ii)("ChannelName") = "Arithmetic" Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(ii)("JoinSensorType_LoggerModuleID"))
-                        ' Only the first formula row is used. An empty result throws and stops
-                        ' filling the remaining rows.
-                        DGRD.Rows(ii).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                        ' Only the first formula row is used. An empty result shows "-".
+                        DGRD.Rows(ii).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                     Else
                         DGRD.Rows(ii).Cells("formula").Value = "-"
                     End If
