@@ -126,6 +126,9 @@ Partial Public Class frmChannelsSettingEXT
                     stream.Dispose()
                 Catch ex As Exception
 
+                Finally
+                    writer.Close()
+                    stream.Dispose()
                 End Try
             Catch ex As Exception
 
@@ -194,7 +197,9 @@ Partial Public Class frmChannelsSettingEXT
         Try
             DatabaseLayer.usp_GetSensorsOfStation_ByMainExt(tblSensor, stWmocode, True)
             ' If the station has no sensors, Rows(0) throws and this step is skipped.
-            cmbModule.Items.Add(tblSensor.Rows(0)("LoggerModuleName"))
+            If Not cmbModule.Items.Contains(tblSensor.Rows(0)("LoggerModuleName")) Then
+                cmbModule.Items.Add(tblSensor.Rows(0)("LoggerModuleName"))
+            End If
             cmbModule.SelectedIndex = 0
         Catch ex As Exception
 
@@ -220,6 +225,9 @@ Partial Public Class frmChannelsSettingEXT
                     stream.Dispose()
                 Catch ex As Exception
 
+                Finally
+                    writer.Close()
+                    stream.Dispose()
                 End Try
             Catch ex As Exception
 
