@@ -551,8 +551,9 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Returns the two characters after the leading 7 of the last group that starts with 7 and
-    ''' follows a group starting with 5 or 6. Only groups before "333" count. For "AAXX 12001 40754
-    ''' 41560 60001 70211 333 ..." with WMOcode "40754", the result is "02". Any failure returns "".
+    ''' comes after the cloud-cover-and-wind group or after a group starting with 5 or 6. Only
+    ''' groups before "333" count. For "AAXX 12001 40754 41560 60001 70211 333 ..." with WMOcode
+    ''' "40754", the result is "02". Any failure returns "".
     ''' </summary>
     Function GetPhenomenafromSynop(ByVal strSynop As String, ByVal WMOcode As String) As String
 
@@ -582,7 +583,7 @@ Partial Public Class frmMain
                 For i As Integer = 1 To SplStr2.Count - 1
                     If Mid(SplStr2(i), 1, 1) = "5" Or Mid(SplStr2(i), 1, 1) = "6" Then
                         isWeather = True
-                    ElseIf Mid(SplStr2(i), 1, 1) = "7" And isWeather Then
+                    ElseIf Mid(SplStr2(i), 1, 1) = "7" And (isWeather Or i > 2) Then
                         strPhe = Mid(SplStr2(i), 2, 2)
                     End If
 
