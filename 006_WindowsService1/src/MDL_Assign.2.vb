@@ -55,16 +55,16 @@ Partial Module MDL_Assign
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Type_of_station_308008_301093_301036_002001, Nothing, 1, True)
 
         '  3 08 008 / 3 01 093 / 3 01 036 / 3 01 011  
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Year_308008_301093_301036_301011_004001, Now.Year, 1, True)
-        ' Each date and time part reads Now in a separate call, and Now is local time.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Month_308008_301093_301036_301011_004002, Now.Month, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Day_308008_301093_301036_301011_004003, Now.Day, 1, True)
+        ' All date and time parts come from one read of the local clock Now, taken one hour
+        ' ahead, so they agree with each other also across an hour or day boundary.
+        Dim _clock As DateTime = Now.AddHours(1)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Year_308008_301093_301036_301011_004001, _clock.Year, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Month_308008_301093_301036_301011_004002, _clock.Month, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Day_308008_301093_301036_301011_004003, _clock.Day, 1, True)
 
         '  3 08 008 / 3 01 093 / 3 01 036 / 3 01 012  
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Hour_308008_301093_301036_301012_004004, Now.AddHours(1).Hour, 1, True)
-        ' Minute comes straight from Now, without the one-hour shift used for the hour above. For
-        ' example, at 14:30 local time the report carries hour 15 and minute 30.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Minute_308008_301093_301036_301012_004005, Now.Minute, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Hour_308008_301093_301036_301012_004004, _clock.Hour, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Minute_308008_301093_301036_301012_004005, _clock.Minute, 1, True)
 
         '  3 08 008 / 3 01 093 / 3 01 036 / 3 01 023  
         bufr.SetParameter(MDL_BUFR_CODES.CLS_BUOY_BUFR.Parameters.Latitude___coarse_accuracy___308008_301093_301036_301023_005002, mduMain.stLattittude, 1, True)
