@@ -155,14 +155,13 @@ Partial Public Class frmChannelsSettingEXT
                 Catch ex As Exception
 
                 End Try
-                ' If MsgBox throws, dr stays 0, which is not vbNo, so the deletion below still
-                ' runs.
+                ' If MsgBox throws, dr stays 0, and the deletion below does not run.
                 dr = MsgBox(GetMsgByCode_Lang("_0074", GetRegKey("Software\Lordabex\AWS\Config", "language")), vbYesNo, My.Application.Info.AssemblyName)
             Catch ex As Exception
 
             End Try
             ' On No the checkbox stays unchecked while the manual sensors stay in the database.
-            If dr = vbNo Then
+            If dr = vbNo Or dr = 0 Then
                 Return
             End If
 
