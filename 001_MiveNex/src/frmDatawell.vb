@@ -27,18 +27,20 @@ Public Class frmDatawell
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtDatawellPath.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtDatawellPath.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         btnSave.Enabled = True
-        ' A failed write is swallowed and the dialog still closes, so the user sees no error.
-        Try
-            SetRegKey("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER", txtDatawellPath.Text)
-        Catch ex As Exception
-
-        End Try
+        ' SetRegKey swallows its own errors, so the value is read back: a failed write is shown
+        ' to the user and the dialog stays open.
+        SetRegKey("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER", txtDatawellPath.Text)
+        If GetRegKey("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER") <> txtDatawellPath.Text Then
+            MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Exclamation)
+            Return
+        End If
         Me.Close()
     End Sub
 
