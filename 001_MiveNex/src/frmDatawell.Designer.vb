@@ -68,7 +68,7 @@ Partial Class frmDatawell
         '
         'Button2
         '
-        Me.Button2.Enabled = False
+        Me.Button2.Enabled = True
         Me.Button2.Location = New System.Drawing.Point(400, 36)
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(62, 23)
