@@ -165,7 +165,7 @@ Public Class frmZamin
         C = sender.Tag
         pic(C).BackColor = Color.Blue
         ' The code comes from the start of the message text with any double quotes removed.
-        frmSynopptr.txtGroundStatus.Text = Replace(Mid(array_picmessage(C), 1, 2), Chr(34), "")
+        frmSynopptr.txtGroundStatus.Text = Replace(Mid(array_picmessage(C), 1, 1), Chr(34), "")
         temp = C
     End Sub
 
@@ -181,7 +181,7 @@ Public Class frmZamin
         Dim C As Integer
         C = sender.tag
         pic(C).BackColor = Color.Blue
-        frmSynopptr.txtGroundStatus.Text = Replace(Mid(array_picmessage(C), 1, 2), Chr(34), "")
+        frmSynopptr.txtGroundStatus.Text = Replace(Mid(array_picmessage(C), 1, 1), Chr(34), "")
         ' Only the snow row (indexes 11 to 20) enables the snow depth fields. Any other pick
         ' disables them.
         frmSynopptr.btnSnowHeight.Enabled = C > 10
