@@ -194,26 +194,25 @@ Public Class frmMaxMin
                 End Try
 
                 ' From minute 46 on, the report is stamped with the next hour, so 04:50 gives hour
-                ' 05. At minute 45 or earlier the current hour is kept.
-                If Now.Minute > 45 Then
-                    minDT = Now.AddHours(+1).Hour
-
-                Else
-                    minDT = Now.Hour
-
+                ' 05, and the date comes from that same time. At minute 45 or earlier the current
+                ' hour is kept.
+                Dim minDay As Date = Now
+                If minDay.Minute > 45 Then
+                    minDay = minDay.AddHours(+1)
                 End If
+                minDT = minDay.Hour
                 ' The hour and the suffix are placed inside the format pattern itself. As digits
                 ' they pass through Format as literals. The id is the WMO code, "07", yyyyMMdd,
                 ' the two-digit hour and the suffix, so hour 5 with the first correction ends in
                 ' "0502".
-                idminmax = stWmocode & "07" & Format(Date.Now, "yyyyMMdd" & Format(minDT, "00") & ext)
+                idminmax = stWmocode & "07" & Format(minDay, "yyyyMMdd" & Format(minDT, "00") & ext)
 
                 If chbxSending.Checked Then
                     ' A return of 2 shows a message only when the report text is blank. A return
                     ' of 3 means the id already exists, and the row is overwritten only when
                     ' ISReportAuto is true. Any other value is taken as a new row and starts
                     ' sending.
-                    Dim min As Integer = DatabaseLayer.tblReports_Insert(stWmocode, Format(Date.Now, "yyyyMMdd" & Format(minDT, "00") & ext), "MINMAX", SationID, txtminmax.Text, Date.Now, True, False, user, False, "NO Error")
+                    Dim min As Integer = DatabaseLayer.tblReports_Insert(stWmocode, Format(minDay, "yyyyMMdd" & Format(minDT, "00") & ext), "MINMAX", SationID, txtminmax.Text, Date.Now, True, False, user, False, "NO Error")
                     If (min = 2) Then
                         If Trim(txtminmax.Text) = "" Then
                             MsgBox(GetMsgByCode_Lang("_0018", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
@@ -226,7 +225,7 @@ Public Class frmMaxMin
                             MsgBox(GetMsgByCode_Lang("_0025", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                             ' The last creation time is kept as yyyyMMdd plus the two-digit report
                             ' hour.
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(Date.Now, "yyyyMMdd" & Format(minDT, "00")))
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(minDay, "yyyyMMdd" & Format(minDT, "00")))
                             ' This arms the shared send timer at 5000 ms with its counter reset.
                             ' Closing this form disables it again.
                             mduMain.tmrSendMinMax.Interval = 5000
@@ -242,7 +241,7 @@ Public Class frmMaxMin
 
                     Else
                         MsgBox(GetMsgByCode_Lang("_0032", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(Date.Now, "yyyyMMdd" & Format(minDT, "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(minDay, "yyyyMMdd" & Format(minDT, "00")))
                         mduMain.tmrSendMinMax.Interval = 5000
                         mduMain.tmrSendMinMax.Enabled = True
                         mduMain.tmrSendMinMaxCounter = 0
@@ -254,7 +253,7 @@ Public Class frmMaxMin
                 Else
                     ' When the report is not to be sent, it is stored with suffix "00" whatever
                     ' correction is chosen, and the send timer is not started.
-                    Dim scli As Integer = DatabaseLayer.tblReports_Insert(stWmocode, Format(Date.Now, "yyyyMMdd" & Format(minDT, "00") & "00"), "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
+                    Dim scli As Integer = DatabaseLayer.tblReports_Insert(stWmocode, Format(minDay, "yyyyMMdd" & Format(minDT, "00") & "00"), "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
                     If (scli = 2) Then
                         If Trim(txtminmax.Text) = "" Then
                             MsgBox(GetMsgByCode_Lang("_0018", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
@@ -265,7 +264,7 @@ Public Class frmMaxMin
                         If (DatabaseLayer.ISReportAuto(idminmax)) Then
                             DatabaseLayer.tblReports_Update(idminmax, "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
                             MsgBox(GetMsgByCode_Lang("_0025", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
-                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(Date.Now, "yyyyMMdd" & Format(minDT, "00")))
+                            SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(minDay, "yyyyMMdd" & Format(minDT, "00")))
 
                         Else
                             MsgBox(GetMsgByCode_Lang("_0017", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
@@ -274,7 +273,7 @@ Public Class frmMaxMin
 
                     Else
                         MsgBox(GetMsgByCode_Lang("_0032", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
-                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(Date.Now, "yyyyMMdd" & Format(minDT, "00")))
+                        SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(minDay, "yyyyMMdd" & Format(minDT, "00")))
 
                     End If
 
