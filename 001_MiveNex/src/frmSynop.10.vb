@@ -201,9 +201,9 @@ Partial Public Class frmSynop
 
 
         Catch exWws As Exception
-            ' The fallback runs only when the message text matches exactly. Any other failure of
-            ' the Dewpoint query leaves txtDewPoint as it was.
-            If exWws.Message.Contains("There is no row at position 0") Then
+            ' The fallback runs only for the IndexOutOfRangeException of an empty Dewpoint table.
+            ' Any other failure of the Dewpoint query leaves txtDewPoint as it was.
+            If TypeOf exWws Is IndexOutOfRangeException Then
                 Try
                     ' T and RH are reloaded here. If either comes back empty, the dew point is
                     ' cleared rather than computed.
@@ -211,7 +211,7 @@ Partial Public Class frmSynop
                     DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
 
                 Catch ext As Exception
-                    WriteLog("rel. Humidity& Temp :" & exWws.Message)
+                    WriteLog("rel. Humidity& Temp :" & ext.Message)
                 End Try
                 WriteLog("rel. Humidity& Temp cont :" & tblValueRH.Rows.Count & tblValueT.Rows.Count)
                 If tblValueRH.Rows.Count = 0 Or tblValueT.Rows.Count = 0 Then
@@ -219,7 +219,7 @@ Partial Public Class frmSynop
                         txtDewPoint.Text = ""
                         WriteLog(" MetarDewPoint1 :" & CStr(tblValue.Rows(0)("SensorValue")))
                     Catch exWs As Exception
-                        WriteLog("MetarDewPoint2 :" & exWws.Message)
+                        WriteLog("MetarDewPoint2 :" & exWs.Message)
                     End Try
                 Else
 
@@ -227,10 +227,10 @@ Partial Public Class frmSynop
                         ' Dew point is derived from air temperature and a vapour pressure computed
                         ' from the same temperature and RH rows.
                         txtDewPoint.Text = Math.Round(CSng(ModuleWS.DEWPOINT(CDbl(tblValueT.Rows(0)("SensorValue")), VAPORPRESSURE(CDbl(tblValueT.Rows(0)("SensorValue")), CDbl(tblValueRH.Rows(0)("SensorValue"))))), 2)
-                        WriteLog(" MetarDewPoint3 :" & CStr(tblValue.Rows(0)("SensorValue")))
+                        WriteLog(" MetarDewPoint3 :" & txtDewPoint.Text)
 
                     Catch exWs As Exception
-                        WriteLog("MetarDewPoint4 :" & exWws.Message)
+                        WriteLog("MetarDewPoint4 :" & exWs.Message)
                     End Try
                 End If
             End If
