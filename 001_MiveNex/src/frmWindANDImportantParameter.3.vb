@@ -898,13 +898,13 @@ Partial Public Class frmWindANDImportantParameter
 6760:       txtDewpoint.Text = tblValue.Rows(0)("SensorValue")
 
 6770:   Catch ex As Exception
-6780:       If ex.Message.Contains("There is no row at position 0") Then
+6780:       If TypeOf ex Is IndexOutOfRangeException Then
 6790:           Try
 6800:               Try
 6810:                   DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueRH, stWmocode, "rel. Humidity")
 6820:                   DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
 6830:               Catch ex3 As Exception
-6840:                   WriteLog("rel. Humidity& temp :" & ex.Message)
+6840:                   WriteLog("rel. Humidity& temp :" & ex3.Message)
 6850:               End Try
 
 
