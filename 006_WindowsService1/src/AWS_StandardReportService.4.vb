@@ -352,9 +352,9 @@ Partial Public Class AWS_StandardReportService
                     WriteLogStandardReports(" there is not dewpoint sensor")
 
                     ' The calculation from temperature and RH runs only when the Dewpoint table
-                    ' had no row. This test depends on the exact English text of the DataTable
-                    ' exception message. Any other failure skips the calculation.
-                    If ex6.Message.Contains("There is no row at position 0") Then
+                    ' had no row, which raises IndexOutOfRangeException. Any other failure skips
+                    ' the calculation.
+                    If TypeOf ex6 Is IndexOutOfRangeException Then
 
                         Try
                             DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueRH, stWmocode, "rel. Humidity")
@@ -363,7 +363,7 @@ Partial Public Class AWS_StandardReportService
 
                             DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
                         Catch ex4 As Exception
-                            WriteLogStandardReports("rel. Humidity& Temp :" & ex6.Message)
+                            WriteLogStandardReports("rel. Humidity& Temp :" & ex4.Message)
                         End Try
                         WriteLogStandardReports("rel. Humidity& Temp cont :" & tblValueRH.Rows.Count & tblValueT.Rows.Count)
                         ' If either temperature or RH has no row, dew point stays unset.
@@ -378,21 +378,21 @@ Partial Public Class AWS_StandardReportService
                                 Dim dew As Double = DEWPOINT(CDbl(tblValueT.Rows(0)("SensorValue")), VAPORPRESSURE(CDbl(tblValueT.Rows(0)("SensorValue")), CDbl(tblValueRH.Rows(0)("SensorValue"))))
                                 WriteLogStandardReports("dew= " & dew)
                                 If dew > CDbl(tblValueT.Rows(0)("SensorValue")) Then
-                                    WriteLogStandardReports("DewPoint :" & tblValue.Rows(0)("SensorValue") & " Temperature = " & tblValueT.Rows(0)("SensorValue"))
+                                    WriteLogStandardReports("DewPoint :" & dew & " Temperature = " & tblValueT.Rows(0)("SensorValue"))
                                     WriteLogStandardReports("Dewpoint is more than Tempreture and should be code ///")
                                 Else
 
                                     ' A calculated dew point is checked against fixed bounds
                                     ' -50..50, not the monthly bounds.
                                     mymetar.SetParameter(cMETAR.Parameters.DewPoint, dew, -50, 50)
-                                    WriteLogStandardReports(" MetarDewPoint3 :" & tblValue.Rows(0)("SensorValue"))
+                                    WriteLogStandardReports(" MetarDewPoint3 :" & dew)
                                 End If
 
                                 DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_Log", _
                                     Now.ToString("yyyy/MM/dd HH:mm:ss"), "Debug", " dewpint calculated= :" & dew)
 
                             Catch ex5 As Exception
-                                WriteLogStandardReports("MetarDewPoint4 :" & ex6.Message)
+                                WriteLogStandardReports("MetarDewPoint4 :" & ex5.Message)
 
                                 Try
                                     mymetar.SetParameter(cMETAR.Parameters.DewPoint, CSng(tblValue.Rows(0)("SensorValue")), -50, 50)
