@@ -293,14 +293,14 @@ Partial Public Class AWS_StandardReportService
                 DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "Dewpoint")
                 _bouy.SetParameter(CLS_BUOY.Parameters.S1_DewPointTemperature, CStr(Math.Round(CDbl(tblValue.Rows(0)("SensorValue")), 1)), tblminmax.Rows(0)("MonthlySensormin"), tblminmax.Rows(0)("MonthlySensormax"))
             Catch ex As Exception
-                ' Only this exact message text, which means no dew point row, triggers the
-                ' fallback. Any other error leaves the dew point unset.
-                If ex.Message.Contains("There is no row at position 0") Then
+                ' Only the IndexOutOfRangeException of an empty table, which means no dew point row,
+                ' triggers the fallback. Any other error leaves the dew point unset.
+                If TypeOf ex Is IndexOutOfRangeException Then
                     Try
                         DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueRH, stWmocode, "rel. Humidity")
                         DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValueT, stWmocode, "Air Temperature")
                     Catch ex4 As Exception
-                        WriteLogStandardReports("rel. Humidity& temp :" & ex.Message)
+                        WriteLogStandardReports("rel. Humidity& temp :" & ex4.Message)
                     End Try
                     If tblValueRH.Rows.Count = 0 Or tblValueT.Rows.Count = 0 Then
                     Else
@@ -315,7 +315,7 @@ Partial Public Class AWS_StandardReportService
                                                                                                mcCalc.VAPORPRESSURE(CDbl(tblValueT.Rows(0)("SensorValue")),
                                                                                                                     CDbl(tblValueRH.Rows(0)("SensorValue")))), 1)), -50, 50)
                         Catch ex1 As Exception
-                            WriteLogStandardReports("bouyDewPoint :" & ex.Message)
+                            WriteLogStandardReports("bouyDewPoint :" & ex1.Message)
                             Try
                                 _bouy.SetParameter(CLS_BUOY.Parameters.S1_DewPointTemperature, CStr(Math.Round(CDbl(tblValue.Rows(0)("SensorValue")), 1)), -50, 50)
                             Catch
@@ -576,7 +576,7 @@ Partial Public Class AWS_StandardReportService
                 ' new position shows up in the next run's report.
                 SetRegKey("Software\Lordabex\AWS\Config", "Long", tblValue.Rows(0)("SensorValue") & ".00")
 
-                stLongtude = tblValue.Rows(0)("SensorValue") & ".00"
+                stLongtude = tblValue.Rows(0)("SensorValue")
                 WriteLogStandardReports("Long=" & GetRegKey("Software\Lordabex\AWS\Config", "Long"))
                 DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_Log", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Info", "Long=" & GetRegKey("Software\Lordabex\AWS\Config", "Long"))
 
@@ -588,7 +588,7 @@ Partial Public Class AWS_StandardReportService
 
 
                 DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "GPS latitude")
-                stLattittude = tblValue.Rows(0)("SensorValue") & ".00"
+                stLattittude = tblValue.Rows(0)("SensorValue")
                 SetRegKey("Software\Lordabex\AWS\Config", "Lat", tblValue.Rows(0)("SensorValue") & ".00")
 
             Catch ex As Exception
