@@ -13,8 +13,10 @@ Public Class KmVisibilityBufrTests
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
                 CType(Station.Part(f, "CmbVisibility"), ComboBox).SelectedItem = "Km"
+                ' The form may have loaded 885.3 as the 3-hour pressure (an earlier test's report of the term before): the box
+                ' is emptied first, so the typed value changes it and the tendency is derived.
                 Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
-                                "txtAirPressure", "884.1", "txtQFF", "1015.2", "txtPressure3h", "885.3", "txtHorizontalVisibility", "10")
+                                "txtAirPressure", "884.1", "txtQFF", "1015.2", "txtPressure3h", "", "txtPressure3h", "885.3", "txtHorizontalVisibility", "10")
                 Station.Click(f, "btnSynop")
                 Dim groups() As String = CType(Station.Part(f, "txtSynop"), TextBox).Text.Split({vbCrLf}, StringSplitOptions.None)(3).Split(" "c)
                 Assert.EndsWith("60", groups(1))
