@@ -4,7 +4,7 @@
 ' Application.Visible = True stands for showing them: each open workbook is saved into the folder named by
 ' the environment variable EXCEL_STUB_DIR, where it is set, and saved again there a moment after anything
 ' is written while an Excel is shown. Printing and print preview are logged no-ops; Workbook.Close drops a
-' workbook (saving it first when asked to), Quit drops the Excel.
+' workbook unsaved, Quit drops the Excel.
 
 ''' <summary>Excel itself; CreateObject("Excel.Application") and New both make one.</summary>
 <System.Runtime.InteropServices.ProgId("Excel.Application")>
@@ -138,10 +138,8 @@ Public Class _Workbook
         Charts = New Sheets(True)
     End Sub
 
-    ''' <summary>Closes the workbook: saved first to Filename when SaveChanges is True, else its changes are dropped.</summary>
-    Public Sub Close(Optional ByVal SaveChanges As Object = Nothing, Optional ByVal Filename As Object = Nothing, Optional ByVal RouteWorkbook As Object = Nothing)
-        If SaveChanges IsNot Nothing AndAlso Not TypeOf SaveChanges Is Global.System.Reflection.Missing AndAlso CBool(SaveChanges) AndAlso
-           Filename IsNot Nothing AndAlso Not TypeOf Filename Is Global.System.Reflection.Missing Then SaveAs(Filename)
+    ''' <summary>Closes the workbook unsaved (the forms close theirs with SaveChanges False).</summary>
+    Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
         If Books IsNot Nothing Then Books.List.Remove(TryCast(Me, Workbook))
         Application.Log("closed " & Name)
     End Sub
