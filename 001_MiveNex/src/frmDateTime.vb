@@ -432,7 +432,6 @@ Public Class frmDateTime
         Try
             ' prints runs on this thread, so the handler waits until it returns. The form does not
             ' respond meanwhile, so the button cannot start a second run.
-            Printthread = New System.Threading.Thread(AddressOf prints)
             prints()
         Catch ex As Exception
 
