@@ -58,6 +58,9 @@ Public Class frmK3
         DataGridView1.Rows(9).Cells("type").Value = GetMsgByCode_Lang("_0335", CStr(GetRegKey("Software\Lordabex\AWS\Config", "language")))
 
 
+        ' Row 0 carries no code; dropping it leaves code 1 as the first and current row.
+        DataGridView1.Rows.RemoveAt(0)
+
         DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         ' With single selection the highlighted row is the one CurrentRow returns.
         DataGridView1.MultiSelect = False
