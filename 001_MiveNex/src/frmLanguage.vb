@@ -65,7 +65,7 @@ Public Class frmLanguage
                 ElseIf GetRegKey("Software\Lordabex\AWS\Config", "language") = "English" Then
                     Me.cboLang.SelectedItem = "English"
                 Else
-                    Me.cboLang.SelectedItem = "French"
+                    Me.cboLang.SelectedItem = "فارسی"
                 End If
 
             Catch ex As Exception
