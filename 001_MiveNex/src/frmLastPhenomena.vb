@@ -21,7 +21,7 @@ Public Class frmLastPhenomena
                     DataGridView1.Rows(i).Cells("Value").Value = NumberTOPhenomena(tbl.Rows(i)("Value")).ToString
                 Next
             Catch ex As Exception
-
+                MessageBox.Show("Could not load the phenomena list: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         ElseIf frmSynopptr.comboTime.SelectedItem = "03" Or frmSynopptr.comboTime.SelectedItem = "09" Or frmSynopptr.comboTime.SelectedItem = "15" Or frmSynopptr.comboTime.SelectedItem = "21" Then
             Try
@@ -35,7 +35,7 @@ Public Class frmLastPhenomena
                     DataGridView1.Rows(i).Cells("Value").Value = NumberTOPhenomena(tbl.Rows(i)("Value")).ToString
                 Next
             Catch ex As Exception
-
+                MessageBox.Show("Could not load the phenomena list: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
