@@ -58,6 +58,7 @@ Partial Public Class frmLocalRoutine
         ' Table row x becomes grid row x-1. Odd x shades grid rows 0, 2, 4 and so on.
         For x = 1 To _lookups(lookup_name).Count - 1
             _viewer.Rows.Add(_lookups(lookup_name)(x).Skip(1).ToArray)
+            _viewer.Rows(x - 1).Tag = x
             If x Mod 2 <> 0 Then
                 _viewer.Rows(x - 1).DefaultCellStyle.BackColor = Color.LightCyan
             End If
@@ -79,8 +80,8 @@ Partial Public Class frmLocalRoutine
         Dim _res As String = ""
         If _lookup.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If _viewer.SelectedRows.Count > 0 Then
-                ' Adds 1 to skip the header row, so the grid index maps back to the table row.
-                _res = _lookups(lookup_name)(_viewer.SelectedRows.Item(0).Index + 1)(0)
+                ' The row's Tag holds its table row, so the grid row maps back to the table row.
+                _res = _lookups(lookup_name)(CInt(_viewer.SelectedRows.Item(0).Tag))(0)
             End If
         End If
 
@@ -276,7 +277,7 @@ Partial Public Class frmLocalRoutine
         ' Applies when characters 2 and 3 are "TS" and form the whole group or are followed by a
         ' space. For example, "+TS RA" becomes "TS RA". Every + and - in the text is removed, not
         ' only the first.
-        If txtPhenomena.TextLength >= 3 AndAlso (txtPhenomena.Text.ToUpper.Substring(1, 2) = "TS" AndAlso (txtPhenomena.Text.Trim.Length = 3 OrElse txtPhenomena.Text.Chars(3) = " ")) Then
+        If txtPhenomena.TextLength >= 3 AndAlso (txtPhenomena.Text.ToUpper.Substring(1, 2) = "TS" AndAlso (txtPhenomena.TextLength = 3 OrElse txtPhenomena.Text.Chars(3) = " ")) Then
             txtPhenomena.Text = txtPhenomena.Text.Replace("-", "").Replace("+", "")
         End If
     End Sub
