@@ -315,6 +315,11 @@ Partial Public Class frmLocalRoutine
             For Each x In grbWind.Controls
                 If x.Name <> "chkWindBandsWind" Then x.Enabled = True
             Next x
+            If txtWindBandsNo.Text.Length > 0 And txtWindRwyDirection.Text.Length > 0 And txtWindRwySpeed_mps.Text.Length > 0 Then
+                btnWindAdd.Enabled = True
+            Else
+                btnWindAdd.Enabled = False
+            End If
 
         Else
             txtWindSpeed_mps.Enabled = True
@@ -511,9 +516,9 @@ Partial Public Class frmLocalRoutine
                 If x.Name <> "ChkQFERunway" Then x.Enabled = True
             Next x
 
-            ' txtQFE was just cleared, so this branch leaves btnQFEAdd disabled. It is enabled
-            ' afterwards by txtQFEBandNo_TextChanged and txtRwyQFE_TextChanged.
-            If txtQFEBandNo.Text.Length > 0 And txtQFE.Text.Length > 0 Then
+            ' A QFE row needs both a band number and a runway QFE value, the same rule as in
+            ' txtQFEBandNo_TextChanged and txtRwyQFE_TextChanged.
+            If txtQFEBandNo.Text.Length > 0 And txtRwyQFE.Text.Length > 0 Then
                 btnQFEAdd.Enabled = True
             Else
                 btnQFEAdd.Enabled = False
