@@ -76,8 +76,8 @@ Partial Public Class frmLocalRoutine
             ' built. A "-" in the type or parallel-bands combo is stored as an empty string.
             .Add(New ListViewItem(New String() {txtVerticalVisibility.Text, txtCloudHeight.Text, CStr(IIf(cboCloudType.Text = "-", "", cboCloudType.Text)), txtCloudAmount.Text, CStr(IIf(cboCloudParallBands.Text = "-", "", cboCloudParallBands.Text)), txtCloudBandNo.Text}))
         End With
-        txtVisBandsNo.Clear()
-        cboVisPrallelBands.SelectedIndex = 0
+        txtCloudBandNo.Clear()
+        cboCloudParallBands.SelectedIndex = 0
         cboCloudType.SelectedIndex = 0
         txtCloudAmount.Clear()
         txtCloudHeight.Clear()
