@@ -39,7 +39,7 @@ Public Class frmLogIn
             Next
             Me.cmboUsername.SelectedIndex = 0
         Catch ex As Exception
-
+            lblError.Text = ex.Message
         End Try
 
     End Sub
@@ -219,7 +219,7 @@ Public Class frmLogIn
             End Try
 
         Catch ex As Exception
-
+            lblError.Text = ex.Message
         End Try
 
 
