@@ -231,7 +231,7 @@ Partial Public Class frmMain
             mnusubsyn.Enabled = False
 
         Catch ex As Exception
-
+            MsgBox("mnusubsyn_Click  " & ex.Message)
         End Try
     End Sub
 
