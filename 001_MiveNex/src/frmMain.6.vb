@@ -235,10 +235,9 @@ Partial Public Class frmMain
             Catch ex As Exception
                 WriteLog("Load error : " & ex.Message)
             End Try
-            ' This reads Rows(0) outside the inner Try. If no station row was loaded, it throws
-            ' into the outer Catch, which skips the province, details, picture and gauge setup.
-            ' The timers below still start.
-            WriteLog("stWmocode=" & stWmocode & " tblStation.Rows(0).Item(WMOCode)=" & tblStation.Rows(0).Item("WMOCode") & "GetRegKey(regAdd, ServerIP)=" & GetRegKey("Software\Lordabex\AWS\Config", "ServerIP"))
+            ' This reads Rows(0) outside the inner Try only when a station row was loaded;
+            ' otherwise an empty value is logged. The timers below still start.
+            WriteLog("stWmocode=" & stWmocode & " tblStation.Rows(0).Item(WMOCode)=" & If(tblStation.Rows.Count > 0, tblStation.Rows(0).Item("WMOCode").ToString, "") & "GetRegKey(regAdd, ServerIP)=" & GetRegKey("Software\Lordabex\AWS\Config", "ServerIP"))
             Try
                 ' Only "DialUp" enables the dial and disconnect buttons. Any other value,
                 ' including empty, disables them.
