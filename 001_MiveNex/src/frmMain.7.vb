@@ -128,6 +128,13 @@ Partial Public Class frmMain
         ' building fails, because both catches sit inside.
         tmrUpdateValue.Enabled = False
 
+        If tabGauge IsNot Nothing AndAlso Not TabControl1.TabPages.Contains(tabGauge) Then
+            If lblupdatezom.Parent IsNot Nothing Then lblupdatezom.Parent.Controls.Remove(lblupdatezom)
+            If GaugeBox3 IsNot Nothing Then GaugeBox3.Dispose()
+            If SplitContainerup IsNot Nothing Then SplitContainerup.Dispose()
+            tabGauge.Dispose()
+        End If
+
         tabGauge = New TabPage
         SplitContainerup = New SplitContainer
         GaugeBox3 = New clsGaugePanel.GaugeBox
