@@ -268,7 +268,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Errors while creating or showing the buoy form are swallowed, so the menu just does nothing.
+    ''' Errors while creating or showing the buoy form are reported in a message box.
     ''' </summary>
     Private Sub mnuSubBouy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSubBouy.Click
         Try
@@ -276,7 +276,7 @@ Partial Public Class frmMain
             frmBuoyptr.ShowDialog()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -396,8 +396,9 @@ Partial Public Class frmMain
         Dim SenderSvc As ServiceProcess.ServiceController
         tmr4Sender.Enabled = False
         index += 1
-        ' The tick count is only ever incremented, never reset, in this class.
+        ' The tick count is reset once the limit is reached.
         If index >= 5 Then
+            index = 0
 
             Try
                 SenderSvc = FindService("AWS Sender Service")
@@ -408,6 +409,8 @@ Partial Public Class frmMain
                     End If
                 End If
                 Do While SenderSvc.Status = ServiceProcess.ServiceControllerStatus.Running
+                    Thread.Sleep(100)
+                    SenderSvc.Refresh()
                 Loop
 
             Catch ex As Exception
