@@ -55,9 +55,9 @@ Partial Public Class frmMainSonati
             GetPhenomenafromMetar = 7
         ElseIf strMetar.Contains("BLSA") Then
             GetPhenomenafromMetar = 7
-        ElseIf strMetar.Contains("SA") Then
-            ' Any slice containing SA, including DRSA and TSSA further down, returns 7 at this
-            ' point.
+        ElseIf strMetar.Contains("SA") AndAlso Not strMetar.Contains("TSSA") Then
+            ' Any slice containing SA other than TSSA, including DRSA further down, returns 7 at
+            ' this point.
             GetPhenomenafromMetar = 7
         ElseIf strMetar.Contains("VCPO") Then
             GetPhenomenafromMetar = 8
@@ -83,9 +83,9 @@ Partial Public Class frmMainSonati
             GetPhenomenafromMetar = 15
         ElseIf strMetar.Contains("VCRA") Then
             GetPhenomenafromMetar = 16
-        ElseIf strMetar.Contains("TS") Then
-            ' Every group containing TS, such as TSRA, VCTS or RETS, returns 17 here, ahead of the
-            ' thunderstorm tests below.
+        ElseIf strMetar.Contains("TS") AndAlso Not ContainsAnyCode(strMetar, "RETS", "TSRA", "TSGR", "TSSA", "TSSH") Then
+            ' Every group containing TS, such as VCTS, returns 17 here, except those that have
+            ' their own thunderstorm test below.
             GetPhenomenafromMetar = 17
         ElseIf strMetar.Contains("SQ") Then
             GetPhenomenafromMetar = 18
@@ -95,7 +95,7 @@ Partial Public Class frmMainSonati
             GetPhenomenafromMetar = 20
         ElseIf strMetar.Contains("RERA") Then
             GetPhenomenafromMetar = 21
-        ElseIf strMetar.Contains("RESN") Then
+        ElseIf strMetar.Contains("RESN") AndAlso Not strMetar.Contains("RESNRA") Then
             GetPhenomenafromMetar = 22
         ElseIf strMetar.Contains("RESNRA") Then
             GetPhenomenafromMetar = 23
@@ -112,13 +112,13 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("RETS") Then
             GetPhenomenafromMetar = 29
 
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not ContainsAnyCode(strMetar, "-DS", "+DS") Then
             GetPhenomenafromMetar = 30
         ElseIf strMetar.Contains("-DS") Then
             GetPhenomenafromMetar = 31
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not strMetar.Contains("+DS") Then
             GetPhenomenafromMetar = 32
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not strMetar.Contains("+DS") Then
             GetPhenomenafromMetar = 33
         ElseIf strMetar.Contains("+DS") Then
             GetPhenomenafromMetar = 34
@@ -145,9 +145,9 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("-FG") Then
             GetPhenomenafromMetar = 43
 
-        ElseIf strMetar.Contains("FG") Then
+        ElseIf strMetar.Contains("FG") AndAlso Not ContainsAnyCode(strMetar, "+FG", "FZFG") Then
             GetPhenomenafromMetar = 44
-        ElseIf strMetar.Contains("FG") Then
+        ElseIf strMetar.Contains("FG") AndAlso Not ContainsAnyCode(strMetar, "+FG", "FZFG") Then
             GetPhenomenafromMetar = 45
         ElseIf strMetar.Contains("+FG") Then
             GetPhenomenafromMetar = 46
@@ -165,9 +165,9 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("-DZ") Then
             GetPhenomenafromMetar = 51
 
-        ElseIf strMetar.Contains("DZ") Then
+        ElseIf strMetar.Contains("DZ") AndAlso Not ContainsAnyCode(strMetar, "+DZ", "FZDZ", "RADZ", "SNDZ") Then
             GetPhenomenafromMetar = 52
-        ElseIf strMetar.Contains("DZ") Then
+        ElseIf strMetar.Contains("DZ") AndAlso Not ContainsAnyCode(strMetar, "+DZ", "FZDZ", "RADZ", "SNDZ") Then
             GetPhenomenafromMetar = 53
 
         ElseIf strMetar.Contains("+DZ") Then
@@ -191,10 +191,11 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("-RA") Then
             GetPhenomenafromMetar = 61
 
-        ElseIf strMetar.Contains("RA") Then
-            ' Any slice with RA not caught above returns 62 here, including SHRA, FZRA and SNRA.
+        ElseIf strMetar.Contains("RA") AndAlso Not ContainsAnyCode(strMetar, "+RA", "FZRA", "SHRA", "SNRA", "TSRA") Then
+            ' Any slice with RA not caught above returns 62 here, apart from groups that have
+            ' their own rain test below.
             GetPhenomenafromMetar = 62
-        ElseIf strMetar.Contains("RA") Then
+        ElseIf strMetar.Contains("RA") AndAlso Not ContainsAnyCode(strMetar, "+RA", "FZRA", "SHRA", "SNRA", "TSRA") Then
 
             GetPhenomenafromMetar = 63
 
@@ -219,9 +220,9 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("-SN") Then
             GetPhenomenafromMetar = 71
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             GetPhenomenafromMetar = 72
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             GetPhenomenafromMetar = 73
         ElseIf strMetar.Contains("+SN") Then
 
@@ -232,10 +233,10 @@ Partial Public Class frmMainSonati
 
         ElseIf strMetar.Contains("IC") Then
             GetPhenomenafromMetar = 76
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             GetPhenomenafromMetar = 77
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             GetPhenomenafromMetar = 78
 
         ElseIf strMetar.Contains("PE") Then
@@ -257,11 +258,11 @@ Partial Public Class frmMainSonati
         ElseIf strMetar.Contains("+SHSN") Then
             GetPhenomenafromMetar = 86
 
-        ElseIf strMetar.Contains("GR") Then
+        ElseIf strMetar.Contains("GR") AndAlso Not ContainsAnyCode(strMetar, "+GR", "TSGR") Then
             GetPhenomenafromMetar = 87
         ElseIf strMetar.Contains("+GR") Then
             GetPhenomenafromMetar = 88
-        ElseIf strMetar.Contains("GR") Then
+        ElseIf strMetar.Contains("GR") AndAlso Not ContainsAnyCode(strMetar, "+GR", "TSGR") Then
             GetPhenomenafromMetar = 89
         ElseIf strMetar.Contains("+GR") Then
             GetPhenomenafromMetar = 90
@@ -318,6 +319,13 @@ Partial Public Class frmMainSonati
         End If
 
 
+    End Function
+
+    Private Function ContainsAnyCode(ByVal strText As String, ByVal ParamArray aryCodes() As String) As Boolean
+        For Each strCode As String In aryCodes
+            If strText.Contains(strCode) Then Return True
+        Next
+        Return False
     End Function
 
 
