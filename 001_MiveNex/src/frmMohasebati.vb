@@ -228,7 +228,7 @@ Public Class frmMohasebati
             Dim CurrentUserKey As RegistryKey = Registry.LocalMachine
             ' If the key is missing, OpenSubKey returns Nothing and the next line throws. The
             ' Catch then returns "", so a missing key and a missing value look the same.
-            Dim RegKey As RegistryKey = CurrentUserKey.OpenSubKey(KeyAddress, True)
+            Dim RegKey As RegistryKey = CurrentUserKey.OpenSubKey(KeyAddress, False)
             GetRegKey = RegKey.GetValue(DataName)
             If GetRegKey Is Nothing Then
                 GetRegKey = ""
