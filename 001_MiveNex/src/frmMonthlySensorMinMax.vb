@@ -67,6 +67,9 @@ Public Class frmMonthlySensorMinMax
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
+                Finally
+                    s1.Close()
+                    f1.Dispose()
                 End Try
             Catch ex As Exception
             End Try
