@@ -13,8 +13,8 @@ Public Class frmMonthlyShamsiA
     Dim dt As String
     Dim dt2 As String
     ''' <summary>
-    ''' Shared by prints and btnReport_Click. Each one points it at its own new sheet before
-    ''' writing.
+    ''' Used by btnReport_Click, which points it at its own new sheet before writing. prints keeps
+    ''' its sheet in a local of the same name.
     ''' </summary>
     Dim worksheet As Microsoft.Office.Interop.Excel._Worksheet
 
@@ -25,7 +25,7 @@ Public Class frmMonthlyShamsiA
     ''' <summary>
     ''' Builds a new workbook with the same layout and data as btnReport_Click, then opens its print
     ''' preview. Any layout change has to be made in both methods. It runs on Printthread, and
-    ''' errors in the fill are swallowed without a message.
+    ''' errors in the fill are logged and shown with message _0135.
     ''' </summary>
     Public Sub prints()
         Dim application As New Microsoft.Office.Interop.Excel.Application()
@@ -42,7 +42,7 @@ Public Class frmMonthlyShamsiA
         workbooks = application.Workbooks
         workbook = workbooks.Add(Microsoft.Office.Interop.Excel.XlWBATemplate.xlWBATWorksheet)
         worksheets = workbook.Worksheets
-        worksheet = CType(worksheets.Item(1), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim worksheet As Microsoft.Office.Interop.Excel._Worksheet = CType(worksheets.Item(1), Microsoft.Office.Interop.Excel.Worksheet)
 
         If worksheet Is Nothing Then
             MsgBox("Can not create worksheet.", MsgBoxStyle.Exclamation)
@@ -57,8 +57,11 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("A3", "Z4").Font.Bold = True
 
             ' Both lists need a selected item. Without one, ToString throws and the outer Catch
-            ' ends the fill without a message.
-            worksheet.Range("B1").Value = "گزارش برای ماه " & cmbMonth.SelectedItem.ToString & "و سال" & cmbYear.SelectedItem.ToString
+            ' ends the fill with a logged message. The lists are read on the form's thread.
+            Dim monthItem As Object = Me.Invoke(New Func(Of Object)(Function() cmbMonth.SelectedItem))
+            Dim yearItem As Object = Me.Invoke(New Func(Of Object)(Function() cmbYear.SelectedItem))
+            Dim monthIndex As Integer = CInt(Me.Invoke(New Func(Of Object)(Function() cmbMonth.SelectedIndex)))
+            worksheet.Range("B1").Value = "گزارش برای ماه " & monthItem.ToString & "و سال" & yearItem.ToString
             worksheet.Range("B3").ColumnWidth = 5
             worksheet.Range("C3").ColumnWidth = 5
             worksheet.Range("D3").ColumnWidth = 5
@@ -151,9 +154,9 @@ Public Class frmMonthlyShamsiA
             Dim i1 As Integer
             ' The month number comes from the list position, so cmbMonth items must stay in
             ' calendar order: index 0 is month 1 and index 11 is month 12.
-            i1 = cmbMonth.SelectedIndex + 1
+            i1 = monthIndex + 1
             ' SelectedItem is a string such as "1390" and is converted to Integer implicitly.
-            Dim y As Integer = cmbYear.SelectedItem
+            Dim y As Integer = yearItem
             Dim tblDailyMonthlyReportshamsi As New DataTable
             ' Fills the table in place for station stWMOCode, month i1 and year y. A second row
             ' for the same day writes over the first one's cells.
@@ -267,12 +270,13 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("B36").Formula = "=SUM(B5:B35)"
             ' Reading the computed value back and writing it rounded replaces the formula with a
             ' fixed number. These cells do not follow later edits to the day cells. Single keeps
-            ' about seven significant digits, which is enough for one decimal here.
+            ' about seven significant digits, which is enough for one decimal here. An average
+            ' over no numbers keeps its error formula.
             Dim res1 As Single = worksheet.Range("B36").Value
             worksheet.Range("B36").Value = Math.Round(res1, 1)
             worksheet.Range("B37").Formula = "=AVERAGE(B5:B35)"
             Dim res2 As Single = worksheet.Range("B37").Value
-            worksheet.Range("B37").Value = Math.Round(res2, 1)
+            If TypeOf worksheet.Range("B37").Value Is Double Then worksheet.Range("B37").Value = Math.Round(res2, 1)
             worksheet.Range("B38").Formula = "=MIN(B5:B35)"
             Dim res3 As Single = worksheet.Range("B38").Value
             worksheet.Range("B38").Value = Math.Round(res3, 1)
@@ -282,19 +286,19 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("C36").Value = Math.Round(res4, 1)
             worksheet.Range("C37").Formula = "=AVERAGE(C5:C35)"
             Dim res5 As Single = worksheet.Range("C37").Value
-            worksheet.Range("C37").Value = Math.Round(res5, 1)
+            If TypeOf worksheet.Range("C37").Value Is Double Then worksheet.Range("C37").Value = Math.Round(res5, 1)
             worksheet.Range("C38").Formula = "=MAX(C5:C35)"
             Dim res6 As Single = worksheet.Range("C38").Value
             worksheet.Range("C38").Value = Math.Round(res6, 1)
             worksheet.Range("D36").Interior.ColorIndex = 15
             Dim res7 As Single = worksheet.Range("D36").Value
-            worksheet.Range("D36").Value = Math.Round(res7, 1)
+            If worksheet.Range("D36").Value IsNot Nothing Then worksheet.Range("D36").Value = Math.Round(res7, 1)
             worksheet.Range("D37").Formula = "=AVERAGE(D5:D35)"
             Dim res8 As Single = worksheet.Range("D37").Value
-            worksheet.Range("D37").Value = Math.Round(res8, 1)
+            If TypeOf worksheet.Range("D37").Value Is Double Then worksheet.Range("D37").Value = Math.Round(res8, 1)
             worksheet.Range("D38").Interior.ColorIndex = 15
             Dim res9 As Single = worksheet.Range("D38").Value
-            worksheet.Range("D38").Value = Math.Round(res9, 1)
+            If worksheet.Range("D38").Value IsNot Nothing Then worksheet.Range("D38").Value = Math.Round(res9, 1)
 
             worksheet.Range("E36").Formula = "=SUM(E5:E35)"
             Dim res10 As Single = worksheet.Range("E36").Value
@@ -303,7 +307,7 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("E36").Value = Math.Round(res10)
             worksheet.Range("E37").Formula = "=AVERAGE(E5:E35)"
             Dim res11 As Single = worksheet.Range("E37").Value
-            worksheet.Range("E37").Value = Math.Round(res11)
+            If TypeOf worksheet.Range("E37").Value Is Double Then worksheet.Range("E37").Value = Math.Round(res11)
             worksheet.Range("E38").Formula = "=MIN(E5:E35)"
             Dim res12 As Single = worksheet.Range("E38").Value
             worksheet.Range("E38").Value = Math.Round(res12)
@@ -313,7 +317,7 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("F36").Value = Math.Round(res13)
             worksheet.Range("F37").Formula = "=AVERAGE(F5:F35)"
             Dim res14 As Single = worksheet.Range("F37").Value
-            worksheet.Range("F37").Value = Math.Round(res14)
+            If TypeOf worksheet.Range("F37").Value Is Double Then worksheet.Range("F37").Value = Math.Round(res14)
             worksheet.Range("F38").Formula = "=MAX(F5:F35)"
             Dim res15 As Single = worksheet.Range("F38").Value
             worksheet.Range("F38").Value = Math.Round(res15)
@@ -322,7 +326,7 @@ Public Class frmMonthlyShamsiA
 
             worksheet.Range("G37").Formula = "=AVERAGE(G5:G35)"
             Dim res17 As Single = worksheet.Range("G37").Value
-            worksheet.Range("G37").Value = Math.Round(res17)
+            If TypeOf worksheet.Range("G37").Value Is Double Then worksheet.Range("G37").Value = Math.Round(res17)
 
             worksheet.Range("G38").Interior.ColorIndex = 15
 
@@ -359,7 +363,8 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("M38", "Z38").Interior.ColorIndex = 15
 
         Catch ex As Exception
-
+            WriteLog("prints " & ex.Message)
+            MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information, GetMsgByCode_Lang("_0136", GetRegKey("Software\Lordabex\AWS\Config", "language")))
         End Try
         ' The Excel window is shown for the preview and hidden again once PrintPreview returns.
         Try
@@ -638,13 +643,14 @@ Public Class frmMonthlyShamsiA
             worksheet.Cells(38, 1) = GetMsgByCode_Lang("_0134", GetRegKey("Software\Lordabex\AWS\Config", "language"))
             ' Row 36 sums, row 37 averages, row 38 minimum or maximum by column.
             worksheet.Range("B36").Formula = "=SUM(B5:B35)"
-            ' The read-back turns the formula into a fixed, rounded number, as in prints.
+            ' The read-back turns the formula into a fixed, rounded number, as in prints. An
+            ' average over no numbers keeps its error formula.
             Dim res1 As Single = worksheet.Range("B36").Value
 
             worksheet.Range("B36").Value = Math.Round(res1, 1)
             worksheet.Range("B37").Formula = "=AVERAGE(B5:B35)"
             Dim res2 As Single = worksheet.Range("B37").Value
-            worksheet.Range("B37").Value = Math.Round(res2, 1)
+            If TypeOf worksheet.Range("B37").Value Is Double Then worksheet.Range("B37").Value = Math.Round(res2, 1)
             worksheet.Range("B38").Formula = "=MIN(B5:B35)"
             Dim res3 As Single = worksheet.Range("B38").Value
             worksheet.Range("B38").Value = Math.Round(res3, 1)
@@ -654,7 +660,7 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("C37").Formula = "=AVERAGE(C5:C35)"
 
             Dim res5 As Single = worksheet.Range("C37").Value
-            worksheet.Range("C37").Value = Math.Round(res5, 1)
+            If TypeOf worksheet.Range("C37").Value Is Double Then worksheet.Range("C37").Value = Math.Round(res5, 1)
             worksheet.Range("C38").Formula = "=MAX(C5:C35)"
 
             Dim res6 As Single = worksheet.Range("C38").Value
@@ -662,14 +668,14 @@ Public Class frmMonthlyShamsiA
 
             worksheet.Range("D36").Interior.ColorIndex = 15
             Dim res7 As Single = worksheet.Range("D36").Value
-            worksheet.Range("D36").Value = Math.Round(res7, 1)
+            If worksheet.Range("D36").Value IsNot Nothing Then worksheet.Range("D36").Value = Math.Round(res7, 1)
             worksheet.Range("D37").Formula = "=AVERAGE(D5:D35)"
             Dim res8 As Single = worksheet.Range("D37").Value
-            worksheet.Range("D37").Value = Math.Round(res8, 1)
+            If TypeOf worksheet.Range("D37").Value Is Double Then worksheet.Range("D37").Value = Math.Round(res8, 1)
             worksheet.Range("D38").Interior.ColorIndex = 15
 
             Dim res9 As Single = worksheet.Range("D38").Value
-            worksheet.Range("D38").Value = Math.Round(res9, 1)
+            If worksheet.Range("D38").Value IsNot Nothing Then worksheet.Range("D38").Value = Math.Round(res9, 1)
 
             worksheet.Range("E36").Formula = "=SUM(E5:E35)"
             Dim res10 As Single = worksheet.Range("E36").Value
@@ -677,7 +683,7 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("E36").Value = Math.Round(res10)
             worksheet.Range("E37").Formula = "=AVERAGE(E5:E35)"
             Dim res11 As Single = worksheet.Range("E37").Value
-            worksheet.Range("E37").Value = Math.Round(res11)
+            If TypeOf worksheet.Range("E37").Value Is Double Then worksheet.Range("E37").Value = Math.Round(res11)
             worksheet.Range("E38").Formula = "=MIN(E5:E35)"
             Dim res12 As Single = worksheet.Range("E38").Value
             worksheet.Range("E38").Value = Math.Round(res12)
@@ -687,7 +693,7 @@ Public Class frmMonthlyShamsiA
             worksheet.Range("F36").Value = Math.Round(res13)
             worksheet.Range("F37").Formula = "=AVERAGE(F5:F35)"
             Dim res14 As Single = worksheet.Range("F37").Value
-            worksheet.Range("F37").Value = Math.Round(res14)
+            If TypeOf worksheet.Range("F37").Value Is Double Then worksheet.Range("F37").Value = Math.Round(res14)
             worksheet.Range("F38").Formula = "=MAX(F5:F35)"
             Dim res15 As Single = worksheet.Range("F38").Value
             worksheet.Range("F38").Value = Math.Round(res15)
@@ -696,7 +702,7 @@ Public Class frmMonthlyShamsiA
 
             worksheet.Range("G37").Formula = "=AVERAGE(G5:G35)"
             Dim res17 As Single = worksheet.Range("G37").Value
-            worksheet.Range("G37").Value = Math.Round(res17)
+            If TypeOf worksheet.Range("G37").Value Is Double Then worksheet.Range("G37").Value = Math.Round(res17)
 
             worksheet.Range("G38").Interior.ColorIndex = 15
 
