@@ -54,7 +54,7 @@ Public Class frmPresCh
             ' Val turns empty or non-numeric text into 0, so row 0 is preselected; "3.7" rounds to
             ' 4. A value outside 0–8 makes Rows() throw, and the catch leaves the grid's default
             ' selection.
-            Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(CInt(Val(frmSynop.txtPressureChange.Text))).Cells(0)
+            Me.DataGridView1.CurrentCell = Me.DataGridView1.Rows(CInt(Val(frmSynopptr.txtPressureChange.Text))).Cells(0)
         Catch ex As Exception
         End Try
     End Sub
