@@ -140,7 +140,7 @@ Public Class frmPressuretemperatureReport
                 DatabaseLayer.tblDailyMonthlyReport(tblSensors_Main_Ref, stWmocode, mon, yr)
 
                 Try
-                    If tblSensors_Main_Ref.Rows.Count - 1 > 0 Then
+                    If tblSensors_Main_Ref.Rows.Count > 0 Then
                         ' Maximum is the last row index, so ProgressBar1.Value = i reaches it on
                         ' the final row.
                         ProgressBar1.Maximum = tblSensors_Main_Ref.Rows.Count - 1
@@ -395,10 +395,12 @@ Public Class frmPressuretemperatureReport
 
             Try
                 ' The window is shown for the preview and hidden again when PrintPreview returns.
-                ' This method does not close the workbook or quit the instance.
+                ' The workbook is then closed without saving and the instance quits.
                 objApp_Late.Visible = True
                 worksheet.PrintPreview(objApp_Late)
                 objApp_Late.Visible = False
+                objBook.Close(False)
+                objApp_Late.Quit()
 
             Catch ex As Exception
 
@@ -510,7 +512,7 @@ Public Class frmPressuretemperatureReport
                 DatabaseLayer.tblDailyMonthlyReport(tblSensors_Main_Ref, stWmocode, mon, yr)
 
                 Try
-                    If tblSensors_Main_Ref.Rows.Count - 1 <> 0 Then
+                    If tblSensors_Main_Ref.Rows.Count > 0 Then
                         ProgressBar1.Maximum = tblSensors_Main_Ref.Rows.Count - 1
                         ProgressBar1.Visible = True
                         For i As Integer = 0 To tblSensors_Main_Ref.Rows.Count - 1
@@ -736,10 +738,17 @@ Public Class frmPressuretemperatureReport
                 End If
 
                 ' Excel is shown only after every cell is written. If an exception reaches the
-                ' Catch first, this line is skipped and the instance stays hidden.
+                ' Catch first, this line is skipped and the Catch closes the workbook and quits
+                ' the instance.
                 objApp_Late.Visible = True
             Catch ex As Exception
                 MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information, GetMsgByCode_Lang("_0136", GetRegKey("Software\Lordabex\AWS\Config", "language")))
+                Try
+                    objBook.Close(False)
+                    objApp_Late.Quit()
+                Catch ex2 As Exception
+
+                End Try
 
             End Try
 
