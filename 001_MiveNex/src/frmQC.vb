@@ -2,6 +2,16 @@ Option Compare Text
 
 Public Class frmQc
 
+    Private grid2Chosen As Boolean
+
+    Private Sub DataGridView1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView1.Enter
+        grid2Chosen = False
+    End Sub
+
+    Private Sub DataGridView2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView2.Enter
+        grid2Chosen = True
+    End Sub
+
     ''' <summary>
     ''' KeyPreview is True, so the form sees Escape (Chr(27)) even while a grid has focus.
     ''' </summary>
@@ -96,8 +106,11 @@ Public Class frmQc
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             ' Any failure here is swallowed, and the dialog still closes.
-            frmSettingsb.txtMogheyat.Text = DataGridView1.CurrentRow.Cells("code").Value
-            frmSettingsb.txtMogheyat.Text = DataGridView2.CurrentRow.Cells("code").Value
+            If grid2Chosen Then
+                frmSettingsb.txtMogheyat.Text = CInt(DataGridView2.CurrentCell.Value)
+            Else
+                frmSettingsb.txtMogheyat.Text = DataGridView1.CurrentRow.Cells("code").Value
+            End If
         Catch ex As Exception
 
         End Try
