@@ -55,6 +55,7 @@ Public Class frmReportBySensorNameCHART
         Dim oWorkbooks As Microsoft.Office.Interop.Excel.Workbooks
         Dim oChart As Microsoft.Office.Interop.Excel._Chart
         Dim r As Integer
+        Dim r2 As Integer
         Dim FirstDateInDateTime As Date
         Dim LastDateInDateTime As Date
         oXL = New Microsoft.Office.Interop.Excel.Application
@@ -80,9 +81,13 @@ Public Class frmReportBySensorNameCHART
 
                 mduMain.DatabaseLayer.tblSamplings_BySensors(tblSensors_Main_Ref2, stWmocode, ComboBox1.SelectedItem.ToString, FirstDateInDateTime, LastDateInDateTime)
                 ' Data starts in row 2 under the header row, so the last row is count + 1; 10
-                ' samples fill rows 2 to 11 and r = 11. This count always comes from the first
-                ' sensor, even when only the second is charted.
+                ' samples fill rows 2 to 11 and r = 11. r counts the first sensor's rows and r2
+                ' the second sensor's rows.
                 r = tblSensors_Main_Ref2.Rows.Count + 1
+                If chbx2.Checked = True Then
+                    mduMain.DatabaseLayer.tblSamplings_BySensors(tblSensors_Main_Ref2, stWmocode, ComboBox2.SelectedItem.ToString, FirstDateInDateTime, LastDateInDateTime)
+                    r2 = tblSensors_Main_Ref2.Rows.Count + 1
+                End If
 
                 If chbx1.Checked = True Then
                     ' Series indexes follow the order series are added, so the second sensor is
@@ -95,16 +100,16 @@ Public Class frmReportBySensorNameCHART
                     oChart.SeriesCollection(1).Name = ComboBox1.SelectedItem
                     If chbx2.Checked = True Then
                         oChart.SeriesCollection.NewSeries()
-                        oChart.SeriesCollection(2).XValues = "=Sheet1!C2:C" & r
-                        oChart.SeriesCollection(2).Values = "=Sheet1!B2:B" & r
+                        oChart.SeriesCollection(2).XValues = "=Sheet1!C2:C" & r2
+                        oChart.SeriesCollection(2).Values = "=Sheet1!B2:B" & r2
                         oChart.SeriesCollection(2).Name = ComboBox2.SelectedItem
                     End If
 
                 Else
                     If chbx2.Checked = True Then
                         oChart.SeriesCollection.NewSeries()
-                        oChart.SeriesCollection(1).xValues = "=Sheet1!C2:C" & r
-                        oChart.SeriesCollection(1).Values = "=Sheet1!B2:B" & r
+                        oChart.SeriesCollection(1).xValues = "=Sheet1!C2:C" & r2
+                        oChart.SeriesCollection(1).Values = "=Sheet1!B2:B" & r2
                         oChart.SeriesCollection(1).Name = ComboBox2.SelectedItem
 
                     End If
@@ -153,18 +158,12 @@ Public Class frmReportBySensorNameCHART
 
                         Next
                         If chbx2.Checked = True Then
-                            ' Column C is overwritten here, so it ends up holding the second
-                            ' sensor's timestamps.
+                            ' Column C keeps the first sensor's timestamps; the second sensor's
+                            ' values are charted over them.
                             mduMain.DatabaseLayer.tblSamplings_BySensors(tblSensors_Main_Ref2, stWmocode, ComboBox2.SelectedItem.ToString, FirstDateInDateTime, LastDateInDateTime)
                             For i As Integer = 0 To tblSensors_Main_Ref2.Rows.Count - 1
                                 Try
                                     oSheet.Cells(i + 2, 2) = tblSensors_Main_Ref2.Rows(i)("Value")
-                                Catch ex As Exception
-
-                                End Try
-
-                                Try
-                                    oSheet.Cells(i + 2, 3) = Format(tblSensors_Main_Ref2.Rows(i)("SampleDateTime"), "yyyy/MM/dd-HH:mm:ss")
                                 Catch ex As Exception
 
                                 End Try
