@@ -126,6 +126,7 @@ Public Class frmReportMonthly
         worksheet = xlSheets.Item(1)
         If worksheet Is Nothing Then
             MsgBox("Can not create worksheet.", MsgBoxStyle.Exclamation)
+            xlappp.Quit()
             Exit Sub
         End If
         Try
@@ -395,7 +396,7 @@ Public Class frmReportMonthly
 
             If res > 99999 Or res < -99999 Then
                 worksheet.Range("D36").Value = "-"
-            Else
+            ElseIf worksheet.Range("D36").Value IsNot Nothing Then
                 worksheet.Range("D36").Value = Math.Round(res, 1)
             End If
             worksheet.Range("D37").Formula = "=AVERAGE(D5:D35)"
@@ -412,7 +413,7 @@ Public Class frmReportMonthly
 
             If res > 99999 Or res < -99999 Then
                 worksheet.Range("D38").Value = "-"
-            Else
+            ElseIf worksheet.Range("D38").Value IsNot Nothing Then
                 worksheet.Range("D38").Value = Math.Round(res, 1)
             End If
             'Humidity
@@ -634,10 +635,17 @@ Public Class frmReportMonthly
             xlappp.Visible = True
             ' PrintPreview is modal in Excel, so the next line runs only after the user closes the
             ' preview; Excel is then hidden again.
-            worksheet.PrintPreview(xlappp)
+            worksheet.PrintPreview()
 
             xlappp.Visible = False
 
+        Catch ex As Exception
+
+        End Try
+        Try
+            xlBook.Close(False)
+            xlappp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlappp)
         Catch ex As Exception
 
         End Try
@@ -1141,13 +1149,18 @@ Public Class frmReportMonthly
         Try
             ' A new worker thread is created on each click; the field keeps only the latest one.
             Printthread = New Threading.Thread(AddressOf prints)
+            Me.Enabled = False
             Printthread.Start()
 
-            ' Join holds the click handler until prints returns, that is, until the preview is
-            ' closed.
-            Printthread.Join()
+            ' The loop holds the click handler until prints returns, that is, until the preview is
+            ' closed, while the form keeps processing its messages.
+            Do While Not Printthread.Join(50)
+                System.Windows.Forms.Application.DoEvents()
+            Loop
         Catch ex As Exception
 
+        Finally
+            Me.Enabled = True
         End Try
     End Sub
 
