@@ -12,8 +12,8 @@ Public Class frmReportMonthlyshamsi
     Dim dt4 As DateTime
     Dim dt, dt2 As String
     ''' <summary>
-    ''' Shared by btnReport_Click and prints. Each run assigns its own new sheet here, so it always
-    ''' refers to the last sheet created.
+    ''' Used by btnReport_Click. Each run assigns its own new sheet here, so it always refers to the
+    ''' last sheet created there. prints keeps its sheet in a local of the same name.
     ''' </summary>
     Dim worksheet As Microsoft.Office.Interop.Excel._Worksheet
     Dim Printthread As Threading.Thread
@@ -75,14 +75,19 @@ Public Class frmReportMonthlyshamsi
         Dim _Workbooks As Microsoft.Office.Interop.Excel.Workbooks
         Dim _Worksheets As Microsoft.Office.Interop.Excel.Sheets
 
-        ' prints runs on Printthread and sets ProgressBar1 and reads cmbMonth and cmbYear
-        ' directly. With this check turned off, WinForms does not throw InvalidOperationException
-        ' for those cross-thread accesses. It is a shared static setting, so after the first print
-        ' it stays off for every form in the process.
-        System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+        Dim worksheet As Microsoft.Office.Interop.Excel._Worksheet
+        Dim monthIndex As Integer
+        Dim monthItem, yearItem As Object
 
-        ProgressBar1.Minimum = 0
-        ProgressBar1.Value = 0
+        ' prints runs on Printthread, so it reads cmbMonth and cmbYear and sets ProgressBar1
+        ' through Invoke on the UI thread.
+        Me.Invoke(New MethodInvoker(Sub()
+                                        monthIndex = cmbMonth.SelectedIndex
+                                        monthItem = cmbMonth.SelectedItem
+                                        yearItem = cmbYear.SelectedItem
+                                        ProgressBar1.Minimum = 0
+                                        ProgressBar1.Value = 0
+                                    End Sub))
         ' Start Excel and get Application object.
         Try
             Dim clsid As New Guid("00024500-0000-0000-C000-000000000046")
@@ -128,7 +133,7 @@ Public Class frmReportMonthlyshamsi
             worksheet.Range("B1", System.Reflection.Missing.Value).RowHeight = 80
             ' cmbMonth and cmbYear accept typed text, so SelectedItem can be Nothing. ToString
             ' then throws, and the outer Catch shows message _0135 instead of finishing the sheet.
-            worksheet.Range("B1", System.Reflection.Missing.Value).Value = GetMsgByCode_Lang("_0138", GetRegKey("Software\Lordabex\AWS\Config", "language")) & vbNewLine & GetMsgByCode_Lang("_0142", GetRegKey("Software\Lordabex\AWS\Config", "language")) & stProvince & vbNewLine & GetMsgByCode_Lang("_0139", GetRegKey("Software\Lordabex\AWS\Config", "language")) & stName & GetMsgByCode_Lang("_0140", GetRegKey("Software\Lordabex\AWS\Config", "language")) & cmbMonth.SelectedItem.ToString & GetMsgByCode_Lang("_0141", GetRegKey("Software\Lordabex\AWS\Config", "language")) & cmbYear.SelectedItem.ToString
+            worksheet.Range("B1", System.Reflection.Missing.Value).Value = GetMsgByCode_Lang("_0138", GetRegKey("Software\Lordabex\AWS\Config", "language")) & vbNewLine & GetMsgByCode_Lang("_0142", GetRegKey("Software\Lordabex\AWS\Config", "language")) & stProvince & vbNewLine & GetMsgByCode_Lang("_0139", GetRegKey("Software\Lordabex\AWS\Config", "language")) & stName & GetMsgByCode_Lang("_0140", GetRegKey("Software\Lordabex\AWS\Config", "language")) & monthItem.ToString & GetMsgByCode_Lang("_0141", GetRegKey("Software\Lordabex\AWS\Config", "language")) & yearItem.ToString
             worksheet.Range("B3", System.Reflection.Missing.Value).RowHeight = 40
             worksheet.Range("B3", System.Reflection.Missing.Value).ColumnWidth = 5
 
@@ -209,10 +214,10 @@ Public Class frmReportMonthlyshamsi
 
             ' The month number comes from the item position. cmbMonth lists the twelve months in
             ' calendar order, so index 0 becomes month 1 and index 11 becomes month 12.
-            Dim mont As Integer = cmbMonth.SelectedIndex + 1
-            ' SelectedItem is an Object holding a string such as "1392", and it is converted to
-            ' Integer implicitly.
-            Dim year As Integer = cmbYear.SelectedItem
+            Dim mont As Integer = monthIndex + 1
+            ' yearItem is cmbYear's SelectedItem, an Object holding a string such as "1392", and it
+            ' is converted to Integer implicitly.
+            Dim year As Integer = yearItem
             Try
                 Dim t As New DataTable
                 DatabaseLayer.tblDailyMonthlyReport_Shamsi(t, stWmocode, mont, year)
@@ -221,15 +226,15 @@ Public Class frmReportMonthlyshamsi
                 ' ArgumentOutOfRangeException. The inner Catch then skips the loop, and the sheet
                 ' keeps only dashes. Because Visible is set after Maximum, the bar stays hidden in
                 ' that case.
-                ProgressBar1.Maximum = t.Rows.Count - 1
-                ProgressBar1.Visible = True
+                Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Maximum = t.Rows.Count - 1))
+                Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Visible = True))
 
                 ' An exception in any row, except inside the inner Try for column J, ends the
                 ' whole loop, not just that row. Later days keep their dashes, and the summary
                 ' rows are still built from what was already written.
                 For i As Integer = 0 To t.Rows.Count - 1
 
-                    ProgressBar1.Value = i
+                    Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value = i))
 
                     ' A null value is skipped, so the cell keeps its "-".
                     If Not IsDBNull(t.Rows(i)("AirTemperatureMin")) Then
@@ -389,7 +394,8 @@ Public Class frmReportMonthlyshamsi
 
             worksheet.Range("D36", System.Reflection.Missing.Value).Interior.ColorIndex = 15
             q = worksheet.Range("D36", System.Reflection.Missing.Value).Value
-            If q > 99999 Or q < -99999 Then
+            If worksheet.Range("D36", System.Reflection.Missing.Value).Value Is Nothing Then
+            ElseIf q > 99999 Or q < -99999 Then
                 worksheet.Range("D36", System.Reflection.Missing.Value).Value = "-"
             Else
                 worksheet.Range("D36", System.Reflection.Missing.Value).Value = Math.Round(q, 1)
@@ -405,7 +411,8 @@ Public Class frmReportMonthlyshamsi
 
             worksheet.Range("D38", System.Reflection.Missing.Value).Interior.ColorIndex = 15
             q = worksheet.Range("D38", System.Reflection.Missing.Value).Value
-            If q > 99999 Or q < -99999 Then
+            If worksheet.Range("D38", System.Reflection.Missing.Value).Value Is Nothing Then
+            ElseIf q > 99999 Or q < -99999 Then
                 worksheet.Range("D38", System.Reflection.Missing.Value).Value = "-"
             Else
                 worksheet.Range("D38", System.Reflection.Missing.Value).Value = Math.Round(q, 1)
@@ -619,7 +626,10 @@ Public Class frmReportMonthlyshamsi
 
         Catch ex As Exception
         End Try
-        ProgressBar1.Visible = False
+        Try
+            Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Visible = False))
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>
@@ -1114,13 +1124,10 @@ Public Class frmReportMonthlyshamsi
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
-            ' prints runs on this thread, which is then joined below.
+            ' prints runs on this thread, so the form stays responsive while it builds the sheet.
             Printthread = New Threading.Thread(AddressOf prints)
 
             Printthread.Start()
-            ' Join keeps btnPrint_Click from returning until prints has finished, including all
-            ' the time the print preview is open.
-            Printthread.Join()
         Catch ex As Exception
         End Try
     End Sub
