@@ -45,6 +45,9 @@ Public Class frmReportSesors
                     mduMain.DatabaseLayer.Report_By_Sensor_with_Pivot(tblSensors_Main_Ref, stWmocode, stBeiginDate, stEndDate)
                 Catch ex As Exception
                     MsgBox("SP Error 4 DateTime" + ex.Message)
+                    workbook.Close(False)
+                    app.Quit()
+                    Exit Sub
                 End Try
 
                 Try
@@ -85,12 +88,14 @@ Public Class frmReportSesors
                     Next
 
                 Catch ex As Exception
-
+                    MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                 End Try
                 Try
                     app.Visible = True
                     worksheet.PrintPreview(app)
                     app.Visible = False
+                    workbook.Close(False)
+                    app.Quit()
                 Catch ex As Exception
 
                 End Try
@@ -162,6 +167,9 @@ Public Class frmReportSesors
                     mduMain.DatabaseLayer.Report_By_Sensor_with_Pivot(tblSensors_Main_Ref, stWmocode, stBeiginDate, stEndDate)
                 Catch ex As Exception
                     MsgBox("SP Error 4 DateTime" + ex.Message)
+                    workbook.Close(False)
+                    app.Quit()
+                    Exit Sub
                 End Try
 
                 Try
