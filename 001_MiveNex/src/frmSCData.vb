@@ -45,6 +45,7 @@ Public Class frmSCData
         Dim res As Long
         Dim S_DateTime, E_DateTime As DateTime
         Try
+            SCDataFullFileName = ""
             SCD.Path = txtSCDataPath.Text + "\"
             Dim SCYear As Long = Val(cmbYear.SelectedItem)
             Dim SCMonth As Long = Val(cmbMonth.SelectedItem)
@@ -65,7 +66,11 @@ Public Class frmSCData
             Else
 
             End If
-            MsgBox("SCData produced successfully")
+            If File.Exists(SCDataFullFileName) Then
+                MsgBox("SCData produced successfully")
+            Else
+                MsgBox("SCData can not produce")
+            End If
 
         Catch ex As Exception
             MsgBox("SCData can not produce")
@@ -82,6 +87,7 @@ Public Class frmSCData
             GenFileID = CA.GetConfigItem(RegPath, "WMOCode") & "03" & dt.ToString("yyyyMMddHHmm")
             WriteLogs("GenFileID:" + GenFileID + " SCDataFullFileName:" + SCDataFullFileName)
             Dim fname As String
+            If Not File.Exists(SCDataFullFileName) Then Throw New FileNotFoundException("SCData file not found", SCDataFullFileName)
 
             Try
                 If Not Directory.Exists(GetRegKey(RegPath, "SCDataPath")) Then Directory.CreateDirectory(GetRegKey(RegPath, "SCDataPath"))
@@ -110,8 +116,9 @@ Public Class frmSCData
 
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtSCDataPath.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            txtSCDataPath.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
 
