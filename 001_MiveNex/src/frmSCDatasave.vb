@@ -35,12 +35,12 @@ Public Class frmSCDatasave
             Loop
             Busy_Logfile = True
 
-            ' There is one log folder per day. LoggingPath must end in a separator.
-            strLog = Format(Now, "yyyyMMdd")
-            If (Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & strLog)) Then
-                System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & strLog)
-            End If
             Try
+                ' There is one log folder per day. LoggingPath must end in a separator.
+                strLog = Format(Now, "yyyyMMdd")
+                If (Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & strLog)) Then
+                    System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & strLog)
+                End If
                 Dim tw As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & strLog & "\" & "AWS_Report_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 tw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 tw.Close()
@@ -80,7 +80,7 @@ Public Class frmSCDatasave
 
 
                     If System.IO.File.Exists(SCDataFullFileName) Then
-                        fileName = Mid(SCDataFullFileName, SCDataFullFileName.Length - 11, 12)
+                        fileName = System.IO.Path.GetFileName(SCDataFullFileName)
                         ' SCDataPath is joined without a separator, so it must end in a backslash.
                         ' Errors here, such as an existing target file, are swallowed and the
                         ' database record is still written.
@@ -91,6 +91,9 @@ Public Class frmSCDatasave
 
                 End Try
 
+                If fileName = "" Then
+                    Throw New System.IO.FileNotFoundException(SCDataFullFileName)
+                End If
                 SCDataFullFileName = mdlConfig.GetRegKey(RegPath, "SCDataPath") & fileName
                 LastGFID = DatabaseLayer.InsertGeneratedFile(CA.GetConfigItem(RegPath, "WMOCode"), LastFileID, "SCData", SCDataFullFileName, InsertedDateTime, False)
                 WriteLogs("DatabaseLayer.InsertGeneratedFile():" & LastGFID)
