@@ -31,8 +31,6 @@ Public Class frmSMSConfig
 
         For i As Integer = 0 To My.Computer.Ports.SerialPortNames.Count - 1
             Dim Com As String = My.Computer.Ports.SerialPortNames.Item(i)
-            Dim s As String = Com.Replace("COM", "")
-            Dim a As Integer = CInt(s)
             cmbPort.Items.Add(Com)
         Next
         Try
@@ -52,8 +50,8 @@ Public Class frmSMSConfig
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
 
         Dim str As String = ""
+        Dim localReg As Microsoft.Win32.RegistryKey = Nothing
         Try
-            Dim localReg As Microsoft.Win32.RegistryKey
             localReg = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\Lordabex\AWS\Config\GSM")
             ' An unselected item is Nothing, which SetValue rejects, so the catch asks to fill
             ' all items. Values already written stay saved.
@@ -70,8 +68,12 @@ Public Class frmSMSConfig
             localReg.Close()
             MsgBox("Operation Done successfully")
 
-        Catch ex As Exception
+        Catch ex As ArgumentNullException
             MsgBox("Fill all Items ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If localReg IsNot Nothing Then localReg.Close()
         End Try
     End Sub
 
