@@ -12,9 +12,8 @@ Public Class frmScheduleCommunication
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' Removes the first entry equal to the selection, which differs from the selected row when
-        ' names repeat.
-        List.Items.Remove((List.SelectedItem))
+        ' Removes the selected row by its position, so the right copy goes when names repeat.
+        If List.SelectedIndex >= 0 Then List.Items.RemoveAt(List.SelectedIndex)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -27,12 +26,12 @@ Public Class frmScheduleCommunication
                 ' becomes channel priority.
                 mduMain.DatabaseLayer.DeleteFromtblSchedule()
                 For I As Int32 = 0 To List.Items.Count - 1
-                    mduMain.DatabaseLayer.usp_tblTypesOfCommunication_Insert(List.Items(I).ToString)
+                    If mduMain.DatabaseLayer.usp_tblTypesOfCommunication_Insert(List.Items(I).ToString) <> 0 Then Throw New DataException("usp_tblTypesOfCommunication_Insert")
                 Next
                 MsgBox("عملیات با موفقیت به پایان رسید")
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
    
@@ -43,7 +42,7 @@ Public Class frmScheduleCommunication
                 List.Items.Add(ArrayMediaName(I))
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 End Class
