@@ -11,21 +11,22 @@ Public Class frmSendAndReceiveLogs
         Try
             ' Only the first checked box is queried; with none checked nothing loads.
             If chbxMetaData.Checked = True Then
-                DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "LOGS", TODATE, FROMATE)
+                If DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "LOGS", TODATE, FROMATE) <> 0 Then Throw New DataException("usp_tblSendAndReceiveLogs_SelectAll_BYFiletype")
                 ' Clearing first forces a rebind; reassigning the same table object alone would
                 ' not refresh the grid.
                 DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             ElseIf chbxBufr.Checked = True Then
-                DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "BUFR", TODATE, FROMATE)
+                If DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "BUFR", TODATE, FROMATE) <> 0 Then Throw New DataException("usp_tblSendAndReceiveLogs_SelectAll_BYFiletype")
                 DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             ElseIf chbxSCData.Checked = True Then
-                DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "SCData", TODATE, FROMATE)
+                If DatabaseLayer.usp_tblSendAndReceiveLogs_SelectAll_BYFiletype(tblSendAndRecive, stWmocode, "SCData", TODATE, FROMATE) <> 0 Then Throw New DataException("usp_tblSendAndReceiveLogs_SelectAll_BYFiletype")
                 DataGridView1.DataSource = Nothing
                 DataGridView1.DataSource = tblSendAndRecive
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         End Try
 
