@@ -60,7 +60,7 @@ Public Class frmSentSynMet
             ' The automatic branch skips every type and observer filter; only the time range is
             ' sent.
             If chbxAuto.Checked = True Then
-                mduMain.DatabaseLayer.usp_AllReports_Automatic(tblAuto, "-", "all", datefrom, dateto)
+                If mduMain.DatabaseLayer.usp_AllReports_Automatic(tblAuto, "-", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_AllReports_Automatic")
                 ' Clearing DataSource first forces the grid to rebind and rebuild its columns.
                 ' Reassigning the same DataTable instance would not refresh it.
                 DataGridView1.DataSource = Nothing
@@ -77,12 +77,12 @@ Public Class frmSentSynMet
                     ' When checked, the string "all" replaces the user name and the disabled
                     ' combo's selection is ignored.
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METAR", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -91,13 +91,13 @@ Public Class frmSentSynMet
 
                 If chbxSynop.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
 
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SYNOP", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -106,12 +106,12 @@ Public Class frmSentSynMet
 
                 If chbxClimat.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "CLIMAT", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -120,12 +120,12 @@ Public Class frmSentSynMet
 
                 If chbxMinMax.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "MINMAX", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -134,12 +134,12 @@ Public Class frmSentSynMet
 
                 If chbxMetarHalf.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "METARHALFHOUR", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -149,12 +149,12 @@ Public Class frmSentSynMet
 
                 If chbxBouy.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "BOUY", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -163,12 +163,12 @@ Public Class frmSentSynMet
 
                 If chbxSpeci.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_tblReports_SelectByUser(tblSensors_Main_Ref, "SPECI", Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_tblReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -180,12 +180,12 @@ Public Class frmSentSynMet
                 ' them.
                 If chbxAllReport.Checked = True Then
                     If chbxAll.Checked = True Then
-                        mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, "all", datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, "all", datefrom, dateto) <> 0 Then Throw New DataException("usp_AllReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
                     Else
-                        mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, Me.ComboBox1.SelectedItem, datefrom, dateto)
+                        If mduMain.DatabaseLayer.usp_AllReports_SelectByUser(tblSensors_Main_Ref, Me.ComboBox1.SelectedItem, datefrom, dateto) <> 0 Then Throw New DataException("usp_AllReports_SelectByUser")
                         DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tblSensors_Main_Ref
                         DataGridView1.Columns(0).HeaderText = "Content"
@@ -194,7 +194,8 @@ Public Class frmSentSynMet
                 End If
             End If
         Catch ex As Exception
-
+            DataGridView1.DataSource = Nothing
+            MessageBox.Show(ex.Message)
         End Try
         ' This is a separate Try so the date formatting still runs after a failed query. If the
         ' grid has fewer than two columns, the exception is swallowed.
