@@ -55,7 +55,7 @@ Public Class frmSentSynMetViaSimpleEditor
                 ' When every observer is wanted, the literal "all" is passed in place of a
                 ' username.
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METAR", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METAR", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     ' Clearing the source first makes the grid rebind even though the same table
                     ' object is assigned again, so its columns are rebuilt from the new result.
                     ' The same pattern repeats in every branch below.
@@ -65,7 +65,7 @@ Public Class frmSentSynMetViaSimpleEditor
                     ' same index into the text box.
                     DataGridView1.Columns(0).HeaderText = "Content"
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METAR", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METAR", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -76,13 +76,13 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
             If chbxSynop.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SYNOP", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -93,13 +93,13 @@ Public Class frmSentSynMetViaSimpleEditor
 
             If chbxClimat.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "CLIMAT", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -109,13 +109,13 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
             If chbxMinMax.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "MINMAX", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -125,13 +125,13 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
             If chbxMetarHalf.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "METARHALFHOUR", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -141,13 +141,13 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
             If chbxBouy.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "BOUY", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -157,13 +157,13 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
             If chbxSpeci.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", "all", date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_tblMiscellaneous_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "SPECI", CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_tblMiscellaneous_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -177,13 +177,13 @@ Public Class frmSentSynMetViaSimpleEditor
             ' type query still runs first and is then replaced.
             If chbxAllReport.Checked = True Then
                 If chbxAll.Checked = True Then
-                    mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "all", date1, date2)
+                    If mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, "all", date1, date2) <> 0 Then Throw New DataException("usp_AllReports_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
 
                 Else
-                    mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, CType(ComboBox1.SelectedItem, String), date1, date2)
+                    If mduMain.DatabaseLayer.usp_AllReports_SelectByUser_Miscellaneous(tblSensors_Main_Ref, CType(ComboBox1.SelectedItem, String), date1, date2) <> 0 Then Throw New DataException("usp_AllReports_SelectByUser_Miscellaneous")
                     DataGridView1.DataSource = Nothing
                     DataGridView1.DataSource = tblSensors_Main_Ref
                     DataGridView1.Columns(0).HeaderText = "Content"
@@ -193,9 +193,10 @@ Public Class frmSentSynMetViaSimpleEditor
             End If
 
         Catch ex As Exception
-
+            DataGridView1.DataSource = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
-        ' This is a separate Try so the column format is applied even when a query above failed.
+        ' This is a separate Try so a missing column after a failed query is contained here.
         ' With fewer than two columns it throws and the grid is left unformatted.
         Try
 
