@@ -120,7 +120,7 @@ Partial Public Class frmSettingServices
                     lngMainTaskInterval = 5000
                 Case "Every 10 Seconds"
                     lngMainTaskInterval = 10000
-                Case "Every 15 Seconds"
+                Case "Every 20 Seconds"
                     lngMainTaskInterval = 20000
                 Case "Every 30 Seconds"
                     lngMainTaskInterval = 30000
@@ -276,8 +276,8 @@ Partial Public Class frmSettingServices
         Dim strInstallLocation As String = ""
         Try
             ' CreateSubKey opens the GSM key if it exists and creates it otherwise. Writing under
-            ' LocalMachine needs write access to that hive; a failure here is silent, and no
-            ' success message is shown.
+            ' LocalMachine needs write access to that hive; a failure here shows an error message
+            ' instead of the success message.
             rk = Registry.LocalMachine.CreateSubKey("Software\Lordabex\AWS\Config\GSM")
             rk.SetValue("Baudrate", cboRate.SelectedItem)
             rk.SetValue("DataBits", cboDataBits.SelectedItem)
@@ -297,7 +297,8 @@ Partial Public Class frmSettingServices
             ' the earlier blocks.
             MsgBox("Operation Done successfully")
         Catch ex As Exception
-
+            If rk IsNot Nothing Then rk.Close()
+            MsgBox("SaveSetting:" & ex.Message)
         End Try
         Try
             SetRegKey("Software\Lordabex\AWS\Config", "PhoneNum", txtfirstphonenum.Text)
@@ -305,13 +306,6 @@ Partial Public Class frmSettingServices
         Catch ex As Exception
 
         End Try
-        ' serverIP and the station's communication route are written after this restart, so the
-        ' restarted service may still see the previous serverIP.
-        If chbxRestartService.Checked = True Then
-            StopStartServise()
-
-        End If
-
         Try
             Dim COMMPriority As String = ""
             COMMPriority = "TCP/IP|DialUp|SMS"
@@ -371,6 +365,12 @@ Partial Public Class frmSettingServices
         Catch ex As Exception
             MsgBox("error in save comunication " & ex.Message)
         End Try
+        ' The service restarts only after serverIP and the station's communication route are
+        ' written.
+        If chbxRestartService.Checked = True Then
+            StopStartServise()
+
+        End If
         ' The dialog always closes, even after errors in any of the blocks above.
         Me.Close()
 
