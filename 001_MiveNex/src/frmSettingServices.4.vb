@@ -30,7 +30,8 @@ Partial Public Class frmSettingServices
         Catch ex As Exception
         End Try
         ' The stored string is converted to Boolean, so it must read as True, False or a number.
-        ' This check sits outside any Try. Nothing below re-enables these controls.
+        ' This check sits in its own Try. Nothing below re-enables these controls.
+        Try
         If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") Then
             GroupBox2.Enabled = False
             cmbmMainnLoggingEnabled.Enabled = False
@@ -41,6 +42,8 @@ Partial Public Class frmSettingServices
             cmbOnlineSamplingInterval.Enabled = False
             NumericUpDowntxtCreateReport.Enabled = False
         End If
+        Catch ex As Exception
+        End Try
         Try
             txtMahsool.Text = GetRegKey("Software\Lordabex\AWS\Config", "NEWPRODUCTSPATH")
         Catch ex As Exception
@@ -337,7 +340,7 @@ Partial Public Class frmSettingServices
             End If
             If Me.cmbAlarmIntervals.SelectedItem = "" Then Me.cmbAlarmIntervals.SelectedIndex = 0
         Catch ex As Exception
-            Me.cmbAlarmIntervals.SelectedItem = "Every 10 Minute"
+            Me.cmbAlarmIntervals.SelectedItem = "Every 10 Minutes"
         End Try
 
         'sensor notification interva
@@ -352,7 +355,7 @@ Partial Public Class frmSettingServices
             End If
             If Me.cmbSensorAlarmsIntervals.SelectedItem = "" Then Me.cmbSensorAlarmsIntervals.SelectedIndex = 0
         Catch ex As Exception
-            Me.cmbSensorAlarmsIntervals.SelectedItem = "Every 10 Minute"
+            Me.cmbSensorAlarmsIntervals.SelectedItem = "Every 10 Minutes"
         End Try
 
         Dim i As Integer
