@@ -19,8 +19,8 @@ Partial Public Class frmSettingServices
     End Sub
     ''' <summary>
     ''' The interval is read from cmbxSenderInterval, not from the control this handler is attached
-    ''' to. Index 3 maps to 3000 rather than continuing the rising pattern. An index outside 0 to 7,
-    ''' including -1 when nothing is selected, leaves cmbOnline at its previous value.
+    ''' to. An index outside 0 to 7, including -1 when nothing is selected, leaves cmbOnline at its
+    ''' previous value.
     ''' </summary>
     Private Sub cmbOnlineSamplingInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOnlineSamplingInterval.SelectedIndexChanged
         If cmbxSenderInterval.SelectedIndex = 0 Then
@@ -30,7 +30,7 @@ Partial Public Class frmSettingServices
         ElseIf cmbxSenderInterval.SelectedIndex = 2 Then
             cmbOnline = 20000
         ElseIf cmbxSenderInterval.SelectedIndex = 3 Then
-            cmbOnline = 3000
+            cmbOnline = 30000
         ElseIf cmbxSenderInterval.SelectedIndex = 4 Then
             cmbOnline = 60000
         ElseIf cmbxSenderInterval.SelectedIndex = 5 Then
@@ -69,7 +69,8 @@ Partial Public Class frmSettingServices
             End If
             ' If FindService returned Nothing, reading Status here throws. The empty Catch then
             ' moves on to the next service, so a missing service is skipped silently.
-            While serviceMain.Status = ServiceControllerStatus.Running
+            While serviceMain.Status = ServiceControllerStatus.Running OrElse serviceMain.Status = ServiceControllerStatus.StopPending
+                serviceMain.WaitForStatus(ServiceControllerStatus.Stopped)
             End While
         Catch ex As Exception
         End Try
@@ -83,7 +84,8 @@ Partial Public Class frmSettingServices
                     serviceSender.Refresh()
                 End If
             End If
-            While serviceSender.Status = ServiceControllerStatus.Running
+            While serviceSender.Status = ServiceControllerStatus.Running OrElse serviceSender.Status = ServiceControllerStatus.StopPending
+                serviceSender.WaitForStatus(ServiceControllerStatus.Stopped)
             End While
         Catch ex As Exception
         End Try
@@ -99,7 +101,8 @@ Partial Public Class frmSettingServices
                     serviceStandardReport.Refresh()
                 End If
             End If
-            While serviceStandardReport.Status = ServiceControllerStatus.Running
+            While serviceStandardReport.Status = ServiceControllerStatus.Running OrElse serviceStandardReport.Status = ServiceControllerStatus.StopPending
+                serviceStandardReport.WaitForStatus(ServiceControllerStatus.Stopped)
             End While
         Catch ex As Exception
         End Try
@@ -114,7 +117,8 @@ Partial Public Class frmSettingServices
                     serviceparameterdaily.Refresh()
                 End If
             End If
-            While serviceparameterdaily.Status = ServiceControllerStatus.Running
+            While serviceparameterdaily.Status = ServiceControllerStatus.Running OrElse serviceparameterdaily.Status = ServiceControllerStatus.StopPending
+                serviceparameterdaily.WaitForStatus(ServiceControllerStatus.Stopped)
             End While
         Catch ex As Exception
         End Try
@@ -129,14 +133,14 @@ Partial Public Class frmSettingServices
                     reportSenderService.Refresh()
                 End If
             End If
-            While reportSenderService.Status = ServiceControllerStatus.Running
+            While reportSenderService.Status = ServiceControllerStatus.Running OrElse reportSenderService.Status = ServiceControllerStatus.StopPending
+                reportSenderService.WaitForStatus(ServiceControllerStatus.Stopped)
             End While
         Catch ex As Exception
         End Try
 
         ' This pause sits between the stop phase and the start phase. Each start below runs only
-        ' for a service whose status reads Stopped, so a service still stopping at that point is
-        ' not started.
+        ' for a service whose status reads Stopped.
         delay(2000)
         Try
             Dim serviceMain As ServiceController
