@@ -275,32 +275,29 @@ Public Class frmSimpleEditor
                 ' comparisons below then convert each literal to a time. The hour comes from
                 ' DateAndTime.Now, which is the local clock.
                 myTime = Format(myTime, "HH:mm")
-                ' The current time is mapped to a 3-hourly slot. Times equal to a bound, such as
-                ' 00:00, 01:31, 01:32 or 23:59, match no branch, and the selected hour is left as
-                ' it was.
-                If myTime > "00:01" And myTime < "1:31" Then
+                ' The current time is mapped to a 3-hourly slot. Every minute of the day matches
+                ' exactly one branch.
+                If myTime >= "00:00" And myTime < "1:32" Then
                     cmbUTC.Text = "00"
-                ElseIf myTime > "01:32" And myTime < "4:31" Then
+                ElseIf myTime >= "01:32" And myTime < "4:32" Then
                     cmbUTC.Text = "03"
-                ElseIf myTime > "04:32" And myTime < "7:31" Then
+                ElseIf myTime >= "04:32" And myTime < "7:32" Then
                     cmbUTC.Text = "06"
-                ElseIf myTime > "07:32" And myTime < "10:31" Then
+                ElseIf myTime >= "07:32" And myTime < "10:32" Then
                     cmbUTC.Text = "09"
-                ElseIf myTime > "10:32" And myTime < "13:31" Then
+                ElseIf myTime >= "10:32" And myTime < "13:32" Then
                     cmbUTC.Text = "12"
-                ElseIf myTime > "13:32" And myTime < "16:31" Then
+                ElseIf myTime >= "13:32" And myTime < "16:32" Then
                     cmbUTC.Text = "15"
-                ElseIf myTime > "16:32" And myTime < "19:31" Then
+                ElseIf myTime >= "16:32" And myTime < "19:32" Then
                     cmbUTC.Text = "18"
-                ElseIf myTime > "19:32" And myTime < "21:31" Then
-                    ' This slot spans 19:32–21:31. From 21:32 on, the time maps to "00".
+                ElseIf myTime >= "19:32" And myTime < "21:32" Then
+                    ' This slot spans 19:32–21:31. From 21:32 on, the time maps to the coming "00".
                     cmbUTC.Text = "21"
-                ElseIf myTime > "21:32" And myTime < "23:59" Then
+                ElseIf myTime >= "21:32" And myTime <= "23:59" Then
                     cmbUTC.Text = "00"
                 End If
 
-                ' If no slot was set above and the hour is not 3-hourly, neither branch matches
-                ' and txtReport keeps its previous text.
                 If cmbUTC.SelectedItem = "00" Or cmbUTC.SelectedItem = "06" Or cmbUTC.SelectedItem = "12" Or cmbUTC.SelectedItem = "18" Then
                     txtReport.Text = "ZCZC" & vbCrLf & "SM" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSM1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSM2") & " " & ICAO & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "00" & vbCrLf & "AAXX " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "1" & vbCrLf & Trim(txtStationWmocode.Text) & "=" & vbCrLf & "NNNN"
                 ElseIf cmbUTC.SelectedItem = "03" Or cmbUTC.SelectedItem = "09" Or cmbUTC.SelectedItem = "15" Or cmbUTC.SelectedItem = "21" Then
@@ -328,14 +325,13 @@ Public Class frmSimpleEditor
 
             If cmbUTC.SelectedItem = "00" Then
 
-                ' At hour 00, the METAR time group uses yesterday's day and hour 23 with the
-                ' current minutes. This branch reads the SA1/SA2 keys.
-                txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "00" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.AddDays(-1).Day, "00") & "23" & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
+                ' At hour 00, the METAR time group uses the current day, hour and minutes. This
+                ' branch reads the SA1/SA2 keys.
+                txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "00" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & Format(DateAndTime.Now.Hour, "00") & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
             Else
-                ' Otherwise the selected hour minus one is used. With "15" selected on day 9 at
-                ' minute 40, the group is "091440Z". This branch reads the SI1/SI2 keys, not
-                ' SA1/SA2.
-                txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSI1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSI2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "00" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & Format(cmbUTC.SelectedItem.ToString - 1, "00") & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
+                ' Otherwise the current hour is used. At 14:40 on day 9, the group is "091440Z".
+                ' This branch also reads the SA1/SA2 keys.
+                txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "00" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & Format(DateAndTime.Now.Hour, "00") & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
             End If
 
         End If
@@ -353,9 +349,9 @@ Public Class frmSimpleEditor
 
             cmbUTC.SelectedItem = Format((CInt(MDL_Main.MyMath.round(DateAndTime.Now.TimeOfDay.Hours + (DateAndTime.Now.Minute / 60), 0, CType(2, MidpointRounding))) Mod 24), "00")
 
-            ' Both the half-hourly header and the METAR group use the selected hour. The header
-            ' ends in "30", while the METAR group carries the current minutes.
-            txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "30" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
+            ' The half-hourly header uses the selected hour and the METAR group the current hour.
+            ' The header ends in "30", while the METAR group carries the current minutes.
+            txtReport.Text = "ZCZC" & vbCrLf & "SA" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSA2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & "30" & vbCrLf & "METAR " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & Format(DateAndTime.Now.Hour, "00") & Format(DateAndTime.Now.Minute, "00") & "Z" & "=" & vbCrLf & "NNNN"
 
         End If
     End Sub
@@ -373,7 +369,7 @@ Public Class frmSimpleEditor
             cmbUTC.SelectedItem = Format((CInt(MDL_Main.MyMath.round(DateAndTime.Now.TimeOfDay.Hours + (DateAndTime.Now.Minute / 60), 0, CType(2, MidpointRounding))) Mod 24), "00")
 
             ' SPECI puts the current minutes in both the header and the report group, not "00".
-            txtReport.Text = "ZCZC" & vbCrLf & "SP" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSP1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSP2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & Format(DateAndTime.Now.Minute, "00") & vbCrLf & "SPECI " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & cmbUTC.SelectedItem.ToString & Format(DateAndTime.Now.Minute, "00") & "Z " & "=" & vbCrLf & "NNNN"
+            txtReport.Text = "ZCZC" & vbCrLf & "SP" & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSP1") & GetRegKey("Software\Lordabex\AWS\Config", "CountryMessageSP2") & " " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(DateAndTime.Now.Day, "00") & Format(DateAndTime.Now.Hour, "00") & Format(DateAndTime.Now.Minute, "00") & vbCrLf & "SPECI " & Trim(txtStationIcaoCode.Text) & " " & Format(DateAndTime.Now.Day, "00") & Format(DateAndTime.Now.Hour, "00") & Format(DateAndTime.Now.Minute, "00") & "Z " & "=" & vbCrLf & "NNNN"
 
         End If
     End Sub
@@ -432,27 +428,26 @@ Public Class frmSimpleEditor
             rbMinMax.Checked = False
 
 
-            ' This uses the same slot mapping as the synoptic fallback, and the same boundary
-            ' times fall through unchanged.
+            ' This uses the same slot mapping as the synoptic fallback.
             Dim myTime As Date = DateAndTime.Now
             myTime = Format(myTime, "HH:mm")
-            If myTime > "00:01" And myTime < "1:31" Then
+            If myTime >= "00:00" And myTime < "1:32" Then
                 cmbUTC.Text = "00"
-            ElseIf myTime > "01:32" And myTime < "4:31" Then
+            ElseIf myTime >= "01:32" And myTime < "4:32" Then
                 cmbUTC.Text = "03"
-            ElseIf myTime > "04:32" And myTime < "7:31" Then
+            ElseIf myTime >= "04:32" And myTime < "7:32" Then
                 cmbUTC.Text = "06"
-            ElseIf myTime > "07:32" And myTime < "10:31" Then
+            ElseIf myTime >= "07:32" And myTime < "10:32" Then
                 cmbUTC.Text = "09"
-            ElseIf myTime > "10:32" And myTime < "13:31" Then
+            ElseIf myTime >= "10:32" And myTime < "13:32" Then
                 cmbUTC.Text = "12"
-            ElseIf myTime > "13:32" And myTime < "16:31" Then
+            ElseIf myTime >= "13:32" And myTime < "16:32" Then
                 cmbUTC.Text = "15"
-            ElseIf myTime > "16:32" And myTime < "19:31" Then
+            ElseIf myTime >= "16:32" And myTime < "19:32" Then
                 cmbUTC.Text = "18"
-            ElseIf myTime > "19:32" And myTime < "21:31" Then
+            ElseIf myTime >= "19:32" And myTime < "21:32" Then
                 cmbUTC.Text = "21"
-            ElseIf myTime > "21:32" And myTime < "23:59" Then
+            ElseIf myTime >= "21:32" And myTime <= "23:59" Then
                 cmbUTC.Text = "00"
             End If
 
@@ -477,8 +472,8 @@ Public Class frmSimpleEditor
         Dim strLW As String
         strLW = "abcdefghijklmnopqrstuvwxyz"
         ' Letters pass in either case and are shown upper-case because of CharacterCasing.Upper.
-        ' ChrW(Keys.Delete) is ChrW(46), which is ".", so a period is also accepted.
-        If InStr(strLW, LCase(e.KeyChar)) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Delete) Then
+        ' ChrW(127) is the DEL character, so a period is not accepted.
+        If InStr(strLW, LCase(e.KeyChar)) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Back) Or e.KeyChar = Microsoft.VisualBasic.ChrW(127) Then
         Else
             e.KeyChar = ""
         End If

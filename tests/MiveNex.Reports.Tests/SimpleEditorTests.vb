@@ -30,6 +30,24 @@ Public Class SimpleEditorTests
     End Sub
 
     <Fact>
+    Public Sub MetarAndSpeciCarryTheClockTime()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Modal(Sub() Station.Invoke(main, "mnusubSendViaSimpleEditor_Click", Nothing, EventArgs.Empty), "frmSimpleEditorptr",
+                Sub(f)
+                    ' Before the half hour the METAR group, from it the SPECI group, took the rounded hour.
+                    For Each rb As String In {"rbMet", "rbSpeci"}
+                        CType(Station.Part(f, rb), RadioButton).Checked = False
+                        Dim before As String = Format(Now, "ddHHmm")
+                        CType(Station.Part(f, rb), RadioButton).Checked = True
+                        Dim text As String = CType(Station.Part(f, "txtReport"), TextBox).Text
+                        Dim group As String = text.Split(New String() {vbCrLf}, StringSplitOptions.None)(2).Split(" "c)(2)
+                        Assert.True(group.StartsWith(before) OrElse group.StartsWith(Format(Now, "ddHHmm")), rb & ": " & text)
+                    Next
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EmptyStationCodeGetsItsMessage()
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.Modal(Sub() Station.Invoke(main, "mnusubSendViaSimpleEditor_Click", Nothing, EventArgs.Empty), "frmSimpleEditorptr",
