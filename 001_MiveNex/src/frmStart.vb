@@ -155,7 +155,7 @@ Public Class frmStart
                         End If
                     End If
                 Catch ex As Exception
-
+                    WriteLog("aws main servise stop err " & ex.Message)
                 End Try
                 WriteLog("step112")
                 Try
