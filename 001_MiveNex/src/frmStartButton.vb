@@ -65,8 +65,10 @@ Public Class frmStartButton
                 Me.Hide()
                 If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") Then
                     frmMainSonati.ShowDialog()
+                    Me.Close()
                 ElseIf GetRegKey("Software\Lordabex\AWS\Config", "rbKhokar") Then
                     frmMain.ShowDialog()
+                    Me.Close()
                 End If
 
             Else
