@@ -34,24 +34,24 @@ Partial Public Class frmSynop
         myTime = Format(myTime, "HH:mm")
 
         ' The clock is mapped to the nearest 3-hourly report hour. For example, 14:10 gives "15".
-        ' After 21:32 the report is the coming "00".
-        If myTime > "00:01" And myTime < "1:31" Then
+        ' From 21:32 the report is the coming "00".
+        If myTime >= "00:00" And myTime < "1:32" Then
             comboTime.Text = "00"
-        ElseIf myTime > "01:32" And myTime < "4:31" Then
+        ElseIf myTime >= "01:32" And myTime < "4:32" Then
             comboTime.Text = "03"
-        ElseIf myTime > "04:32" And myTime < "7:31" Then
+        ElseIf myTime >= "04:32" And myTime < "7:32" Then
             comboTime.Text = "06"
-        ElseIf myTime > "07:32" And myTime < "10:31" Then
+        ElseIf myTime >= "07:32" And myTime < "10:32" Then
             comboTime.Text = "09"
-        ElseIf myTime > "10:32" And myTime < "13:31" Then
+        ElseIf myTime >= "10:32" And myTime < "13:32" Then
             comboTime.Text = "12"
-        ElseIf myTime > "13:32" And myTime < "16:31" Then
+        ElseIf myTime >= "13:32" And myTime < "16:32" Then
             comboTime.Text = "15"
-        ElseIf myTime > "16:32" And myTime < "19:31" Then
+        ElseIf myTime >= "16:32" And myTime < "19:32" Then
             comboTime.Text = "18"
-        ElseIf myTime > "19:32" And myTime < "21:31" Then
+        ElseIf myTime >= "19:32" And myTime < "21:32" Then
             comboTime.Text = "21"
-        ElseIf myTime > "21:32" And myTime < "23:59" Then
+        ElseIf myTime >= "21:32" And myTime <= "23:59" Then
             comboTime.Text = "00"
 
         End If
