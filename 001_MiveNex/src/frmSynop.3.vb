@@ -72,13 +72,14 @@ Partial Public Class frmSynop
                         MsgBox(GetMsgByCode_Lang("_0097", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                         txtHorizontalVisibility.SelectAll()
                         txtHorizontalVisibility.Focus()
-                        Return True
+                        Return False
                     End If
                 Case 50, 51
                     If (Val(h_visis.ToString.Trim) < 4000) Or (Val(h_visis.ToString.Trim) >= 10000) Then
                         MsgBox(GetMsgByCode_Lang("_0098", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                         txtHorizontalVisibility.SelectAll()
                         txtHorizontalVisibility.Focus()
+                        Return False
                     End If
                 Case 52, 53
                     ' The accepted range is above 1000 up to and including 4000 metres.
@@ -86,6 +87,7 @@ Partial Public Class frmSynop
                         MsgBox(GetMsgByCode_Lang("_0099", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                         txtHorizontalVisibility.SelectAll()
                         txtHorizontalVisibility.Focus()
+                        Return False
                     End If
                 Case 57, 86
                     If Val(h_visis.ToString.Trim) > 4000 Then

@@ -42,6 +42,17 @@ Public Class SynopEntryTests
     End Sub
 
     <Fact>
+    Public Sub DrizzleWithAVisibilityOutsideItsRangeMakesNoSynop()
+        OnSynop(Sub(f, catcher)
+                    Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                    "txtHorizontalVisibility", "200", "txtPresentWeather", "50", "txtSynop", "")
+                    Station.Click(f, "btnSynop")
+                    Assert.Contains(Station.Msg("_0098"), catcher.Texts)
+                    Assert.Equal("", CType(Station.Part(f, "txtSynop"), TextBox).Text)
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheClockPicksTheNearestSynopticHour()
         OnSynop(Sub(f, catcher)
                     CType(Station.Part(f, "Timer1"), Timer).Stop()
