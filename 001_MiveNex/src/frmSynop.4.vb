@@ -97,8 +97,8 @@ Partial Public Class frmSynop
             comboPrecipitation_6.SelectedIndex = 3
         End If
         ' Rainfall totals are filled only when the rbSonati flag is set; otherwise the boxes keep
-        ' whatever they held. The outer Try swallows any failure, so a bad read can leave some
-        ' boxes updated and others stale.
+        ' whatever they held. The outer Try logs any failure and clears the 24-hour box, but a bad
+        ' read can still leave some boxes updated and others stale.
         If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") = True Then
             Try
                 ' StationTime is reread on every selection. Any value other than the two matched
@@ -131,12 +131,14 @@ Partial Public Class frmSynop
                         lbl6mm.Text = "مجموع بارندگی 18 ساعته 06-12 " & vbNewLine & "(میلیمتر)"
 
 
-                        ' Load errors are ignored here. A failed load surfaces only when the sum
-                        ' below reads row 0, and that sum's failure leaves txtPrecipitation_6
-                        ' unchanged.
+                        ' Load errors are logged and the table is cleared. A failed load then
+                        ' surfaces when the sum below reads row 0, and that sum's failure clears
+                        ' txtPrecipitation_6.
                         Try
-                            DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year)
+                            If DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year) <> 0 Then tblRain = New DataTable
                         Catch ex As Exception
+                            WriteLog("tblRain sonati" & ex.Message)
+                            tblRain = New DataTable
 
                         End Try
 
@@ -152,6 +154,9 @@ Partial Public Class frmSynop
                             ' total.
                             txtPrecipitation_6.Text = Math.Round(CDbl(tblRain.Rows(0)("Rain03")), 2) + Math.Round(CDbl(tblRain.Rows(0)("Rain36")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain1215")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain1518")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain1821")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain210")), 2)
                         Catch ex As Exception
+                            WriteLog("txtPrecipitation_6 sonati" & ex.Message)
+                            txtPrecipitation_6.Text = ""
+                            txtPrecipitation_24.Text = ""
 
                         End Try
 
@@ -163,7 +168,7 @@ Partial Public Class frmSynop
                             WriteLog("txtPrecipitation_24 sonati" & ex.Message)
                             ' If yesterday's morning slots can't be read, the 24-hour box shows
                             ' the 18-hour figure instead. An empty txtPrecipitation_6 makes CDbl
-                            ' throw here, and the outer Try swallows that.
+                            ' throw here, and the outer Try logs that.
                             txtPrecipitation_24.Text = CDbl(txtPrecipitation_6.Text)
                         End Try
 
@@ -201,9 +206,10 @@ Partial Public Class frmSynop
 
 
                         Try
-                            DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year)
+                            If DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year) <> 0 Then tblRain = New DataTable
                         Catch ex As Exception
-
+                            WriteLog("tblRain sonati" & ex.Message)
+                            tblRain = New DataTable
                         End Try
 
                         Try
@@ -216,7 +222,9 @@ Partial Public Class frmSynop
                             ' schedule's label.
                             txtPrecipitation_6.Text = Math.Round(CDbl(tblRain.Rows(0)("Rain03")), 2) + Math.Round(CDbl(tblRain.Rows(0)("Rain36")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain1821")), 2) + Math.Round(CDbl(tblYesterday.Rows(0)("Rain210")), 2)
                         Catch ex As Exception
-
+                            WriteLog("txtPrecipitation_6 sonati" & ex.Message)
+                            txtPrecipitation_6.Text = ""
+                            txtPrecipitation_24.Text = ""
                         End Try
 
                         Try
@@ -242,9 +250,11 @@ Partial Public Class frmSynop
                     ' comboPrecipitation_6. The 3-hour box shows the single slot chosen by
                     ' comboPrecipitation_3. Both indices were set above.
                     Try
-                        DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year)
+                        If DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year) <> 0 Then tblRain = New DataTable
 
                     Catch ex As Exception
+                        WriteLog("tblRain sonati" & ex.Message)
+                        tblRain = New DataTable
                     End Try
 
                     Try
@@ -349,6 +359,8 @@ Partial Public Class frmSynop
 
                 End If
             Catch ex As Exception
+                WriteLog("precipitation sonati" & ex.Message)
+                txtPrecipitation_24.Text = ""
 
             End Try
 
