@@ -141,6 +141,7 @@ Partial Public Class frmSynop
             End If
 
         Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function
