@@ -45,6 +45,7 @@ Partial Public Class frmSynop
         If _clearing Or _updating Then Exit Sub
         If Not AlertUpDownInClick Then
             AlertUpDownInClick = True
+            Try
             ' Static locals start at -9999 once per form instance and keep their values between
             ' calls. On the first run, every input that is present counts as changed.
             Static LatestDewPoint As Double = -9999
@@ -63,16 +64,18 @@ Partial Public Class frmSynop
             Static LatestAg As Double = -9999
             Static LatestHeightOf850 As Double = -9999
             ' Copying the focused box's text into its Tag makes the value being typed win over the
-            ' full-precision value stored on the previous run.
+            ' full-precision value stored on the previous run. Air temperature, 12-hour temperature,
+            ' read pressure and assigned temperature are never derived here, so their text always
+            ' wins, also when the form fills or clears it.
             If txtDewPoint.Focused Then txtDewPoint.Tag = txtDewPoint.Text
-            If txtAirTemperature.Focused Then txtAirTemperature.Tag = txtAirTemperature.Text
+            txtAirTemperature.Tag = txtAirTemperature.Text
             If txtAirPressure.Focused Then txtAirPressure.Tag = txtAirPressure.Text
-            If txtTemp12h.Focused Then txtTemp12h.Tag = txtTemp12h.Text
+            txtTemp12h.Tag = txtTemp12h.Text
             If txtRelativeHumidity.Focused Then txtRelativeHumidity.Tag = txtRelativeHumidity.Text
             If txtWetTemperature.Focused Then txtWetTemperature.Tag = txtWetTemperature.Text
             If txtSP.Focused Then txtSP.Tag = txtSP.Text
-            If txtReadPressure.Focused Then txtReadPressure.Tag = txtReadPressure.Text
-            If txtAssignetTemp.Focused Then txtAssignetTemp.Tag = txtAssignetTemp.Text
+            txtReadPressure.Tag = txtReadPressure.Text
+            txtAssignetTemp.Tag = txtAssignetTemp.Text
             If txtQFF.Focused Then txtQFF.Tag = txtQFF.Text
             If txtQNH.Focused Then txtQNH.Tag = txtQNH.Text
             If txtAg.Focused Then txtAg.Tag = txtAg.Text
@@ -202,16 +205,16 @@ Partial Public Class frmSynop
             ' The Latest* values are stored rounded, so the change tests on the next run compare
             ' rounded previous values.
             LatestDewPoint = MyMath.round(DewPoint, 1, 2)
-            If Not LatestAirTemperature = -9999 Then LatestAirTemperature = MyMath.round(AirTemperature, 1, 2)
+            LatestAirTemperature = MyMath.round(AirTemperature, 1, 2)
             LatestAirPressure = MyMath.round(AirPressure, 1, 2)
-            If Not LatestTemp12H = -9999 Then LatestTemp12H = MyMath.round(Temp12H, 1, 2)
+            LatestTemp12H = MyMath.round(Temp12H, 1, 2)
             LatestRelativeHumidity = MyMath.round(RelativeHumidity, 1, 2)
             If Not LatestStHeight = -9999 Then LatestStHeight = MyMath.round(stHeight, 1, 2)
             LatestWetTemperature = MyMath.round(WetTemperature, 1, 2)
-            If Not LatestShelterHeight = -9999 Then LatestShelterHeight = MyMath.round(ShelterHeight, 2, 2)
+            LatestShelterHeight = MyMath.round(ShelterHeight, 2, 2)
             LatestSP = MyMath.round(SP, 2, 2)
-            If Not LatestReadPressure = -9999 Then LatestReadPressure = MyMath.round(ReadPressure, 1, 2)
-            If Not LatestAssignetTemp = -9999 Then LatestAssignetTemp = MyMath.round(AssignetTemp, 1, 2)
+            LatestReadPressure = MyMath.round(ReadPressure, 1, 2)
+            LatestAssignetTemp = MyMath.round(AssignetTemp, 1, 2)
             LatestQFF = MyMath.round(QFF, 1, 2)
             LatestQNH = MyMath.round(QNH, 1, 2)
             LatestAg = MyMath.round(Ag, 2, 2)
@@ -247,9 +250,10 @@ Partial Public Class frmSynop
             If LatestQNH <> -9999 AndAlso Not txtQNH.Focused Then txtQNH.Text = LatestQNH
             If LatestAg <> -9999 AndAlso Not txtAg.Focused Then txtAg.Text = LatestAg
             If LatestHeightOf850 <> -9999 AndAlso Not txtHeightOf850.Focused Then txtHeightOf850.Text = LatestHeightOf850
-            ' This is reached only when the body completes normally. An exception that escapes
-            ' earlier leaves the flag True, and every later call then returns at once.
-            AlertUpDownInClick = False
+            ' The flag is cleared whether the body completes normally or an exception escapes.
+            Finally
+                AlertUpDownInClick = False
+            End Try
         End If
 
     End Sub
