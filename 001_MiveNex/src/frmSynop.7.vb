@@ -320,7 +320,7 @@ Partial Public Class frmSynop
                         If txtMinTemperature.Text <> "" Then
 
                             If reportminAir <> "" Then
-                                If reportminAir <= txtMinTemperature.Text Then
+                                If CDbl(reportminAir) <= CDbl(txtMinTemperature.Text) Then
                                 Else
                                     Try
                                         DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "AirTemperatureMin", txtMinTemperature.Text)
@@ -333,7 +333,7 @@ Partial Public Class frmSynop
 
                         If txtMaxTemperature.Text <> "" Then
                             If reportmaxAir <> "" Then
-                                If reportmaxAir <= txtMaxTemperature.Text Then
+                                If CDbl(reportmaxAir) >= CDbl(txtMaxTemperature.Text) Then
                                 Else
                                     Try
                                         DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "AirTemperatureMax", txtMaxTemperature.Text)
