@@ -18,11 +18,13 @@ Partial Public Class frmSynop
         If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") = True Then
             Try
                 ' Rows are cleared before the refill so that Rows(0) can only be the row just
-                ' fetched. If the fetch fails, Rows(0) throws and the inner Try leaves the
-                ' previous text in place.
+                ' fetched. If the fetch fails, the error is logged and the box is cleared.
                 tblRain.Rows.Clear()
-                DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year)
+                If DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year) <> 0 Then Throw New Exception("usp_GettblDaily_Rains failed")
             Catch ex As Exception
+                WriteLog("txtPrecipitation_3 err:" & ex.Message)
+                txtPrecipitation_3.Text = ""
+                Exit Sub
             End Try
             Try
                 ' Indexes 0 to 7 map in order to the eight 3-hour columns of the day, from Rain03
@@ -110,7 +112,8 @@ Partial Public Class frmSynop
                 End If
 
             Catch ex As Exception
-
+                WriteLog("txtPrecipitation_3 err:" & ex.Message)
+                txtPrecipitation_3.Text = ""
             End Try
         End If
 
@@ -119,8 +122,11 @@ Partial Public Class frmSynop
         If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") = True Then
             Try
                 tblRain.Rows.Clear()
-                DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year)
+                If DatabaseLayer.usp_GettblDaily_Rains(tblRain, Now.Month, stWmocode, Now.Year) <> 0 Then Throw New Exception("usp_GettblDaily_Rains failed")
             Catch ex As Exception
+                WriteLog("txtPrecipitation_6 err:" & ex.Message)
+                txtPrecipitation_6.Text = ""
+                Exit Sub
             End Try
             Try
                 ' Indexes 0 to 3 map to the four 6-hour periods of the day.
