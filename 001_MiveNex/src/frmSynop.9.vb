@@ -6,14 +6,23 @@ Partial Public Class frmSynop
     ''' <summary>
     ''' When the station is in Sonati mode, this writes each non-empty reading on the form three
     ''' ways: as the sensor's latest value, as an FRCs row and as a Samplings row. At set hours it
-    ''' also updates the day's tblDaily fields. Every database call except the rain update fallback
-    ''' and the day-row check sits in its own Try with an empty Catch, so one failed write does not
+    ''' also updates the day's tblDaily fields. Every database call except the later day-row check
+    ''' sits in its own Try, mostly with an empty Catch, so one failed write does not
     ''' stop the remaining sensors.
     ''' </summary>
     Public Sub Insert_Sensor_For_Sonati()
         ' Nothing at all is written unless the rbSonati configuration value compares equal to
         ' True.
         If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") = True Then
+            ' The day row is ensured before any tblDaily update below is sent.
+            Try
+                If Not DatabaseLayer.IsDateExist(Format(Date.Now, "yyyy/MM/dd"), GetRegKey("Software\Lordabex\AWS\Config", "WMOCode")) Then
+                    WriteLog("Inser date")
+                    DatabaseLayer.InserttblDailyFirstTime(stWmocode, Date.Now.Date)
+                End If
+            Catch ex As Exception
+                WriteLog(ex.Message)
+            End Try
             ' Only a blank text box is skipped. Any other text, including spaces or non-numeric
             ' input, is passed to the database as-is.
             If txtWindDirection.Text <> "" Then
@@ -95,15 +104,31 @@ Partial Public Class frmSynop
                 Catch ex As Exception
                 End Try
 
-                ' No hour gate and no comparison here: every run sends the current humidity as
-                ' both HumidityMax and HumidityMin. Unlike air temperature, no stored extreme is
-                ' read first.
+                ' No hour gate here: every run reads the stored HumidityMax and HumidityMin and
+                ' keeps a stored extreme the current humidity does not pass. If the stored values
+                ' cannot be read or the reading does not parse, the reading is written as-is.
+                Dim HumTable As New DataTable
+                Dim storedHum As Double
+                Dim currentHum As Double
+                Dim hasCurrentHum As Boolean = Double.TryParse(txtRelativeHumidity.Text, currentHum)
+                Dim keepMax As Boolean = False
+                Dim keepMin As Boolean = False
                 Try
-                    DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "HumidityMax", txtRelativeHumidity.Text)
+                    DatabaseLayer.usp_tblDaily_selectall(HumTable, stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:ss"))
+                    keepMax = hasCurrentHum AndAlso Double.TryParse(Convert.ToString(HumTable.Rows(0).Item("HumidityMax")), storedHum) AndAlso storedHum >= currentHum
+                    keepMin = hasCurrentHum AndAlso Double.TryParse(Convert.ToString(HumTable.Rows(0).Item("HumidityMin")), storedHum) AndAlso storedHum <= currentHum
                 Catch ex As Exception
                 End Try
                 Try
-                    DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "HumidityMin", txtRelativeHumidity.Text)
+                    If Not keepMax Then
+                        DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "HumidityMax", txtRelativeHumidity.Text)
+                    End If
+                Catch ex As Exception
+                End Try
+                Try
+                    If Not keepMin Then
+                        DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "HumidityMin", txtRelativeHumidity.Text)
+                    End If
                 Catch ex As Exception
                 End Try
             End If
@@ -812,12 +837,7 @@ Partial Public Class frmSynop
             If txtMinTempE.Text <> "" Then
                 If Date.Now.Hour = 6 Or Date.Now.Hour = 5 Then
                     Try
-                        ' The WaterTempMin write depends on txtEvaporation being non-empty as well
-                        ' as txtMinTempE, so an empty evaporation field blocks it even when the
-                        ' water temperature field holds a value.
-                        If txtEvaporation.Text <> "" Then
-                            DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "WaterTempMin", txtMinTempE.Text)
-                        End If
+                        DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "WaterTempMin", txtMinTempE.Text)
                     Catch ex As Exception
                     End Try
                 End If
@@ -875,34 +895,42 @@ Partial Public Class frmSynop
                     DatabaseLayer.usp_tblFRCs_Insert_For_Station_Sonati(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:50:00"), txtPrecipitation_3.Text, "Rain")
                 Catch ex As Exception
                     ' String.Contains is an ordinal, case-sensitive match and is not affected by
-                    ' Option Compare Text. Only an error whose message contains exactly this text
-                    ' leads to the update; any other insert error is swallowed and no rain row is
-                    ' written for the hour.
-                    If ex.Message.Contains("Cannot insert duplicate") Then
-                        ' This update call and the WriteLog after it have no Try of their own. If
-                        ' either throws, the exception leaves this method, and every write below
-                        ' it in this run is skipped, including the daily rows and averages.
+                    ' Option Compare Text. An error whose message does not contain this text is
+                    ' logged, and the update is tried after any insert error.
+                    If Not ex.Message.Contains("Cannot insert duplicate") Then
+                        WriteLog(ex.Message)
+                    End If
+                    ' The update has its own Try, so a failure is logged and the writes below
+                    ' it in this run still go ahead.
+                    Try
                         DatabaseLayer.usp_tblFrcs_Update_For_Station_Sonati(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:50:00"), txtPrecipitation_3.Text, "Rain")
                         WriteLog("update frc rain finish")
-                    End If
+                    Catch exUpdate As Exception
+                        WriteLog(exUpdate.Message)
+                    End Try
                 End Try
                 Try
                     DatabaseLayer.usp_tblSamplings_Insert_For_Station_Sonati(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:50:00"), txtPrecipitation_3.Text, "Rain")
                 Catch ex As Exception
-                    If ex.Message.Contains("Cannot insert duplicate") Then
+                    If Not ex.Message.Contains("Cannot insert duplicate") Then
+                        WriteLog(ex.Message)
+                    End If
+                    Try
                         DatabaseLayer.usp_tblSamplings_Update_For_Station_Sonati(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:50:00"), txtPrecipitation_3.Text, "Rain")
                         WriteLog("update sampling rain finish")
-                    End If
+                    Catch exUpdate As Exception
+                        WriteLog(exUpdate.Message)
+                    End Try
                 End Try
                 ' Each 3-hour rain field is written during the hour before, the hour of and the
                 ' hour after its closing synoptic hour. Hours 23, 0 and 1 write Rain210; 2, 3 and
                 ' 4 write Rain03; 5, 6 and 7 write Rain36; and so on up to 20, 21 and 22 for
                 ' Rain1821. Every run inside a window overwrites the field with the current 3-hour
-                ' value. At 23:xx the time sent carries the earlier calendar date, unlike 00:xx
-                ' and 01:xx.
+                ' value. At 00:xx and 01:xx the time sent is moved back one day, so all three
+                ' hours write the Rain210 field of the same day row as 23:xx.
                 If Date.Now.Hour = 0 Or Date.Now.Hour = 23 Or Date.Now.Hour = 1 Then ' rain summary
                     Try
-                        DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(Date.Now, "yyyy/MM/dd HH:mm:00"), "Rain210", txtPrecipitation_3.Text)
+                        DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, Format(If(Date.Now.Hour = 23, Date.Now, Date.Now.AddDays(-1)), "yyyy/MM/dd HH:mm:00"), "Rain210", txtPrecipitation_3.Text)
                     Catch ex As Exception
                     End Try
                 End If
@@ -959,11 +987,9 @@ Partial Public Class frmSynop
                     End Try
                 End If
             End If
-            ' The day row is checked here only after the earlier daily updates in this method have
-            ' already run. On the first run of a new day, those earlier tblDaily updates
-            ' (humidity, air temperature extremes, soil temperature, rain periods and so on) are
-            ' sent before InserttblDailyFirstTime creates the row. The existence check uses the
-            ' WMOCode registry value, while the insert and all other calls use stWmocode. Neither
+            ' The day row is first ensured at the start of this method, before the earlier
+            ' tblDaily updates; this check repeats it in case that attempt failed. The existence check
+            ' uses the WMOCode registry value, while the insert and all other calls use stWmocode. Neither
             ' call is wrapped in Try, so a failure here ends the method before the fixed-hour and
             ' average writes.
             If Not DatabaseLayer.IsDateExist(Format(Date.Now, "yyyy/MM/dd"), GetRegKey("Software\Lordabex\AWS\Config", "WMOCode")) Then
