@@ -16,6 +16,7 @@ Public Class frmSystem
             lnklblWebSite.Text = CA.GetConfigItem("Software\Lordabex\AWS\Config", "WEBSITE")
             lnklblEmail.Text = CA.GetConfigItem("Software\Lordabex\AWS\Config", "EMAIL")
             lblPhone.Text = CA.GetConfigItem("Software\Lordabex\AWS\Config", "PHONE")
+            Label12.Text = CA.GetConfigItem("Software\Lordabex\AWS\Config", "COMPANYNAME")
             ' Empty registry values are replaced with defaults and written back, so later loads
             ' find them set.
             If CA.GetConfigItem("Software\Lordabex\AWS\Config", "WEBSITE") = "" Then
@@ -97,8 +98,8 @@ Public Class frmSystem
             ' registry read.
             Dim RESULT_ As Integer = Load_Version_List("Software\Lordabex\AWS\Config\Versions", Soft_list)
             Dim AppsToUpdate As String = ""
-            ' A result of 1 means the Versions key could not be read, and the empty list is still
-            ' reported below.
+            ' A result of 1 means the Versions key could not be read, and the check stops with a
+            ' message.
             If RESULT_ = 0 Then
                 For i = 0 To Soft_list.Count - 1
                     ' Check all programs for needs to update
@@ -110,25 +111,37 @@ Public Class frmSystem
                     End If
                 Next i
             ElseIf RESULT_ = 1 Then
+                MsgBox("The list of installed programs could not be read.")
+                Exit Sub
             End If
 
             MsgBox("LastUpdateTime= " & GetRegKey("Software\Lordabex\AWS\Config", "LastUpdateTime").ToString())
             MsgBox("Program needs update : " & AppsToUpdate)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
     ''' <summary>
-    ''' Under Option Compare Text the versions are compared as text, not as numbers. Any case not
+    ''' Versions are compared as numbers when both parse, otherwise as text. Any case not
     ''' matched falls through and returns False.
     ''' </summary>
     Public Function NeedToUpdate(ByVal softName As String, ByVal version As String) As Boolean
         If version = "" Then
             Return True
-        ElseIf version <= GetUpdateVersions(softName) Then
+        ElseIf IsOlderVersion(version, GetUpdateVersions(softName)) Then
             Return True
         End If
+    End Function
+
+    Private Function IsOlderVersion(ByVal installed As String, ByVal latest As String) As Boolean
+        Dim a As System.Version = Nothing
+        Dim b As System.Version = Nothing
+        ' A one-number version such as "9" reads as "9.0".
+        If System.Version.TryParse(installed & IIf(InStr(installed, ".") = 0, ".0", ""), a) AndAlso System.Version.TryParse(latest & IIf(InStr(latest, ".") = 0, ".0", ""), b) Then
+            Return a < b
+        End If
+        Return installed < latest
     End Function
 
     Public Function GetUpdateVersions(ByVal exename As String) As String
@@ -186,6 +199,8 @@ Public Class frmSystem
             Return 0
         Catch exp As Exception
             Return 1
+        Finally
+            If subkey IsNot Nothing Then subkey.Close()
         End Try
 
     End Function
