@@ -17,17 +17,18 @@ Public Class frmUpdateGroup
             Dim objDt As New DataTable
             mduMain.DatabaseLayer.GetGroupInfo(objDt, lngGroupIDPTR)
             Try
-                ' Setting the text raises TextChanged, which enables Ok; if no row comes back, the
-                ' inner Catch swallows the error and Ok stays disabled.
+                ' Setting the text raises TextChanged, which enables Ok; if no row comes back or a
+                ' column cannot be read, the error is reported below and the form closes.
                 txtGroupName.Text = CStr(objDt.Rows(0)("GroupName"))
                 smlGroupRight = CInt(objDt.Rows(0)("GroupRights"))
                 cmbUpdateRigh.SelectedIndex = GetIndexRight(smlGroupRight)
-                txtMessage.Text = CStr(objDt.Rows(0)(2))
+                txtMessage.Text = objDt.Rows(0)(2).ToString
             Catch ex As Exception
-
+                Throw
             End Try
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Me.Close()
         End Try
     End Sub
 
