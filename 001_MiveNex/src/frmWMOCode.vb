@@ -249,13 +249,15 @@ Public Class frmWMOCode
         End Try
 
         ' LoggingPath is joined to the file name with no separator, so the saved path must end
-        ' with one. FileMode.Create overwrites an existing file. This line sits outside any Try,
-        ' so a failure to open the file leaves the handler, and nothing below runs.
-        Dim STraet As New FileStream(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigStation_" & stWmocode & ".txt", FileMode.Create, _
+        ' with one. FileMode.Create overwrites an existing file. A failure to open the file is
+        ' logged, and the steps below still run.
+        Dim STraet As FileStream = Nothing
+        Dim STwriter As StreamWriter = Nothing
+        Try
+            STraet = New FileStream(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigStation_" & stWmocode & ".txt", FileMode.Create, _
                        FileAccess.Write, _
                        FileShare.ReadWrite)
-        Dim STwriter As New StreamWriter(STraet)
-        Try
+            STwriter = New StreamWriter(STraet)
 
             Try
 
@@ -361,8 +363,8 @@ Public Class frmWMOCode
                                          Space(50 - StInfo.Rows.Item(0)("RegionName").ToString.Length)))
 
 
-                    ' Closing the writer also closes STraet. This runs only when both lines were
-                    ' written.
+                    ' Closing the writer also closes STraet. When a line fails, the Finally below
+                    ' closes them instead.
                     STwriter.Flush()
                     STwriter.Close()
                     STraet.Dispose()
@@ -377,6 +379,9 @@ Public Class frmWMOCode
 
         Catch ex As Exception
             WriteLog(" Export to text file3" & ex.Message)
+        Finally
+            If STwriter IsNot Nothing Then STwriter.Close()
+            If STraet IsNot Nothing Then STraet.Dispose()
         End Try
         Dim tblSts As New DataTable
         Try
@@ -405,12 +410,14 @@ Public Class frmWMOCode
             WriteLog("UpdateIntotblUser_FirstTime : " & ex.Message)
         End Try
 
-        Dim traet As New FileStream(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigUsers_" & stWmocode & ".txt", FileMode.Create, _
-                        FileAccess.Write, _
-                        FileShare.ReadWrite)
-        Dim writer As New StreamWriter(traet)
+        Dim traet As FileStream = Nothing
+        Dim writer As StreamWriter = Nothing
 
         Try
+            traet = New FileStream(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigUsers_" & stWmocode & ".txt", FileMode.Create, _
+                        FileAccess.Write, _
+                        FileShare.ReadWrite)
+            writer = New StreamWriter(traet)
             ' Same layout as the station file, but with 30-character columns. For example,
             ' "UserWelcomeMessage" is 18 characters and gets 12 spaces. A value longer than 30
             ' characters throws, and the rest of the file is skipped without logging.
@@ -474,10 +481,13 @@ Public Class frmWMOCode
 
         Catch ex As Exception
 
+        Finally
+            If writer IsNot Nothing Then writer.Close()
+            If traet IsNot Nothing Then traet.Dispose()
         End Try
 
-        ' Closes even when the database update or the exports failed. The only exception is a
-        ' failed FileStream open, which leaves the handler before this line.
+        ' Closes even when the database update or the exports failed, including a failed
+        ' FileStream open.
         Me.Close()
 
     End Sub
@@ -709,9 +719,9 @@ Public Class frmWMOCode
     End Sub
 
     Private Sub btnImageBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImageBrowse.Click
-        ' The dialog result is not checked, so Cancel puts whatever FileName already holds into
-        ' the path box.
-        CD.ShowDialog()
-        txtImgPath.Text = CD.FileName
+        ' Only an OK result puts the chosen file into the path box.
+        If CD.ShowDialog() = DialogResult.OK Then
+            txtImgPath.Text = CD.FileName
+        End If
     End Sub
 End Class
