@@ -23,7 +23,7 @@ Public Class frmXtXt
 
 
         DataGridView1.Rows.Clear()
-        DataGridView1.Rows.Add(8)
+        DataGridView1.Rows.Add(7)
         DataGridView1.Rows(0).Cells("code").Value = "0"
         DataGridView1.Rows(1).Cells("code").Value = "1"
         DataGridView1.Rows(2).Cells("code").Value = "2"
