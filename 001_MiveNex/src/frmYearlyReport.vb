@@ -290,7 +290,7 @@ Public Class frmYearlyReport
                         ' Under Option Compare Text this is a text comparison. Dash cells are
                         ' skipped here because comparing a dash with the Single in the next test
                         ' would throw; the Catch covers any other cell that cannot be compared.
-                        If Not objWorksheet.Range(x, Type.Missing).Value = "-" Then
+                        If Not CStr(objWorksheet.Range(x, Type.Missing).Value) = "-" Then
                             If objWorksheet.Range(x, Type.Missing).Value = f Then
                                 objWorksheet.Range("J19", Type.Missing).Value = objWorksheet.Range(y, Type.Missing).Value
                                 Exit For
@@ -314,6 +314,8 @@ Public Class frmYearlyReport
                 objWorksheet.Activate() 'it Is best to do this just before release, So the User will be able To be use EXCEL.
             Catch ex As Exception
                 MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information, GetMsgByCode_Lang("_0136", GetRegKey("Software\Lordabex\AWS\Config", "language")))
+                objWorkbook.Close(False)
+                objExcel.Quit()
                 Exit Sub
 
             End Try
@@ -588,7 +590,7 @@ Public Class frmYearlyReport
                     x = "I" & k
                     y = "J" & k
                     Try
-                        If Not objWorksheet.Range(x, Type.Missing).Value = "-" Then
+                        If Not CStr(objWorksheet.Range(x, Type.Missing).Value) = "-" Then
                             If objWorksheet.Range(x, Type.Missing).Value = f Then
                                 objWorksheet.Range("J19", Type.Missing).Value = objWorksheet.Range(y, Type.Missing).Value
                                 Exit For
@@ -609,7 +611,10 @@ Public Class frmYearlyReport
                 objExcel.Visible = True
                 objWorksheet.Activate() 'it Is best to do this just before release, So the User will be able To be use EXCEL.
             Catch ex As Exception
-
+                MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information, GetMsgByCode_Lang("_0136", GetRegKey("Software\Lordabex\AWS\Config", "language")))
+                objWorkbook.Close(False)
+                objExcel.Quit()
+                Exit Sub
             End Try
 
             objWorksheet.PrintPreview()
