@@ -63,12 +63,14 @@ Public Class frmshamsisensor
 
     Private Sub btnReport_Click(sender As Object, e As EventArgs) Handles btnReport.Click
         Dim tblShowReport As New DataTable
+        Dim reportLoaded As Boolean = False
         ' Picker 1 is the row labelled "از:" and picker 2 the row labelled "تا:". Both the report
         ' and the export pass picker 1's value first, as "date HH:mm:ss" in 24-hour time.
         Dim datetimeto As String = ShamsiCalendarPicker1.Text & " " & Format(DateTimePicker1.Value, "HH:mm:ss")
         Dim datetimefrom As String = ShamsiCalendarPicker2.Text & " " & Format(DateTimePicker2.Value, "HH:mm:ss")
         Try
-            Call mduMain.DatabaseLayer.usp_Report_By_Sensor_with_Pivot_Datetime_shamsi(tblShowReport, stWmocode, datetimeto, datetimefrom)
+            If mduMain.DatabaseLayer.usp_Report_By_Sensor_with_Pivot_Datetime_shamsi(tblShowReport, stWmocode, datetimeto, datetimefrom) <> 0 Then Throw New DataException("usp_Report_By_Sensor_with_Pivot_Datetime_shamsi")
+            reportLoaded = True
             ' Clears the old binding so the grid builds its columns from the new table.
             DataGridView1.DataSource = Nothing
             DataGridView1.DataSource = tblShowReport
@@ -96,19 +98,25 @@ Public Class frmshamsisensor
 
             Next
         Catch ex As Exception
-            MsgBox("there is not any value in this range.")
+            If reportLoaded Then
+                MsgBox("there is not any value in this range.")
+            Else
+                MsgBox(ex.Message)
+            End If
+            btnExporttoexcel.Enabled = False
+            Exit Sub
         End Try
-        ' Runs after the Catch too, so export is enabled even when the report failed.
+        ' Reached only when the report did not fail.
         btnExporttoexcel.Enabled = True
     End Sub
 
     Private Sub btnExporttoexcel_Click(sender As Object, e As EventArgs) Handles btnExporttoexcel.Click
 
-        Dim oExcel As Microsoft.Office.Interop.Excel.Application
+        Dim oExcel As Microsoft.Office.Interop.Excel.Application = Nothing
 
         Dim oBooks As Microsoft.Office.Interop.Excel.Workbooks
 
-        Dim oBook As Microsoft.Office.Interop.Excel._Workbook
+        Dim oBook As Microsoft.Office.Interop.Excel._Workbook = Nothing
 
         Dim oSheets As Microsoft.Office.Interop.Excel.Sheets
 
@@ -146,7 +154,7 @@ Public Class frmshamsisensor
 
             If worksheet Is Nothing Then
                 MsgBox("Can not create worksheet.", vbExclamation)
-                Exit Sub
+                GoTo Cleanup
             End If
             Try
                 Dim excelFormat As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("en-US")
@@ -195,7 +203,7 @@ Public Class frmshamsisensor
                             ' Grid row r goes to Excel row r + 3. Values are written as ToString
                             ' text, so dates use the current culture's format, not the grid's
                             ' display format.
-                            worksheet.Cells(rowIndex + 3, colcount + 1) = DataGridView1.Rows(rowIndex).Cells(colIndex).Value.ToString
+                            worksheet.Cells(rowIndex + 3, colcount + 1) = Convert.ToString(DataGridView1.Rows(rowIndex).Cells(colIndex).Value)
                         End If
                     Next
 
@@ -214,6 +222,14 @@ Public Class frmshamsisensor
             GoTo Cleanup
         End Try
 Cleanup:
+        Try
+            If oExcel IsNot Nothing AndAlso Not oExcel.Visible Then
+                If oBook IsNot Nothing Then oBook.Close(False)
+                oExcel.Quit()
+                ReleaseComObject(oExcel)
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub ShamsiCalendarPicker1_Click(sender As Object, e As EventArgs) Handles ShamsiCalendarPicker1.Click
