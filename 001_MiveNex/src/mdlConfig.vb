@@ -87,7 +87,7 @@ Module mdlConfig
         Dim MyKey As RegistryKey, subKey As RegistryKey
         Try
             MyKey = Registry.LocalMachine
-            subKey = MyKey.OpenSubKey(KeyAddress, True)
+            subKey = MyKey.OpenSubKey(KeyAddress, False)
             GetRegKey = subKey.GetValue(DataName)
             If GetRegKey Is Nothing Then GetRegKey = ""
             subKey.Close()
