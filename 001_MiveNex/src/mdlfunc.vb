@@ -102,9 +102,9 @@ Module MDLfunc
             Dim cc = 0
             While cc < cl.Count
                 Dim li As Integer
-                ' li is the layer's rank, reduced by one when any of the first cc-1 kept layers is
+                ' li is the layer's rank, reduced by one when any of the first cc kept layers is
                 ' CB.
-                li = cc - IIf(cc > 0 AndAlso cl.Take(cc - 1).Any(Function(c) c.Type.Contains("CB")), 1, 0)
+                li = cc - IIf(cc > 0 AndAlso cl.Take(cc).Any(Function(c) c.Type.Contains("CB")), 1, 0)
                 If li <= 2 Then
                     ' The layer at rank li needs an amount of at least 2*li+1: rank 0 needs 1,
                     ' rank 1 needs 3, rank 2 needs 5. A low CB layer whose rank was not reduced is
@@ -135,7 +135,7 @@ Module MDLfunc
     End Function
     ''' <summary>
     ''' CB gives 4, "/" gives 5, CM 8 and CH 9. Other low layers give index minus the CB count among
-    ''' the low combos before it. For example, index 2 with CL1 set to CB gives 1.
+    ''' the kept layers before it. For example, index 2 with layer 1 a CB gives 1.
     ''' </summary>
     Function _get_clouds_vertical_significance(ByVal index As Integer)
         Dim cl As List(Of CLS_Cloud_Layer) = _get_cloud_layers()
@@ -146,7 +146,7 @@ Module MDLfunc
                 ElseIf cl(index - 1).Type.Contains("/") Then
                     Return 5
                 Else
-                    Return index - (New ComboBox() {frmSynopptr.comboCL1, frmSynopptr.comboCL2, frmSynopptr.comboCL3}).Take(index - 1).Count(Function(a As ComboBox) a.Text.ToUpper.Trim.Contains("CB"))
+                    Return index - cl.Take(index - 1).Count(Function(c As CLS_Cloud_Layer) c.Type.Contains("CB"))
                 End If
             Case 2
                 Return 8
