@@ -14,7 +14,7 @@ Module mduDialing
 
     Sub tmrDialUp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDialUp.Elapsed
         ' Switched off first so a slow query or dial cannot be re-entered by the next Elapsed.
-        ' Only an empty result re-arms it here; otherwise the connection events re-arm it.
+        ' An empty result or a failed query re-arms it here; otherwise the connection events re-arm it.
         tmrDialUp.Enabled = False
         Try
             DatabaseLayer.usp_tblReports_Select_TOP_1LastHour(tblreportlast)
@@ -29,6 +29,7 @@ Module mduDialing
             End If
         Catch ex As Exception
             WriteLog("tmrDialUp : " & ex.Message)
+            tmrDialUp.Enabled = True
         End Try
 
     End Sub
