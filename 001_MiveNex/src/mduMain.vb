@@ -178,7 +178,7 @@ Module mduMain
                     GetGaugeType = "relative humidity"
                 ElseIf t1 = "H_3" Then
                     GetGaugeType = "relative humidity"
-                ElseIf t1 = "H-4" Then
+                ElseIf t1 = "H_4" Then
                     GetGaugeType = "relative humidity"
                 ElseIf t1 = "SDI" Then
                     GetGaugeType = "global radiation"
@@ -199,12 +199,21 @@ Module mduMain
         Loop
     End Sub
     Private busy_logfile As Boolean = False
-    Public Sub WriteLog(ByVal log As String)
-        Dim strFolder As String = ""
-        Do While busy_logfile = True
+    Private ReadOnly logLock As New Object
+    Private Sub AcquireLogFile()
+        Do
+            SyncLock logLock
+                If Not busy_logfile Then
+                    busy_logfile = True
+                    Exit Sub
+                End If
+            End SyncLock
             Application.DoEvents()
         Loop
-        busy_logfile = True
+    End Sub
+    Public Sub WriteLog(ByVal log As String)
+        Dim strFolder As String = ""
+        AcquireLogFile()
         Try
             strFolder = Format(Now(), "yyyyMMdd")
 
@@ -237,10 +246,7 @@ Module mduMain
     End Sub
     Public Sub WriteLogsunshine(ByVal log As String)
         Dim strFolder As String = ""
-        Do While busy_logfile = True
-            Application.DoEvents()
-        Loop
-        busy_logfile = True
+        AcquireLogFile()
         Try
             strFolder = Format(Now(), "yyyyMMdd")
 
@@ -273,10 +279,7 @@ Module mduMain
     End Sub
     Public Sub WriteLogSMS(ByVal log As String)
         Dim strFolder As String = ""
-        Do While busy_logfile = True
-            Application.DoEvents()
-        Loop
-        busy_logfile = True
+        AcquireLogFile()
         Try
             strFolder = Format(Now(), "yyyyMMdd")
 
@@ -309,10 +312,7 @@ Module mduMain
     End Sub
     Public Sub WriteLogDisconnect(ByVal log As String)
         Dim strFolder As String = ""
-        Do While busy_logfile = True
-            Application.DoEvents()
-        Loop
-        busy_logfile = True
+        AcquireLogFile()
         Try
             strFolder = Format(Now(), "yyyyMMdd")
 
@@ -331,7 +331,7 @@ Module mduMain
         Catch ex As Exception
             Try
 
-                Dim Writer As New StreamWriter(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & strFolder & "\" & "AWSLogs_Disconnect" & Format(Now(), "yyyy_MM_dd") & ".txt", True)
+                Dim Writer As New StreamWriter(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & strFolder & "\" & "AWSLogs_Disconnect_Error_" & Format(Now(), "yyyy_MM_dd") & ".txt", True)
                 Writer.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") + ":" + "AWSLogs:" + ex.Message)
                 Writer.Close()
             Catch ex2 As Exception
@@ -382,7 +382,11 @@ Module mduMain
 
 
                 Catch ex As Exception
+                Finally
+                    sw.Close()
+                    fs.Dispose()
                 End Try
+                Return True
             Else
 
                 MsgBox("This user has been Existed already", MsgBoxStyle.Exclamation, "AWS Plus")
@@ -428,6 +432,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendMet.err " + ex.Message)
+            If tblTMRmet Is Nothing OrElse tblTMRmet.Rows.Count = 0 Then tmrSendMet.Enabled = True
 
         End Try
 
@@ -667,6 +672,7 @@ Module mduMain
                         End If
                     End If
                 Next
+                If Not dtms.Contains(AppName) Then strNewDataTime = strNewDataTime + "|" + AppName + ":" + ver
                 SetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg", strNewDataTime)
             Else
                 SetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg", AppName + ":" + ver)
@@ -712,7 +718,7 @@ Module mduMain
                 Return 0
             End If
         Catch ex As Exception
-
+            Return 1
         End Try
     End Function
 
