@@ -161,6 +161,7 @@ Public Class AWS_DialUp_Service
             End If
         Catch ex As Exception
             WriteLog("tmrDialUp : " & ex.Message)
+            tmrDialUp.Enabled = True
         End Try
     End Sub
 
@@ -169,7 +170,7 @@ Public Class AWS_DialUp_Service
         WriteLog("Connected*" & vbCrLf)
         Try
             ' When the service is not installed, FindService returns Nothing and the resulting
-            ' exception is swallowed by the empty Catch.
+            ' exception is caught and logged.
             Dim svcaws As ServiceController = FindService("AWS Report Sender Service")
             If svcaws.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
                 svcaws.Start()
@@ -178,6 +179,7 @@ Public Class AWS_DialUp_Service
             End If
 
         Catch ex As Exception
+            WriteLog("AWS Report Sender Service start err : " & ex.Message)
         End Try
         Try
             Dim svcaws As ServiceController = FindService("AWS Sender Service")
@@ -188,6 +190,7 @@ Public Class AWS_DialUp_Service
             End If
 
         Catch ex As Exception
+            WriteLog("AWS Sender Service start err : " & ex.Message)
         End Try
         Try
             ' 2 × 60,000 ms = 120,000 ms, which keeps the line up for two minutes.
@@ -358,8 +361,7 @@ Public Class AWS_DialUp_Service
     ''' <summary>
     ''' The registry value is a "|"-separated list of "Name:version" entries. For example,
     ''' "A.exe:1|AWS_DialUp_Service.exe:93" becomes "A.exe:1|AWS_DialUp_Service.exe:94.0401.1".
-    ''' Empty entries are dropped. An app not already listed is added only when the whole value is
-    ''' empty.
+    ''' Empty entries are dropped. An app not already listed is appended to the list.
     ''' </summary>
     Public Sub UpdateCheckListReg(ByVal AppName As String, ByVal ver As String)
         Try
@@ -368,11 +370,12 @@ Public Class AWS_DialUp_Service
             If tmp <> "" Then
                 Dim words() As String = Split(tmp, "|")
                 Dim Result As String
+                Dim found As Boolean = False
                 For i As Integer = 0 To (words.Count - 1)
                     If words(i) <> "" Then
 
                         ' This is a substring match, so any entry containing AppName is replaced.
-                        If words(i).Contains(AppName) Then words(i) = AppName & ":" & ver
+                        If words(i).Contains(AppName) Then words(i) = AppName & ":" & ver : found = True
                         If i = 0 Then
                             Result &= words(i)
                         Else
@@ -381,6 +384,7 @@ Public Class AWS_DialUp_Service
 
                     End If
                 Next
+                If Not found Then Result &= "|" & AppName & ":" & ver
                 SetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg", Result)
 
             Else

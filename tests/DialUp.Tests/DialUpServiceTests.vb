@@ -89,6 +89,13 @@ Public Class DialUpServiceTests
     End Sub
 
     <Fact>
+    Public Sub OnStart_AddsItsVersionToAListWithoutIt()
+        TestRegistry.SetConfig("UpdateCheckListReg", "AWS_Main_Service.exe:16.0709.07")
+        Svc.Start()
+        Assert.Equal("AWS_Main_Service.exe:16.0709.07|AWS_DialUp_Service.exe:94.0401.1", TestRegistry.GetConfig("UpdateCheckListReg"))
+    End Sub
+
+    <Fact>
     Public Sub StartOperation_DialUpStation_PollsEvery20Seconds()
         LoadStation("40754")
         Assert.True(Svc.tmrDialUp.Enabled)
