@@ -568,6 +568,8 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             Return 2
+        Finally
+            Conn.Close()
         End Try
 
         Return 0
