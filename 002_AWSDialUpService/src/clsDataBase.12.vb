@@ -35,6 +35,8 @@ Partial Public Class clsDataBase
             Next
         Catch ex As Exception
             Return 2
+        Finally
+            sqlConn.Close()
         End Try
 
         Return 0
@@ -61,6 +63,8 @@ Partial Public Class clsDataBase
             Catch ex As Exception
             End Try
         Catch ex As Exception
+        Finally
+            sqlConn.Close()
         End Try
 
     End Function
@@ -71,8 +75,8 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function InSertInToTblStation(ByVal tblStation As DataTable, ByRef ErrorLog As String) As Long
 
+        Dim sqlConn As New SqlConnection
         Try
-            Dim sqlConn As New SqlConnection
             sqlConn.ConnectionString = m_Connection.ConnectionString
             Dim myCMD As New SqlCommand
             myCMD.Connection = sqlConn
@@ -104,6 +108,8 @@ Partial Public Class clsDataBase
             Return myReturnvalue
         Catch ex As Exception
             ErrorLog = ErrorLog & "Inset Error " & ex.Message
+        Finally
+            sqlConn.Close()
         End Try
 
     End Function
@@ -113,8 +119,8 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function updateTblStation(ByVal tblStation As DataTable, ByRef ErrorLog As String) As Long
 
+        Dim sqlConn As New SqlConnection
         Try
-            Dim sqlConn As New SqlConnection
             sqlConn.ConnectionString = m_Connection.ConnectionString
             Dim myCMD As New SqlCommand
             myCMD.Connection = sqlConn
@@ -141,6 +147,8 @@ Partial Public Class clsDataBase
             Return myReturnvalue
         Catch ex As Exception
             ErrorLog = ErrorLog & "update Error " & ex.Message
+        Finally
+            sqlConn.Close()
         End Try
 
     End Function
@@ -164,6 +172,7 @@ Partial Public Class clsDataBase
 
         sqlDA.SelectCommand = sqlCmd
         sqlDA.Fill(myds, "tblRegion")
+        sqlConn.Close()
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -190,6 +199,7 @@ Partial Public Class clsDataBase
 
         sqlDA.SelectCommand = sqlCmd
         sqlDA.Fill(myds, "tblRegion")
+        sqlConn.Close()
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -217,6 +227,7 @@ Partial Public Class clsDataBase
 
         sqlDA.SelectCommand = sqlCmd
         sqlDA.Fill(myds, "tblRegion")
+        sqlConn.Close()
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -242,9 +253,12 @@ Partial Public Class clsDataBase
         sqlCmd.Parameters.AddWithValue("@ProvinceID", ProvinceID)
         sqlCmd.CommandTimeout = 0
         sqlDA.SelectCommand = sqlCmd
-        sqlDA.Fill(dt, "tblProvince")
-        tblProvince = dt.Tables("tblProvince")
-        sqlConn.Close()
+        Try
+            sqlDA.Fill(dt, "tblProvince")
+            tblProvince = dt.Tables("tblProvince")
+        Finally
+            sqlConn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' err is written only when the procedure fails. The result is always 0.
@@ -266,6 +280,8 @@ Partial Public Class clsDataBase
                 err = "ERROR: " & ex.Message
             End Try
         Catch ex As Exception
+        Finally
+            sqlConn.Close()
         End Try
         Return 0
     End Function
@@ -297,6 +313,7 @@ Partial Public Class clsDataBase
         sqlCmd.Parameters.AddWithValue("@ProvinceCode", Code)
 
         sqlDA.Fill(myds, "tblRegion")
+        sqlConn.Close()
         Try
             RegionCode = CLng(myds.Tables(0).Rows(0).Item("RegionID"))
         Catch ex As Exception
@@ -308,9 +325,9 @@ Partial Public Class clsDataBase
     ''' Like the station insert and update, this reads from m_Connection, not DatabaseLayer.
     ''' </summary>
     Public Function IsExistStationWMOCODE(ByVal WMOCODE As String) As Boolean
+        Dim myConn As New SqlConnection
         Try
             Dim mycmd As New SqlCommand
-            Dim myConn As New SqlConnection
             myConn.ConnectionString = m_Connection.ConnectionString
             mycmd.Connection = myConn
             myConn.Open()
@@ -321,9 +338,8 @@ Partial Public Class clsDataBase
             mycmd.CommandText = "usp_GetStationNameByWMOCODEFOrOtherProvince"
             mycmd.Parameters.AddWithValue("@WMOCODE", WMOCODE)
 
-            ' A null scalar (no matching row) gives False. An exception is caught and the function
-            ' ends without a Return, so a failure also gives False and cannot be told apart from
-            ' "not found".
+            ' A null scalar (no matching row) gives False. An exception is passed on to the caller,
+            ' so a failure is not reported as "not found".
             If mycmd.ExecuteScalar() = Nothing Then
                 myreturn = False
             Else
@@ -333,7 +349,9 @@ Partial Public Class clsDataBase
             myConn.Close()
             Return myreturn
         Catch ex As Exception
-
+            Throw
+        Finally
+            myConn.Close()
         End Try
     End Function
     ''' <summary>
@@ -363,6 +381,8 @@ Partial Public Class clsDataBase
             Next
         Catch ex As Exception
 
+        Finally
+            sqlConn.Close()
         End Try
 
     End Function
@@ -398,6 +418,8 @@ Partial Public Class clsDataBase
             Next
         Catch ex As Exception
             Return 2
+        Finally
+            sqlConn.Close()
         End Try
         Return 0
     End Function
