@@ -4,7 +4,7 @@ Partial Public Class clsDataBase
 
     ''' <summary>
     ''' Fills tblAlarminfo with the alarm settings for one station code and alarm channel. Any
-    ''' failure inside the Try is swallowed without logging, and tblAlarminfo then stays as the
+    ''' failure inside the Try is logged and not rethrown, and tblAlarminfo then stays as the
     ''' caller passed it. Callers should check for Nothing or an empty table rather than expect an
     ''' error.
     ''' </summary>
@@ -46,6 +46,8 @@ Partial Public Class clsDataBase
             tblAlarminfo = ds.Tables("usp_GetalarmInfo")
 
         Catch ex As Exception
+
+            WriteLog("GetAlarmInfoByWMOCODEAndAlarmVia*   " & ex.Message)
 
         End Try
 
