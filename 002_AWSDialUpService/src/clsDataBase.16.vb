@@ -234,7 +234,7 @@ Partial Public Class clsDataBase
     End Sub
 
     ''' <summary>
-    ''' Conn.Open and ExecuteReader sit outside the Try, so connection or procedure errors propagate
+    ''' Conn.Open and ExecuteReader sit outside the main Try, so connection or procedure errors propagate
     ''' instead of yielding False. Any returned row counts as a match; no column is examined.
     ''' </summary>
     Public Function ISUserExist(ByVal Username As String, ByVal GroupID As Long) As Boolean
@@ -249,7 +249,12 @@ Partial Public Class clsDataBase
         Command.Parameters.AddWithValue("@GroupID", GroupID)
         Command.Parameters.AddWithValue("@Username", Username)
         Dim ListData As SqlDataReader
-        ListData = Command.ExecuteReader()
+        Try
+            ListData = Command.ExecuteReader()
+        Catch
+            Conn.Close()
+            Throw
+        End Try
 
         Try
             If ListData.HasRows Then
@@ -494,6 +499,7 @@ Partial Public Class clsDataBase
             da.Fill(ds, "tblJoinSensorType_LoggerModule_SensorValue")
             tblSensors = ds.Tables("tblJoinSensorType_LoggerModule_SensorValue")
         Catch ex As Exception
+            Conn.Close()
             Return 2
         End Try
         Conn.Close()
@@ -529,6 +535,7 @@ Partial Public Class clsDataBase
             da.Fill(ds, "usp_GetPresentWeatherOfStationsByProvinceDateTime")
             tblSensors = ds.Tables("usp_GetPresentWeatherOfStationsByProvinceDateTime")
         Catch ex As Exception
+            Conn.Close()
             Return 2
         End Try
         Conn.Close()
