@@ -245,6 +245,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             ' Errors are only logged; the caller gets no signal that the row was not written.
             WriteLog("InserttblDailyFirstTime" & ex.Message)
+        Finally
+            cnt.Close()
         End Try
     End Sub
 
@@ -406,7 +408,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@FK_ProvinceID", ProvinceID)
         ' No error handling here: database exceptions reach the caller. A DBNull result cannot
         ' convert to Long and raises too.
-        Return cmd.ExecuteScalar
+        Try
+            Return cmd.ExecuteScalar
+        Finally
+            cnt.Close()
+        End Try
     End Function
 #End Region
 
@@ -426,8 +432,11 @@ Partial Public Class clsDataBase
         cmd.CommandText = "usp_tblRegions_DeleteRow"
         cmd.Parameters.AddWithValue("@RegionID", RegionID)
         ' Any exception from the delete propagates to the caller.
-        cmd.ExecuteNonQuery()
-        cnt.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnt.Close()
+        End Try
     End Sub
 #End Region
 
@@ -456,7 +465,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@RegionID", RegionID)
         cmd.Parameters.AddWithValue("@RegionName", RegionName)
         cmd.Parameters.AddWithValue("@FK_ProvinceID", ProvinceID)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnt.Close()
+        End Try
     End Sub
 #End Region
 
@@ -501,7 +514,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@ProvinceName", ProvinceName)
         ' The new province ID is the first column of the first row returned. No error handling:
         ' exceptions reach the caller.
-        Return cmd.ExecuteScalar
+        Try
+            Return cmd.ExecuteScalar
+        Finally
+            cnt.Close()
+        End Try
     End Function
 #End Region
 
@@ -521,8 +538,11 @@ Partial Public Class clsDataBase
         cmd.CommandText = "usp_tblProvinces_DeleteRow"
         cmd.Parameters.AddWithValue("@ProvinceID", ProvinceID)
         ' Any exception from the delete propagates to the caller.
-        cmd.ExecuteNonQuery()
-        cnt.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnt.Close()
+        End Try
     End Sub
 #End Region
 
@@ -547,7 +567,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("@ProvinceCode", Provincecode)
         cmd.Parameters.AddWithValue("@ProvinceName", ProvinceName)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnt.Close()
+        End Try
 
     End Sub
 #End Region
@@ -611,6 +635,7 @@ Partial Public Class clsDataBase
                 RegionCode(i) = ds.Tables("GetRegions").Rows(i)("RegionID")
             Next
         Catch ex As Exception
+            WriteLog("usp_tblRegions_SelectRow:" & ex.Message)
         End Try
     End Sub
 
@@ -650,6 +675,8 @@ Partial Public Class clsDataBase
             ' converts to 0, so 0 also means failure.
             Return cmd.ExecuteScalar
         Catch ex As Exception
+        Finally
+            cnt.Close()
         End Try
         cnt.Close()
         ' Returning Nothing from a Long function yields 0, the same value a failed insert gives.
