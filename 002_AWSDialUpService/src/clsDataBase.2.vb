@@ -147,6 +147,7 @@ Partial Public Class clsDataBase
             WriteLog("Update_tblDaily" & ex.Message)
 
         End Try
+        cnDatabase.Close()
 
     End Sub
 
@@ -174,6 +175,7 @@ Partial Public Class clsDataBase
             ' ParameterName is included so the log shows which single value failed.
             WriteLog("tblDaily_Update_Sonati_Parameters error ,ParameterName= " & ParameterName & " ," & ex.Message)
         End Try
+        cnDatabase.Close()
     End Sub
 
     ''' <summary>
@@ -198,6 +200,7 @@ Partial Public Class clsDataBase
 
             WriteLog("usp_tblDaily_Update_Sonati_Parameters_Avg" & ex.Message)
         End Try
+        cnDatabase.Close()
     End Sub
 
     Function IsDateExist(ByVal dt As String, ByVal WmoCode As String) As Boolean
@@ -230,6 +233,8 @@ Partial Public Class clsDataBase
             ' GetlastDateThatIsCompleteIntblDaily, so search the log for that text.
             WriteLog("GetlastDateThatIsCompleteIntblDaily" & ex.Message)
             Return False
+        Finally
+            cnDatabase.Close()
         End Try
     End Function
 
