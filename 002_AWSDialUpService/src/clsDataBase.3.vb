@@ -331,7 +331,7 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' Has no Try, so any database error propagates to the caller.
+    ''' Any database error propagates to the caller.
     ''' </summary>
     Public Sub DeleteFromtbltblJoinSensorType_LoggerModule(ByVal SensorID As Long)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -342,8 +342,11 @@ Partial Public Class clsDataBase
         sqlCommand.CommandType = CommandType.StoredProcedure
         sqlCommand.CommandText = "usp_tblJoinSensorType_LoggerModule_DeleteRow"
         sqlCommand.Parameters.AddWithValue("@JoinSensorType_LoggerModuleID", SensorID)
-        sqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Sub
     Public Sub DeleteFromtblFormula(ByVal SensorID As Long)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -356,8 +359,11 @@ Partial Public Class clsDataBase
         ' The formula rows are keyed by the join id, so SensorID here must be a
         ' JoinSensorType_LoggerModuleID.
         sqlCommand.Parameters.AddWithValue("@JoinSensorType_LoggerModuleID", SensorID)
-        sqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Sub
 
     Public Sub DeleteAllFromtbltblJoinSensorType_LoggerModule(ByVal SensorID As Long)
@@ -369,8 +375,11 @@ Partial Public Class clsDataBase
         sqlCommand.CommandType = CommandType.StoredProcedure
         ' The procedure is called with no parameters.
         sqlCommand.CommandText = "usp_tblJoinSensorType_LoggerModule_Delete"
-        sqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Sub
     Public Sub tblJoinSensorType_LoggerModule_Delete_ManualInput()
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -379,10 +388,13 @@ Partial Public Class clsDataBase
         sqlCommand.Connection = sqlConnection
         sqlConnection.Open()
         sqlCommand.CommandType = CommandType.StoredProcedure
-        ' Has no Try, so any database error propagates to the caller.
+        ' Any database error propagates to the caller.
         sqlCommand.CommandText = "usp_tblJoinSensorType_LoggerModule_Delete_ManualInput"
-        sqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Sub
 
     Public Sub DeleteFromtbltblSavedFormula(ByVal SensorID As Long)
@@ -395,18 +407,21 @@ Partial Public Class clsDataBase
         sqlCommand.CommandText = "usp_tbltblSavedFormula_DeleteRows"
         ' SensorID is sent as the saved-formula id, not as a sensor id.
         sqlCommand.Parameters.AddWithValue("@SavedFormulaID", SensorID)
-        sqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            sqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Sub
 
     ''' <summary>
-    ''' Only row 0 of tbljoin is sent, keyed by id. Any failure is swallowed, and the result is
-    ''' never set, so callers always get 0 and cannot detect a failed update.
+    ''' Only row 0 of tbljoin is sent, keyed by id. Returns 0 on success and 3 on any failure,
+    ''' after logging the message.
     ''' </summary>
     Public Function update_tblSavedFormula(ByVal tbljoin As DataTable, ByRef id As Integer) As Long
+        Dim sqlConnection As New SqlClient.SqlConnection
         Try
             Dim sqlCommand As New SqlClient.SqlCommand
-            Dim sqlConnection As New SqlClient.SqlConnection
             sqlConnection.ConnectionString = m_Connection.ConnectionString
             sqlCommand.Connection = sqlConnection
             sqlConnection.Open()
@@ -420,19 +435,22 @@ Partial Public Class clsDataBase
             sqlConnection.Close()
 
         Catch ex As Exception
-
+            WriteLog("usp_tblSavedFormula_Update" & ex.Message)
+            Return 3
+        Finally
+            sqlConnection.Close()
         End Try
 
     End Function
 
     ''' <summary>
-    ''' Only row 0 of tbljoin is sent. Any failure is swallowed, including an empty table, and the
-    ''' declared Long result is never set, so it always returns 0.
+    ''' Only row 0 of tbljoin is sent. Returns 0 on success and 3 on any failure, including an
+    ''' empty table, after logging the message.
     ''' </summary>
     Public Function updatetblJoinSensorType_LoggerModule(ByVal tbljoin As DataTable, ByRef JionSentype_LoggerModuleID As Integer) As Long
+        Dim sqlConnection As New SqlClient.SqlConnection
         Try
             Dim sqlCommand As New SqlClient.SqlCommand
-            Dim sqlConnection As New SqlClient.SqlConnection
             sqlConnection.ConnectionString = m_Connection.ConnectionString
             sqlCommand.Connection = sqlConnection
             sqlConnection.Open()
@@ -449,7 +467,10 @@ Partial Public Class clsDataBase
             sqlConnection.Close()
 
         Catch ex As Exception
-
+            WriteLog("usp_tblJoinSensorType_LoggerModule_Update_Arithmetic" & ex.Message)
+            Return 3
+        Finally
+            sqlConnection.Close()
         End Try
 
     End Function
@@ -457,9 +478,9 @@ Partial Public Class clsDataBase
     ''' The ByRef arguments are only read, never written back.
     ''' </summary>
     Public Function tblJoinSensorType_LoggerModule_Update_Sonati(ByRef SensorAliasName As String, ByRef LastValueUpdatedDateTime As Date, ByRef SensorValue As Double) As Long
+        Dim sqlConnection As New SqlClient.SqlConnection
         Try
             Dim sqlCommand As New SqlClient.SqlCommand
-            Dim sqlConnection As New SqlClient.SqlConnection
             sqlConnection.ConnectionString = m_Connection.ConnectionString
             sqlCommand.Connection = sqlConnection
             sqlConnection.Open()
@@ -467,15 +488,18 @@ Partial Public Class clsDataBase
             sqlCommand.CommandText = "usp_tblJoinSensorType_LoggerModule_Update_Sonati"
             sqlCommand.Parameters.AddWithValue("@SensorAliasName", SensorAliasName)
             ' The date goes to the server as text, not as a Date, and the server converts it. HH
-            ' gives 24-hour time. The "/" in a .NET custom pattern is the current culture's date
-            ' separator, so the exact text depends on the service's culture.
-            sqlCommand.Parameters.AddWithValue("@LastValueUpdatedDateTime", Format(LastValueUpdatedDateTime, "yyyy/MM/dd HH:mm:ss"))
+            ' gives 24-hour time. The pattern is applied with the invariant culture, so the text
+            ' always uses "/" and the Gregorian calendar whatever the service's culture.
+            sqlCommand.Parameters.AddWithValue("@LastValueUpdatedDateTime", LastValueUpdatedDateTime.ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture))
             sqlCommand.Parameters.AddWithValue("@SensorValue", SensorValue)
             sqlCommand.ExecuteNonQuery()
             sqlConnection.Close()
 
         Catch ex As Exception
-
+            WriteLog("usp_tblJoinSensorType_LoggerModule_Update_Sonati" & ex.Message)
+            Return 3
+        Finally
+            sqlConnection.Close()
         End Try
 
     End Function
@@ -498,12 +522,16 @@ Partial Public Class clsDataBase
         sqlCommand.Parameters.AddWithValue("@SensorAliasName", SensorAliasName)
         ' Under Option Strict Off this "= Nothing" is a value comparison, so a scalar of 0 reads
         ' as "not existing" just like no row at all.
-        If sqlCommand.ExecuteScalar = Nothing Then
-            DoesExist = False
-        Else
-            DoesExist = True
+        Try
+            If sqlCommand.ExecuteScalar = Nothing Then
+                DoesExist = False
+            Else
+                DoesExist = True
 
-        End If
+            End If
+        Finally
+            sqlConnection.Close()
+        End Try
         Return DoesExist
 
     End Function
@@ -530,7 +558,11 @@ Partial Public Class clsDataBase
 
         sqlDA.SelectCommand = sqlCommand
         sqlCommand.Parameters.AddWithValue("@VendorName", VendorName)
-        sqlDA.Fill(DS, "tblVendor")
+        Try
+            sqlDA.Fill(DS, "tblVendor")
+        Finally
+            sqlConnection.Close()
+        End Try
         Try
             ' Takes the first row only. If several vendors share a name, the first one the
             ' procedure returns wins.

@@ -101,4 +101,19 @@ Public Class DatabaseTests
         Assert.Equal(0L, ReportDb.tblReports_Insert_Bufr("40767", "202401061800", "METAR_BUFR", 1, New Byte() {66, 85, 70, 82}, Now, True, False, "System", True, "NO Error"))
         Assert.Equal(2, f.Db.Execute("SELECT ReportID FROM tblReports WHERE WMOCode = 40767").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub ManualSensorValueKeepsItsDateUnderAThaiCulture()
+        f.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, SensorAliasName) VALUES (9101, 1, 'Snow Depth')")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("th-TH")
+        Try
+            DialUpDb.tblJoinSensorType_LoggerModule_Update_Sonati("Snow Depth", New Date(2024, 1, 5, 12, 0, 0), 12.5)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Dim t As DataTable = f.Db.Execute("SELECT SensorValue, LastValueUpdatedDateTime FROM tblJoinSensorType_LoggerModule WHERE JoinSensorType_LoggerModuleID = 9101")
+        Assert.Equal(12.5, CDbl(t.Rows(0)("SensorValue")))
+        Assert.Equal(New Date(2024, 1, 5, 12, 0, 0), CDate(t.Rows(0)("LastValueUpdatedDateTime")))
+    End Sub
 End Class
