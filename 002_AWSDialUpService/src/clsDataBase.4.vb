@@ -66,9 +66,12 @@ Partial Public Class clsDataBase
         SqlCommand.Parameters.AddWithValue("@FK_SensorTypeID", tblSensor.Rows(Lastrows)("FK_SensorTypeID"))
         SqlCommand.Parameters.AddWithValue("@FK_LoggerModuleID", tblSensor.Rows(Lastrows)("FK_LoggerModuleID"))
         SqlCommand.Parameters.AddWithValue("@SensorValue", tblSensor.Rows(Lastrows)("value"))
-        ' An exception here skips the Close below and leaves the connection to be reclaimed later.
-        SqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        ' The Finally closes the connection even when the insert throws.
+        Try
+            SqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Function
 
 
@@ -89,8 +92,11 @@ Partial Public Class clsDataBase
         SqlCommand.Parameters.AddWithValue("@FRCDateTime", FRCDateTime)
         SqlCommand.Parameters.AddWithValue("@Value", Value)
         SqlCommand.Parameters.AddWithValue("@SensorAliasName", SensorAliasName)
-        SqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            SqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Records a sampled value for the station with this WMO code; the result is always an empty
@@ -108,8 +114,11 @@ Partial Public Class clsDataBase
         SqlCommand.Parameters.AddWithValue("@SampleDateTime", SampleDateTime)
         SqlCommand.Parameters.AddWithValue("@Value", Value)
         SqlCommand.Parameters.AddWithValue("@SensorAliasName", SensorAliasName)
-        SqlCommand.ExecuteNonQuery()
-        sqlConnection.Close()
+        Try
+            SqlCommand.ExecuteNonQuery()
+        Finally
+            sqlConnection.Close()
+        End Try
         Return ""
     End Function
     ''' <summary>
@@ -128,8 +137,11 @@ Partial Public Class clsDataBase
             SqlCommand.Parameters.AddWithValue("@AliasName", AliasName)
             SqlCommand.Parameters.AddWithValue("@Formula", Formula)
             SqlCommand.Parameters.AddWithValue("@unit", unit)
-            SqlCommand.ExecuteNonQuery()
-            sqlConnection.Close()
+            Try
+                SqlCommand.ExecuteNonQuery()
+            Finally
+                sqlConnection.Close()
+            End Try
         Catch ex As Exception
             WriteLog("tblFormula_Insert" + ex.Message)
         End Try
@@ -150,8 +162,11 @@ Partial Public Class clsDataBase
             SqlCommand.Parameters.AddWithValue("@JoinSensorType_LoggerModuleID", JoinSensorType_LoggerModuleID)
             SqlCommand.Parameters.AddWithValue("@Formula", Formula)
             SqlCommand.Parameters.AddWithValue("@unit", unit)
-            SqlCommand.ExecuteNonQuery()
-            sqlConnection.Close()
+            Try
+                SqlCommand.ExecuteNonQuery()
+            Finally
+                sqlConnection.Close()
+            End Try
         Catch ex As Exception
         End Try
     End Function
