@@ -285,6 +285,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLog("tblAlarmTypes_Update:" & ex.Message)
             Return 1
+        Finally
+            objCon.Close()
         End Try
         Return 0
     End Function
@@ -311,6 +313,8 @@ Partial Public Class clsDataBase
             selectCommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 1
+        Finally
+            objCon.Close()
         End Try
         Return 0
     End Function
@@ -371,7 +375,12 @@ Partial Public Class clsDataBase
         comm.Parameters.AddWithValue("@GroupName", GroupName)
 
         'Initialize Reader
-        reader = comm.ExecuteReader()
+        Try
+            reader = comm.ExecuteReader()
+        Catch
+            conn.Close()
+            Throw
+        End Try
 
         ' The result depends only on whether any row came back; the column values are not
         ' examined.
