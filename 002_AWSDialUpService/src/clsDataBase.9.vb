@@ -45,7 +45,7 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' There is no Try, so connection and query errors reach the caller.
+    ''' There is no Catch, so connection and query errors reach the caller.
     ''' </summary>
     Public Function IsExistStationWMOCODE(ByVal WMOCODE As String, ByVal StationName As String) As Boolean
         Dim SQLCmd As New System.Data.SqlClient.SqlCommand
@@ -64,9 +64,11 @@ Partial Public Class clsDataBase
         SQLCmd.Parameters.AddWithValue("@stationName", StationName)
         ' The station exists only when the procedure returns a first value. No row gives Nothing
         ' and so False.
-        If (SQLCmd.ExecuteScalar = Nothing) Then result = False Else result = True
-
-        SQLConnection.Close()
+        Try
+            If (SQLCmd.ExecuteScalar = Nothing) Then result = False Else result = True
+        Finally
+            SQLConnection.Close()
+        End Try
         Return result
     End Function
 
@@ -92,11 +94,13 @@ Partial Public Class clsDataBase
         SQLCmd.Parameters.AddWithValue("@aliasname", aliasname)
         SQLCmd.Parameters.AddWithValue("@wmocode", stWmocode)
 
-        IIf(IsDBNull(SQLCmd.ExecuteScalar), result, Not result)
-        ' Only this execution decides the result.
-        If (SQLCmd.ExecuteScalar = Nothing) Then result = False Else result = True
-
-        SQLConnection.Close()
+        Try
+            IIf(IsDBNull(SQLCmd.ExecuteScalar), result, Not result)
+            ' Only this execution decides the result.
+            If (SQLCmd.ExecuteScalar = Nothing) Then result = False Else result = True
+        Finally
+            SQLConnection.Close()
+        End Try
         Return result
 
     End Function
@@ -207,8 +211,11 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            WriteLog("InSertInToTblStation   " + ex.Message)
+            result = 1
         End Try
         connection.Close()
+        Return result
     End Function
 
     Sub DeleteFromtblUser(ByVal Username As String, ByVal GroupID As Long)
@@ -224,9 +231,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@FK_GroupID", GroupID)
         cmd.Parameters.AddWithValue("@Username", Username)
 
-        cmd.ExecuteNonQuery()
-
-        conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Sub DeleteFromtblSchedule()
@@ -240,9 +249,11 @@ Partial Public Class clsDataBase
         ' Which rows go is decided entirely by the procedure, since no parameter is passed.
         cmd.CommandText = "usp_tblSchedule_Delete"
 
-        cmd.ExecuteNonQuery()
-
-        conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -255,26 +266,28 @@ Partial Public Class clsDataBase
         SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
         SQLConnection.Open()
         SQLCmd.Connection = SQLConnection
+        Try
+            SQLCmd.CommandType = System.Data.CommandType.StoredProcedure
+            SQLCmd.CommandText = "Usp_tblUser_Insert"
+            SQLCmd.Parameters.AddWithValue("@wmocode", wmocode)
+            SQLCmd.Parameters.AddWithValue("@Username", tblUser.Rows(0).Item("Username"))
+            SQLCmd.Parameters.AddWithValue("@UserPassword", tblUser.Rows(0).Item("UserPassword"))
 
-        SQLCmd.CommandType = System.Data.CommandType.StoredProcedure
-        SQLCmd.CommandText = "Usp_tblUser_Insert"
-        SQLCmd.Parameters.AddWithValue("@wmocode", wmocode)
-        SQLCmd.Parameters.AddWithValue("@Username", tblUser.Rows(0).Item("Username"))
-        SQLCmd.Parameters.AddWithValue("@UserPassword", tblUser.Rows(0).Item("UserPassword"))
 
+            SQLCmd.Parameters.AddWithValue("@UserEmail", tblUser.Rows(0).Item("UserEmail"))
+            SQLCmd.Parameters.AddWithValue("@UserMobile", tblUser.Rows(0).Item("UserMobile"))
+            SQLCmd.Parameters.AddWithValue("@UserTel", tblUser.Rows(0).Item("UserTel"))
+            SQLCmd.Parameters.AddWithValue("@UserIP", tblUser.Rows(0).Item("UserIP"))
 
-        SQLCmd.Parameters.AddWithValue("@UserEmail", tblUser.Rows(0).Item("UserEmail"))
-        SQLCmd.Parameters.AddWithValue("@UserMobile", tblUser.Rows(0).Item("UserMobile"))
-        SQLCmd.Parameters.AddWithValue("@UserTel", tblUser.Rows(0).Item("UserTel"))
-        SQLCmd.Parameters.AddWithValue("@UserIP", tblUser.Rows(0).Item("UserIP"))
-
-        SQLCmd.Parameters.AddWithValue("@Userport", tblUser.Rows(0).Item("Userport"))
-        SQLCmd.Parameters.AddWithValue("@GroupID", tblUser.Rows(0).Item("FK_GroupID"))
-        ' CLng turns a missing result (Nothing) into 0, but throws on a DBNull value. Errors are
-        ' not caught here.
-        Dim result As Long = CLng(SQLCmd.ExecuteScalar)
-        SQLConnection.Close()
-        Return result
+            SQLCmd.Parameters.AddWithValue("@Userport", tblUser.Rows(0).Item("Userport"))
+            SQLCmd.Parameters.AddWithValue("@GroupID", tblUser.Rows(0).Item("FK_GroupID"))
+            ' CLng turns a missing result (Nothing) into 0, but throws on a DBNull value. Errors are
+            ' not caught here.
+            Dim result As Long = CLng(SQLCmd.ExecuteScalar)
+            Return result
+        Finally
+            SQLConnection.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -325,7 +338,7 @@ Partial Public Class clsDataBase
 
     ''' <summary>
     ''' Callers always get 0. The outcome shows only in tblStation, which keeps its old value when
-    ''' an error is swallowed.
+    ''' the query fails; the error goes to the log.
     ''' </summary>
     Function GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(ByRef tblStation As DataTable, ByVal wmocode As String, ByVal aliasname As String) As Double
         Dim cmd As New SqlCommand
@@ -356,6 +369,7 @@ Partial Public Class clsDataBase
 
 
         Catch ex As Exception
+            WriteLog("GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName   " + ex.Message)
 
         End Try
     End Function
