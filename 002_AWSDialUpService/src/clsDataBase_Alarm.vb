@@ -30,7 +30,7 @@ Partial Public Class clsDataBase
     Public Sub UpdateAlarmDefinatins(ByVal tblAlarm As DataTable)
         Dim cnCommand As New SqlCommand
 
-        Dim cnSQLSERVER As New SqlConnection
+        Using cnSQLSERVER As New SqlConnection
         cnSQLSERVER.ConnectionString = m_Connection.ConnectionString
         cnSQLSERVER.Open()
 
@@ -47,6 +47,7 @@ Partial Public Class clsDataBase
         cnCommand.Parameters.AddWithValue("@Active", tblAlarm.Rows(0)("Active"))
         cnCommand.Parameters.AddWithValue("@Language", tblAlarm.Rows(0)("Language"))
         cnCommand.ExecuteNonQuery()
+        End Using
 
     End Sub
 
@@ -56,7 +57,7 @@ Partial Public Class clsDataBase
     Public Sub DeleteAlarmDefinatins(ByVal AlarmDefinationID As Long)
         Dim cnCommand As New SqlCommand
 
-        Dim cnSQLSERVER As New SqlConnection
+        Using cnSQLSERVER As New SqlConnection
         cnSQLSERVER.ConnectionString = m_Connection.ConnectionString
         cnSQLSERVER.Open()
 
@@ -65,6 +66,7 @@ Partial Public Class clsDataBase
         cnCommand.CommandText = "usp_tblAlarmDefinations_DeleteRow"
         cnCommand.Parameters.AddWithValue("@AlarmDefinationID", AlarmDefinationID)
         cnCommand.ExecuteNonQuery()
+        End Using
 
     End Sub
 
@@ -282,6 +284,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             tblAlarmQueue_Insert = 2
             Exit Function
+        Finally
+            cnSQLSERVER.Close()
         End Try
         tblAlarmQueue_Insert = 0
     End Function
@@ -356,6 +360,8 @@ Partial Public Class clsDataBase
             Call mduMain.WriteLog("tblAlarmTypes_Update:" + ex.Message)
             tblAlarmTypes_Update = 1
             Exit Function
+        Finally
+            cnSQLSERVER.Close()
         End Try
         tblAlarmTypes_Update = 0
 
