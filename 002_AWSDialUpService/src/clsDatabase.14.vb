@@ -3,9 +3,8 @@ Partial Public Class clsDataBase
 #Region "Samplings"
     ''' <summary>
     ''' Fetches samplings for one station between two times into tblSensors. No return type is
-    ''' declared, so the 0 comes back boxed as Object. It is 0 even on failure. The exception
-    ''' message then goes to WriteLog and tblSensors keeps whatever the caller passed in, so callers
-    ''' must check the table rather than the result.
+    ''' declared, so the result comes back boxed as Object: 0 on success, 3 on failure. The
+    ''' exception message then goes to WriteLog and tblSensors keeps whatever the caller passed in.
     ''' </summary>
     Public Function tblSamplings_DateTime_TextBoxs(ByRef tblSensors As DataTable, _
                                                    ByVal WMOCode As String, _
@@ -52,6 +51,7 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             WriteLog("tblSamplings_DateTime_TextBoxs DB =" & ex.Message)
+            Return 3
         End Try
 
         Return 0
