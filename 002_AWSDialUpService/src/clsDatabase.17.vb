@@ -20,8 +20,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupWelcomeMessage", tblGroup.Rows(0)("GroupWelcomeMessage"))
         cmd.Parameters.AddWithValue("@GroupRights", tblGroup.Rows(0)("GroupRights"))
         cmd.Parameters.AddWithValue("@GroupID", tblGroup.Rows(0)("GroupID"))
-        cmd.ExecuteNonQuery()
-        conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
 #End Region
@@ -83,6 +86,7 @@ Partial Public Class clsDataBase
         ' afterwards.
         sda.Fill(ds, "tbluser")
         tblUser = ds.Tables("tbluser")
+        Return True
     End Function
 
 #End Region
@@ -134,9 +138,11 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            conn.Close()
         End Try
-        conn.Close()
         WriteLog("step generate metar 19")
+        Return 0
     End Function
 #End Region
 #Region "Update Tblreports"
@@ -175,6 +181,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -207,6 +215,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -252,6 +262,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            conn.Close()
         End Try
         Return 0
     End Function
@@ -296,6 +308,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -338,6 +352,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -400,6 +416,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -445,6 +463,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            conn.Close()
         End Try
         Return 0
 
@@ -500,10 +520,13 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@WMOCode", WMOCode)
         cmd.Parameters.AddWithValue("@SenName", SenName)
         ' The scalar is converted to Double. If no row comes back the result is Nothing, which
-        ' becomes 0. A DBNull value throws to the caller, because this method has no Try.
-        Dim value As Double = cmd.ExecuteScalar
-        conn.Close()
-        Return value
+        ' becomes 0. A DBNull value throws to the caller, because this method catches nothing.
+        Try
+            Dim value As Double = cmd.ExecuteScalar
+            Return value
+        Finally
+            conn.Close()
+        End Try
     End Function
 
 #End Region
