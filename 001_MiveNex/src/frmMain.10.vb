@@ -40,8 +40,8 @@ Partial Public Class frmMain
 
         ' The first branch that matches sets the code and the chain stops, and each test looks for
         ' the text anywhere in the window. So a group that contains a code tested earlier gets
-        ' that earlier value; "TSRA" contains "RA", for example. Reordering branches changes the
-        ' results.
+        ' that earlier value, unless that test leaves out the groups with a test of their own
+        ' below ("TSRA" is not taken by "TS" or "RA"). Reordering branches changes the results.
         If strMetar.Contains("VCFG") Then
 
         ElseIf strMetar.Contains("FU") Then
@@ -68,7 +68,7 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("BLSA") Then
             result = 7
 
-        ElseIf strMetar.Contains("SA") Then
+        ElseIf strMetar.Contains("SA") AndAlso Not strMetar.Contains("TSSA") Then
             result = 7
 
         ElseIf strMetar.Contains("VCPO") Then
@@ -107,7 +107,7 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("VCRA") Then
             result = 16
 
-        ElseIf strMetar.Contains("TS") Then
+        ElseIf strMetar.Contains("TS") AndAlso Not ContainsAnyCode(strMetar, "RETS", "TSRA", "TSGR", "TSSA", "TSSH") Then
             result = 17
 
         ElseIf strMetar.Contains("SQ") Then
@@ -122,7 +122,7 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("RERA") Then
             result = 21
 
-        ElseIf strMetar.Contains("RESN") Then
+        ElseIf strMetar.Contains("RESN") AndAlso Not strMetar.Contains("RESNRA") Then
             result = 22
         ElseIf strMetar.Contains("RESNRA") Then
             result = 23
@@ -147,16 +147,16 @@ Partial Public Class frmMain
 
             result = 29
 
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not ContainsAnyCode(strMetar, "-DS", "+DS") Then
             result = 30
 
         ElseIf strMetar.Contains("-DS") Then
             result = 31
 
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not strMetar.Contains("+DS") Then
             result = 32
 
-        ElseIf strMetar.Contains("DS") Then
+        ElseIf strMetar.Contains("DS") AndAlso Not strMetar.Contains("+DS") Then
             result = 33
 
         ElseIf strMetar.Contains("+DS") Then
@@ -191,10 +191,10 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("-FG") Then
             result = 43
 
-        ElseIf strMetar.Contains("FG") Then
+        ElseIf strMetar.Contains("FG") AndAlso Not ContainsAnyCode(strMetar, "+FG", "FZFG") Then
             result = 44
 
-        ElseIf strMetar.Contains("FG") Then
+        ElseIf strMetar.Contains("FG") AndAlso Not ContainsAnyCode(strMetar, "+FG", "FZFG") Then
             result = 45
 
         ElseIf strMetar.Contains("+FG") Then
@@ -215,10 +215,10 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("-DZ") Then
             result = 51
 
-        ElseIf strMetar.Contains("DZ") Then
+        ElseIf strMetar.Contains("DZ") AndAlso Not ContainsAnyCode(strMetar, "+DZ", "FZDZ", "RADZ", "SNDZ") Then
             result = 52
 
-        ElseIf strMetar.Contains("DZ") Then
+        ElseIf strMetar.Contains("DZ") AndAlso Not ContainsAnyCode(strMetar, "+DZ", "FZDZ", "RADZ", "SNDZ") Then
             result = 53
 
         ElseIf strMetar.Contains("+DZ") Then
@@ -245,10 +245,10 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("-RA") Then
             result = 61
 
-        ElseIf strMetar.Contains("RA") Then
+        ElseIf strMetar.Contains("RA") AndAlso Not ContainsAnyCode(strMetar, "+RA", "FZRA", "SHRA", "SNRA", "TSRA") Then
             result = 62
 
-        ElseIf strMetar.Contains("RA") Then
+        ElseIf strMetar.Contains("RA") AndAlso Not ContainsAnyCode(strMetar, "+RA", "FZRA", "SHRA", "SNRA", "TSRA") Then
             result = 63
 
         ElseIf strMetar.Contains("+RA") Then
@@ -275,10 +275,10 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("-SN") Then
             result = 71
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             result = 72
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             result = 73
         ElseIf strMetar.Contains("+SN") Then
             result = 74
@@ -287,10 +287,10 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("IC") Then
             result = 76
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             result = 77
 
-        ElseIf strMetar.Contains("SN") Then
+        ElseIf strMetar.Contains("SN") AndAlso Not ContainsAnyCode(strMetar, "+SN", "SHSN", "SNRA", "SHRASN") Then
             result = 78
 
         ElseIf strMetar.Contains("PE") Then
@@ -317,13 +317,13 @@ Partial Public Class frmMain
         ElseIf strMetar.Contains("+SHSN") Then
             result = 86
 
-        ElseIf strMetar.Contains("GR") Then
+        ElseIf strMetar.Contains("GR") AndAlso Not ContainsAnyCode(strMetar, "+GR", "TSGR") Then
             result = 87
 
         ElseIf strMetar.Contains("+GR") Then
             result = 88
 
-        ElseIf strMetar.Contains("GR") Then
+        ElseIf strMetar.Contains("GR") AndAlso Not ContainsAnyCode(strMetar, "+GR", "TSGR") Then
             result = 89
 
         ElseIf strMetar.Contains("+GR") Then
@@ -404,6 +404,13 @@ Partial Public Class frmMain
         ' Returns "" when no branch set a value or the vicinity-fog branch matched.
         Return result
 
+    End Function
+
+    Private Function ContainsAnyCode(ByVal strText As String, ByVal ParamArray aryCodes() As String) As Boolean
+        For Each strCode As String In aryCodes
+            If strText.Contains(strCode) Then Return True
+        Next
+        Return False
     End Function
 
     Private Sub mnuSubLocalRutine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSubLocalRutine.Click
