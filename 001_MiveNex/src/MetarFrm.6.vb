@@ -346,7 +346,7 @@ Partial Public Class MetarFrm
     If txtPhenomena.TextLength >= 3 AndAlso (txtPhenomena.Text.ToUpper.Substring(1, 2)) = "TS" Then
       ' Index 1-2 is checked so that a leading intensity sign is allowed, e.g. "-TS". For a bare
       ' TS group the + and - signs are removed.
-      If txtPhenomena.Text.Trim.Length = 3 OrElse txtPhenomena.Text(3) = " " Then
+      If txtPhenomena.TextLength = 3 OrElse txtPhenomena.Text(3) = " " Then
         txtPhenomena.Text = txtPhenomena.Text.Replace("-", "").Replace("+", "")
       End If
 
