@@ -322,13 +322,12 @@ Partial Public Class frmMainSonati
         frmClimatptr.ShowDialog()
     End Sub
     Private Sub mnuSubBouy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSubBouy.Click
-        ' Errors while creating or showing the buoy form are ignored, and the main window stays
-        ' usable.
+        ' Errors while creating or showing the buoy form are reported in a message box.
         Try
             frmBuoyptr = New frmBuoy
             frmBuoyptr.ShowDialog()
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub tsmnuSensors_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmnuSensors.Click
