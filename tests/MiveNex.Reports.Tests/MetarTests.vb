@@ -53,6 +53,22 @@ Public Class MetarTests
         End Using
     End Sub
     <Fact>
+    Public Sub LeavingThePhenomenaBoxWithASpaceBeforeTSKeepsTheText()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Invoke(main, "tsMetar_Click", Nothing, EventArgs.Empty)
+            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("MetarFrmptr").GetValue(Nothing), Form)
+            Try
+                Dim box As TextBox = CType(Station.Part(f, "txtPhenomena"), TextBox)
+                box.Text = " TS"
+                Station.Invoke(f, "txtPhenomena_Leave", box, EventArgs.Empty)
+                Assert.Equal(" TS", box.Text)
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub TraditionalStationWritesTheEnteredValuesBackAsReadings()
         SetConfig("rbSonati", "True")
         SetConfig("rbKhokar", "False")
