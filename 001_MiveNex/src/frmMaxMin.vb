@@ -173,8 +173,8 @@ Public Class frmMaxMin
             Try
 
                 DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
-                ' Rows(0) throws when no station matches the WMO code. The catch then skips saving
-                ' entirely, but the daily record update below still runs.
+                ' Rows(0) throws when no station matches the WMO code. The catch then reports the
+                ' error and skips both saving and the daily record update below.
                 Dim SationID As Integer = tblSensors_Main_Refff.Rows(0).Item("StationID").ToString
                 Try
                     ' The correction choice maps to the id suffix: none gives 01, first 02, second
@@ -253,6 +253,7 @@ Public Class frmMaxMin
                 Else
                     ' When the report is not to be sent, it is stored with suffix "00" whatever
                     ' correction is chosen, and the send timer is not started.
+                    Dim idUnsent As String = stWmocode & "07" & Format(minDay, "yyyyMMdd" & Format(minDT, "00") & "00")
                     Dim scli As Integer = DatabaseLayer.tblReports_Insert(stWmocode, Format(minDay, "yyyyMMdd" & Format(minDT, "00") & "00"), "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
                     If (scli = 2) Then
                         If Trim(txtminmax.Text) = "" Then
@@ -261,8 +262,8 @@ Public Class frmMaxMin
 
                     ElseIf (scli = 3) Then
 
-                        If (DatabaseLayer.ISReportAuto(idminmax)) Then
-                            DatabaseLayer.tblReports_Update(idminmax, "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
+                        If (DatabaseLayer.ISReportAuto(idUnsent)) Then
+                            DatabaseLayer.tblReports_Update(idUnsent, "MINMAX", SationID, txtminmax.Text, Date.Now, False, False, user, False, "NO Error")
                             MsgBox(GetMsgByCode_Lang("_0025", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information)
                             SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMINMAX", Format(minDay, "yyyyMMdd" & Format(minDT, "00")))
 
@@ -282,10 +283,13 @@ Public Class frmMaxMin
 
 
             Catch ex As Exception
+                WriteLog("btnSendSyn_Click " & ex.Message)
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+                Exit Sub
             End Try
 
             Try
-                ' This runs after any confirmed save attempt, whether or not the save succeeded.
+                ' This runs after a confirmed save attempt that raised no error.
                 Insert_Sensor_For_Sonati()
             Catch ex As Exception
 
@@ -343,7 +347,7 @@ Public Class frmMaxMin
                         'current tmax is < or = than recorded tmax
 
                         Try
-                            If Tmax >= txttempmax.Text Then
+                            If CDbl(Tmax) >= CDbl(txttempmax.Text) Then
                             Else
                                 Try
                                     DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, DateTime.Now, "AirTemperatureMax", txttempmax.Text)
@@ -363,7 +367,7 @@ Public Class frmMaxMin
                     If (Tmax <> "") Then
                         'current tmax is < or = than recorded tmax
 
-                        If Tmax >= txttempmax.Text Then
+                        If CDbl(Tmax) >= CDbl(txttempmax.Text) Then
                         Else
                             Try
                                 DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, DateTime.Now, "AirTemperatureMax", txttempmax.Text)
@@ -380,7 +384,7 @@ Public Class frmMaxMin
                     If (Tmin <> "") Then
                         'current tmin is > or = than recorded tmin
 
-                        If Tmin <= txttempmin.Text Then
+                        If CDbl(Tmin) <= CDbl(txttempmin.Text) Then
                         Else
                             Try
                                 DatabaseLayer.tblDaily_Update_Sonati_Parameters(stWmocode, DateTime.Now, "AirTemperatureMin", txttempmin.Text)
@@ -546,10 +550,14 @@ Public Class frmMaxMin
             If GetRegKey("Software\Lordabex\AWS\Config", "rbSonati") = True Then
 
                 Dim tblDayDataFix As New DataTable
-                DatabaseLayer.usp_tblDaily_selectall(tblDayDataFix, stWmocode, Format(Now, "yyyy/MM/dd HH:mm:ss"))
-                ' Only the minimum is filled here, rounded to two decimals. This call has no Try,
-                ' so a failed query or an empty table raises out of Load.
-                txttempmin.Text = Math.Round(tblDayDataFix.Rows(0)("AirTemperatureMin"), 2)
+                Try
+                    DatabaseLayer.usp_tblDaily_selectall(tblDayDataFix, stWmocode, Format(Now, "yyyy/MM/dd HH:mm:ss"))
+                    ' Only the minimum is filled here, rounded to two decimals. A failed query or
+                    ' an empty table leaves the field empty.
+                    txttempmin.Text = Math.Round(tblDayDataFix.Rows(0)("AirTemperatureMin"), 2)
+                Catch ex As Exception
+                    WriteLog("tblDaily minmax" & ex.Message)
+                End Try
 
             Else
                 Try
