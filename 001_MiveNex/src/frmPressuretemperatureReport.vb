@@ -397,7 +397,7 @@ Public Class frmPressuretemperatureReport
                 ' The window is shown for the preview and hidden again when PrintPreview returns.
                 ' The workbook is then closed without saving and the instance quits.
                 objApp_Late.Visible = True
-                worksheet.PrintPreview(objApp_Late)
+                worksheet.PrintPreview()
                 objApp_Late.Visible = False
                 objBook.Close(False)
                 objApp_Late.Quit()
