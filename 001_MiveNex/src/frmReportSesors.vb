@@ -92,7 +92,7 @@ Public Class frmReportSesors
                 End Try
                 Try
                     app.Visible = True
-                    worksheet.PrintPreview(app)
+                    worksheet.PrintPreview()
                     app.Visible = False
                     workbook.Close(False)
                     app.Quit()
