@@ -621,7 +621,7 @@ Public Class frmReportMonthlyshamsi
             ' PrintPreview waits until the user closes the preview. After that, Excel is hidden
             ' again while the workbook stays open in that instance.
             _Application.Visible = True
-            worksheet.PrintPreview(_Application)
+            worksheet.PrintPreview()
             _Application.Visible = False
 
         Catch ex As Exception
