@@ -369,7 +369,7 @@ Public Class frmMonthlyShamsiA
         ' The Excel window is shown for the preview and hidden again once PrintPreview returns.
         Try
             application.Visible = True
-            worksheet.PrintPreview(application)
+            worksheet.PrintPreview()
             application.Visible = False
         Catch ex As Exception
 
