@@ -340,7 +340,7 @@ Public Class frmHaftegiA
                     ' its workbook closed unsaved, and Excel quit.
                     Try
                         xlApp.Visible = True
-                        worksheet.PrintPreview(xlApp)
+                        worksheet.PrintPreview()
                         xlApp.Visible = False
                         workbook.Close(False)
                         xlApp.Quit()
