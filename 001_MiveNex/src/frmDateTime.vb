@@ -116,7 +116,7 @@ Public Class frmDateTime
         Try
             misobj.Visible = True
             ' Excel is shown for the preview and hidden again once PrintPreview returns.
-            worksheet.PrintPreview(misobj)
+            worksheet.PrintPreview()
             misobj.Visible = False
             misobj.DisplayAlerts = False
             misobj.Quit()
