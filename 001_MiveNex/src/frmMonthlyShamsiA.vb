@@ -366,11 +366,14 @@ Public Class frmMonthlyShamsiA
             WriteLog("prints " & ex.Message)
             MsgBox(GetMsgByCode_Lang("_0135", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Information, GetMsgByCode_Lang("_0136", GetRegKey("Software\Lordabex\AWS\Config", "language")))
         End Try
-        ' The Excel window is shown for the preview and hidden again once PrintPreview returns.
+        ' The Excel window is shown for the preview; once PrintPreview returns, the workbook is
+        ' closed without saving and Excel quits.
         Try
             application.Visible = True
             worksheet.PrintPreview()
             application.Visible = False
+            workbook.Close(False)
+            application.Quit()
         Catch ex As Exception
 
         End Try
