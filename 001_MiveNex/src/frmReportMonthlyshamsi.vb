@@ -618,11 +618,13 @@ Public Class frmReportMonthlyshamsi
 
         Try
 
-            ' PrintPreview waits until the user closes the preview. After that, Excel is hidden
-            ' again while the workbook stays open in that instance.
+            ' PrintPreview waits until the user closes the preview. After that, the workbook is
+            ' closed without saving and Excel quits.
             _Application.Visible = True
             worksheet.PrintPreview()
             _Application.Visible = False
+            _Workbook.Close(False)
+            _Application.Quit()
 
         Catch ex As Exception
         End Try
