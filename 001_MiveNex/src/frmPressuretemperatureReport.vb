@@ -827,16 +827,21 @@ Public Class frmPressuretemperatureReport
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
             Printthread = New Thread(New ThreadStart(AddressOf prints))
+            Me.Enabled = False
             Printthread.Start()
-            ' Join blocks the UI thread until prints returns, including the whole time Excel's
-            ' print preview is open, so the form does not respond meanwhile. This Catch only sees
-            ' exceptions from creating and starting the thread; exceptions inside prints stay on
-            ' the worker thread.
-            Printthread.Join()
+            ' The loop holds the click handler until prints returns, including the whole time
+            ' Excel's print preview is open, while the form keeps processing its messages. This
+            ' Catch only sees exceptions from creating and starting the thread; exceptions inside
+            ' prints stay on the worker thread.
+            Do While Not Printthread.Join(50)
+                System.Windows.Forms.Application.DoEvents()
+            Loop
 
 
         Catch ex As Exception
 
+        Finally
+            Me.Enabled = True
         End Try
 
     End Sub
