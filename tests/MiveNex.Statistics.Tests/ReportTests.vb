@@ -186,6 +186,28 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub PressureAndTemperatureReportOfAMonthWithOneDayListsThatDay()
+        Dim f As frmPressuretemperatureReport = Open(Of frmPressuretemperatureReport)()
+        Ctl(Of ComboBox)(f, "cmbMonth").SelectedIndex = 11
+        Ctl(Of ComboBox)(f, "cmbYear").SelectedItem = "2026"
+        Raise(f, "btnReport_Click")
+        Dim x() As String = Excel()
+        Assert.Equal({"8", "1019", "884", "2", "1021", "886", "0", "1020", "885"}, Row(x, 5).Skip(1).Take(9).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub YearlyReportGivesTheDirectionOfTheYearsStrongestWind()
+        Dim f As frmYearlyReport = Open(Of frmYearlyReport)()
+        Ctl(Of ComboBox)(f, "cmbYear").SelectedItem = "2026"
+        Raise(f, "btnReport_Click")
+        Dim x() As String = Excel()
+        ' December has the year's strongest wind, 20 m/s, so its direction is the year's.
+        Assert.Equal({"20", "40"}, Row(x, 19).Skip(8).Take(2).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PersianDateReportShowsAndExportsOnlyTheChosenSensors()
         Dim f As frmshamsisensor = Open(Of frmshamsisensor)()
         Dim sensors As ComboBox = Ctl(Of ComboBox)(f, "cboSensors")
