@@ -51,7 +51,7 @@ Partial Public Class AWS_StandardReportService
                         utc = "18"
                     ElseIf MINUT > "19:32" And MINUT < "21:31" Then
                         utc = "21"
-                    ElseIf MINUT > "21:32" And MINUT < "23:59" Then
+                    ElseIf MINUT > "21:32" And MINUT <= "23:59" Then
                         utc = "00"
 
                     End If
