@@ -480,9 +480,19 @@ Public Class Updater
     Public Function NeedToUpdate(ByVal softName As String, ByVal version As String) As Boolean
         If version = "" Then
             Return True
-        ElseIf version < GetUpdateVersions(softName) Then
+        ElseIf IsOlderVersion(version, GetUpdateVersions(softName)) Then
             Return True
         End If
+    End Function
+
+    Private Function IsOlderVersion(ByVal installed As String, ByVal latest As String) As Boolean
+        Dim a As System.Version = Nothing
+        Dim b As System.Version = Nothing
+        ' A one-number version such as "9" reads as "9.0".
+        If System.Version.TryParse(installed & IIf(InStr(installed, ".") = 0, ".0", ""), a) AndAlso System.Version.TryParse(latest & IIf(InStr(latest, ".") = 0, ".0", ""), b) Then
+            Return a < b
+        End If
+        Return installed < latest
     End Function
     Public Function Parsefile(ByVal exename As String) As Boolean
         Try
