@@ -247,6 +247,8 @@ Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblSamplings_AVGs4Now" & 
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", _
 Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_Insert_sonati" & ex.Message)
             WriteLogStandardReports("InserttblDailyFirstTime" & ex.Message)
+        Finally
+            Connection.Close()
         End Try
 
     End Sub
@@ -297,9 +299,9 @@ Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblSamplings_Lambrecht_Wa
     ''' function's default.
     ''' </summary>
     Function IsExistSensor(ByVal aliasname As String) As Boolean
+        Dim Connection As New SqlClient.SqlConnection
         Try
             Dim Command As New SqlClient.SqlCommand
-            Dim Connection As New SqlClient.SqlConnection
             Connection.ConnectionString = m_Connection.ConnectionString
             Command.Connection = Connection
             Connection.Open()
@@ -318,6 +320,8 @@ Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblSamplings_Lambrecht_Wa
         Catch ex As Exception
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", _
 Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tbljoinSensorType_loggerModule_IsExistSensor" & ex.Message)
+        Finally
+            Connection.Close()
         End Try
     End Function
 
