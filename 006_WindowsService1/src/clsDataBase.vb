@@ -176,9 +176,9 @@ Partial Public Class clsDataBase
         Return 0
     End Function
     Public Function ISSensorExist(ByVal SensorAliasName As String) As Boolean
+        Dim Conn As New SqlConnection
 
         Try
-            Dim Conn As New SqlConnection
             Dim cmd As New SqlCommand
             Conn.ConnectionString = GetRegKey("Software\Lordabex\AWS\Config", "ICSDBConnectionString")
             cmd.Connection = Conn
@@ -204,6 +204,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_DoesStationHaveSensor" & ex.Message)
 
+        Finally
+            Conn.Close()
         End Try
     End Function
     Public Sub Update_tblDaily(ByVal tblInsert As DataTable)
@@ -280,6 +282,8 @@ Partial Public Class clsDataBase
             ' Here the file log is written before the table log, the reverse of the insert path.
             WriteLogStandardReports("Update_tblDaily" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_UpdateTable" & ex.Message)
+        Finally
+            Conn.Close()
         End Try
     End Sub
     Public Sub tblDaily_Update_Sonati_Parameters(ByVal WMOCode As String, ByVal DateTimeMilady As String, ByVal ParameterName As String, ByVal ParameterValue As Double)
@@ -306,6 +310,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("tblDaily_Update_Sonati_Parameters" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_Update_Sonati_Parameters" & ex.Message)
+        Finally
+            Conn.Close()
         End Try
     End Sub
     Function usp_tblDaily_Wind_MinMaxReport(ByRef tblSensors As DataTable, ByVal WMOCode As String)
