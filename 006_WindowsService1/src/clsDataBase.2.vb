@@ -41,6 +41,8 @@ Partial Public Class clsDataBase
             ' Callers cannot tell a query failure from a day that has no data, because both return
             ' False.
             Return False
+        Finally
+            Connection.Close()
         End Try
 
     End Function
