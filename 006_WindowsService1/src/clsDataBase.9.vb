@@ -116,6 +116,7 @@ Partial Public Class clsDataBase
             tblSensors = ds.Tables("tblJoinSensorType_LoggerModule_SensorValue")
         Catch ex As Exception
             mduMain.DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblJoinSensorType_LoggerModule_SensorValue" & ex.Message)
+            oConnection.Close()
             Return 2
         End Try
         oConnection.Close()
@@ -193,6 +194,8 @@ Partial Public Class clsDataBase
                 mduMain.DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblReports_Insert" & ex.Message)
                 Return 2
             End If
+        Finally
+            oConnection.Close()
         End Try
         Return 0
     End Function
