@@ -101,9 +101,9 @@ Partial Public Class clsDataBase
     ''' failed insert shows up only as a log entry.
     ''' </summary>
     Public Function usp_tblFRCs_Insert_For_Station_Sonati(ByRef WMOCode As Long, ByRef FRCDateTime As DateTime, ByRef Value As Double, ByRef SensorAliasName As String) As Long
+        Dim oSQLConnection As New SqlConnection
         Try
             Dim oSQLCommand As New SqlCommand
-            Dim oSQLConnection As New SqlConnection
 
             oSQLConnection.ConnectionString = m_Connection.ConnectionString
             oSQLCommand.Connection = oSQLConnection
@@ -124,15 +124,17 @@ Partial Public Class clsDataBase
             oSQLConnection.Close()
         Catch ex As Exception
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblFRCs_Insert_For_Station_Sonati" & ex.Message)
+        Finally
+            oSQLConnection.Close()
         End Try
     End Function
 #End Region
 
 #Region "usp_tblSamplings_Insert_For_Station_Sonati"
     Public Function usp_tblSamplings_Insert_For_Station_Sonati(ByRef WMOCode As Long, ByRef SampleDateTime As DateTime, ByRef Value As Double, ByRef SensorAliasName As String) As Long
+        Dim oSQLConnection As New SqlConnection
         Try
             Dim oSQLCommand As New SqlCommand
-            Dim oSQLConnection As New SqlConnection
 
             oSQLConnection.ConnectionString = m_Connection.ConnectionString
             oSQLCommand.Connection = oSQLConnection
@@ -148,6 +150,8 @@ Partial Public Class clsDataBase
             oSQLConnection.Close()
         Catch ex As Exception
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblSamplings_Insert_For_Station_Sonati" & ex.Message)
+        Finally
+            oSQLConnection.Close()
         End Try
     End Function
 #End Region
