@@ -467,8 +467,9 @@ Public Class clsDataBase
         Catch ex As Exception
             ' The return code is 0 on success and 1 if the clearing procedure fails.
             Return 1
+        Finally
+            dCON.Close()
         End Try
-        dCON.Close()
         Return 0
     End Function
 #End Region
@@ -648,6 +649,7 @@ Public Class clsDataBase
             tblStation = ds.Tables("usp_GetStationInfoByStationWMOCode")
 
         Catch ex As Exception
+            WriteLogs("usp_tblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName: " & ex.Message, "Error_Log")
         End Try
     End Function
 
