@@ -66,8 +66,11 @@ Partial Public Class clsDataBase
         objParam.CommandText = "usp_tblUser_DeleteRow"
         objParam.Parameters.AddWithValue("@FK_GroupID", GroupID)
         objParam.Parameters.AddWithValue("@UserName", UserName)
-        objParam.ExecuteNonQuery()
-        objCon.Close()
+        Try
+            objParam.ExecuteNonQuery()
+        Finally
+            objCon.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Inserts one user from row 0 of tblUser; any other rows are ignored, and an empty table
@@ -79,7 +82,6 @@ Partial Public Class clsDataBase
         Dim objconn As SqlConnection
         objconn = New SqlConnection
         objconn.ConnectionString = m_Connection.ConnectionString
-        objconn.Open()
         objParam.Connection = objconn
         objParam.CommandType = CommandType.StoredProcedure
         objParam.CommandText = "Usp_tblUser_Insert"
@@ -95,7 +97,12 @@ Partial Public Class clsDataBase
 
 
         ' Same conversion as the station insert: no result row gives 0, and DBNull throws.
-        Return objParam.ExecuteScalar
+        objconn.Open()
+        Try
+            Return objParam.ExecuteScalar
+        Finally
+            objconn.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -131,7 +138,7 @@ Partial Public Class clsDataBase
             ' GetStationInfoByWMOCode has no effect between calls.
             tblStation = objDset.Tables("usp_GetStationInfoByStationWMOCode")
         Catch ex As Exception
-
+            WriteLog("GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName*   " & ex.Message)
         End Try
     End Function
 
