@@ -388,6 +388,8 @@ Partial Public Class clsDataBase
         Catch ex As System.Exception
             mduMain.WriteLog("tblAlarmTypes_Update:" + ex.Message)
             Return 1
+        Finally
+            cnn.Close()
         End Try
         Return 0
 
@@ -410,6 +412,8 @@ Partial Public Class clsDataBase
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             Return 1
+        Finally
+            cnn.Close()
         End Try
         Return 0
     End Function
@@ -461,7 +465,12 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupName", GroupName)
 
         Dim dr As SqlClient.SqlDataReader
-        dr = cmd.ExecuteReader()
+        Try
+            dr = cmd.ExecuteReader()
+        Catch
+            cnn.Close()
+            Throw
+        End Try
         Try
             If dr.HasRows Then
                 dr.Read()
@@ -525,13 +534,15 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@WMOCODE", WMOCODE)
         cmd.Parameters.AddWithValue("@stationName", StationName)
 
-        If cmd.ExecuteScalar() = Nothing Then
-            res = False
-        Else
-            res = True
-        End If
-
-        cnn.Close()
+        Try
+            If cmd.ExecuteScalar() = Nothing Then
+                res = False
+            Else
+                res = True
+            End If
+        Finally
+            cnn.Close()
+        End Try
         Return res
     End Function
 #End Region
