@@ -257,7 +257,12 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupID", GroupID)
         cmd.Parameters.AddWithValue("@UserName", UserName)
         Dim dr As SqlDataReader
-        dr = cmd.ExecuteReader
+        Try
+            dr = cmd.ExecuteReader
+        Catch
+            cn.Close()
+            Throw
+        End Try
         Try
             ' Only the presence of a row matters; no column of the row is read.
             If dr.HasRows = True Then
@@ -333,6 +338,7 @@ Partial Public Class clsDataBase
             datadapter.Fill(ds, "tblJoinSensorType_LoggerModule_SensorValue")
             tblSensors = ds.Tables("tblJoinSensorType_LoggerModule_SensorValue")
         Catch ex As Exception
+            DBConn.Close()
             Return 2
         End Try
         DBConn.Close()
@@ -385,10 +391,12 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupRights", tblGroup.Rows(0).Item("GroupRights"))
         cmd.Parameters.AddWithValue("@GroupID", tblGroup.Rows(0).Item("GroupID"))
 
-        ' There is no Try, so a failed update reaches the caller as an exception.
-        cmd.ExecuteNonQuery()
-
-        DBConn.Close()
+        ' A failed update reaches the caller as an exception.
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            DBConn.Close()
+        End Try
     End Sub
     ''' <summary>
     '''   Note(Name ) : Insert inside tblGroup
