@@ -185,8 +185,9 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
 
+        Finally
+            scn.Close()
         End Try
-        scn.Close()
 
     End Function
 
