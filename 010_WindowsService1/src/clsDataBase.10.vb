@@ -370,9 +370,11 @@ Partial Public Class clsDataBase
         sqlcommand1.Parameters.AddWithValue("@WMOCode", WMOCode)
         sqlcommand1.Parameters.AddWithValue("@SenName", SenName)
         ' ExecuteScalar reads only the first column of the first row and ignores any further rows.
-        Dim highestWind1 As Double = CDbl(sqlcommand1.ExecuteScalar())
-        cn.Close()
-        Return highestWind1
+        Try
+            Return CDbl(sqlcommand1.ExecuteScalar())
+        Finally
+            cn.Close()
+        End Try
     End Function
     ''' <summary>
     ''' With no As clause, the result is an Object holding 0 on success or 2 on failure. tblSensors
