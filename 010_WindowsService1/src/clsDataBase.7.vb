@@ -256,8 +256,8 @@ Partial Public Class clsDataBase
 
     ''' <summary>
     ''' Unlike the other readers, this takes its connection string from m_Connection and has no
-    ''' return code. Any exception is swallowed, and tblAlarminfo then keeps the value the caller
-    ''' passed in, so a caller cannot tell a failure from the earlier contents.
+    ''' return code. Any exception is logged and not rethrown, and tblAlarminfo then keeps the value
+    ''' the caller passed in.
     ''' </summary>
     Public Sub GetAlarmInfoByWMOCODEAndAlarmVia(ByRef tblAlarminfo As DataTable, ByVal WMOCODE As String, ByVal AlarmViaID As Integer)
         Dim cmd As New SqlCommand
@@ -281,7 +281,7 @@ Partial Public Class clsDataBase
             dp.Fill(ds, "usp_GetalarmInfo")
             tblAlarminfo = ds.Tables("usp_GetalarmInfo")
         Catch ex As Exception
-
+            WriteLog("GetAlarmInfoByWMOCODEAndAlarmVia*   " & ex.Message)
         End Try
     End Sub
 
