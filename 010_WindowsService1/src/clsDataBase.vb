@@ -572,7 +572,7 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' There is no Try here, so Open and ExecuteNonQuery errors propagate to the caller.
+    ''' Open and ExecuteNonQuery errors propagate to the caller.
     ''' </summary>
     Public Sub DeleteFromtbltblJoinSensorType_LoggerModule(ByVal SensorID As Long)
 
@@ -585,8 +585,11 @@ Partial Public Class clsDataBase
         cmd.CommandType = CommandType.StoredProcedure
         cmd.CommandText = "usp_tblJoinSensorType_LoggerModule_DeleteRow"
         cmd.Parameters.AddWithValue("@JoinSensorType_LoggerModuleID", SensorID)
-        cmd.ExecuteNonQuery()
-        conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
     Public Sub DeleteFromtbltblSavedFormula(ByVal SensorID As Long)
@@ -600,8 +603,11 @@ Partial Public Class clsDataBase
         cmd.CommandType = CommandType.StoredProcedure
         cmd.CommandText = "usp_tbltblSavedFormula_DeleteRows"
         cmd.Parameters.AddWithValue("@SavedFormulaID", SensorID)
-        cmd.ExecuteNonQuery()
-        conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
     End Sub
 
 
@@ -611,12 +617,11 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function update_tblSavedFormula(ByVal tbljoin As DataTable, ByRef id As Integer) As Long
 
-        ' Every error, including a failed Open, is swallowed. The declared Long result is never
-        ' assigned, so callers always get 0 whether or not the update ran.
+        ' Returns 0 on success and 3 on any failure, including a failed Open, after logging it.
+        Dim cn = New SqlClient.SqlConnection
         Try
 
             Dim cmd = New SqlClient.SqlCommand
-            Dim cn = New SqlClient.SqlConnection
 
 
             cn.ConnectionString = m_Connection.ConnectionString
@@ -637,7 +642,10 @@ Partial Public Class clsDataBase
             cn.Close()
 
         Catch ex As Exception
-
+            WriteLog("usp_tblSavedFormula_Update" & ex.Message)
+            Return 3
+        Finally
+            cn.Close()
         End Try
 
     End Function
@@ -650,11 +658,11 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function updatetblJoinSensorType_LoggerModule(ByVal tbljoin As DataTable, ByRef JionSentype_LoggerModuleID As Integer) As Long
 
-        ' As in update_tblSavedFormula, errors are swallowed and the Long result is always 0.
+        ' As in update_tblSavedFormula, the result is 0 on success and 3 on any logged failure.
+        Dim cn = New SqlClient.SqlConnection
         Try
 
             Dim cmd = New SqlClient.SqlCommand
-            Dim cn = New SqlClient.SqlConnection
 
 
             cn.ConnectionString = m_Connection.ConnectionString
@@ -675,7 +683,10 @@ Partial Public Class clsDataBase
             cn.Close()
 
         Catch ex As Exception
-
+            WriteLog("usp_tblJoinSensorType_LoggerModule_Update_Arithmatic" & ex.Message)
+            Return 3
+        Finally
+            cn.Close()
         End Try
 
     End Function
@@ -697,12 +708,15 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@SensorAliasName", SensorAliasName)
         ' ExecuteScalar returns Nothing when the procedure produces no rows, and that case gives
         ' False.
-        If cmd.ExecuteScalar = Nothing Then
-            ret = False
-        Else
-            ret = True
-        End If
-        cn.Close()
+        Try
+            If cmd.ExecuteScalar = Nothing Then
+                ret = False
+            Else
+                ret = True
+            End If
+        Finally
+            cn.Close()
+        End Try
         Return ret
     End Function
 
