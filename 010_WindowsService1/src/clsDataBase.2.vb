@@ -46,9 +46,11 @@ Partial Public Class clsDataBase
 
         SqlCommand.Parameters.AddWithValue("@SensorValue", tblSensor.Rows(i).Item("value"))
 
-        SqlCommand.ExecuteNonQuery()
-
-        SqlConnection.Close()
+        Try
+            SqlCommand.ExecuteNonQuery()
+        Finally
+            SqlConnection.Close()
+        End Try
 
     End Function
     ''' <summary>
@@ -56,9 +58,9 @@ Partial Public Class clsDataBase
     ''' Catch. The caller sees no exception and cannot tell success from failure by the result.
     ''' </summary>
     Public Function tblFormula_Insert(ByVal AliasName As String, ByVal Formula As String) As Long
+        Dim SqlConnection As New SqlConnection
         Try
             Dim SqlCommand As New SqlCommand
-            Dim SqlConnection As New SqlConnection
 
             SqlConnection.ConnectionString = m_Connection.ConnectionString
             SqlCommand.Connection = SqlConnection
@@ -81,6 +83,8 @@ Partial Public Class clsDataBase
             SqlConnection.Close()
         Catch ex As Exception
 
+        Finally
+            SqlConnection.Close()
         End Try
     End Function
     ''' <summary>
