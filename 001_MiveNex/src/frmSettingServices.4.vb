@@ -238,7 +238,7 @@ Partial Public Class frmSettingServices
             ElseIf Connection_Main = "10000" Then
                 Me.cmbxSenderInterval.SelectedItem = "Every 10 Seconds"
             ElseIf Connection_Main = "20000" Then
-                Me.cmbxSenderInterval.SelectedItem = "Every 15 Seconds"
+                Me.cmbxSenderInterval.SelectedItem = "Every 20 Seconds"
             ElseIf Connection_Main = "30000" Then
                 Me.cmbxSenderInterval.SelectedItem = "Every 30 Seconds"
             ElseIf Connection_Main = "60000" Then
