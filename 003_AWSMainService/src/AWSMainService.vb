@@ -916,14 +916,14 @@ Public Class AWSMainService
                 Application.DoEvents()
             Loop
             busy_logfile = True
-            strDate = Format(Now, "yyyyMMdd")
-            ' LoggingPath is joined to the date without a separator, so it must end with one.
-            If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDate) Then
-                Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDate)
-
-            End If
-
             Try
+                strDate = Format(Now, "yyyyMMdd")
+                ' LoggingPath is joined to the date without a separator, so it must end with one.
+                If Not Directory.Exists(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDate) Then
+                    Directory.CreateDirectory(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDate)
+
+                End If
+
                 Dim txtFn As New StreamWriter(CA.GetConfigItem("Software\Lordabex\AWS\Config", "LoggingPath") & strDate & "\AWS_Main_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 txtFn.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 txtFn.Close()
