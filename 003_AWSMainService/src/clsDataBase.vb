@@ -667,13 +667,13 @@ Public Class clsDataBase
             End While
 
             busy_logfile = True
-            myDate = Format(Now(), "yyyyMMdd")
-            ' LoggingPath is joined to the folder name without a separator, so it must end with
-            ' "\". A path ending in "\Logs\" gives
-            ' "\Logs\yyyyMMdd\AWS_Main_Service_DB_yyyy_MM_dd.txt".
-            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & myDate) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & myDate)
-
             Try
+                myDate = Format(Now(), "yyyyMMdd")
+                ' LoggingPath is joined to the folder name without a separator, so it must end with
+                ' "\". A path ending in "\Logs\" gives
+                ' "\Logs\yyyyMMdd\AWS_Main_Service_DB_yyyy_MM_dd.txt".
+                If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & myDate) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & myDate)
+
                 ' The True argument opens the file in append mode, so all entries for one day go
                 ' into the same file.
                 Dim writer As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & myDate & "\AWS_Main_Service_DB_" & Format(Now(), "yyyy_MM_dd") & ".txt", True)
