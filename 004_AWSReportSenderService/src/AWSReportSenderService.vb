@@ -57,9 +57,9 @@ Public Class AWSReportSenderService
                 Application.DoEvents()
             End While
             busy_logfile = True
-            sFolderAddress = Format(Now, "yyyyMMdd")
-            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress)
             Try
+                sFolderAddress = Format(Now, "yyyyMMdd")
+                If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress)
                 objWriter = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress & "\" & "AWS_Report_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 objWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 objWriter.Close()
