@@ -802,13 +802,13 @@ Public Class clsDataBase
                 Application.DoEvents()
             End While
             busy_logfile = True
-            ' Each day gets one folder named yyyyMMdd, holding one file per day. LoggingPath is
-            ' joined to the folder name without a separator, so the configured value must end with
-            ' a backslash.
-            curDateFolder = Format(Now(), "yyyyMMdd")
-
-            If Not IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder) Then IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder)
             Try
+                ' Each day gets one folder named yyyyMMdd, holding one file per day. LoggingPath is
+                ' joined to the folder name without a separator, so the configured value must end with
+                ' a backslash.
+                curDateFolder = Format(Now(), "yyyyMMdd")
+
+                If Not IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder) Then IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder)
                 Dim sw As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder & "\" & _
                                                      "AWS_Report_Sender_Service_DB" & "_" & _
                                                      Format(Now(), "yyyy_MM_dd") & _
