@@ -413,14 +413,14 @@ Public Class clsDCSProtocol
                 Application.DoEvents()
             End While
             Me.busy_logfile = True
-            Tmp = Format(Now, "yyyyMMdd")
-
-            ' Logs go into a folder per day, LoggingPath & yyyyMMdd, so LoggingPath must end with
-            ' a separator.
-            If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
-                Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
-            End If
             Try
+                Tmp = Format(Now, "yyyyMMdd")
+
+                ' Logs go into a folder per day, LoggingPath & yyyyMMdd, so LoggingPath must end with
+                ' a separator.
+                If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
+                    Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
+                End If
                 Dim Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_Sock" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 Swt.Close()
@@ -448,12 +448,12 @@ Public Class clsDCSProtocol
                 Application.DoEvents()
             End While
             Me.busy_Sock_logfile = True
-            Tmp = Format(Now, "yyyyMMdd")
-
-            If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
-                Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
-            End If
             Try
+                Tmp = Format(Now, "yyyyMMdd")
+
+                If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
+                    Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
+                End If
                 Dim Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
                 Swt.Close()
