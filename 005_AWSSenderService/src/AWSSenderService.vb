@@ -660,15 +660,13 @@ Public Class AWSSenderService
                 System.Windows.Forms.Application.DoEvents()
             End While
             busy_logfile = True
-
-
-            FileName = Format(Now, "yyyyMMdd")
-
-            If IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & FileName) = False Then
-                IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & FileName)
-            End If
-
             Try
+                FileName = Format(Now, "yyyyMMdd")
+
+                If IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & FileName) = False Then
+                    IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & FileName)
+                End If
+
                 f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & FileName & "\AWS_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 f.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") + ":" + log)
                 f.Close()
