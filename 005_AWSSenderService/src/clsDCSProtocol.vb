@@ -321,13 +321,13 @@ er1:
             System.Windows.Forms.Application.DoEvents()
         Loop
         busy_logfile = True
-        ' Logs go into one folder per day under LoggingPath, named in yyyyMMdd form, and one file
-        ' per day inside it.
-        DayPath = Format(Now(), "yyyyMMdd")
-        If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
-            System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
-        End If
         Try
+            ' Logs go into one folder per day under LoggingPath, named in yyyyMMdd form, and one file
+            ' per day inside it.
+            DayPath = Format(Now(), "yyyyMMdd")
+            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
+                System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
+            End If
             ' The StreamWriter is opened in append mode. If writing fails, the message goes to the
             ' day's error file instead, and a failure there is swallowed.
             Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DCS" & Format(Now, "yyyy_MM_dd") & ".txt", True)
@@ -358,11 +358,11 @@ er1:
             System.Windows.Forms.Application.DoEvents()
         Loop
         busy_Sock_logfile = True
-        DayPath = Format(Now(), "yyyyMMdd")
-        If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
-            System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
-        End If
         Try
+            DayPath = Format(Now(), "yyyyMMdd")
+            If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
+                System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
+            End If
             Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
             outFile.WriteLine(log)
             outFile.Close()
