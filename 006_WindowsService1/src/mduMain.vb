@@ -75,14 +75,14 @@ Module mduMain
         ' The flag is shared with WriteLogsunshine. Finally clears it even when the write fails,
         ' so later log calls do not wait forever.
         busy_logfile = True
-        logdate = Format(Now, "yyyyMMdd")
-        ' The date folder is appended straight to LoggingPath, so that setting must end with a
-        ' path separator.
-        If Not Directory.Exists(GetRegKey(regAdd, "LoggingPath") & logdate) Then
-            Directory.CreateDirectory(GetRegKey(regAdd, "LoggingPath") & logdate)
-        End If
-        Dim fs As StreamWriter
         Try
+            logdate = Format(Now, "yyyyMMdd")
+            ' The date folder is appended straight to LoggingPath, so that setting must end with a
+            ' path separator.
+            If Not Directory.Exists(GetRegKey(regAdd, "LoggingPath") & logdate) Then
+                Directory.CreateDirectory(GetRegKey(regAdd, "LoggingPath") & logdate)
+            End If
+            Dim fs As StreamWriter
             ' One folder and one file per day, opened in append mode.
             fs = New StreamWriter(GetRegKey(regAdd, "LoggingPath") & logdate & "\AWS_StandardReportService_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
             fs.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
