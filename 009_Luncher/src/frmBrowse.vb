@@ -3,49 +3,40 @@ Public Class frmBrowse
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' All browse buttons share this one dialog, so it opens on the folder that any button
         ' picked last.
-        FolderBrowserDialog1.ShowDialog()
-        txtMain.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtMain.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtSender.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtSender.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtReport.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtReport.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtStandard.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtStandard.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtDaily.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtDaily.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtWatch.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtWatch.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtDial.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtDial.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtaws.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtaws.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtexe.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtexe.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub frmBrowse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -208,12 +199,10 @@ Public Class frmBrowse
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtEXE2.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtEXE2.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
-        FolderBrowserDialog1.ShowDialog()
-        txtEXE3.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then txtEXE3.Text = FolderBrowserDialog1.SelectedPath
     End Sub
 End Class
