@@ -460,6 +460,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendSyn.err " + ex.Message)
+            If tblTMRsyn Is Nothing OrElse tblTMRsyn.Rows.Count = 0 Then tmrSendSyn.Enabled = True
 
         End Try
 
@@ -487,6 +488,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendBouy.err " + ex.Message)
+            If tblTMRbouy Is Nothing OrElse tblTMRbouy.Rows.Count = 0 Then tmrSendBouy.Enabled = True
 
         End Try
 
@@ -517,6 +519,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendClimat.err " + ex.Message)
+            If tblTMRclimat Is Nothing OrElse tblTMRclimat.Rows.Count = 0 Then tmrSendClimat.Enabled = True
 
         End Try
 
@@ -545,6 +548,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendMetarHalf.err " + ex.Message)
+            If tblTMRmetarhalf Is Nothing OrElse tblTMRmetarhalf.Rows.Count = 0 Then tmrSendMetarHalf.Enabled = True
 
         End Try
 
@@ -575,6 +579,7 @@ Module mduMain
 
         Catch ex As Exception
             WriteLog("tmrSendSpeci.err " + ex.Message)
+            If tblTMRspeci Is Nothing OrElse tblTMRspeci.Rows.Count = 0 Then tmrSendSpeci.Enabled = True
 
         End Try
     End Sub
@@ -602,6 +607,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendMinMax.err " + ex.Message)
+            If tblTMRminmax Is Nothing OrElse tblTMRminmax.Rows.Count = 0 Then tmrSendMinMax.Enabled = True
 
         End Try
     End Sub
@@ -649,6 +655,7 @@ Module mduMain
             End If
         Catch ex As Exception
             WriteLog("tmrSendSimpleEditor.err " + ex.Message)
+            If tblSimpleEditor Is Nothing OrElse tblSimpleEditor.Rows.Count = 0 Then tmrSendSimpleEditor.Enabled = True
 
         End Try
     End Sub
