@@ -220,7 +220,7 @@ Module mduMain
             datetime = temp(0).datetime
             Return 0 '#گاست بدست آمد
         Catch ex As Exception
-
+            Return 1
         End Try
     End Function
     Public Structure Gusty
