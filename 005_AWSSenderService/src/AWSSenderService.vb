@@ -632,6 +632,7 @@ Public Class AWSSenderService
                         End If
                     End If
                 Next
+                If Not checklist.Contains(AppName) Then RegList &= "|" & AppName & ":" & ver
                 SetRegKey(RegPath, "UpdateCheckListReg", RegList)
             Else
                 SetRegKey(RegPath, "UpdateCheckListReg", AppName & ":" & ver)
