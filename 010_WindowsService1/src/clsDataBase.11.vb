@@ -197,7 +197,7 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Sub UpdateAlarmDefinatins(ByVal tblAlarm As DataTable)
         Dim sqlCom As New SqlCommand
-        Dim scn As New SqlConnection
+        Using scn As New SqlConnection
         scn.ConnectionString = m_Connection.ConnectionString
         scn.Open()
         sqlCom.Connection = scn
@@ -213,6 +213,7 @@ Partial Public Class clsDataBase
         sqlCom.Parameters.AddWithValue("@Active", tblAlarm.Rows(0).Item("Active"))
         sqlCom.Parameters.AddWithValue("@Language", tblAlarm.Rows(0).Item("Language"))
         sqlCom.ExecuteNonQuery()
+        End Using
     End Sub
 
     ''' <summary>
@@ -220,7 +221,7 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Sub DeleteAlarmDefinatins(ByVal AlarmDefinationID As Long)
         Dim sqlCom As New SqlCommand
-        Dim scn As New SqlConnection
+        Using scn As New SqlConnection
         scn.ConnectionString = m_Connection.ConnectionString
         scn.Open()
         sqlCom.Connection = scn
@@ -228,6 +229,7 @@ Partial Public Class clsDataBase
         sqlCom.CommandText = "usp_tblAlarmDefinations_DeleteRow"
         sqlCom.Parameters.AddWithValue("@AlarmDefinationID", AlarmDefinationID)
         sqlCom.ExecuteNonQuery()
+        End Using
     End Sub
 
 
@@ -443,6 +445,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLog("tblAlarmQueue_Insert" & ex.Message)
             Return 2
+        Finally
+            sqlCon.Close()
         End Try
         Return 0
 
@@ -508,6 +512,8 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLog("tblAlarmTypes_Update:" & ex.Message)
             Return 1
+        Finally
+            sqlCon.Close()
         End Try
         Return 0
 
