@@ -7,10 +7,7 @@ Partial Module mduMain
     ''' </summary>
     Public Sub WriteLog_ConfigExt(ByVal log As String)
         Dim strFolder As String = ""
-        Do While busy_logfile = True
-            Application.DoEvents()
-        Loop
-        busy_logfile = True
+        AcquireLogFile()
         Try
             strFolder = Format(Now(), "yyyyMMdd")
 
