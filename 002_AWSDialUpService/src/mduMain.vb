@@ -82,12 +82,15 @@ Public Module mduMain
     ''' clears.
     ''' </summary>
     Dim busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public Sub WriteLog(ByVal log As String)
         Dim FolderName As String = ""
-        Do While busy_logfile
+        Do
+            SyncLock logLock
+                If Not busy_logfile Then busy_logfile = True : Exit Do
+            End SyncLock
             Application.DoEvents()
         Loop
-        busy_logfile = True
         Try
             FolderName = Format(Now, "yyyyMMdd")
             ' LoggingPath is joined without a separator, so it must end in a backslash; the daily
