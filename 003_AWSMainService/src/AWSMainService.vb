@@ -15,6 +15,7 @@ Public Class AWSMainService
     Private Const RegPath2 As String = "Software\Lordabex\AWS\Config\Log2DB"
     Public ManualVer As String = "16.0709.07"
     Private busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
 
     Public tblSensors_Main_Ref As DataTable
     Public tblMETARS_Ref As DataTable
@@ -912,10 +913,12 @@ Public Class AWSMainService
         If CA.GetConfigItem("Software\Lordabex\AWS\Config", "MainLoggingEnabled") = True Then
             ' busy_logfile lets only one writer into the day file at a time. The Finally block
             ' clears it even if a write fails.
-            Do While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
             Loop
-            busy_logfile = True
             Try
                 strDate = Format(Now, "yyyyMMdd")
                 ' LoggingPath is joined to the date without a separator, so it must end with one.
