@@ -12,6 +12,7 @@ Public Class AWSReportSenderService
     Inherits System.ServiceProcess.ServiceBase
 
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public tblSensors_Main_Ref As DataTable
     Public tblREPORTs_Ref As DataTable
     Public log_count As Long = 0
@@ -53,10 +54,12 @@ Public Class AWSReportSenderService
         Dim sFolderAddress As String = ""
         Dim objWriter As StreamWriter
         If CA.GetConfigItem(RegPath, "ReportSenderLoggingEnabled") = True Then
-            While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
             Try
                 sFolderAddress = Format(Now, "yyyyMMdd")
                 If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress)
