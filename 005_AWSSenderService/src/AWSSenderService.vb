@@ -10,6 +10,7 @@ Public Class AWSSenderService
     Private WithEvents tmrStartOperation As New Timers.Timer
     Private WithEvents tmrMainTasks As New Timers.Timer
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public tblSensors_Main_Ref As DataTable
     Public tblREPORTs_Ref As DataTable
     Public log_count As Long = 0
@@ -657,10 +658,12 @@ Public Class AWSSenderService
         Dim FileName As String = ""
         Dim f As IO.StreamWriter
         If CA.GetConfigItem(RegPath, "SenderLoggingEnabled") = True Then
-            While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 System.Windows.Forms.Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
             Try
                 FileName = Format(Now, "yyyyMMdd")
 
