@@ -5,6 +5,7 @@ Imports Microsoft.Win32
 Module mduMain
     Dim ISComplete As Boolean = False
     Dim busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public AllowaRange As Boolean = False
     Public Const regAdd As String = "Software\Lordabex\AWS\Config"
     Public stName As String
@@ -69,12 +70,14 @@ Module mduMain
     End Function
     Public Sub WriteLogStandardReports(ByVal log As String)
         Dim logdate As String = ""
-        Do While busy_logfile
-            Application.DoEvents()
-        Loop
         ' The flag is shared with WriteLogsunshine. Finally clears it even when the write fails,
         ' so later log calls do not wait forever.
-        busy_logfile = True
+        Do
+            SyncLock logLock
+                If Not busy_logfile Then busy_logfile = True : Exit Do
+            End SyncLock
+            Application.DoEvents()
+        Loop
         Try
             logdate = Format(Now, "yyyyMMdd")
             ' The date folder is appended straight to LoggingPath, so that setting must end with a
@@ -102,10 +105,12 @@ Module mduMain
     End Sub
     Public Sub WriteLogsunshine(ByVal log As String)
         Dim logdate As String = ""
-        Do While busy_logfile
+        Do
+            SyncLock logLock
+                If Not busy_logfile Then busy_logfile = True : Exit Do
+            End SyncLock
             Application.DoEvents()
         Loop
-        busy_logfile = True
         Try
             logdate = Format(Now, "yyyyMMdd")
             If Not Directory.Exists(GetRegKey(regAdd, "LoggingPath") & logdate) Then
