@@ -1,16 +1,19 @@
 Option Compare Text
 
 Partial Public Class clsLoggerInterface
+    Private ReadOnly logLock As New Object
 
     Sub WriteLogs(ByVal log As String)
         Dim dirpath As String = ""
         If CA.GetConfigItem(RegPath, "MAINLoggingEnabled") = True Then
             ' DoEvents can re-enter this method on the same thread. The flag serialises file
             ' writes.
-            Do While busy_logfile = True
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 System.Windows.Forms.Application.DoEvents()
             Loop
-            busy_logfile = True
             Try
                 dirpath = Format(Now, "yyyyMMdd")
                 ' LoggingPath is joined directly to the folder name, so it must end with a path
@@ -40,10 +43,12 @@ Partial Public Class clsLoggerInterface
     Sub WriteLogs(ByVal log As String, ByVal ShowDatetime As Boolean)
         Dim dirpath As String = ""
         If CA.GetConfigItem(RegPath, "MAINLoggingEnabled") = True Then
-            Do While busy_logfile = True
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 System.Windows.Forms.Application.DoEvents()
             Loop
-            busy_logfile = True
             Try
                 dirpath = Format(Now, "yyyyMMdd")
                 If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & dirpath) Then
