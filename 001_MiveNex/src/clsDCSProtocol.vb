@@ -10,6 +10,7 @@ Public Class clsDCSProtocol
     Const regAdd As String = "Software\Lordabex\AWS\Config"
     Dim CA As New clsConfigAccess
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public busy_Sock_logfile As Boolean = False
     Public Response_State As RES_STATE
     Public TCPBuffer As String
@@ -342,10 +343,12 @@ Public Class clsDCSProtocol
     ''' </summary>
     Public Sub WriteLog(ByVal log As String)
         If CA.GetConfigItem(regAdd, "SenderLoggingEnabled") = True Then
-            While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
             Try
                 ' One file per day, opened in append mode. LoggingPath is joined directly to the
                 ' name, so it must end with a path separator.
@@ -368,10 +371,12 @@ Public Class clsDCSProtocol
     End Sub
     Public Sub WriteLog_DataArrived(ByVal log As String)
         If CA.GetConfigItem(regAdd, "SenderLoggingEnabled") = True Then
-            While busy_Sock_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_Sock_logfile Then busy_Sock_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_Sock_logfile = True
+            Loop
             Try
                 Dim sw As New StreamWriter(CA.GetConfigItem(regAdd, "LoggingPath") & "AWS_Report_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 sw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
