@@ -6,6 +6,7 @@ Public Class clsDataBase
     Private m_CONN As New SqlConnection
     Private m_Connection As clsConnection
     Private busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
 
 #Region "Constructor"
     Public Sub New(ByVal ConnectionString As String)
@@ -662,11 +663,12 @@ Public Class clsDataBase
 
             ' The flag makes file writes from this instance wait for each other. DoEvents keeps
             ' pending messages processed while a call waits.
-            While (busy_logfile)
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 System.Windows.Forms.Application.DoEvents()
-            End While
-
-            busy_logfile = True
+            Loop
             Try
                 myDate = Format(Now(), "yyyyMMdd")
                 ' LoggingPath is joined to the folder name without a separator, so it must end with
