@@ -5,6 +5,7 @@ Imports System.Threading
 Imports System.Windows.Forms
 
 Partial Public Class clsLoggerInterface
+    Private ReadOnly logLock As New Object
 
     Sub WriteLogs(ByVal log As String)
         WriteLogs(log, "Info")
@@ -14,10 +15,12 @@ Partial Public Class clsLoggerInterface
         If (CA.GetConfigItem("Software\Lordabex\AWS\Config", "MAINLoggingEnabled") = True) Then
             ' This loop waits while another WriteLogs call holds the file. Application.DoEvents
             ' lets that call finish on the same thread before this one sets the flag.
-            While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
 
             Dim strDateTime = Format(Now, "yyyyMMdd")
             Try
@@ -108,10 +111,12 @@ Partial Public Class clsLoggerInterface
 
     Sub WriteLogs(ByVal log As String, ByVal ShowDatetime As Boolean, ByVal LOGTYPENAME As String)
         If (CA.GetConfigItem("Software\Lordabex\AWS\Config", "MAINLoggingEnabled") = True) Then
-            While busy_logfile
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
 
             Dim strDateTime = Format(Now, "yyyyMMdd")
             Try
