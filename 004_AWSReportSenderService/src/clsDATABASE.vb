@@ -39,6 +39,7 @@ Public Class clsDataBase
     ''' cleared in the Finally.
     ''' </summary>
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
 
     Public Sub New(ByVal ConnectionString As String)
         m_Connection = New clsConnection(ConnectionString)
@@ -798,10 +799,12 @@ Public Class clsDataBase
         If MyLogEnabled Then
             ' A call that arrives while another write holds the flag waits here, pumping messages,
             ' until the Finally below releases it.
-            While (busy_logfile = True)
+            Do
+                SyncLock logLock
+                    If Not busy_logfile Then busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            busy_logfile = True
+            Loop
             Try
                 ' Each day gets one folder named yyyyMMdd, holding one file per day. LoggingPath is
                 ' joined to the folder name without a separator, so the configured value must end with
