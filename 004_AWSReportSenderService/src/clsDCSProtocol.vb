@@ -8,6 +8,7 @@ Public Class clsDCSProtocol
 
     Private CA As New clsConfigAccess
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public busy_Sock_logfile As Boolean = False
 
     Public Confirmation_Type As CONF_TYPE
@@ -409,10 +410,12 @@ Public Class clsDCSProtocol
         If Me.CA.GetConfigItem(RegPath, "ReportSenderLoggingEnabled") = True Then
             ' Waits while another call on this object holds the flag, pumping messages meanwhile.
             ' The flag is cleared in Finally so a failed write does not block later calls.
-            While (Me.busy_logfile)
+            Do
+                SyncLock Me.logLock
+                    If Not Me.busy_logfile Then Me.busy_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            Me.busy_logfile = True
+            Loop
             Try
                 Tmp = Format(Now, "yyyyMMdd")
 
@@ -444,10 +447,12 @@ Public Class clsDCSProtocol
     Public Sub WriteLogs_DataArrived(ByVal log As String)
         Dim Tmp As String = ""
         If Me.CA.GetConfigItem(RegPath, "ReportSenderLoggingEnabled") = True Then
-            While (Me.busy_Sock_logfile)
+            Do
+                SyncLock Me.logLock
+                    If Not Me.busy_Sock_logfile Then Me.busy_Sock_logfile = True : Exit Do
+                End SyncLock
                 Application.DoEvents()
-            End While
-            Me.busy_Sock_logfile = True
+            Loop
             Try
                 Tmp = Format(Now, "yyyyMMdd")
 
