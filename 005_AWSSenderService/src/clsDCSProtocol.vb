@@ -3,6 +3,7 @@ Public Class clsDCSProtocol
     Dim CA As New clsConfigAccess
 
     Public busy_logfile As Boolean = False
+    Private ReadOnly logLock As New Object
     Public busy_Sock_logfile As Boolean = False
     Public Response_State As RES_STATE
     Public TCPBuffer As String
@@ -317,10 +318,12 @@ er1:
         If CA.GetConfigItem(RegPath, "SenderLoggingEnabled") <> True Then Exit Sub
         ' While another WriteLogs call holds the flag, Windows messages are pumped until it is
         ' released. The flag is cleared in Finally once the write attempt ends.
-        Do While busy_logfile
+        Do
+            SyncLock logLock
+                If Not busy_logfile Then busy_logfile = True : Exit Do
+            End SyncLock
             System.Windows.Forms.Application.DoEvents()
         Loop
-        busy_logfile = True
         Try
             ' Logs go into one folder per day under LoggingPath, named in yyyyMMdd form, and one file
             ' per day inside it.
@@ -354,10 +357,12 @@ er1:
     Public Sub WriteLogs_DataArrived(ByVal log As String)
         Dim DayPath As String = ""
         If CA.GetConfigItem(RegPath, "SenderLoggingEnabled") <> True Then Exit Sub
-        Do While busy_Sock_logfile
+        Do
+            SyncLock logLock
+                If Not busy_Sock_logfile Then busy_Sock_logfile = True : Exit Do
+            End SyncLock
             System.Windows.Forms.Application.DoEvents()
         Loop
-        busy_Sock_logfile = True
         Try
             DayPath = Format(Now(), "yyyyMMdd")
             If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
