@@ -34,8 +34,6 @@ Public Class clsConfigAccess
     Public Function GetConfigItem(ByVal item As String) As Object
         ' ------------------------------------
         Dim reg_path As String = m_key_address
-        ' Every lookup opens the subkey for writing, so the process needs write access to it. An
-        ' account without that right gets the defaults even when the values exist.
         Dim regkey As RegistryKey = Registry.LocalMachine
         ' ------------------------------------
         Try
@@ -46,58 +44,58 @@ Public Class clsConfigAccess
                 ' returns Nothing, which CLng, CByte and CBool turn into 0 or False rather than
                 ' the default. If the stored text cannot be converted, the conversion throws and
                 ' the default is returned.
-                Case "MIN-TUNE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 0 : End Try
-                Case "GDP_OBSV_PATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\GdP_Service\ObservationsRadome\" : End Try
+                Case "MIN-TUNE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 0 : End Try
+                Case "GDP_OBSV_PATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\GdP_Service\ObservationsRadome\" : End Try
                 Case "READLOGRATIO"
                     ' CByte accepts 0 to 255 only. A stored "300" overflows and yields the default
                     ' 5.
-                    Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception
+                    Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception
                         GetConfigItem = 5 : End Try
-                Case "AANDERAA-CHANNELS-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
-                Case "VAISALA-TCONLINE-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
-                Case "ICSDBCONNECTIONSTRING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Data Source=.;Initial Catalog=ICSDB;User ID=sa;Password=YOUR_PASSWORD" : End Try
+                Case "AANDERAA-CHANNELS-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
+                Case "VAISALA-TCONLINE-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
+                Case "ICSDBCONNECTIONSTRING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Data Source=.;Initial Catalog=ICSDB;User ID=sa;Password=YOUR_PASSWORD" : End Try
                 ' Items read without conversion come back as whatever type the registry holds
                 ' (String for REG_SZ, Integer for REG_DWORD), or as Nothing when the value is
                 ' absent, so callers must convert them.
-                Case "COMPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "COM1" : End Try
-                Case "RTSENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "BAUDRATE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "9600" : End Try
-                Case "STATIONNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "StationName" : End Try
-                Case "WMOCODE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "WMOCode" : End Try
-                Case "VENDOR" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Vendor" : End Try
+                Case "COMPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "COM1" : End Try
+                Case "RTSENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "BAUDRATE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "9600" : End Try
+                Case "STATIONNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "StationName" : End Try
+                Case "WMOCODE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "WMOCode" : End Try
+                Case "VENDOR" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Vendor" : End Try
                 ' Both names read the single value IKAOID, so a value stored under the name
                 ' IKAOCODE is never read here.
-                Case "IKAOCODE", "IKAOID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue("IKAOID") : rk.Close() : Catch ex As Exception : GetConfigItem = "IKAOID" : End Try
-                Case "STATIONTYPE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "SYNOPTIC" : End Try
+                Case "IKAOCODE", "IKAOID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue("IKAOID") : rk.Close() : Catch ex As Exception : GetConfigItem = "IKAOID" : End Try
+                Case "STATIONTYPE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "SYNOPTIC" : End Try
 
                 ' A missing value reads as False here, not True. True comes back only when the key
                 ' cannot be opened or the text is not a Boolean.
-                Case "SENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "MAINLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "LOGGINGPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "C:\" : End Try
-                Case "LOCALLOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\Logs\" : End Try
+                Case "SENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "MAINLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "LOGGINGPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "C:\" : End Try
+                Case "LOCALLOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\Logs\" : End Try
                 ' CByte of a missing value gives 0, not 1. The default 1 applies only when the key
                 ' is missing or the text does not convert.
-                Case "MODULE_COUNT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1 : End Try
-                Case "ONLINESAMPLINGINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1000 : End Try
-                Case "DATABITS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "8" : End Try
-                Case "PARITY" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "N" : End Try
-                Case "HANDSHAKING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "NONE" : End Try
-                Case "PROTOCOLID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1" : End Try
-                Case "LOGREADINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "MODULE_COUNT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1 : End Try
+                Case "ONLINESAMPLINGINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1000 : End Try
+                Case "DATABITS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "8" : End Try
+                Case "PARITY" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "N" : End Try
+                Case "HANDSHAKING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "NONE" : End Try
+                Case "PROTOCOLID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1" : End Try
+                Case "LOGREADINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
                 'Server @IP @Port
-                Case "SERVERIP" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "127.0.0.1" : End Try
-                Case "SERVERPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "5500" : End Try
+                Case "SERVERIP" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "127.0.0.1" : End Try
+                Case "SERVERPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "5500" : End Try
                 ' VISUAL BUOY LOGGER SERVICE
-                Case "SYNCH_DCS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "SYNCHDCSINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 3 : End Try
-                Case "FTPALIASNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "/LOGS/" : End Try
-                Case "FTPUSER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPUSER" : End Try
-                Case "FTPPASSWORD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPPASSWORD" : End Try
+                Case "SYNCH_DCS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "SYNCHDCSINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 3 : End Try
+                Case "FTPALIASNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "/LOGS/" : End Try
+                Case "FTPUSER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPUSER" : End Try
+                Case "FTPPASSWORD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPPASSWORD" : End Try
 
                 Case "SENDER_MAINTASK_INTERVAL"
                     Try
-                        Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True)
+                        Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False)
                         GetConfigItem = CLng(rk.GetValue(item))
                         ' Zero is replaced, whether it was stored or came from a missing value
                         ' (CLng(Nothing) is 0), so the interval is never 0. A stored "2500" gives
@@ -107,10 +105,10 @@ Public Class clsConfigAccess
                     Catch ex As Exception
                         GetConfigItem = 10000
                     End Try
-                Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(reg_path, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 ' ------------------------------------------------------------
 
                 Case Else
@@ -138,58 +136,58 @@ Public Class clsConfigAccess
                 ' This overload reads from the path given on each call. It also knows items such
                 ' as the event log flag, coordinates, readout times and buoy folder, which the
                 ' one-argument form answers with an empty string.
-                Case "EVENTLOGMAINSERVICE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "EVENTLOGMAINSERVICE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 ' LONG and LAT are returned as stored, without numeric conversion. Their default
                 ' is the string "00.0000".
-                Case "LONG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "00.0000" : End Try
-                Case "LAT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "00.0000" : End Try
-                Case "JALBETEC-ADV-CMD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "MIN-TUNE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 0 : End Try
-                Case "GPS-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
-                Case "HIW-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
-                Case "HIS-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
-                Case "BUOY-DATAFOLDER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\BUOY-DATAFOLDER\" : End Try
+                Case "LONG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "00.0000" : End Try
+                Case "LAT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "00.0000" : End Try
+                Case "JALBETEC-ADV-CMD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "MIN-TUNE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 0 : End Try
+                Case "GPS-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
+                Case "HIW-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
+                Case "HIS-LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1990/01/01 00:00:00" : End Try
+                Case "BUOY-DATAFOLDER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\BUOY-DATAFOLDER\" : End Try
                 ' ----------------- >
-                Case "GDP_OBSV_PATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\GdP_Service\ObservationsRadome\" : End Try
+                Case "GDP_OBSV_PATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\GdP_Service\ObservationsRadome\" : End Try
                 Case "READLOGRATIO"
-                    Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception
+                    Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception
                         GetConfigItem = 5 : End Try
-                Case "AANDERAA-CHANNELS-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
-                Case "VAISALA-TCONLINE-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
-                Case "ICSDBCONNECTIONSTRING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Data Source=.;Initial Catalog=ICSDB;User ID=sa;Password=YOUR_PASSWORD" : End Try
-                Case "COMPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "COM1" : End Try
-                Case "RTSENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "BAUDRATE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "9600" : End Try
-                Case "STATIONNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "StationName" : End Try
-                Case "WMOCODE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "WMOCode" : End Try
-                Case "VENDOR" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Vendor" : End Try
-                Case "IKAOCODE", "IKAOID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue("IKAOID") : rk.Close() : Catch ex As Exception : GetConfigItem = "IKAOID" : End Try
-                Case "STATIONTYPE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "SYNOPTIC" : End Try
-                Case "SENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "REPORTSENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "MAINLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "LOGGINGPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "C:\" : End Try
-                Case "LOCALLOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\Logs\" : End Try
-                Case "MODULE_COUNT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1 : End Try
-                Case "ONLINESAMPLINGINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1000 : End Try
-                Case "DATABITS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "8" : End Try
-                Case "PARITY" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "N" : End Try
-                Case "HANDSHAKING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "NONE" : End Try
-                Case "PROTOCOLID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1" : End Try
-                Case "LOGREADINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "AANDERAA-CHANNELS-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
+                Case "VAISALA-TCONLINE-GUIDE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "LORDABEX" : End Try
+                Case "ICSDBCONNECTIONSTRING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Data Source=.;Initial Catalog=ICSDB;User ID=sa;Password=YOUR_PASSWORD" : End Try
+                Case "COMPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "COM1" : End Try
+                Case "RTSENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "BAUDRATE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "9600" : End Try
+                Case "STATIONNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "StationName" : End Try
+                Case "WMOCODE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "WMOCode" : End Try
+                Case "VENDOR" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "Vendor" : End Try
+                Case "IKAOCODE", "IKAOID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue("IKAOID") : rk.Close() : Catch ex As Exception : GetConfigItem = "IKAOID" : End Try
+                Case "STATIONTYPE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "SYNOPTIC" : End Try
+                Case "SENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "REPORTSENDERLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "MAINLOGGINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "LOGGINGPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "C:\" : End Try
+                Case "LOCALLOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\Logs\" : End Try
+                Case "MODULE_COUNT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CByte(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1 : End Try
+                Case "ONLINESAMPLINGINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 1000 : End Try
+                Case "DATABITS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "8" : End Try
+                Case "PARITY" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "N" : End Try
+                Case "HANDSHAKING" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "NONE" : End Try
+                Case "PROTOCOLID" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "1" : End Try
+                Case "LOGREADINGENABLED" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
                 'Server @IP @Port
-                Case "SERVERIP" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "127.0.0.1" : End Try
-                Case "SERVERPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "5500" : End Try
+                Case "SERVERIP" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "127.0.0.1" : End Try
+                Case "SERVERPORT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "5500" : End Try
                 ' VISUAL BUOY LOGGER SERVICE
-                Case "SYNCH_DCS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
-                Case "SYNCHDCSINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 3 : End Try
-                Case "FTPALIASNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "/LOGS/" : End Try
-                Case "FTPUSER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPUSER" : End Try
-                Case "FTPPASSWORD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPPASSWORD" : End Try
+                Case "SYNCH_DCS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = True : End Try
+                Case "SYNCHDCSINTERVAL" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CLng(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = 3 : End Try
+                Case "FTPALIASNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "/LOGS/" : End Try
+                Case "FTPUSER" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPUSER" : End Try
+                Case "FTPPASSWORD" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "FTPPASSWORD" : End Try
 
                 Case "SENDER_MAINTASK_INTERVAL"
                     Try
-                        Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True)
+                        Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False)
                         GetConfigItem = CLng(rk.GetValue(item))
                         ' Same zero rule as the one-path overload: 0 or no value gives 10000.
                         If GetConfigItem = 0 Then GetConfigItem = 10000
@@ -199,22 +197,22 @@ Public Class clsConfigAccess
                     End Try
                 Case "REPORT_SENDER_MAINTASK_INTERVAL"
                     Try
-                        Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True)
+                        Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False)
                         GetConfigItem = CLng(rk.GetValue(item))
                         If GetConfigItem = 0 Then GetConfigItem = 10000
                         rk.Close()
                     Catch ex As Exception
                         GetConfigItem = 10000
                     End Try
-                Case "CLEAR-LOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "NEWPRODUCTSPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\NewProducts\" : End Try
-                Case "UPDATECHECKLISTREG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
-                Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
-                Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "CLEAR-LOGS" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "NEWPRODUCTSPATH" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "D:\NewProducts\" : End Try
+                Case "UPDATECHECKLISTREG" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
+                Case "AUTOSETLOGGERCLOCK" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "LASTREADOUT" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue("LastReadOut") : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "HASEXTREMEVALUE" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
+                Case "FORMULALOGSHOW" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = CBool(rk.GetValue(item)) : rk.Close() : Catch ex As Exception : GetConfigItem = False : End Try
                 ' The About window's contact values, as stored; empty when missing.
-                Case "WEBSITE", "EMAIL", "PHONE", "COMPANYNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, True) : GetConfigItem = rk.GetValue(item, "") : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
+                Case "WEBSITE", "EMAIL", "PHONE", "COMPANYNAME" : Try : Dim rk As RegistryKey = regkey.OpenSubKey(KeyAddress, False) : GetConfigItem = rk.GetValue(item, "") : rk.Close() : Catch ex As Exception : GetConfigItem = "" : End Try
                 ' ------------------------------------------------------------
 
                 Case Else
