@@ -57,15 +57,14 @@ Public Module mduMain
     End Sub
     ''' <summary>
     ''' Returns "" on any failure, such as a missing subkey, and Nothing when the subkey exists but
-    ''' the value name does not. The key is opened for writing, so the account needs write rights on
-    ''' it even just to read.
+    ''' the value name does not.
     ''' </summary>
     Public Function GetRegKey(ByVal KeyAddress As String, ByVal DataName As String)
         Try
             Dim hKLM, hRegKey As RegistryKey
             Dim objResult As Object
             hKLM = Registry.LocalMachine
-            hRegKey = hKLM.OpenSubKey(KeyAddress, True)
+            hRegKey = hKLM.OpenSubKey(KeyAddress, False)
             objResult = hRegKey.GetValue(DataName)
             hRegKey.Close()
             hKLM.Close()
