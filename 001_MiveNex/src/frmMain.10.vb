@@ -406,13 +406,6 @@ Partial Public Class frmMain
 
     End Function
 
-    Private Function ContainsAnyCode(ByVal strText As String, ByVal ParamArray aryCodes() As String) As Boolean
-        For Each strCode As String In aryCodes
-            If strText.Contains(strCode) Then Return True
-        Next
-        Return False
-    End Function
-
     Private Sub mnuSubLocalRutine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSubLocalRutine.Click
         ' Any exception while creating or showing the dialog is caught and dropped, so the user
         ' sees no error.

@@ -321,13 +321,6 @@ Partial Public Class frmMainSonati
 
     End Function
 
-    Private Function ContainsAnyCode(ByVal strText As String, ByVal ParamArray aryCodes() As String) As Boolean
-        For Each strCode As String In aryCodes
-            If strText.Contains(strCode) Then Return True
-        Next
-        Return False
-    End Function
-
 
 
 End Class

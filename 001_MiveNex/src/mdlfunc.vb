@@ -225,4 +225,14 @@ Module MDLfunc
         End If
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' True when the text holds any of the codes; the main windows' METAR phenomena chains use it.
+    ''' </summary>
+    Function ContainsAnyCode(ByVal strText As String, ByVal ParamArray aryCodes() As String) As Boolean
+        For Each strCode As String In aryCodes
+            If strText.Contains(strCode) Then Return True
+        Next
+        Return False
+    End Function
 End Module
