@@ -55,17 +55,12 @@ Public Class MetarTests
     <Fact>
     Public Sub LeavingThePhenomenaBoxWithASpaceBeforeTSKeepsTheText()
         Using catcher As New MsgBoxCatcher, main As New frmMain
-            Station.Invoke(main, "tsMetar_Click", Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("MetarFrmptr").GetValue(Nothing), Form)
-            Try
+            Station.OnForm(main, "tsMetar_Click", "MetarFrmptr", Sub(f)
                 Dim box As TextBox = CType(Station.Part(f, "txtPhenomena"), TextBox)
                 box.Text = " TS"
                 Station.Invoke(f, "txtPhenomena_Leave", box, EventArgs.Empty)
                 Assert.Equal(" TS", box.Text)
-            Finally
-                f.Close()
-                f.Dispose()
-            End Try
+            End Sub)
         End Using
     End Sub
     <Fact>
