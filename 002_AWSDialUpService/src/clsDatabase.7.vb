@@ -148,6 +148,8 @@ Partial Public Class clsDataBase
             Next
         Catch ex As Exception
             Return 2
+        Finally
+            SqlConnection.Close()
         End Try
         Return 0
     End Function
@@ -182,9 +184,11 @@ Partial Public Class clsDataBase
                 ' Only this save path writes the error to the log. The other row-by-row saves just
                 ' return 1.
                 WriteLog("usp_SensorDefenition err" & ex.Message)
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     Public Function Save_Sensors_Of_Station_fromConfigtext(ByVal tblSensors As DataTable) As Long
@@ -210,9 +214,11 @@ Partial Public Class clsDataBase
                 CMD.Parameters.AddWithValue("@SensorAliasName", tblSensors.Rows(i).Item("SensorAliasName"))
                 CMD.ExecuteNonQuery()
             Catch ex As Exception
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     Public Function Save_Formula_insert(ByVal tblSensors As DataTable) As Long
@@ -232,9 +238,11 @@ Partial Public Class clsDataBase
                 CMD.Parameters.AddWithValue("@FormulaContent", tblSensors.Rows(i).Item("FormulaContent"))
                 CMD.ExecuteNonQuery()
             Catch ex As Exception
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     Public Function usp_tblSchedule_Insert(ByVal tblSensors As DataTable) As Long
@@ -253,9 +261,11 @@ Partial Public Class clsDataBase
                 CMD.Parameters.AddWithValue("@ScheduleTime", tblSensors.Rows(i).Item("ScheduleTime"))
                 CMD.ExecuteNonQuery()
             Catch ex As Exception
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     ''' <summary>
@@ -275,8 +285,10 @@ Partial Public Class clsDataBase
             CMD.Parameters.AddWithValue("@TypeOfCommunicationName", TypeOfCommunicationName)
             CMD.ExecuteNonQuery()
         Catch ex As Exception
+            SqlConnection.Close()
             Return 1
         End Try
+        SqlConnection.Close()
         Return 0
     End Function
     Public Function Update_Sensors_Definition(ByVal tblSensors As DataTable) As Long
@@ -297,9 +309,11 @@ Partial Public Class clsDataBase
                 CMD.Parameters.AddWithValue("@SensorTypeName", tblSensors.Rows(i).Item("SensorTypeName"))
                 CMD.ExecuteNonQuery()
             Catch ex As Exception
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     ''' <summary>
@@ -324,6 +338,8 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             Return 1
+        Finally
+            SqlConnection.Close()
         End Try
         Return 0
     End Function
@@ -350,6 +366,8 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             Return 1
+        Finally
+            SqlConnection.Close()
         End Try
         Return 0
     End Function
@@ -362,12 +380,15 @@ Partial Public Class clsDataBase
         SqlConnection.Open()
         CMD.CommandType = CommandType.StoredProcedure
         Dim ID As Integer = 0
-        CMD.CommandText = "GetStationCodeByName"
-        CMD.Parameters.AddWithValue("@Name", SensorName)
-        ' ExecuteScalar gives Nothing when no row comes back, and Convert.ToUInt32 turns that into
-        ' 0. A NULL value throws InvalidCastException, and with no Try here it reaches the caller.
-        ID = Convert.ToUInt32(CMD.ExecuteScalar)
-        SqlConnection.Close()
+        Try
+            CMD.CommandText = "GetStationCodeByName"
+            CMD.Parameters.AddWithValue("@Name", SensorName)
+            ' ExecuteScalar gives Nothing when no row comes back, and Convert.ToUInt32 turns that into
+            ' 0. A NULL value throws InvalidCastException, and with no Catch here it reaches the caller.
+            ID = Convert.ToUInt32(CMD.ExecuteScalar)
+        Finally
+            SqlConnection.Close()
+        End Try
         Return ID
 
     End Function
@@ -396,9 +417,11 @@ Partial Public Class clsDataBase
                 WriteLog("usp_UpdateValueOfSensorsByJoinSensorType_LoggerModuleID:" & ex.Message)
                 ' This stops at the first failing row with 1, and the rows updated before it stay
                 ' updated.
+                SqlConnection.Close()
                 Return 1
             End Try
         Next
+        SqlConnection.Close()
         Return 0
     End Function
     ''' <summary>
