@@ -150,6 +150,7 @@ Public Class clsDataBase
 
 
         Catch ex As Exception
+            WriteLogs("GetLoggerModules_Of_Staion: " & ex.Message, "Error_Log")
 
         Finally
 
@@ -252,6 +253,7 @@ Public Class clsDataBase
                 Catch ex As Exception
                     WriteLogs("usp_UpdateValueOfSensorsByJoinSensorType_LoggerModuleID: " & ex.Message, "Error_Log")
                     ' Rows updated before this failure keep their new values.
+                    dCON.Close()
                     Return 1
                 End Try
             End If
@@ -327,6 +329,7 @@ Public Class clsDataBase
                             ' The first failed insert ends the method with 1. Samples inserted for
                             ' earlier fields are not rolled back here, because no transaction is
                             ' used.
+                            dCON.Close()
                             Return 1
                         End Try
                         dr = Nothing
@@ -391,6 +394,7 @@ Public Class clsDataBase
                     End If
                 Catch ex As Exception
                     WriteLogs("usp_tblSamplings_Insert_For_Station()-1: " & ex.Message, "Error_Log")
+                    dCON.Close()
                     Return 1
                 End Try
                 dr = Nothing
@@ -441,6 +445,7 @@ Public Class clsDataBase
                 ' This second entry records which JoinSensorType_LoggerModuleID failed, so the row
                 ' can be found.
                 WriteLogs("WMOCode:" & WMOCode & "JoinSensorType_LoggerModuleID:" & dr.Item("JoinSensorType_LoggerModuleID"), "Error_Log")
+                dCON.Close()
                 Return 1
             End Try
             dr = Nothing
@@ -532,6 +537,7 @@ Public Class clsDataBase
                 dCMD.Parameters.AddWithValue("@SYNOPID", tblSYNOPs.Rows(i).Item("SYNOPID"))
                 dCMD.ExecuteNonQuery()
             Catch ex As Exception
+                dCON.Close()
                 Return 1
             End Try
         Next
@@ -559,6 +565,7 @@ Public Class clsDataBase
                 dCMD.ExecuteNonQuery()
             Catch ex As Exception
 
+                dCON.Close()
                 Return 1
             End Try
         Next
@@ -583,6 +590,7 @@ Public Class clsDataBase
             strFormula = dCMD.ExecuteScalar
         Catch ex As Exception
             WriteLogs("GetFormulaByJoinID:JoinID:" & JoinID & ": " & ex.Message, "Error_Log")
+            dCON.Close()
             Return 1
         End Try
         dCON.Close()
@@ -618,6 +626,7 @@ Public Class clsDataBase
             tblStation = ds.Tables("tblSamplings_Select_byFuncANDAliasNameANDMin")
 
         Catch ex As Exception
+            WriteLogs("GettblSamplings_Select_byFuncANDAliasNameANDMin: " & ex.Message, "Error_Log")
         End Try
     End Function
 
