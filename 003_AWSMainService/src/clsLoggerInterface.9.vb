@@ -139,6 +139,9 @@ Partial Public Class clsLoggerInterface
                             If Sensors(j).Sensor_Name = "T_Sea" Then
                                 Sensors(j).Sensor_Value = 99999
                                 Sensors(j).Sensor_LastUpdate = CDate("1900/01/01 00:00:00")
+                            ElseIf Sensors(j).Sensor_Name = "Wave_Direction" Then
+                                Sensors(j).Sensor_Value = 99999
+                                Sensors(j).Sensor_LastUpdate = CDate("1900/01/01 00:00:00")
                             End If
                         Next
                     End Try
@@ -243,10 +246,11 @@ Partial Public Class clsLoggerInterface
 
 
         Catch ex As Exception
-
+            WriteLogs("ReadParamValue: " + ex.Message, "Error_Log")
+            Return -1
         End Try
         ' This returns the list size, not how many sensors were updated. Errors outside the
-        ' per-file handlers are swallowed here.
+        ' per-file handlers are logged and return -1.
         Return Sensors.Count
     End Function
     ''' <summary>
