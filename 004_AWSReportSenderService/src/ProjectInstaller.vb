@@ -38,15 +38,15 @@ Imports System.ServiceProcess
 
 
     Public Overrides Sub Install(ByVal v_IDstateserver As System.Collections.IDictionary)
+        Dim sk1 As Microsoft.Win32.RegistryKey = Nothing
+        Dim sk2 As Microsoft.Win32.RegistryKey = Nothing
+        Dim sk3 As Microsoft.Win32.RegistryKey = Nothing
+        Dim sk4 As Microsoft.Win32.RegistryKey = Nothing
+        Dim HKLM As Microsoft.Win32.RegistryKey = Nothing
         Try
             ' The base install must run first, because it registers the service and creates the
             ' registry key that the steps below open and change.
             MyBase.Install(v_IDstateserver)
-            Dim sk1 As Microsoft.Win32.RegistryKey
-            Dim sk2 As Microsoft.Win32.RegistryKey
-            Dim sk3 As Microsoft.Win32.RegistryKey
-            Dim sk4 As Microsoft.Win32.RegistryKey
-            Dim HKLM As Microsoft.Win32.RegistryKey
             HKLM = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("System")
             sk1 = HKLM.OpenSubKey("CurrentControlSet")
             sk2 = sk1.OpenSubKey("Services")
@@ -58,20 +58,24 @@ Imports System.ServiceProcess
             sk4 = sk3.CreateSubKey("Parameters")
             sk4.Close()
             sk3.Close()
+            sk2.Close()
             sk1.Close()
             HKLM.Close()
         Catch ex As Exception
             My.Application.Log.WriteEntry("An exception was thrown during service installation:" & vbCrLf & ex.ToString, TraceEventType.Error)
             Console.WriteLine("An exception was thrown during service installation:" & vbCrLf & ex.ToString)
+            Throw
+        Finally
+            CloseKeys(sk4, sk3, sk2, sk1, HKLM)
         End Try
     End Sub
 
     Public Overrides Sub Uninstall(ByVal v_IDstateserver As System.Collections.IDictionary)
+        Dim sk1 As Microsoft.Win32.RegistryKey = Nothing
+        Dim sk2 As Microsoft.Win32.RegistryKey = Nothing
+        Dim sk3 As Microsoft.Win32.RegistryKey = Nothing
+        Dim HKLM As Microsoft.Win32.RegistryKey = Nothing
         Try
-            Dim sk1 As Microsoft.Win32.RegistryKey
-            Dim sk2 As Microsoft.Win32.RegistryKey
-            Dim sk3 As Microsoft.Win32.RegistryKey
-            Dim HKLM As Microsoft.Win32.RegistryKey
             HKLM = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("System")
             sk1 = HKLM.OpenSubKey("CurrentControlSet")
             sk2 = sk1.OpenSubKey("Services")
@@ -80,16 +84,24 @@ Imports System.ServiceProcess
             ' service is still removed.
             sk3.DeleteSubKeyTree("Parameters")
             sk3.Close()
+            sk2.Close()
             sk1.Close()
             HKLM.Close()
         Catch ex As Exception
             My.Application.Log.WriteEntry("Exception encountered while uninstalling service:" & vbCrLf & ex.ToString, TraceEventType.Error)
             Console.WriteLine("Exception encountered while uninstalling service:" & vbCrLf & ex.ToString)
         Finally
+            CloseKeys(sk3, sk2, sk1, HKLM)
             ' This is in Finally so the service is unregistered even if removing Parameters
             ' throws. Parameters is deleted first, while the service key still exists.
             MyBase.Uninstall(v_IDstateserver)
         End Try
+    End Sub
+
+    Private Shared Sub CloseKeys(ByVal ParamArray keys() As Microsoft.Win32.RegistryKey)
+        For Each key As Microsoft.Win32.RegistryKey In keys
+            If key IsNot Nothing Then key.Close()
+        Next
     End Sub
 
 End Class
