@@ -39,7 +39,8 @@ Partial Public Class AWS_StandardReportService
                 ' of this method.
                 tmrGenerateStandardReport.Enabled = True
                 WriteLogStandardReports("the station is sonati and can not create report")
-                DatabaseLayer.usp_tblLogs_Insert(
+                Try
+                    DatabaseLayer.usp_tblLogs_Insert(
                             stWmocode,
                             "AWS_StandardReportService",
                             "AWS_StandardReportService_Log",
@@ -47,13 +48,20 @@ Partial Public Class AWS_StandardReportService
                             "Info",
                             "the station is Manual and can not create report"
                         )
+                Catch ex As Exception
+                    WriteLogStandardReports("the station is sonati and can not create report error")
+                End Try
                 Exit Sub
             End If
 
         Catch ex As Exception
             WriteLogStandardReports("the station is sonati and can not create report error")
         End Try
-        WriteLogStandardReports("ReportCreationRange()= " & ReportCreationRange() & " GetLastCreationReport(SYNOP)= " & GetLastCreationReport("SYNOP") & " Format(Now.AddHours(1), yyyyMMddHH)= " & Format(Now.AddHours(1), "yyyyMMddHH"))
+        Try
+            WriteLogStandardReports("ReportCreationRange()= " & ReportCreationRange() & " GetLastCreationReport(SYNOP)= " & GetLastCreationReport("SYNOP") & " Format(Now.AddHours(1), yyyyMMddHH)= " & Format(Now.AddHours(1), "yyyyMMddHH"))
+        Catch ex As Exception
+
+        End Try
         Try
             ' The last-created key is the next hour in yyyyMMddHH form, so a SYNOP is made at most
             ' once per slot. At 23:xx the key rolls to hour 00 of the next day.
