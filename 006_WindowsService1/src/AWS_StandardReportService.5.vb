@@ -12,7 +12,7 @@ Partial Public Class AWS_StandardReportService
 
             Dim __Now = Date.Now
             ' Nothing is built unless the first known sensor updated in the last 10 minutes. An
-            ' empty sensor table makes Rows(0) throw, and the outer Catch swallows it, so no
+            ' empty sensor table makes Rows(0) throw, and the outer Catch logs it, so no
             ' report is stored and the last-creation time stays as it was.
             If CDate(dtin.Rows(0)("LastValueUpdatedDateTime")) >= __Now.AddMinutes(-10) Then
 
@@ -49,6 +49,7 @@ Partial Public Class AWS_StandardReportService
                         Next
 
                     Catch ex As Exception
+                        WriteLogStandardReports("minmax temperature: " & ex.Message)
                     End Try
                     'Humidity
                     Try
@@ -63,6 +64,7 @@ Partial Public Class AWS_StandardReportService
                             End If
                         Next
                     Catch ex As Exception
+                        WriteLogStandardReports("minmax humidity: " & ex.Message)
                     End Try
                     Dim tblwindFrc = New DataTable
                     Dim tblwindsampling = New DataTable
@@ -186,6 +188,7 @@ Partial Public Class AWS_StandardReportService
                 End Try
             End If
         Catch ex As Exception
+            WriteLogStandardReports("minmax run: " & ex.Message)
         End Try
 
     End Sub
