@@ -177,8 +177,12 @@ Partial Public Class AWS_StandardReportService
         End Try
 
         Try
+            ' The database layer logs a failed query and returns without throwing, so the
+            ' maximum's count is cleared first and cannot decide the minimum's marker.
+            If tblMoreDay IsNot Nothing Then tblMoreDay.Clear()
             DatabaseLayer.usp_tblDaily_AVG_Climat_MoreDay_count(tblMoreDay, Date.Now.AddMonths(-1).Month, stWmocode, _YEarGREGORIAN, "AirTemperatureAvg", tblss.Rows(0)("minavgairtemperature"))
         Catch ex As Exception
+            climatReport.Section4.Day_Of_Min_Avg_Temp = ""
         End Try
         Try
             If tblMoreDay.Rows(0)("AirTemperatureAvgCount").ToString > 1 Then
@@ -641,7 +645,7 @@ Partial Public Class AWS_StandardReportService
         End Try
         Try
 
-            climatReport.Section4.Number_Of_Days_With_Hail = ""
+            If IsNothing(climatReport.Section4.Number_Of_Days_With_Hail) Then climatReport.Section4.Number_Of_Days_With_Hail = ""
 
         Catch ex As Exception
             ombaizasha = True
@@ -649,7 +653,7 @@ Partial Public Class AWS_StandardReportService
         End Try
         Try
 
-            climatReport.Section4.Number_Of_Days_With_Storm_Thunder = ""
+            If IsNothing(climatReport.Section4.Number_Of_Days_With_Storm_Thunder) Then climatReport.Section4.Number_Of_Days_With_Storm_Thunder = ""
         Catch ex As Exception
             ombaizasha = True
 
@@ -728,7 +732,8 @@ Partial Public Class AWS_StandardReportService
         End Try
         Try
             If climatReport.Section1.Missing_Air_Pressure >= 10 Then
-                climatReport.Section1.m_Evaporation_Pressure_Monthly_Average = ""
+                climatReport.Section1.QFF_Monthly_Average = ""
+                climatReport.Section1.QFE_Monthly_Average = ""
 
             End If
         Catch ex As Exception
@@ -749,6 +754,7 @@ Partial Public Class AWS_StandardReportService
         Try
             If climatReport.Section1.m_Lost_Days_From_Sunshine >= 10 Then
                 climatReport.Section1.SunShine = ""
+                climatReport.Section1.SunShinePercent = ""
 
             End If
         Catch ex As Exception

@@ -101,4 +101,24 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Climat_ReportsTheDaysWithThunderAndHail()
+        Using run As New ServiceRun
+            Dim first As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
+            For d As Integer = 0 To Date.DaysInMonth(first.Year, first.Month) - 1
+                run.Db.Execute(String.Format(Globalization.CultureInfo.InvariantCulture, "INSERT INTO tblDaily (WMOCode, DateTimeMilady, AirTemperatureMax, AirTemperatureMin, AirTemperatureAvg, RainSum, SunShine, WSMax, AirPressureAvg, QFFAvg, WaperPressure) VALUES (40754, '{0:yyyy-MM-dd}', 15, 2, 8, 0, 6, 8, 881.5, 1015.2, 8.5)", first.AddDays(d)))
+            Next
+            run.Sensor(6, 4, "Thunder Storme", 0)
+            run.Sensor(7, 4, "Hail", 0)
+            ' thunder on three days, hail on two of them
+            For Each s In {New Integer() {6, 2}, New Integer() {6, 3}, New Integer() {6, 9}, New Integer() {7, 3}, New Integer() {7, 9}}
+                run.Db.Execute(String.Format("INSERT INTO tblSamplings (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, SampleDateTime) VALUES (40754, {0}, 1, '{1:yyyy-MM-dd} 14:00:00')", s(0), first.AddDays(s(1))))
+            Next
+            run.Service.climat()
+
+            Assert.Contains(" 444 ", run.Reports("CLIMAT").Rows(0)("ReportContent").ToString)
+            Assert.Contains(" 60302", run.Reports("CLIMAT").Rows(0)("ReportContent").ToString)
+        End Using
+    End Sub
+
 End Class
