@@ -29,11 +29,12 @@ Partial Public Class AWS_StandardReportService
     End Sub
 
     Public Sub UpdateCheckListReg(ByVal AppName As String, ByVal ver As String)
-        ' Any exception is swallowed, so callers get no sign that the registry was not updated.
+        ' Any exception is logged and then swallowed, so callers get no sign that the registry was not updated.
         Try
             Dim newstr As String
             Dim strArr() As String
             Dim CheckListStr As String
+            Dim found As Boolean = False
             CheckListStr = ""
             CheckListStr = GetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg")
             If CheckListStr <> "" Then
@@ -42,10 +43,11 @@ Partial Public Class AWS_StandardReportService
                 ' "A:1|B:3". Empty entries are dropped and the order is kept.
                 For i As Integer = 0 To strArr.Count - 1
                     If strArr(i) <> "" Then
-                        ' This is a substring match, so every entry whose text contains AppName is
-                        ' replaced with "AppName:ver".
-                        If strArr(i).Contains(AppName) Then
+                        ' Only an entry whose name before the colon equals AppName is replaced
+                        ' with "AppName:ver"; if none matches, it is appended after the loop.
+                        If strArr(i).Split(":"c)(0) = AppName Then
                             strArr(i) = AppName & ":" & ver
+                            found = True
                         End If
                         If i = 0 Then
                             newstr = newstr & strArr(i)
@@ -55,13 +57,17 @@ Partial Public Class AWS_StandardReportService
                     End If
 
                 Next
+                If Not found Then
+                    If newstr <> "" Then newstr = newstr & "|"
+                    newstr = newstr & AppName & ":" & ver
+                End If
                 SetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg", newstr)
             Else
                 ' With no stored list, the new list holds only this application.
                 SetRegKey("Software\Lordabex\AWS\Config", "UpdateCheckListReg", AppName & ":" & ver)
             End If
         Catch ex As Exception
-
+            WriteLogStandardReports("UpdateCheckListReg err" & ex.Message)
         End Try
     End Sub
 
@@ -112,18 +118,23 @@ End Class
 
     Public Overrides Sub Install(ByVal v_IDstateserver As System.Collections.IDictionary)
 
-        ' Errors are logged and not rethrown, so a failed registry step does not roll back the
-        ' service installation.
-        Try
-            ' The base install runs first because it creates the service key that is opened below
-            ' for writing.
-            MyBase.Install(v_IDstateserver)
+        ' The base install runs first because it creates the service key that is opened below
+        ' for writing.
+        MyBase.Install(v_IDstateserver)
 
+        Dim subkeySystem As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeycontrolSet As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeyServices As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeyServiceName As Microsoft.Win32.RegistryKey = Nothing
+        Dim argsKey As Microsoft.Win32.RegistryKey = Nothing
+        ' Errors are logged and rethrown, so a failed registry step rolls back the service
+        ' installation.
+        Try
             Dim keyHKLM As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
-            Dim subkeySystem As Microsoft.Win32.RegistryKey = keyHKLM.OpenSubKey("System")
-            Dim subkeycontrolSet As Microsoft.Win32.RegistryKey = subkeySystem.OpenSubKey("CurrentControlSet")
-            Dim subkeyServices As Microsoft.Win32.RegistryKey = subkeycontrolSet.OpenSubKey("Services")
-            Dim subkeyServiceName As Microsoft.Win32.RegistryKey = subkeyServices.OpenSubKey(si.ServiceName, True)
+            subkeySystem = keyHKLM.OpenSubKey("System")
+            subkeycontrolSet = subkeySystem.OpenSubKey("CurrentControlSet")
+            subkeyServices = subkeycontrolSet.OpenSubKey("Services")
+            subkeyServiceName = subkeyServices.OpenSubKey(si.ServiceName, True)
 
 
             subkeyServiceName.SetValue("Description", m_Description)
@@ -135,7 +146,7 @@ End Class
             ' under the registry key 'HKLM\SYSTEM\CurrentControlSet\Services\' + ServiceName
             '*************************************************
 
-            Dim argsKey As Microsoft.Win32.RegistryKey = subkeyServiceName.CreateSubKey("Parameters")
+            argsKey = subkeyServiceName.CreateSubKey("Parameters")
             argsKey.Close()
             subkeyServiceName.Close()
             subkeycontrolSet.Close()
@@ -147,17 +158,28 @@ End Class
             My.Application.Log.WriteEntry("An exception was thrown during service installation:" + ControlChars.CrLf + e.ToString(), TraceEventType.Error)
             ' Inform the user that an error occured. Use console.
             Console.WriteLine("An exception was thrown during service installation:" + ControlChars.CrLf + e.ToString())
+            Throw
+        Finally
+            If argsKey IsNot Nothing Then argsKey.Close()
+            If subkeyServiceName IsNot Nothing Then subkeyServiceName.Close()
+            If subkeyServices IsNot Nothing Then subkeyServices.Close()
+            If subkeycontrolSet IsNot Nothing Then subkeycontrolSet.Close()
+            If subkeySystem IsNot Nothing Then subkeySystem.Close()
         End Try
 
     End Sub
 
     Public Overrides Sub Uninstall(ByVal v_IDstateserver As System.Collections.IDictionary)
+        Dim subkeySystem As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeycontrolSet As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeyServices As Microsoft.Win32.RegistryKey = Nothing
+        Dim subkeyServiceName As Microsoft.Win32.RegistryKey = Nothing
         Try
             Dim keyHKLM As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
-            Dim subkeySystem As Microsoft.Win32.RegistryKey = keyHKLM.OpenSubKey("System")
-            Dim subkeycontrolSet As Microsoft.Win32.RegistryKey = subkeySystem.OpenSubKey("CurrentControlSet")
-            Dim subkeyServices As Microsoft.Win32.RegistryKey = subkeycontrolSet.OpenSubKey("Services")
-            Dim subkeyServiceName As Microsoft.Win32.RegistryKey = subkeyServices.OpenSubKey(si.ServiceName, True)
+            subkeySystem = keyHKLM.OpenSubKey("System")
+            subkeycontrolSet = subkeySystem.OpenSubKey("CurrentControlSet")
+            subkeyServices = subkeycontrolSet.OpenSubKey("Services")
+            subkeyServiceName = subkeyServices.OpenSubKey(si.ServiceName, True)
             ' Parameters is removed before the base uninstall deletes the service key itself.
             subkeyServiceName.DeleteSubKeyTree("Parameters")
             subkeyServiceName.Close()
@@ -169,6 +191,10 @@ End Class
             ' Inform the user that an error occured. Use console.
             Console.WriteLine("Exception encountered while uninstalling service:" + ControlChars.CrLf + e.ToString())
         Finally
+            If subkeyServiceName IsNot Nothing Then subkeyServiceName.Close()
+            If subkeyServices IsNot Nothing Then subkeyServices.Close()
+            If subkeycontrolSet IsNot Nothing Then subkeycontrolSet.Close()
+            If subkeySystem IsNot Nothing Then subkeySystem.Close()
             ' This runs in Finally, so the service is still unregistered when the registry cleanup
             ' above fails.
             MyBase.Uninstall(v_IDstateserver)
