@@ -75,8 +75,9 @@ Partial Public Class AWS_StandardReportService
         MyYearMonthDayPattern.ShortTimePattern = "HH:mm"
 
         myCulture.DateTimeFormat = MyYearMonthDayPattern
-        ' These settings apply to the thread running OnStart; System.Timers.Timer raises Elapsed
-        ' on thread-pool threads.
+        ' These settings apply to the thread running OnStart and, through the default thread
+        ' culture, to the thread-pool threads on which System.Timers.Timer raises Elapsed.
+        System.Globalization.CultureInfo.DefaultThreadCurrentCulture = myCulture
         System.Windows.Forms.Application.CurrentCulture = myCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = myCulture
         WriteLogStandardReports("version " & "94.0505.1")
@@ -155,7 +156,7 @@ Partial Public Class AWS_StandardReportService
         Try
             Call GetTempOf_12Hour_Ago()
         Catch ex As Exception
-
+            WriteLogStandardReports("GetTempOf_12Hour_Ago error : " & ex.Message)
         End Try
 
 
