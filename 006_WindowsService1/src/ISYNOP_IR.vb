@@ -561,7 +561,7 @@ Public Interface ISYNOP_IR
                             Case Is < 1
                                 ' Tenths below 1 are coded from 990 upward. For example, 0.4 gives
                                 ' 994.
-                                Me._RRR.Value = 990 + CInt(RRR * 10)
+                                Me._RRR.Value = If(CInt(RRR * 10) >= 10, 1, 990 + CInt(RRR * 10))
                             Case Else
                                 ' From 1 upward the amount is rounded to a whole number with
                                 ' halves going up. For example, 2.5 gives 3 and 2.4 gives 2.
@@ -575,7 +575,7 @@ Public Interface ISYNOP_IR
                 End If
                 If _tR <> "" Then
                     Dim tR As Integer = Val(_tR)
-                    If Me._RRR.Value = -99999 Then
+                    If Me._RRR.Value = "-99999" Then
                         Me._tR.Value = 4
                     ElseIf tR > 4 Then
                         Me._tR.Value = Math.Min(4, Math.Max(1, tR \ 6))
