@@ -36,11 +36,11 @@ Partial Public Module MDL_BUFR_CODES
             ' values skip it. Numbers passed as numbers are stored as given, even for text fields.
             If TypeOf value Is String Then
                 ' The descriptor is the last six characters of the enum member name once
-                ' underscores are removed. For example, Year_307051_307045_301011_004001 becomes
+                ' underscores and any trailing i, ii or iii suffix are removed. For example, Year_307051_307045_301011_004001 becomes
                 ' Year307051307045301011004001, which gives 004001. Removing underscores first is
                 ' what lets names ending in _ still give six digits. Enum.GetName returns Nothing
                 ' for a value with no member, and the Replace call then fails.
-                Dim descriptorCode As String = System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").Substring((System.Enum.GetName(GetType(Parameters), parameter)).Replace("_", "").Length - 6)
+                Dim descriptorCode As String = System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Substring((System.Enum.GetName(GetType(Parameters), parameter)).Replace("_", "").TrimEnd("i"c).Length - 6)
                 ' The code is split into F (one digit), X (two digits) and Y (three digits), so
                 ' 004001 gives 0, 4 and 1. Val compares numerically, so leading zeros in the table
                 ' cells do not matter. First throws when no row matches, so every member that can
