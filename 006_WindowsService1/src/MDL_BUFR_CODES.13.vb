@@ -344,15 +344,15 @@ Partial Public Module MDL_BUFR_CODES
             rtn.AddRange(Text.Encoding.ASCII.GetBytes(index_))
             rtn.AddRange(Text.Encoding.ASCII.GetBytes(vbCrLf))
 
-            ' Each time part is clamped to at least 1 before formatting, so a stored 0, such as
-            ' hour 00 or minute 00, is written as "01". Only the first entry of each descriptor's
-            ' Value is read.
+            ' The day is clamped to at least 1 and hour and minute to at least 0 before
+            ' formatting, so hour 00 or minute 00 stays "00". Only the first entry of each
+            ' descriptor's Value is read.
             Dim header() As String = {
                                         "????__ ",
                                         STATION_CODE, " ",
                                         Format(Math.Max(1, Day_307056_307052_301011i_004003.Value(1)), "00"),
-                                        Format(Math.Max(1, Hour_307056_307052_301012i_004004.Value(1)), "00"),
-                                        Format(Math.Max(1, Minute_307056_307052_301012i_004005.Value(1)), "00")
+                                        Format(Math.Max(0, Hour_307056_307052_301012i_004004.Value(1)), "00"),
+                                        Format(Math.Max(0, Minute_307056_307052_301012i_004005.Value(1)), "00")
                         }
 
             ' The station code is inserted as given, with no check on length or characters.
