@@ -51,11 +51,12 @@ Partial Public Module MDL_BUFR_CODES
             ' Only string input is converted. Numbers and other non-string objects pass through
             ' unchanged.
             If TypeOf value Is String Then
-                ' Takes the last six characters of the enum member name once underscores are
-                ' removed, which is the descriptor the field encodes. For example,
+                ' Takes the last six characters of the enum member name once underscores and any
+                ' trailing "i" suffix letters are removed, which is the descriptor the field
+                ' encodes. For example,
                 ' Wind_speed_307079_302043_302042_011002 becomes "011002". Removing underscores
                 ' also drops the trailing underscore carried by replicated members.
-                Dim name = System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").Substring(System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").Length - 6)
+                Dim name = System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Substring(System.Enum.GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Length - 6)
                 ' Finds the TBL_B2 row whose first three columns match F, X and Y of the
                 ' descriptor. For "011002" that is 0, 11 and 2. Column 4 holds the units. First
                 ' throws if no row matches, so a string value for a descriptor missing from TBL_B2
