@@ -23,8 +23,8 @@ Partial Public Module MDL_BUFR_CODES
                 ' Day, hour and minute are each written as two digits, so the header ends in a
                 ' six-character group. For example, day 5, hour 12, minute 30 gives "051230".
                 _CODE &= Format(Math.Max(1, Day_307080_301090_301011_004003.Value(1)), "00")
-                _CODE &= Format(Math.Max(1, Hour_307080_301090_301012_004004.Value(1)), "00")
-                _CODE &= Format(Math.Max(1, Minute_307080_301090_301012_004005.Value(1)), "00")
+                _CODE &= Format(Math.Max(0, Hour_307080_301090_301012_004004.Value(1)), "00")
+                _CODE &= Format(Math.Max(0, Minute_307080_301090_301012_004005.Value(1)), "00")
                 ' Encoding.ASCII turns any non-ASCII character in STATION_CODE into "?", one byte
                 ' per character.
                 .AddRange(System.Text.Encoding.ASCII.GetBytes(_CODE))

@@ -54,4 +54,13 @@ Public Class EncoderTests
         Assert.ThrowsAny(Of Exception)(Function() MDL_BUFR_CODES.CLS_BUFR_CODEC.Create_Descriptor(3, 99, 999))
     End Sub
 
+    <Fact>
+    Public Sub Synop_BufrHeading_KeepsHourAndMinuteZero()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Day_307080_301090_301011_004003, 5, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, 0, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Minute_307080_301090_301012_004005, 0, 1, True)
+        Assert.Contains(vbCrLf & "ISMD40 OIII 050000" & vbCrLf, Text.Encoding.ASCII.GetString(b.ToFullReport("OIII", True)))
+    End Sub
+
 End Class
