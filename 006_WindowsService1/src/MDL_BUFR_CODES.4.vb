@@ -26,9 +26,10 @@ Partial Public Module MDL_BUFR_CODES
                 ' The descriptor is read from the end of the enum name. Underscores are removed
                 ' and the last six characters are split as F, XX and YYY. For example,
                 ' Amount_and_type_of_ice___022056_020035_ becomes Amountandtypeofice022056020035;
-                ' the last six are 020035, so F=0, XX=20, YYY=035. Only the trailing six digits
-                ' count, so earlier digit groups in the name play no part.
-                Dim parameterShortName As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Length - 6)
+                ' the last six are 020035, so F=0, XX=20, YYY=035. Trailing i's that number repeats,
+                ' as in ..._020012ii_, are trimmed first. Only the trailing six digits count, so
+                ' earlier digit groups in the name play no part.
+                Dim parameterShortName As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Length - 6)
                 ' Rows of TBL_B2 are matched on columns 0, 1 and 2, compared as numbers, so "020"
                 ' and 20 are equal. Column 4 holds the unit. Units containing CCITT (the CCITT IA5
                 ' character unit) keep the text, such as a call sign. First needs a matching row;
