@@ -427,7 +427,7 @@ Partial Public Module MDL_BUFR_CODES
             ' "00", but a value above 99 prints with more digits and widens the heading. Because
             ' the length prefix is computed afterwards, a wider heading is still counted
             ' correctly.
-            report.AddRange(System.Text.Encoding.ASCII.GetBytes("ISCD01 " & STATION_CODE & " " & Format(Math.Max(1, Day_307073_307071_301090_301011_004003.Value(1)), "00") & Format(Math.Max(1, Hour_307073_307071_301090_301012_004004.Value(1)), "00") & Format(Math.Max(1, Minute_307073_307071_301090_301012_004005.Value(1)), "00")))
+            report.AddRange(System.Text.Encoding.ASCII.GetBytes("ISCD01 " & STATION_CODE & " " & Format(Math.Max(1, Day_307073_307071_301090_301011_004003.Value(1)), "00") & Format(Math.Max(0, Hour_307073_307071_301090_301012_004004.Value(1)), "00") & Format(Math.Max(0, Minute_307073_307071_301090_301012_004005.Value(1)), "00")))
             report.AddRange(System.Text.Encoding.ASCII.GetBytes(vbCrLf))
             report.AddRange(ToBinary())
             report.AddRange(System.Text.Encoding.ASCII.GetBytes(vbCrLf))
