@@ -30,10 +30,10 @@ Partial Public Module MDL_BUFR_CODES
             'If the value is a string this is because there is no element which allows only characters. So we should clean it up a little.
             If TypeOf value Is String Then
                 ' The descriptor is the last six characters of the enum member name after
-                ' underscores are removed, e.g. Year_307073_307071_301090_301011_004001 becomes
+                ' underscores and any trailing roman-numeral suffix are removed, e.g. Year_307073_307071_301090_301011_004001 becomes
                 ' Year307073307071301090301011004001, and its last six characters are 004001. This
                 ' runs only for string values, so non-string input never needs a table entry.
-                Dim ___currentDescriptor As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Length - 6)
+                Dim ___currentDescriptor As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Length - 6)
                 ' The descriptor is split into F (one digit), X (two) and Y (three). The unit is
                 ' column 4 of the first TBL_B2 row whose columns 0 to 2 equal them numerically.
                 ' Leading zeros on either side do not matter: 004001 matches a row reading 0, 4, 1
