@@ -484,7 +484,7 @@ Public Class cMETAR
     ''' </summary>
     Private _verticalVisibility As Integer = -1 'meters
     ''' <summary>
-    ''' The CAVOK check in GenerateReport uses its own literal 1500 and does not read this field.
+    ''' The CAVOK check in GenerateReport uses the greater of this value and 1500.
     ''' </summary>
     Private _highestMinimumSectorAltitude As Integer = 1500
     Private _isCAVOK As Boolean = False
@@ -1812,10 +1812,10 @@ Public Class cMETAR
                     End If
                 End If
             Case CloudTypes.TCU
-                ' Only one TCU group is kept. It takes slot 1 when slot 1 has no type, otherwise
-                ' slot 2, replacing whatever slot 2 held.
+                ' Only one TCU group is kept. It takes slot 1 when slot 1 has neither type nor
+                ' amount, otherwise slot 2, replacing whatever slot 2 held.
                 If _additionalCloudGroup_CB_or_TCU_type_1 <> CloudTypes.TCU AndAlso _additionalCloudGroup_CB_or_TCU_type_2 <> CloudTypes.TCU Then
-                    If _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.NOT_SET Then
+                    If _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.NOT_SET AndAlso _additionalCloudGroup_CB_or_TCU_amount_1 = CloudAmounts.NOT_SET Then
                         _additionalCloudGroup_CB_or_TCU_amount_1 = amountValue
                         _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.TCU
                         _additionalCloudGroup_CB_or_TCU_height_1 = heightValue
@@ -1976,13 +1976,15 @@ Public Class cMETAR
         If _verticalVisibility < 0 Then
             ' CAVOK is considered only when vertical visibility is unset (negative) and visibility
             ' is at least 10000. It also needs no observed weather and no override text. Every
-            ' cloud height must be unset or at least 1500, and there must be no CB.
+            ' cloud height must be unset or at least 1500 or the highest minimum sector altitude,
+            ' whichever is greater, and there must be no CB.
             If _horisontalVisibility >= 10000 Then
+                Dim cavokHeight As Integer = Math.Max(1500, _highestMinimumSectorAltitude)
                 '    '    a. no significant weather
                 '    '    b. no cloud below 1500
                 If _observedWeather_text = "" AndAlso _observedWeather_1 = Weather.NOT_SET AndAlso _observedWeather_2 = Weather.NOT_SET AndAlso _observedWeather_3 = Weather.NOT_SET AndAlso
-                    (_cloudHeight_1 < 0 OrElse _cloudHeight_1 >= 1500) AndAlso (_cloudHeight_2 < 0 OrElse _cloudHeight_2 >= 1500) AndAlso (_cloudHeight_3 < 0 OrElse _cloudHeight_3 >= 1500) AndAlso
-                    (_additionalCloudGroup_CB_or_TCU_height_1 < 0 OrElse _additionalCloudGroup_CB_or_TCU_height_1 >= 1500) AndAlso (_additionalCloudGroup_CB_or_TCU_height_2 < 0 OrElse _additionalCloudGroup_CB_or_TCU_height_2 >= 1500) AndAlso
+                    (_cloudHeight_1 < 0 OrElse _cloudHeight_1 >= cavokHeight) AndAlso (_cloudHeight_2 < 0 OrElse _cloudHeight_2 >= cavokHeight) AndAlso (_cloudHeight_3 < 0 OrElse _cloudHeight_3 >= cavokHeight) AndAlso
+                    (_additionalCloudGroup_CB_or_TCU_height_1 < 0 OrElse _additionalCloudGroup_CB_or_TCU_height_1 >= cavokHeight) AndAlso (_additionalCloudGroup_CB_or_TCU_height_2 < 0 OrElse _additionalCloudGroup_CB_or_TCU_height_2 >= cavokHeight) AndAlso
                     _additionalCloudGroup_CB_or_TCU_type_1 <> CloudTypes.CB AndAlso _additionalCloudGroup_CB_or_TCU_type_2 <> CloudTypes.CB Then
                     _isCAVOK = True
                 End If
@@ -2012,10 +2014,9 @@ Public Class cMETAR
 
         End If
 
-        ' Since this is Not(A And B), the flag is raised when vertical visibility is 0 or more, or
-        ' when _clouds yields any layer. When neither holds, the flag is left as it was. _clouds
-        ' reads fields only, so calling it here and again below gives the same text.
-        If Not (_verticalVisibility < 0 AndAlso _clouds().Trim.Replace("/", "").Length <= 0) Then _isSkyObscured = True
+        ' The flag is raised when vertical visibility is 0 or more; otherwise it is left as it
+        ' was, so ordinary cloud layers are written without a VV group.
+        If _verticalVisibility >= 0 Then _isSkyObscured = True
 
         ' A CAVOK flag set earlier, by SetParameter or by a previous call, is honoured here even
         ' when the checks above would not set it.
@@ -2266,10 +2267,10 @@ Public Class cMETAR
 
         ' A CB and a TCU at the same height merge into the CB entry with their eighths added, and
         ' the TCU entry is dropped. Example: CB 2 plus TCU 3 becomes 5, written as BKN with the CB
-        ' suffix. Both additional groups must have an amount set here, or First throws
-        ' InvalidOperationException because an entry is missing from the list. A sum over 8 maps
-        ' to NOT_SET in GetCloudAmount.
-        If _additionalCloudGroup_CB_or_TCU_height_1 = _additionalCloudGroup_CB_or_TCU_height_2 AndAlso ((_additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.CB AndAlso _additionalCloudGroup_CB_or_TCU_type_2 = CloudTypes.TCU) OrElse
+        ' suffix. The merge runs only when both additional groups have an amount set, so both
+        ' entries are in the list for First. A sum over 8 maps to NOT_SET in GetCloudAmount.
+        If _additionalCloudGroup_CB_or_TCU_amount_1 <> CloudAmounts.NOT_SET AndAlso _additionalCloudGroup_CB_or_TCU_amount_2 <> CloudAmounts.NOT_SET AndAlso
+                            _additionalCloudGroup_CB_or_TCU_height_1 = _additionalCloudGroup_CB_or_TCU_height_2 AndAlso ((_additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.CB AndAlso _additionalCloudGroup_CB_or_TCU_type_2 = CloudTypes.TCU) OrElse
                             (_additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.TCU AndAlso _additionalCloudGroup_CB_or_TCU_type_2 = CloudTypes.CB)) Then
 
             ' The literals 1 and 2 are the CloudTypes values of CB and TCU.
