@@ -739,13 +739,13 @@ Public Class cSYNOP_IR
         End If
         '-----------------------------------------------Check 2.1.2
         If (Not Me._iRixhVV._VV.Value.Replace("/", "").Trim = "") Then
-            If (Val(Me._iRixhVV._VV.Value) > (4000) AndAlso ({52, 53, 57, 86}.Contains(CInt(Val(Me._7wwW1W2._ww.Value))) OrElse {52, 53, 57, 86}.Contains(CInt(Val(Me._7wawaWa1Wa2._wawa.Value))))) _
-                OrElse (Val(Me._iRixhVV._VV.Value) > (1000) AndAlso _
+            If (Val(Me._iRixhVV._VV.Value) > (40) AndAlso ({52, 53, 57, 86}.Contains(CInt(Val(Me._7wwW1W2._ww.Value))) OrElse {52, 53, 57, 86}.Contains(CInt(Val(Me._7wawaWa1Wa2._wawa.Value))))) _
+                OrElse (Val(Me._iRixhVV._VV.Value) > (10) AndAlso _
                     ((Val(Me._7wwW1W2._ww.Value) >= 41 AndAlso Val(Me._7wwW1W2._ww.Value) <= 49) _
                      OrElse {11, 12, 30, 31, 32, 33, 34, 35, 54, 55, 74, 75}.Contains(CInt(Val(Me._7wwW1W2._ww.Value))) _
                      OrElse (Val(Me._7wawaWa1Wa2._wawa.Value) >= 41 AndAlso Val(Me._7wawaWa1Wa2._wawa.Value) <= 49) _
                      OrElse {11, 12, 30, 31, 32, 33, 34, 35, 54, 55, 74, 75}.Contains(CInt(Val(Me._7wawaWa1Wa2._wawa.Value))))) _
-                OrElse ((Val(Me._iRixhVV._VV.Value) <= (1000) OrElse Val(Me._iRixhVV._VV.Value) > (4000)) AndAlso _
+                OrElse ((Val(Me._iRixhVV._VV.Value) <= (10) OrElse Val(Me._iRixhVV._VV.Value) > (40)) AndAlso _
                     ({10, 28, 72, 73}.Contains(CInt(Val(Me._7wwW1W2._ww.Value))) OrElse {10, 28, 72, 73}.Contains(CInt(Val(Me._7wawaWa1Wa2._wawa.Value))))) Then
                 Message.Add("خطا در ارتباط میزان دید و نوع پدیده")
                 Message.Add("Error in relation between visibility and phenomena")
@@ -855,6 +855,9 @@ Public Class cSYNOP_IR
                 End If
             End If
 
+            If Me._time Mod 6 = 0 Then
+                If Me._6RRRtR.ToString = "6////" Then Me._iRixhVV._iR.Value = 4 Else Me._iRixhVV._iR.Value = 1
+            End If
             Header_new &= " " & Me._iRixhVV.ToString & " " & Me._Nddff.ToString
             '_1snTTT
             If Me._Nddff._ff.Value = "99" Then
@@ -872,8 +875,7 @@ Public Class cSYNOP_IR
                MDL_Assign.mysyn.Time = 11 Or MDL_Assign.mysyn.Time = ISYNOP_IR.Times._12 Or _
                MDL_Assign.mysyn.Time = 17 Or MDL_Assign.mysyn.Time = ISYNOP_IR.Times._18 Then
                 ' At hours divisible by 6, an all-missing "6////" group is left out and iR becomes
-                ' 4. The iRixhVV text was already appended above, so the new iR shows only in
-                ' later output.
+                ' 4. iR was already set above, before the iRixhVV text was appended.
                 If Me._time Mod 6 = 0 And Me._6RRRtR.ToString = "6////" Then
                     Me._iRixhVV._iR.Value = 4
                 Else
@@ -1391,10 +1393,9 @@ Public Class cSYNOP_IR
                 If ReportIndex >= splReport_list.Count Then Exit Sub
                 '---------------------------c2snTnTnTn
                 If Me._time = ISYNOP_IR.Times._03 AndAlso splReport_list.Item(ReportIndex)(0) = "2" Then
-                    ' Unlike section 1, there is no blank test here, so all-slash digits give Val
-                    ' 0.
+                    ' As in section 1, all-slash digits pass "" instead of 0.
                     Me._2snTnTnTn.AutoFill(splReport_list.Item(ReportIndex).Substring(1, 1), _
-                                        Val(splReport_list.Item(ReportIndex).Substring(2, 3)) / 10)
+                                        IIf(splReport_list.Item(ReportIndex).Substring(2, 3).Replace("/", "") = "", "", Val(splReport_list.Item(ReportIndex).Substring(2, 3)) / 10))
                     ReportIndex += 1
                     If ReportIndex >= splReport_list.Count Then Exit Sub
                 End If
@@ -1586,7 +1587,7 @@ Public Class cSYNOP_IR
 
                 If splReport_list.Item(ReportIndex).Substring(0, 2) = "29" Then
                     '===========================_relativeHumidity
-                    Me.SetParameter(SynopParameters.RelativeHumidity, splReport_list.Item(ReportIndex).Substring(2, 3))
+                    Me.SetParameter(SynopParameters.RelativeHumidity, splReport_list.Item(ReportIndex).Substring(2, 3).Replace("/", ""))
                     ReportIndex += 1
                     If ReportIndex >= splReport_list.Count Then Exit Sub
                 End If
@@ -1594,10 +1595,10 @@ Public Class cSYNOP_IR
                 If Me._time = ISYNOP_IR.Times._21 Then
                     If splReport_list.Item(ReportIndex)(0) = "3" Then
                         ' The direction tens get a "0" appended, e.g. "32718" gives 270 and 18. A
-                        ' missing "3////" reaches SetParameter as "//0" and "//", which Val reads
-                        ' as 0.
-                        Me.SetParameter(SynopParameters.WindDirectionMax24h, splReport_list.Item(ReportIndex).Substring(1, 2) & "0")
-                        Me.SetParameter(SynopParameters.WindSpeedMax24h, splReport_list.Item(ReportIndex).Substring(3, 2))
+                        ' missing "3////" reaches SetParameter as "" for both, which is not
+                        ' applied.
+                        Me.SetParameter(SynopParameters.WindDirectionMax24h, IIf(splReport_list.Item(ReportIndex).Substring(1, 2).Replace("/", "") = "", "", splReport_list.Item(ReportIndex).Substring(1, 2) & "0"))
+                        Me.SetParameter(SynopParameters.WindSpeedMax24h, splReport_list.Item(ReportIndex).Substring(3, 2).Replace("/", ""))
                         ReportIndex += 1
                         If ReportIndex >= splReport_list.Count Then Exit Sub
 

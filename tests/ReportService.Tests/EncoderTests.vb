@@ -1,6 +1,6 @@
 ''' <summary>
-''' The BUFR encoder the report jobs use, on its own: values that go in come back out of a
-''' standard decoder, and bad input takes the encoder's own error paths.
+''' The encoders the report jobs use (BUFR, SYNOP text), on their own: values that go in come
+''' back out of a standard decoder, and bad input takes the encoder's own error paths.
 ''' </summary>
 Public Class EncoderTests
 
@@ -61,6 +61,24 @@ Public Class EncoderTests
         b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, 0, 1, True)
         b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Minute_307080_301090_301012_004005, 0, 1, True)
         Assert.Contains(vbCrLf & "ISMD40 OIII 050000" & vbCrLf, Text.Encoding.ASCII.GetString(b.ToFullReport("OIII", True)))
+    End Sub
+
+    ''' <summary>The service's SYNOP text encoder, filled as the SYNOP job fills it.</summary>
+    Private Shared Function NewSynop(ByVal time As String) As cSYNOP_IR
+        Dim syn As New cSYNOP_IR
+        GetType(cSYNOP_IR).Assembly.GetType("WindowsService1.MDL_Assign").GetField("mysyn").SetValue(Nothing, syn)
+        syn.SetParameter(cSYNOP_IR.SynopParameters.Day, 15)
+        syn.SetParameter(cSYNOP_IR.SynopParameters.Time, time)
+        syn.SetParameter(cSYNOP_IR.SynopParameters.StationCode, "40754")
+        syn.SetParameter(cSYNOP_IR.SynopParameters.WindSpeedUnit_iw, "1")
+        Return syn
+    End Function
+
+    <Fact>
+    Public Sub Synop_MainHourWithoutPrecipitation_HeadingSaysGroup6Left()
+        Dim groups() As String = NewSynop("06").GenerateReport().Split(" "c)
+        Assert.Equal("40754", groups(2))
+        Assert.StartsWith("4", groups(3))
     End Sub
 
 End Class
