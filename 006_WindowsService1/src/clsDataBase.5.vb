@@ -70,7 +70,7 @@ Partial Public Class clsDataBase
         Command.CommandType = CommandType.StoredProcedure
         DataAdapter.SelectCommand = Command
         Try
-            Command.CommandText = "usp_tblDaily_GetAirTemperatureMaxDaysBYValue"
+            Command.CommandText = "usp_tblDaily_GetAirTemperatureDaysBYValue"
             Command.Parameters.AddWithValue("@Month", month)
             Command.Parameters.AddWithValue("@wmocode", wmocode)
             Command.Parameters.AddWithValue("@Year", Year)
@@ -371,7 +371,7 @@ Partial Public Class clsDataBase
             ' skips the insert without an error.
             If GetRegKey("Software\Lordabex\AWS\Config", "StandardReportLoggingEnable") = "True" Then
                 Dim Command As SqlClient.SqlCommand
-                Dim Connection As New SqlClient.SqlConnection
+                Using Connection As New SqlClient.SqlConnection
                 Command = New SqlClient.SqlCommand
                 Connection.ConnectionString = DatabaseLayer.ConnectionString
                 Command.Connection = Connection
@@ -388,6 +388,7 @@ Partial Public Class clsDataBase
                 Command.Parameters.AddWithValue("@LogTypeName", LogTypeName)
                 Command.Parameters.AddWithValue("@Description", Description)
                 Command.ExecuteNonQuery()
+                End Using
 
             End If
 

@@ -116,4 +116,25 @@ Public Class DatabaseTests
         Assert.Equal(12.5, CDbl(t.Rows(0)("SensorValue")))
         Assert.Equal(New Date(2024, 1, 5, 12, 0, 0), CDate(t.Rows(0)("LastValueUpdatedDateTime")))
     End Sub
+
+    <Fact>
+    Public Sub ReportServiceLogsEveryErrorOnOnePooledConnection()
+        ' The report service logs each error to tblLogs; with a pool of one connection every log
+        ' row needs the one before it to have given its connection back.
+        Dim field As Reflection.FieldInfo = GetType(Global.WindowsService1.clsDataBase).Assembly.GetType("WindowsService1.mduMain").GetField("DatabaseLayer")
+        Dim layer As Object = field.GetValue(Nothing)
+        Dim pooled As String = f.Db.ConnectionString.Replace("Pooling=false", "Max Pool Size=1").Replace("Connect Timeout=10", "Connect Timeout=3")
+        field.SetValue(Nothing, New Global.WindowsService1.clsDataBase(pooled))
+        TestRegistry.SetConfig("StandardReportLoggingEnable", "True")
+        Try
+            For i As Integer = 1 To 3
+                ReportDb.usp_tblLogs_Insert("40768", "AWS_StandardReportService", "AWS_StandardReportService_DB", "2024/01/07 10:00:0" & i, "Error_Log", "pool test " & i)
+            Next
+        Finally
+            TestRegistry.SetConfig("StandardReportLoggingEnable", "False")
+            field.SetValue(Nothing, layer)
+            SqlClient.SqlConnection.ClearAllPools()
+        End Try
+        Assert.Equal(3, f.Db.Execute("SELECT Description FROM tblLogs WHERE WMOCode = '40768'").Rows.Count)
+    End Sub
 End Class
