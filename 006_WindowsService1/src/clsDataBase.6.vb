@@ -292,6 +292,7 @@ Partial Public Class clsDataBase
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblSamplings_DateTime_Monthly_humidity" & ex.Message)
             Return 3
         End Try
+        Return 0
     End Function
     ''' <summary>
     ''' val is a Double, so AddWithValue sends it as SQL float. day is a string and goes as
