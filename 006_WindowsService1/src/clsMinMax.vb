@@ -108,11 +108,12 @@ Public Class clsMinMax
     Function Generate_MinMax() As String
         ' Hours 11 to 22, with hour 23 added below, send only the temperature groups. Hours 0 to
         ' 10 also send the humidity and wind groups.
-        Dim MM As Boolean = Now.Hour = 11 Or Now.Hour = 12 Or Now.Hour = 13 Or Now.Hour = 14 Or Now.Hour = 15 Or Now.Hour = 16 Or Now.Hour = 17 Or Now.Hour = 18 Or Now.Hour = 19 Or Now.Hour = 20 Or Now.Hour = 21 Or Now.Hour = 22
+        Dim h As Integer = CInt(m_Hour) Mod 24
+        Dim MM As Boolean = h = 11 Or h = 12 Or h = 13 Or h = 14 Or h = 15 Or h = 16 Or h = 17 Or h = 18 Or h = 19 Or h = 20 Or h = 21 Or h = 22
         Dim Messages As String
         Dim STR As String
         Dim str2 As String
-        If MM = True Or Now.Hour = 23 Then
+        If MM = True Or h = 23 Then
             STR = TMx12() + " " + TMn12()
             ' The time group is day, hour and "00" minutes, each padded to two digits: DAY "5" and
             ' Hour "6" give "050600". A blank or non-numeric DAY or Hour throws out of this
@@ -122,7 +123,7 @@ Public Class clsMinMax
             & stWmocode & " " & STR & "=" & vbCrLf _
             & "NNNN"
             Return Messages
-        ElseIf Now.Hour = 0 Or Now.Hour = 1 Or Now.Hour = 2 Or Now.Hour = 3 Or Now.Hour = 4 Or Now.Hour = 5 Or Now.Hour = 6 Or Now.Hour = 7 Or Now.Hour = 8 Or Now.Hour = 9 Or Now.Hour = 10 Then
+        ElseIf h = 0 Or h = 1 Or h = 2 Or h = 3 Or h = 4 Or h = 5 Or h = 6 Or h = 7 Or h = 8 Or h = 9 Or h = 10 Then
             ' Max_WS24 follows Max_WD24 with no space so direction and speed form one group, for
             ' example "524" and "08" give "52408".
             str2 = TMx12() + " " + TMn12() + " " + HumMax24() + " " + HumMin24() + " " + Max_WD24() + Max_WS24()
