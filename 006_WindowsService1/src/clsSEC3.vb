@@ -293,10 +293,10 @@ Public Class clsSEC3
             Else
                 ' Format pads to two digits, so 7 becomes "07". A count above 99 keeps all its
                 ' digits, which makes the group longer than five characters.
-                AWSSec3T25T25T30T30 = " 0" & Format(CInt(m_Number_Of_Days_Temp_Greater_25), "00")
+                AWSSec3T25T25T30T30 = " 0" & Format(WholeCount(m_Number_Of_Days_Temp_Greater_25), "00")
             End If
         Catch ex As Exception
-            ' CInt throws on text that is not a number. The catch writes "//" in that slot, so one
+            ' WholeCount throws on text that is not a whole number. The catch writes "//" in that slot, so one
             ' bad count does not stop the rest of the report.
             AWSSec3T25T25T30T30 = " 0" & "//"
         End Try
@@ -307,7 +307,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Temp_Greater_30 = "" Then
                 AWSSec3T25T25T30T30 = AWSSec3T25T25T30T30 & "//"
             Else
-                AWSSec3T25T25T30T30 = AWSSec3T25T25T30T30 & Format(CInt(m_Number_Of_Days_Temp_Greater_30), "00")
+                AWSSec3T25T25T30T30 = AWSSec3T25T25T30T30 & Format(WholeCount(m_Number_Of_Days_Temp_Greater_30), "00")
             End If
         Catch ex As Exception
             AWSSec3T25T25T30T30 = AWSSec3T25T25T30T30 & "//"
@@ -338,7 +338,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Temp_Greater_35 = "" Then
                 AWSSec3T35T35T40T40 = " 1" & "//"
             Else
-                AWSSec3T35T35T40T40 = " 1" & Format(CInt(m_Number_Of_Days_Temp_Greater_35), "00")
+                AWSSec3T35T35T40T40 = " 1" & Format(WholeCount(m_Number_Of_Days_Temp_Greater_35), "00")
             End If
         Catch ex As Exception
             AWSSec3T35T35T40T40 = " 1" & "//"
@@ -348,7 +348,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Temp_Greater_40 = "" Then
                 AWSSec3T35T35T40T40 = AWSSec3T35T35T40T40 & "//"
             Else
-                AWSSec3T35T35T40T40 = AWSSec3T35T35T40T40 & Format(CInt(m_Number_Of_Days_Temp_Greater_40), "00")
+                AWSSec3T35T35T40T40 = AWSSec3T35T35T40T40 & Format(WholeCount(m_Number_Of_Days_Temp_Greater_40), "00")
             End If
         Catch ex As Exception
             AWSSec3T35T35T40T40 = AWSSec3T35T35T40T40 & "//"
@@ -374,7 +374,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Min_Temp_Less_0 = "" Then
                 AWSSec3Tn0Tn0Tx0Tx0 = " 2" & "//"
             Else
-                AWSSec3Tn0Tn0Tx0Tx0 = " 2" & Format(CInt(m_Number_Of_Days_Min_Temp_Less_0), "00")
+                AWSSec3Tn0Tn0Tx0Tx0 = " 2" & Format(WholeCount(m_Number_Of_Days_Min_Temp_Less_0), "00")
             End If
 
         Catch ex As Exception
@@ -386,7 +386,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Max_Temp_Less_0 = "" Then
                 AWSSec3Tn0Tn0Tx0Tx0 = AWSSec3Tn0Tn0Tx0Tx0 & "//"
             Else
-                AWSSec3Tn0Tn0Tx0Tx0 = AWSSec3Tn0Tn0Tx0Tx0 & Format(CInt(m_Number_Of_Days_Max_Temp_Less_0), "00")
+                AWSSec3Tn0Tn0Tx0Tx0 = AWSSec3Tn0Tn0Tx0Tx0 & Format(WholeCount(m_Number_Of_Days_Max_Temp_Less_0), "00")
             End If
         Catch ex As Exception
             AWSSec3Tn0Tn0Tx0Tx0 = AWSSec3Tn0Tn0Tx0Tx0 & "//"
@@ -414,7 +414,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_1mm = "" Then
                 AWSSec3R01R01R05R05 = " 3" & "//"
             Else
-                AWSSec3R01R01R05R05 = " 3" & Format(CInt(m_Number_Of_Days_Rain_More_1mm), "00")
+                AWSSec3R01R01R05R05 = " 3" & Format(WholeCount(m_Number_Of_Days_Rain_More_1mm), "00")
             End If
         Catch ex As Exception
             AWSSec3R01R01R05R05 = " 3" & "//"
@@ -424,7 +424,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_5mm = "" Then
                 AWSSec3R01R01R05R05 = AWSSec3R01R01R05R05 & "//"
             Else
-                AWSSec3R01R01R05R05 = AWSSec3R01R01R05R05 & Format(CInt(m_Number_Of_Days_Rain_More_5mm), "00")
+                AWSSec3R01R01R05R05 = AWSSec3R01R01R05R05 & Format(WholeCount(m_Number_Of_Days_Rain_More_5mm), "00")
             End If
         Catch ex As Exception
             AWSSec3R01R01R05R05 = AWSSec3R01R01R05R05 & "//"
@@ -450,7 +450,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_10mm = "" Then
                 AWSSec3R10R10R50R50 = " 4" & "//"
             Else
-                AWSSec3R10R10R50R50 = " 4" & Format(CInt(m_Number_Of_Days_Rain_More_10mm), "00")
+                AWSSec3R10R10R50R50 = " 4" & Format(WholeCount(m_Number_Of_Days_Rain_More_10mm), "00")
             End If
 
         Catch ex As Exception
@@ -462,7 +462,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_50mm = "" Then
                 AWSSec3R10R10R50R50 = AWSSec3R10R10R50R50 & "//"
             Else
-                AWSSec3R10R10R50R50 = AWSSec3R10R10R50R50 & Format(CInt(m_Number_Of_Days_Rain_More_50mm), "00")
+                AWSSec3R10R10R50R50 = AWSSec3R10R10R50R50 & Format(WholeCount(m_Number_Of_Days_Rain_More_50mm), "00")
             End If
         Catch ex As Exception
             AWSSec3R10R10R50R50 = AWSSec3R10R10R50R50 & "//"
@@ -489,7 +489,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_100mm = "" Then
                 AWSSec3R100R100R150R150 = " 5" & "//"
             Else
-                AWSSec3R100R100R150R150 = " 5" & Format(CInt(m_Number_Of_Days_Rain_More_100mm), "00")
+                AWSSec3R100R100R150R150 = " 5" & Format(WholeCount(m_Number_Of_Days_Rain_More_100mm), "00")
             End If
         Catch ex As Exception
             AWSSec3R100R100R150R150 = " 5" & "//"
@@ -499,7 +499,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Rain_More_150mm = "" Then
                 AWSSec3R100R100R150R150 = AWSSec3R100R100R150R150 & "//"
             Else
-                AWSSec3R100R100R150R150 = AWSSec3R100R100R150R150 & Format(CInt(m_Number_Of_Days_Rain_More_150mm), "00")
+                AWSSec3R100R100R150R150 = AWSSec3R100R100R150R150 & Format(WholeCount(m_Number_Of_Days_Rain_More_150mm), "00")
             End If
         Catch ex As Exception
             AWSSec3R100R100R150R150 = AWSSec3R100R100R150R150 & "//"
@@ -527,7 +527,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Snow_Height_More_0cm = "" Then
                 AWSSec3S00S00S01S01 = " 6" & "//"
             Else
-                AWSSec3S00S00S01S01 = " 6" & Format(CInt(m_Number_Of_Days_Snow_Height_More_0cm), "00")
+                AWSSec3S00S00S01S01 = " 6" & Format(WholeCount(m_Number_Of_Days_Snow_Height_More_0cm), "00")
             End If
         Catch ex As Exception
             AWSSec3S00S00S01S01 = " 6" & "//"
@@ -537,7 +537,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Snow_Height_More_1cm = "" Then
                 AWSSec3S00S00S01S01 = AWSSec3S00S00S01S01 & "//"
             Else
-                AWSSec3S00S00S01S01 = AWSSec3S00S00S01S01 & Format(CInt(m_Number_Of_Days_Snow_Height_More_1cm), "00")
+                AWSSec3S00S00S01S01 = AWSSec3S00S00S01S01 & Format(WholeCount(m_Number_Of_Days_Snow_Height_More_1cm), "00")
             End If
         Catch ex As Exception
             AWSSec3S00S00S01S01 = AWSSec3S00S00S01S01 & "//"
@@ -563,7 +563,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Snow_Height_More_10cm = "" Then
                 AWSSec3S10S10S50S50 = " 7" & "//"
             Else
-                AWSSec3S10S10S50S50 = " 7" & Format(CInt(m_Number_Of_Days_Snow_Height_More_10cm), "00")
+                AWSSec3S10S10S50S50 = " 7" & Format(WholeCount(m_Number_Of_Days_Snow_Height_More_10cm), "00")
             End If
         Catch ex As Exception
             AWSSec3S10S10S50S50 = " 7" & "//"
@@ -574,7 +574,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Snow_Height_More_50cm = "" Then
                 AWSSec3S10S10S50S50 = AWSSec3S10S10S50S50 & "//"
             Else
-                AWSSec3S10S10S50S50 = AWSSec3S10S10S50S50 & Format(CInt(m_Number_Of_Days_Snow_Height_More_50cm), "00")
+                AWSSec3S10S10S50S50 = AWSSec3S10S10S50S50 & Format(WholeCount(m_Number_Of_Days_Snow_Height_More_50cm), "00")
             End If
         Catch ex As Exception
             AWSSec3S10S10S50S50 = AWSSec3S10S10S50S50 & "//"
@@ -608,7 +608,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Wind_Speed_Greater_10mpers = "" Then
                 AWSSec3F10F10F20F20F30F30 = " 8" & "//"
             Else
-                AWSSec3F10F10F20F20F30F30 = " 8" & Format(CInt(m_Number_Of_Days_Wind_Speed_Greater_10mpers), "00")
+                AWSSec3F10F10F20F20F30F30 = " 8" & Format(WholeCount(m_Number_Of_Days_Wind_Speed_Greater_10mpers), "00")
             End If
 
         Catch ex As Exception
@@ -620,7 +620,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Wind_Speed_Greater_20mpers = "" Then
                 AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & "//"
             Else
-                AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & Format(CInt(m_Number_Of_Days_Wind_Speed_Greater_20mpers), "00")
+                AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & Format(WholeCount(m_Number_Of_Days_Wind_Speed_Greater_20mpers), "00")
             End If
         Catch ex As Exception
             AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & "//"
@@ -630,7 +630,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Wind_Speed_Greater_30mpers = "" Then
                 AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & "//"
             Else
-                AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & Format(CInt(m_Number_Of_Days_Wind_Speed_Greater_30mpers), "00")
+                AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & Format(WholeCount(m_Number_Of_Days_Wind_Speed_Greater_30mpers), "00")
             End If
         Catch ex As Exception
             AWSSec3F10F10F20F20F30F30 = AWSSec3F10F10F20F20F30F30 & "//"
@@ -662,7 +662,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Horiz_Saw_less_50m = "" Then
                 AWSSec3V1V1V2V2V3V3 = " 9" & "//"
             Else
-                AWSSec3V1V1V2V2V3V3 = " 9" & Format(CInt(m_Number_Of_Days_Horiz_Saw_less_50m), "00")
+                AWSSec3V1V1V2V2V3V3 = " 9" & Format(WholeCount(m_Number_Of_Days_Horiz_Saw_less_50m), "00")
             End If
 
         Catch ex As Exception
@@ -676,7 +676,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Horiz_Saw_less_100m = "" Then
                 AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & "//"
             Else
-                AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & Format(CInt(m_Number_Of_Days_Horiz_Saw_less_100m), "00")
+                AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & Format(WholeCount(m_Number_Of_Days_Horiz_Saw_less_100m), "00")
             End If
         Catch ex As Exception
             AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & "//"
@@ -686,7 +686,7 @@ Public Class clsSEC3
             If m_Number_Of_Days_Horiz_Saw_less_1000m = "" Then
                 AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & "//"
             Else
-                AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & Format(CInt(m_Number_Of_Days_Horiz_Saw_less_1000m), "00")
+                AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & Format(WholeCount(m_Number_Of_Days_Horiz_Saw_less_1000m), "00")
             End If
         Catch ex As Exception
             AWSSec3V1V1V2V2V3V3 = AWSSec3V1V1V2V2V3V3 & "//"
@@ -694,6 +694,14 @@ Public Class clsSEC3
 
         Return AWSSec3V1V1V2V2V3V3
 
+    End Function
+
+    Private Function WholeCount(ByVal Value As String) As Integer
+        Dim Count As Double = CDbl(Value)
+        If Count <> Math.Floor(Count) Then
+            Throw New FormatException()
+        End If
+        Return CInt(Count)
     End Function
 
 
