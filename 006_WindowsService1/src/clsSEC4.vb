@@ -377,7 +377,7 @@ Public Class clsSEC4
                 Return ""
             ElseIf m_Max_Daily_Precipitation_in_Month = "0" Then
                 Code = " 40000"
-            ElseIf m_Max_Daily_Precipitation_in_Month < "1" Then
+            ElseIf CDbl(m_Max_Daily_Precipitation_in_Month) <> 0 AndAlso CInt(CDbl(m_Max_Daily_Precipitation_in_Month) * 10) <= 0 Then
                 Code = " 49999"
             Else
                 ' The amount is multiplied by ten into four digits. For example, 12.5 becomes 125,
