@@ -37,10 +37,10 @@ Module MDL_Main
                 End If
             Next
             search = text
-            includes = possibilities.Where(Function(a) a.ToLower Like "*" + search.ToLower + "*").Count()
+            includes = possibilities.Where(Function(a) a.ToLower.Contains(search.ToLower)).Count()
             If includes = 0 Then Return False
             ' text.Length acts as a Boolean here, so an empty text is never completed.
-            If includes = 1 AndAlso auto_complete AndAlso text.Length Then text = possibilities.First(Function(a) a.ToLower Like "*" + search.ToLower + "*") : Return True
+            If includes = 1 AndAlso auto_complete AndAlso text.Length Then text = possibilities.First(Function(a) a.ToLower.Contains(search.ToLower)) : Return True
             Return True
         End Function
         Private Shared Sub TextBox_LostFocus(sender As Object, e As EventArgs)
