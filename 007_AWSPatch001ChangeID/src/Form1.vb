@@ -39,6 +39,7 @@ Public Class Form1
         ' A missing value reads back as "", so a first run proceeds. The stored True reads back as
         ' "True", which blocks any rerun.
         If GetRegKey(regAdd, "AWSPatch001-ChangeID") = "False" Or GetRegKey(regAdd, "AWSPatch001-ChangeID") = "" Then
+            Dim stepFailed As Boolean = False
             Try
                 DatabaseLayer.usp_ChangeIDType()
                 ' The colour is set before appending so the new line is drawn in it.
@@ -47,6 +48,7 @@ Public Class Form1
             Catch ex As Exception
                 RichTextBox1.SelectionColor = Color.Red
                 writetext("FrcID,samplingID type not changed." & ex.Message)
+                stepFailed = True
             End Try
             Dim dtLoggerModule As DataTable
             Dim ChangeID As String
@@ -54,11 +56,11 @@ Public Class Form1
 
                 dtLoggerModule = New DataTable
                 DatabaseLayer.usp_tblLoggerModules_SelectAll(dtLoggerModule, Trim(TextBox1.Text))
-                ' If the first ID is already 7 characters, the IDs count as converted. Exit Sub
-                ' then ends the whole handler, skipping the link-ID step and the registry flag. An
+                ' If the first ID is already 7 characters, the IDs count as converted. Exit Try
+                ' then skips the rest of this step, and the link-ID step still runs. An
                 ' empty table throws here and lands in the Catch below.
                 If dtLoggerModule.Rows(0).Item("LoggerModuleID").ToString.Length = 7 Then
-                    Exit Sub
+                    Exit Try
                 End If
                 For i As Integer = 0 To dtLoggerModule.Rows.Count - 1
                     ' Characters from position 6 on are the suffix after the five-character WMO
@@ -78,6 +80,7 @@ Public Class Form1
             Catch ex As Exception
                 RichTextBox1.SelectionColor = Color.Red
                 writetext("LoggerModuleID  not changed." & ex.Message)
+                stepFailed = True
             End Try
 
 
@@ -102,10 +105,12 @@ Public Class Form1
                     RichTextBox1.SelectionColor = Color.Green
                     writetext("JoinSensorType_LoggerModuleID  changed= " & ChangeID_LoggerModule_SensorType)
                 Next
-                ' Reached only when the link loop finishes without error; failures in the two
-                ' earlier steps do not prevent it.
-                SetRegKey(regAdd, "AWSPatch001-ChangeID", True)
-                MsgBox("successfully finished.")
+                ' Reached only when the link loop finishes without error; the flag is set only
+                ' when the two earlier steps also succeeded.
+                If Not stepFailed Then
+                    SetRegKey(regAdd, "AWSPatch001-ChangeID", True)
+                    MsgBox("successfully finished.")
+                End If
             Catch ex As Exception
                 RichTextBox1.SelectionColor = Color.Red
                 writetext("JoinSensorType_LoggerModuleID  not changed." & ex.Message)

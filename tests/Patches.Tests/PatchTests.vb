@@ -112,11 +112,11 @@ Public Class Patch001Tests
     End Sub
 
     <Fact>
-    Public Sub Start_OnIDsAlreadyInTheNewForm_StopsWithoutSettingTheFlag()
+    Public Sub Start_OnIDsAlreadyInTheNewForm_SkipsTheModulesAndSetsTheFlag()
         Seed({"4075401, 40754"}, {"407540123, 4075401"})
-        Assert.Empty(Click(F, "Button1"))
-        Assert.Null(TestRegistry.GetConfig("AWSPatch001-ChangeID"))
-        Assert.DoesNotContain("changed=", Log.Text)
+        Assert.Equal({"successfully finished."}, Click(F, "Button1"))
+        Assert.Equal("True", TestRegistry.GetConfig("AWSPatch001-ChangeID"))
+        Assert.DoesNotContain(Log.Lines, Function(l) l.StartsWith("LoggerModuleID  changed="))
         Assert.Equal({"407540123"}, P.Column("SELECT JoinSensorType_LoggerModuleID FROM tblJoinSensorType_LoggerModule"))
     End Sub
 
@@ -128,6 +128,14 @@ Public Class Patch001Tests
         Assert.Equal(Color.Red, ColorOf(Log, "LoggerModuleID  not changed."))
         Assert.Contains("duplicate key", Log.Text)
         Assert.Equal({"407541", "4075401"}, P.Column("SELECT LoggerModuleID FROM tblLoggerModules ORDER BY LoggerModuleID"))
+    End Sub
+
+    <Fact>
+    Public Sub Start_WhenTheModuleStepFails_LeavesTheFlagUnset()
+        ' No logger modules: the module step fails, the link step has nothing to do.
+        Assert.Empty(Click(F, "Button1"))
+        Assert.Equal(Color.Red, ColorOf(Log, "LoggerModuleID  not changed."))
+        Assert.Null(TestRegistry.GetConfig("AWSPatch001-ChangeID"))
     End Sub
 End Class
 
