@@ -76,14 +76,14 @@ Module Module1
         Catch Ex As Exception
         End Try
         Try
-            Dim sw As New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & CurrentFolder & "\sunshine" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-            sw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-            sw.Close()
+            Using sw As New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & CurrentFolder & "\sunshine" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                sw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+            End Using
         Catch Ex As Exception
             Try
-                Dim sw As New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & CurrentFolder & "\sunshine__Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                sw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & "AWSLogs:" & Ex.Message())
-                sw.Close()
+                Using sw As New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & CurrentFolder & "\sunshine__Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                    sw.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & "AWSLogs:" & Ex.Message())
+                End Using
             Catch e As Exception
 
             End Try
