@@ -70,7 +70,7 @@ Partial Class Form1
         'txtpath
         '
         Me.txtpath.Location = New System.Drawing.Point(71, 52)
-        Me.txtpath.MaxLength = 5
+        Me.txtpath.MaxLength = 32767
         Me.txtpath.Name = "txtpath"
         Me.txtpath.Size = New System.Drawing.Size(163, 20)
         Me.txtpath.TabIndex = 7
