@@ -1,3 +1,5 @@
+Imports System.Text.RegularExpressions
+
 Public Class Form1
     Private con As New SqlClient.SqlConnection
     Private com As New SqlClient.SqlCommand
@@ -15,6 +17,10 @@ Public Class Form1
     Public Sub writetext(ByVal log As String)
         ' textbox is not multi-thread protected, so I'll make 
         'slightly thread safe
+        If RichTextBox1.InvokeRequired Then
+            RichTextBox1.Invoke(New Action(Of String)(AddressOf writetext), log)
+            Return
+        End If
 
         While busy_logfile1
             Application.DoEvents()
@@ -108,18 +114,28 @@ Public Class Form1
         Dim sa As String = txtpath.Text
         Try
 
-            ' Case-sensitive test on the whole path. Without "sp" no script runs, but success is
-            ' still logged.
+            ' Case-sensitive test on the whole path. Without "sp" no script runs, and the error
+            ' line is logged.
+            Dim ok As Boolean = False
             If sa.Contains("sp") Then
-                Dim Othread As New Threading.Thread(Sub() Parsefile(sa))
+                Dim Othread As New Threading.Thread(Sub() ok = Parsefile(sa))
+                Button1.Enabled = False
                 Othread.Start()
-                ' Join holds this handler until the script ends. Parsefile catches its own errors,
-                ' so the success line below follows even when batches failed.
-                Othread.Join()
+                ' The loop keeps the form responsive until the script ends. Parsefile catches
+                ' batch errors itself, so the success line below follows even when batches failed.
+                Do While Not Othread.Join(50)
+                    Application.DoEvents()
+                Loop
+                Button1.Enabled = True
 
             End If
-            RichTextBox1.SelectionColor = Color.Green
-            writetext("Script reader successful.")
+            If ok Then
+                RichTextBox1.SelectionColor = Color.Green
+                writetext("Script reader successful.")
+            Else
+                RichTextBox1.SelectionColor = Color.Red
+                writetext("Script reader error.")
+            End If
 
         Catch ex As Exception
             writetext("Script reader error.")
@@ -128,7 +144,7 @@ Public Class Form1
     End Sub
     Public Function Parsefile(ByVal exename As String) As Boolean
         Try
-            RichTextBox1.SelectionColor = Color.Red
+            RichTextBox1.Invoke(New MethodInvoker(Sub() RichTextBox1.SelectionColor = Color.Red))
 
             Try
                 CheckForIllegalCrossThreadCalls = False
@@ -157,7 +173,7 @@ Public Class Form1
                 Dim s As String = UCase(strline)
 
                 ' If the file could not be opened, re is Nothing here. The outer Catch then ends
-                ' the parse silently and nothing runs.
+                ' the parse, logs the error and nothing runs.
                 re.Close()
                 str1.Close()
 
@@ -178,17 +194,17 @@ Public Class Form1
                     ' s is upper-cased, so any "go" anywhere in the script picks the batch path.
                     If s.Contains("GO") Then
 
-                        ' Only "go" and "GO" are unified, and Split cuts at every GO in the text,
-                        ' not only GO on its own line.
-                        strline = strline.Replace("go", "GO")
+                        ' A line holding only GO, in any case, is a batch separator, and Split
+                        ' cuts only at such lines.
+                        strline = Regex.Replace(strline, "^[ \t]*go[ \t]*(?=\r?$)", "GO", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
                         Dim IMPLSTR As String = "GO"
-                        Dim IMPLSTRAr() As String = Split(strline, IMPLSTR)
-                        ' The last piece after the final GO is never run. "A GO B GO" gives A, B
-                        ' and an empty piece; "A GO B" runs only A.
-                        For a As Integer = 0 To IMPLSTRAr.Count - 2
+                        Dim IMPLSTRAr() As String = Regex.Split(strline, "^" & IMPLSTR & "(?=\r?$)", RegexOptions.Multiline)
+                        ' Every piece runs, including the last one; blank pieces are skipped.
+                        For a As Integer = 0 To IMPLSTRAr.Count - 1
 
                             Try
                                 ContinueAferfailed = False
+                                If IMPLSTRAr(a).Trim() = "" Then Continue For
 
                                 comX.CommandType = CommandType.Text
                                 comX.CommandText = IMPLSTRAr(a)
@@ -222,12 +238,11 @@ Public Class Form1
                            Or IMPLSTRAr(a).ToString.Contains("usp_tblSMSInfo_Update_Center") _
                            Or IMPLSTRAr(a).ToString.Contains("usp_tblSMSInfo_Update") Then
 
-                                        ' Replace is case-sensitive, so only these three spellings
-                                        ' change, and every occurrence in the batch is replaced,
-                                        ' including inside names and strings.
-                                        IMPLSTRAr(a) = IMPLSTRAr(a).ToString.Replace("create", "ALTER")
-                                        IMPLSTRAr(a) = IMPLSTRAr(a).ToString.Replace("Create", "ALTER")
-                                        IMPLSTRAr(a) = IMPLSTRAr(a).ToString.Replace("CREATE", "ALTER")
+                                        ' Only these three spellings change, and only where the word
+                                        ' starts a procedure, function, view or trigger definition.
+                                        IMPLSTRAr(a) = Regex.Replace(IMPLSTRAr(a).ToString, "\bcreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                        IMPLSTRAr(a) = Regex.Replace(IMPLSTRAr(a).ToString, "\bCreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                        IMPLSTRAr(a) = Regex.Replace(IMPLSTRAr(a).ToString, "\bCREATE(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
                                         ContinueAferfailed = True
 
                                     End If
@@ -297,9 +312,9 @@ Public Class Form1
                             Or (strline.ToString).Contains("usp_GetCreatedFilesInCurrentMonth") _
                             Or (strline.ToString).Contains("usp_tblReport_SelectRow_For_") Then
 
-                                    strline = strline.ToString.Replace("create", "ALTER")
-                                    strline = strline.ToString.Replace("Create", "ALTER")
-                                    strline = strline.ToString.Replace("CREATE", "ALTER")
+                                    strline = Regex.Replace(strline.ToString, "\bcreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                    strline = Regex.Replace(strline.ToString, "\bCreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                    strline = Regex.Replace(strline.ToString, "\bCREATE(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
                                     ContinueAferfailed = True
 
                                 End If
@@ -327,13 +342,16 @@ Public Class Form1
 
                         End If
                     End If
+                    Return True
 
                 Catch ex As Exception
 
+                Finally
+                    conn.Dispose()
                 End Try
 
             Catch ex As Exception
-
+                writetext(ex.Message)
             End Try
 
         Catch ex As Exception
@@ -350,8 +368,9 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpath.Click
         ' If the dialog is cancelled, FileName keeps its last value, which starts as
         ' "OpenFileDialog1". MaxLength does not limit text set from code.
-        OpenFileDialog1.ShowDialog()
-        txtpath.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            txtpath.Text = OpenFileDialog1.FileName
+        End If
     End Sub
     
 End Class

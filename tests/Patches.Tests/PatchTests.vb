@@ -182,9 +182,11 @@ Public Class Patch002Tests
 
         Start(Script)
 
-        For Each line As String In {"ext_module added.", "Is_Sent added.", "Is_Sent default change.", "[Ext_Module]  changed to false", "Script reader successful."}
+        For Each line As String In {"ext_module added.", "Is_Sent added.", "Is_Sent default change.", "[Ext_Module]  changed to false"}
             Assert.Equal(Color.Green, ColorOf(Log, line))
         Next
+        ' The script's path has no "sp", so no script ran.
+        Assert.Equal(Color.Red, ColorOf(Log, "Script reader error."))
         Assert.False(CBool(P.Db.Execute("SELECT Ext_Module FROM tblLoggerModules").Rows(0)(0)))
         P.Db.Execute("INSERT INTO tblDaily (WMOCode, DateTimeMilady) VALUES (40754, GETDATE())")
         Assert.False(CBool(P.Db.Execute("SELECT Is_Sent FROM tblDaily").Rows(0)(0)))
@@ -225,7 +227,7 @@ Public Class Patch002Tests
     End Sub
 
     <Fact>
-    Public Sub Parsefile_DropsTheHeaders_SplitsOnGo_AndNeverRunsThePieceAfterTheLastGo()
+    Public Sub Parsefile_DropsTheHeaders_SplitsOnGo_AndRunsThePieceAfterTheLastGo()
         P.Db.Execute("CREATE TABLE tblScriptTest (ID int NOT NULL)")
         Dim file As String = Path.Combine(P.Work, "sp_split.sql")
         IO.File.WriteAllText(file, String.Join(vbCrLf, {"SET ANSI_NULLS ON", "GO", "SET QUOTED_IDENTIFIER ON", "GO",
@@ -234,7 +236,21 @@ Public Class Patch002Tests
             "INSERT INTO tblScriptTest (ID) VALUES (3)"}))
         Try
             F.Parsefile(file)
-            Assert.Equal({"1", "2"}, P.Column("SELECT ID FROM tblScriptTest ORDER BY ID"))
+            Assert.Equal({"1", "2", "3"}, P.Column("SELECT ID FROM tblScriptTest ORDER BY ID"))
+            Assert.Equal("", Log.Text)
+        Finally
+            P.Db.Execute("DROP TABLE tblScriptTest")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Parsefile_SplitsOnlyAtGoLines_NotInsideNames()
+        Dim file As String = Path.Combine(P.Work, "sp_category.sql")
+        IO.File.WriteAllText(file, String.Join(vbCrLf, {"CREATE TABLE tblScriptTest (ID int NOT NULL, Category nvarchar(20) NULL)", "GO",
+            "INSERT INTO tblScriptTest (ID, Category) VALUES (1, 'cargo')", "GO", ""}))
+        Try
+            F.Parsefile(file)
+            Assert.Equal({"1|cargo"}, P.Column("SELECT ID, Category FROM tblScriptTest"))
             Assert.Equal("", Log.Text)
         Finally
             P.Db.Execute("DROP TABLE tblScriptTest")
