@@ -11,7 +11,7 @@ Module Module1
     Public Function GetRegKey(ByVal KeyAddress As String, ByVal DataName As String) As Object
         Try
             Dim RegInternal As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
-            Dim key As Microsoft.Win32.RegistryKey = RegInternal.OpenSubKey(KeyAddress, True)
+            Dim key As Microsoft.Win32.RegistryKey = RegInternal.OpenSubKey(KeyAddress, False)
             ' A missing key or value, or any registry failure, returns "" instead of raising.
             GetRegKey = key.GetValue(DataName)
             If GetRegKey Is Nothing Then
@@ -53,16 +53,16 @@ Module Module1
         Catch ex As Exception
         End Try
         Try
-            Dim SW = New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & sPath & "\sunshine" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-            SW.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-            SW.Close()
+            Using SW = New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & sPath & "\sunshine" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                SW.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+            End Using
         Catch ex As Exception
             ' If the daily log cannot be written, the reason goes to a separate error file. A
             ' failure there is dropped.
             Try
-                Dim SW = New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & sPath & "\sunshine__Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                SW.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":AWSLogs:" & ex.Message)
-                SW.Close()
+                Using SW = New System.IO.StreamWriter(GetRegKey(regAdd, "LoggingPath") & sPath & "\sunshine__Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                    SW.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":AWSLogs:" & ex.Message)
+                End Using
             Catch ex2 As Exception
             End Try
 
