@@ -219,7 +219,11 @@ Public Class Updater
                 End If
 
             End If
-            Call mdlUpdate.SetRegKey(regAdd, "LastUpdateTime", Format(Now(), "yyyy/MM/dd HH:mm"))
+            Try
+                Call mdlUpdate.SetRegKey(regAdd, "LastUpdateTime", Format(Now(), "yyyy/MM/dd HH:mm"))
+            Catch ex As Exception
+                WriteLogs("can not save LastUpdateTime " & ex.Message)
+            End Try
 
             StatusMSG = Now.ToString("yyyy/MM/dd HH:mm")
             Return 0

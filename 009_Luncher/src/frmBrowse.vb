@@ -188,11 +188,11 @@ Public Class frmBrowse
             If GetRegKey("Software\Lordabex\AWS\Config\Versions", "script") = "" Then
                 SetRegKey("Software\Lordabex\AWS\Config\Versions", "script", "sp00|")
             End If
-            ' Reached only if every write succeeded. An exception keeps the form open with no
-            ' message, and writes made before it stay in the registry.
+            ' Reached only if every write succeeded. An exception keeps the form open and shows
+            ' its message, and writes made before it stay in the registry.
             Me.Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 

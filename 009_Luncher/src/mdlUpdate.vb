@@ -16,6 +16,7 @@ Module mdlUpdate
             RegVal.Close()
             LocMch.Close()
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
@@ -24,7 +25,7 @@ Module mdlUpdate
             Dim RegVal As Microsoft.Win32.RegistryKey
             Dim LocMch = Microsoft.Win32.Registry.LocalMachine
             Dim RegVar As Object
-            RegVal = LocMch.OpenSubKey(KeyAddress, True)
+            RegVal = LocMch.OpenSubKey(KeyAddress, False)
             RegVar = RegVal.GetValue(DataName)
             ' A missing value comes back as an empty string rather than Nothing. A missing key
             ' also yields an empty string through the Catch.
