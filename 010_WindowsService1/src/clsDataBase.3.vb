@@ -63,7 +63,7 @@ Partial Public Class clsDataBase
         cmd.CommandType = CommandType.StoredProcedure
         daSensors.SelectCommand = cmd
         Try
-            cmd.CommandText = "usp_tblDaily_GetAirTemperatureMaxDaysBYValue"
+            cmd.CommandText = "usp_tblDaily_GetAirTemperatureDaysBYValue"
             cmd.Parameters.AddWithValue("@Month", month)
             cmd.Parameters.AddWithValue("@wmocode", wmocode)
             cmd.Parameters.AddWithValue("@Year", Year)
@@ -295,7 +295,7 @@ Partial Public Class clsDataBase
 #Region "  Insert Data"
 
     ''' <summary>
-    ''' There is no Try here, so open or execute failures are thrown to the caller. Reaching the end
+    ''' Nothing is caught here, so open or execute failures are thrown to the caller. Reaching the end
     ''' always returns 0.
     ''' </summary>
     Public Function tblAlarmQueue_Update_Status(ByVal AlarmQueueID As Integer, result As Integer) As Object
@@ -311,7 +311,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("@AlarmQueueID", AlarmQueueID)
         cmd.Parameters.AddWithValue("@result", result)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnt.Close()
+        End Try
         Return 0
     End Function
 
@@ -340,7 +344,7 @@ Partial Public Class clsDataBase
 
     ''' <summary>
     ''' tblSensors is replaced with an empty table before the query, so on failure the caller gets
-    ''' an empty table, not its previous one. The error is only shown in a message box.
+    ''' an empty table, not its previous one. The error is only written to the log.
     ''' </summary>
     Public Sub GetSensorTypeList(ByRef tblSensors As DataTable, ByVal ISLogedError As Boolean, ByVal LogNumber As Long)
         Dim cmd As SqlCommand
@@ -362,7 +366,7 @@ Partial Public Class clsDataBase
             daSensors.Fill(dsSensors, "usp_tblSensorTypes_SelectAll")
             tblSensors = dsSensors.Tables("usp_tblSensorTypes_SelectAll")
         Catch Ex As Exception
-            MsgBox("SensorTypeList " & Ex.Message)
+            WriteLog("SensorTypeList " & Ex.Message)
         Finally
 
         End Try
@@ -566,6 +570,8 @@ Partial Public Class clsDataBase
             Next
         Catch ex2 As Exception
             Return 2
+        Finally
+            cnt.Close()
         End Try
 
         Return 0
