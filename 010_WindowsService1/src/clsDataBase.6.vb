@@ -43,13 +43,13 @@ Partial Public Class clsDataBase
                 RegionCode(I) = dsDataSet.Tables("GetRegions").Rows(I).Item("RegionID")
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
     ''' <summary>
     ''' Same contract as GetRegions: parallel arrays of station type names and IDs, left as passed
-    ''' when no rows come back, with errors swallowed.
+    ''' when no rows come back, with errors raised to the caller.
     ''' </summary>
     Public Sub GetStationsType(ByRef Name() As String, _
                                ByRef Code() As Integer)
@@ -82,13 +82,13 @@ Partial Public Class clsDataBase
                 Code(I) = dsDataSet.Tables("GetStationsType").Rows(I).Item("StationTypeID")
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
     ''' <summary>
     ''' Same contract as GetRegions: parallel arrays of vendor names and AWSVendorID values, left as
-    ''' passed when no rows come back, with errors swallowed.
+    ''' passed when no rows come back, with errors raised to the caller.
     ''' </summary>
     Public Sub GetVendors(ByRef Name() As String, _
                           ByRef Code() As Integer)
@@ -121,7 +121,7 @@ Partial Public Class clsDataBase
                 Code(I) = dsDataSet.Tables("GetVendors").Rows(I).Item("AWSVendorID")
             Next
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
