@@ -40,6 +40,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -74,6 +76,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -107,6 +111,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -142,6 +148,8 @@ Partial Public Class clsDataBase
             Else
                 Return 2
             End If
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -173,6 +181,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -204,6 +214,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -233,6 +245,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -263,6 +277,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -290,6 +306,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
@@ -320,6 +338,8 @@ Partial Public Class clsDataBase
             sqlcommand1.ExecuteNonQuery()
         Catch ex As Exception
             Return 2
+        Finally
+            sqlconnection1.Close()
         End Try
         Return 0
     End Function
