@@ -252,7 +252,12 @@ Partial Public Class clsDataBase
         Dim rd As SqlDataReader
         ' ExecuteReader sits outside the Try, so a failure here reaches the caller instead of
         ' returning False.
-        rd = sqlCom.ExecuteReader()
+        Try
+            rd = sqlCom.ExecuteReader()
+        Catch
+            scn.Close()
+            Throw
+        End Try
         Try
             ' Any returned row counts as a match; the row's content is not inspected.
             If rd.HasRows = True Then
@@ -332,8 +337,8 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' Any error is caught here. The caller's table then keeps its previous value, and no error is
-    ''' reported.
+    ''' Any error is caught here. The caller's table then keeps its previous value, and the error
+    ''' is only logged.
     ''' </summary>
     Public Sub GetAlarmInfo(ByRef tblAlarminfo As DataTable)
         Dim sqlCom As New SqlCommand
@@ -354,7 +359,7 @@ Partial Public Class clsDataBase
             tblAlarminfo = ds.Tables("usp_GetalarmInfo")
 
         Catch ex As Exception
-
+            WriteLog("GetAlarmInfo*   " & ex.Message)
         End Try
     End Sub
 
@@ -380,7 +385,7 @@ Partial Public Class clsDataBase
             tblAlarminfo = ds.Tables("usp_GetalarmInfo")
 
         Catch ex As Exception
-
+            WriteLog("GetAlarmInfoByWMOCODE*   " & ex.Message)
         End Try
     End Sub
 
