@@ -18,8 +18,6 @@ Partial Public Class clsDataBase
         SqlConnection.ConnectionString = m_Connection.ConnectionString
         SqlCommand.Connection = SqlConnection
 
-        SqlConnection.Open()
-
         SqlCommand.CommandType = CommandType.StoredProcedure
         ' Picks the last row. On an empty table this is -1, and Rows(-1) throws before any
         ' database work is sent.
@@ -46,6 +44,7 @@ Partial Public Class clsDataBase
 
         SqlCommand.Parameters.AddWithValue("@SensorValue", tblSensor.Rows(i).Item("value"))
 
+        SqlConnection.Open()
         Try
             SqlCommand.ExecuteNonQuery()
         Finally
@@ -54,8 +53,8 @@ Partial Public Class clsDataBase
 
     End Function
     ''' <summary>
-    ''' Any failure, from opening the connection to the procedure call, is swallowed by the empty
-    ''' Catch. The caller sees no exception and cannot tell success from failure by the result.
+    ''' Any failure, from opening the connection to the procedure call, is logged and gives 3. The
+    ''' caller sees no exception.
     ''' </summary>
     Public Function tblFormula_Insert(ByVal AliasName As String, ByVal Formula As String) As Long
         Dim SqlConnection As New SqlConnection
@@ -82,19 +81,20 @@ Partial Public Class clsDataBase
 
             SqlConnection.Close()
         Catch ex As Exception
-
+            WriteLog("tblFormula_Insert" & ex.Message)
+            Return 3
         Finally
             SqlConnection.Close()
         End Try
     End Function
     ''' <summary>
-    ''' Keyed by the join row ID, not the alias used by tblFormula_Insert. Failures are swallowed
+    ''' Keyed by the join row ID, not the alias used by tblFormula_Insert. Failures are handled
     ''' the same way as in the insert.
     ''' </summary>
     Public Function tblFormula_Update(ByVal JoinSensorType_LoggerModuleID As Long, ByVal Formula As String) As Long
+        Dim SqlConnection As New SqlConnection
         Try
             Dim SqlCommand As New SqlCommand
-            Dim SqlConnection As New SqlConnection
 
             SqlConnection.ConnectionString = m_Connection.ConnectionString
             SqlCommand.Connection = SqlConnection
@@ -114,7 +114,10 @@ Partial Public Class clsDataBase
 
             SqlConnection.Close()
         Catch ex As Exception
-
+            WriteLog("tblFormula_Update" & ex.Message)
+            Return 3
+        Finally
+            SqlConnection.Close()
         End Try
     End Function
 
