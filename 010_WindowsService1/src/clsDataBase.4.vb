@@ -11,7 +11,7 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function Save_Sensors_Of_Station(ByVal tblSensors As DataTable) As Long
         Dim cmd As New SqlClient.SqlCommand
-        Dim con As New SqlClient.SqlConnection
+        Using con As New SqlClient.SqlConnection
 
         con.ConnectionString = DatabaseLayer.ConnectionString
         con.Open()
@@ -51,6 +51,7 @@ Partial Public Class clsDataBase
         Next
 
         Return 0
+        End Using
 
     End Function
     ''' <summary>
@@ -59,7 +60,7 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function Save_Sensors_Of_Station_arithmatic(ByVal tblSensors As DataTable) As Long
         Dim cmd As New SqlClient.SqlCommand
-        Dim con As New SqlClient.SqlConnection
+        Using con As New SqlClient.SqlConnection
 
         con.ConnectionString = DatabaseLayer.ConnectionString
         con.Open()
@@ -94,6 +95,7 @@ Partial Public Class clsDataBase
         Next
 
         Return 0
+        End Using
     End Function
     ''' <summary>
     ''' Inserts one saved formula per row from the Name and FormulaContent columns. It stops and
@@ -101,7 +103,7 @@ Partial Public Class clsDataBase
     ''' </summary>
     Public Function Save_Formula_insert(ByVal tblSensors As DataTable) As Long
         Dim cmd As New SqlClient.SqlCommand
-        Dim con As New SqlClient.SqlConnection
+        Using con As New SqlClient.SqlConnection
 
         con.ConnectionString = DatabaseLayer.ConnectionString
         con.Open()
@@ -129,10 +131,11 @@ Partial Public Class clsDataBase
         Next
 
         Return 0
+        End Using
     End Function
     Public Function Update_Sensors_Definition(ByVal tblSensors As DataTable) As Long
         Dim cmd As New SqlClient.SqlCommand
-        Dim con As New SqlClient.SqlConnection
+        Using con As New SqlClient.SqlConnection
 
         con.ConnectionString = DatabaseLayer.ConnectionString
         con.Open()
@@ -158,6 +161,7 @@ Partial Public Class clsDataBase
             End With
         Next
         Return 0
+        End Using
     End Function
     Private Function GetSensortypeIDByName(ByVal SensorName As String) As Integer
         Dim cmd As SqlCommand
@@ -184,7 +188,7 @@ Partial Public Class clsDataBase
     Public Function Update_Value_Of_Sensors(ByVal tblSensors As DataTable, ByVal LastValueUpdatedDateTime As Date) As Long
 
         Dim da As New SqlDataAdapter
-        Dim cnn As New SqlConnection
+        Using cnn As New SqlConnection
         cnn.ConnectionString = DatabaseLayer.ConnectionString
         cnn.Open()
         Dim ds As New DataSet
@@ -211,6 +215,7 @@ Partial Public Class clsDataBase
             End With
         Next
         Return 0
+        End Using
     End Function
     ''' <summary>
     ''' Returns 0 and replaces tblSensors on success. It returns 2 on any error and leaves
@@ -535,7 +540,7 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@stationName", StationName)
 
         Try
-            If cmd.ExecuteScalar() = Nothing Then
+            If cmd.ExecuteScalar() Is Nothing Then
                 res = False
             Else
                 res = True
