@@ -709,7 +709,7 @@ Partial Public Class clsDataBase
         ' ExecuteScalar returns Nothing when the procedure produces no rows, and that case gives
         ' False.
         Try
-            If cmd.ExecuteScalar = Nothing Then
+            If cmd.ExecuteScalar Is Nothing Then
                 ret = False
             Else
                 ret = True
