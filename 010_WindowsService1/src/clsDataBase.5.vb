@@ -13,8 +13,6 @@ Partial Public Class clsDataBase
         Dim objParam As SqlCommand = New SqlCommand()
         objParam.Connection = objCon
         objParam.CommandType = CommandType.StoredProcedure
-        ' ExecuteScalar needs an open connection, unlike Fill, so Open must come before the call.
-        objCon.Open()
         objParam.CommandText = "usp_tblStations_Insert"
         objParam.Parameters.AddWithValue("@WMOCODE", tblStation.Rows(0).Item("WMOCODE"))
         objParam.Parameters.AddWithValue("@IKAOCode", tblStation.Rows(0).Item("IKAOCode"))
@@ -47,7 +45,13 @@ Partial Public Class clsDataBase
         objParam.Parameters.AddWithValue("@Active", tblStation.Rows(0).Item("active"))
         ' Returns the first column of the first row the procedure selects. No row gives Nothing,
         ' which converts to 0; a DBNull value throws InvalidCastException.
-        Return objParam.ExecuteScalar
+        ' ExecuteScalar needs an open connection, unlike Fill, so Open must come before the call.
+        objCon.Open()
+        Try
+            Return objParam.ExecuteScalar
+        Finally
+            objCon.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -237,7 +241,6 @@ Partial Public Class clsDataBase
         Dim objconn As SqlConnection
         objconn = New SqlConnection
         objconn.ConnectionString = m_Connection.ConnectionString
-        objconn.Open()
         objParam.Connection = objconn
         objParam.CommandType = CommandType.StoredProcedure
         objParam.CommandText = "usp_tbluser_Update"
@@ -250,8 +253,12 @@ Partial Public Class clsDataBase
         objParam.Parameters.AddWithValue("@Userport", tblUser.Rows(0).Item("Userport"))
         objParam.Parameters.AddWithValue("@UserID", tblUser.Rows(0).Item("UserID"))
 
-        objParam.ExecuteNonQuery()
-        objconn.Close()
+        objconn.Open()
+        Try
+            objParam.ExecuteNonQuery()
+        Finally
+            objconn.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -269,8 +276,11 @@ Partial Public Class clsDataBase
         objParam.CommandType = CommandType.StoredProcedure
         objParam.CommandText = "usp_tblGroup_DeleteRow"
         objParam.Parameters.AddWithValue("@GroupID", GroupID)
-        objParam.ExecuteNonQuery()
-        objCon.Close()
+        Try
+            objParam.ExecuteNonQuery()
+        Finally
+            objCon.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -285,7 +295,6 @@ Partial Public Class clsDataBase
 
         objconn.ConnectionString = m_Connection.ConnectionString
         objParam.Connection = objconn
-        objconn.Open()
         objParam.CommandType = CommandType.StoredProcedure
         objParam.CommandText = "usp_tblStations_Update"
         objParam.Parameters.AddWithValue("@stationID", StationID)
@@ -315,11 +324,16 @@ Partial Public Class clsDataBase
         objParam.Parameters.AddWithValue("@Comment", tblStation.Rows(0).Item("Comment"))
         objParam.Parameters.AddWithValue("@PicAdd", tblStation.Rows(0).Item("PicAdd"))
         objParam.Parameters.AddWithValue("@FK_StationTypeID", tblStation.Rows(0).Item("FK_StationTypeID"))
-        ' Active is always sent as the string "true", which SQL Server converts to bit 1; the
-        ' row's active column is never read, so every update marks the station active.
-        objParam.Parameters.AddWithValue("@Active", "true")
-        objParam.ExecuteNonQuery()
-        objconn.Close()
+        ' Active is taken from the row's active column; when the table has no such column the
+        ' string "true" is sent, which SQL Server converts to bit 1.
+        objParam.Parameters.AddWithValue("@Active", If(tblStation.Columns.Contains("active"), tblStation.Rows(0).Item("active"), "true"))
+        ' Returns the number of rows the update changed.
+        objconn.Open()
+        Try
+            Return objParam.ExecuteNonQuery()
+        Finally
+            objconn.Close()
+        End Try
     End Function
  
     ''' <summary>
@@ -459,7 +473,7 @@ Partial Public Class clsDataBase
             Next
 
         Catch ex As Exception
-
+            WriteLog("GetCommunicationType*   " & ex.Message)
         End Try
     End Sub
 
