@@ -416,7 +416,7 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' Writes the issued result for one alarm definition. There is no Try here, so an open or
+    ''' Writes the issued result for one alarm definition. There is no Catch here, so an open or
     ''' execute failure reaches the caller instead of becoming 3, and 0 is returned only after
     ''' ExecuteNonQuery completes.
     ''' </summary>
@@ -435,7 +435,11 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@AlarmDefinationID", AlarmDefinationID)
 
         cmd.Parameters.AddWithValue("@result", result)
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            con.Close()
+        End Try
         Return 0
     End Function
 
@@ -543,6 +547,7 @@ Partial Public Class clsDataBase
         Catch exp As Exception
             Return 3
         End Try
+        Return 0
     End Function
 
     ''' <summary>
