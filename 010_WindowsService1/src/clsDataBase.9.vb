@@ -346,7 +346,7 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' Returns 2 on failure. On success the function reaches End Function without a Return.
+    ''' Returns 0 on success and 2 on failure.
     ''' </summary>
     Public Function tblStations_SelectRowByWMOCode(ByRef tblSensors As DataTable, ByVal WMOCode As String)
 
@@ -371,7 +371,7 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             Return 2
         End Try
-
+        Return 0
     End Function
 
     ''Update tblgroup
@@ -381,7 +381,6 @@ Partial Public Class clsDataBase
         Dim cmd As New SqlCommand
         Dim DBConn As New SqlConnection
         DBConn.ConnectionString = m_Connection.ConnectionString
-        DBConn.Open()
         cmd.Connection = DBConn
         cmd.CommandType = CommandType.StoredProcedure
         cmd.CommandText = "usp_tblGroup_Update"
@@ -392,6 +391,7 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupID", tblGroup.Rows(0).Item("GroupID"))
 
         ' A failed update reaches the caller as an exception.
+        DBConn.Open()
         Try
             cmd.ExecuteNonQuery()
         Finally
@@ -411,7 +411,6 @@ Partial Public Class clsDataBase
         ' row as the new ID.
         Dim DBConn As New SqlConnection
         DBConn.ConnectionString = m_Connection.ConnectionString
-        DBConn.Open()
         cmd.Connection = DBConn
         cmd.CommandType = CommandType.StoredProcedure
         cmd.CommandText = "usp_tblGroupInsert"
@@ -420,6 +419,7 @@ Partial Public Class clsDataBase
         cmd.Parameters.AddWithValue("@GroupWelcomeMessage", tblGroup.Rows(0).Item("GroupWelcomeMessage"))
         cmd.Parameters.AddWithValue("@GroupRights", tblGroup.Rows(0).Item("GroupRights"))
 
+        DBConn.Open()
         Try
             ' If the procedure returns no row, CLng(Nothing) gives 0. Any exception, including a
             ' DBNull cast, falls into the empty Catch, and the function returns 0, so 0 means no
@@ -452,6 +452,7 @@ Partial Public Class clsDataBase
 
         dtAdp.Fill(ds, "tbluser")
         tblUser = ds.Tables("tbluser")
+        Return tblUser.Rows.Count > 0
     End Function
 #Region "SynopMessages"
 
@@ -516,6 +517,8 @@ Partial Public Class clsDataBase
             End If
             ' This must stay after the duplicate check, or every failure would report 2.
             Return 2
+        Finally
+            DBConn.Close()
         End Try
     End Function
     '''''''''''''''''''''''''BOUY MESSAGE'''''''''''''''''''''
@@ -572,6 +575,8 @@ Partial Public Class clsDataBase
                 Return 3
             End If
             Return 2
+        Finally
+            DBConn.Close()
         End Try
     End Function
 #End Region
@@ -620,6 +625,8 @@ Partial Public Class clsDataBase
                 Return 3
             End If
             Return 2
+        Finally
+            DBConn.Close()
         End Try
     End Function
 
