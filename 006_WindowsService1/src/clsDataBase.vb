@@ -131,6 +131,8 @@ Partial Public Class clsDataBase
             ' the caller, so a failed insert is silent apart from these logs.
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "InsertINtotblDaily" & ex.Message)
             WriteLogStandardReports("InsertINtotblDaily" & ex.Message)
+        Finally
+            Conn.Close()
         End Try
     End Sub
 
