@@ -238,9 +238,9 @@ Partial Public Class clsDataBase
     End Function
 
     ''' <summary>
-    ''' There is no Return statement, so the result is Nothing on both success and failure. Only the
-    ''' log and whether tblSensors was replaced show the outcome. The same holds for the rain,
-    ''' wet-temperature, pressure, rainy-count and temperature methods below.
+    ''' Returns 0 on success and 3 on failure, when tblSensors keeps whatever the caller passed in.
+    ''' The same holds for the rain, wet-temperature, pressure, rainy-count and temperature methods
+    ''' below.
     ''' </summary>
     Public Function tblDailyMonthlyGetDaysDonHaveSunShine(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim Command As New SqlCommand
@@ -268,9 +268,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("tblDailyMonthlyGetDaysDonHaveSunShine" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetDaysdonotHaveSunShine" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
 
     Public Function tblDailyMonthlyGetDaysDonHaveRain(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
@@ -298,9 +298,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("usp_tblDaily_GetDaysdonotHaveRain" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetDaysdonotHaveRain" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
 
     Public Function tblDaily_GetDaysDonotHaveWetTemp(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
@@ -328,9 +328,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("usp_tblDaily_GetDaysDonotHaveWetTemp" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetDaysDonotHaveWetTemp" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
 
     Public Function tblDaily_GetDaysdonotHavePressure(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
@@ -358,9 +358,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("usp_tblDaily_GetDaysdonotHavePressure" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetDaysdonotHavePressure" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
     ''' <summary>
     ''' This calls usp_tblDaily_GetRainSum, and the result table is named after this method.
@@ -391,9 +391,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("tblDailyMonthlyGetRainyCount" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetRainSum" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
 
     Public Function tblGetDaysdonotHaveTemp(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
@@ -421,9 +421,9 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             WriteLogStandardReports("usp_tblDaily_GetDaysdonotHaveTemp" & ex.Message)
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_DB", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "usp_tblDaily_GetDaysdonotHaveTemp" & ex.Message)
-
+            Return 3
         End Try
-
+        Return 0
     End Function
 
 #End Region
