@@ -64,8 +64,9 @@ Public Class AWSReportSenderService
                 sFolderAddress = Format(Now, "yyyyMMdd")
                 If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress) Then System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress)
                 objWriter = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & sFolderAddress & "\" & "AWS_Report_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                objWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-                objWriter.Close()
+                Using objWriter
+                    objWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+                End Using
             Catch ex As Exception
 
                 Try
@@ -551,10 +552,10 @@ Public Class AWSReportSenderService
                 SplitStr = Split(Response, "=", , vbBinaryCompare)
                 WriteLogs("Date/Time:" & Mid(SplitStr(1), 1, 19))
 
-                If Format(Now, "yyyy/MM/dd HH:mm:ss") <> Mid(SplitStr(1), 1, 19) Then
+                If Now.ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture) <> Mid(SplitStr(1), 1, 19) Then
                     Try
-                        Today = Mid(SplitStr(1), 1, 10)
-                        TimeOfDay = Mid(SplitStr(1), 12, 8)
+                        Today = DateTime.ParseExact(Mid(SplitStr(1), 1, 10), "yyyy/MM/dd", CultureInfo.InvariantCulture)
+                        TimeOfDay = DateTime.ParseExact(Mid(SplitStr(1), 12, 8), "HH:mm:ss", CultureInfo.InvariantCulture)
                         WriteLogs("Synch Date&Time OK " & Mid(SplitStr(1), 1, 10) & " " & Mid(SplitStr(1), 12, 8))
                     Catch ex As Exception
                         WriteLogs("Synch Date&Time Error " & Mid(SplitStr(1), 1, 10) & " " & Mid(SplitStr(1), 12, 8) & " " & ex.Message)
@@ -715,6 +716,8 @@ Public Class AWSReportSenderService
 
         Catch ex As Exception
             VerList = "ERROR"
+        Finally
+            If regSubKey IsNot Nothing Then regSubKey.Close()
         End Try
     End Sub
 End Class

@@ -118,6 +118,18 @@ Public Class ReportSenderTests
     End Sub
 
     <Fact>
+    Public Sub Leaves_the_clock_alone_when_the_collectors_time_is_its_own_on_a_thread_of_another_culture()
+        Station.WaitFor(Function() Now.Millisecond < 500, "the start of a second")
+        Dim t As New Threading.Thread(Sub() Svc.DCS_Command_Response_Arrival("DateTime=" & Now.ToString("yyyy/MM/dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf))
+        t.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        t.Start()
+        t.Join()
+        Dim log As String = S.Log("AWS_Report_Sender_Service_")
+        Assert.Contains("Date/Time:", log)
+        Assert.DoesNotContain("Synch Date&Time", log)
+    End Sub
+
+    <Fact>
     Public Sub A_refused_report_stays_unsent_and_one_the_collector_holds_is_marked_sent()
         Dim refused As String = AddReport("METAR", "   ")
         Dim held As String = AddReport("METAR", "METAR 40754 151230Z 27005KT CAVOK=")
