@@ -812,14 +812,14 @@ Public Class clsDataBase
                 curDateFolder = Format(Now(), "yyyyMMdd")
 
                 If Not IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder) Then IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder)
-                Dim sw As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder & "\" & _
+                Using sw As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & curDateFolder & "\" & _
                                                      "AWS_Report_Sender_Service_DB" & "_" & _
                                                      Format(Now(), "yyyy_MM_dd") & _
                                                      ".txt", True)
-                ' In this format string "/" is the culture's date separator and may not appear
-                ' literally in the output.
-                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & ":" & log)
-                sw.Close()
+                    ' In this format string "/" is the culture's date separator and may not appear
+                    ' literally in the output.
+                    sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & ":" & log)
+                End Using
             Catch ex As Exception
                 ' If the main log file cannot be written, the error goes to a separate _Error
                 ' file. A failure there is ignored, so this block does not throw.
