@@ -424,9 +424,9 @@ Public Class clsDCSProtocol
                 If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
                     Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
                 End If
-                Dim Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_Sock" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-                Swt.Close()
+                Using Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_Sock" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                    Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+                End Using
 
             Catch ex As Exception
                 ' If the main log cannot be written, the error goes to the _Log_Error_ file.
@@ -459,9 +459,9 @@ Public Class clsDCSProtocol
                 If Directory.Exists(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp) = False Then
                     Directory.CreateDirectory(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp)
                 End If
-                Dim Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-                Swt.Close()
+                Using Swt As New StreamWriter(Me.CA.GetConfigItem(RegPath, "LoggingPath") & Tmp & "\AWS_Report_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                    Swt.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+                End Using
 
             Catch ex As Exception
                 Try
