@@ -194,8 +194,10 @@ Public Class AWSSenderService
         Catch ex As Exception
             WriteLogs("tmrMainTasks body:" & ex.Message)
         Finally
-            tmrMainTasks.Enabled = True
-            WriteLogs("Finally tmrMainTasks.Enabled = True")
+            If Not tmrStartOperation.Enabled Then
+                tmrMainTasks.Enabled = True
+                WriteLogs("Finally tmrMainTasks.Enabled = True")
+            End If
         End Try
     End Sub
     Sub DCS_Connect() Handles DCS.DCS_Connect
@@ -260,7 +262,7 @@ Public Class AWSSenderService
             ElseIf Response.Contains("DateTime") Then
                 ss = Split(Response, "=")
                 WriteLogs("Date/Time:" + Mid(ss(1), 1, 18))
-                If Format(Now(), "yyyy/MM/dd HH:mm:ss") <> Mid(ss(1), 1, 18) Then
+                If Format(Now(), "yyyy/MM/dd HH:mm:ss") <> Mid(ss(1), 1, 19) Then
                     Try
                         Today = Mid(ss(1), 1, 10)
                         TimeOfDay = Mid(ss(1), 12, 8)
@@ -523,7 +525,10 @@ Public Class AWSSenderService
                     Message = ex.Message
                     ret = 5
                 End Try
-                If tblSensors.Rows.Count <= 0 Then Return 3
+                If tblSensors.Rows.Count <= 0 Then
+                    FreeFile.Close()
+                    Return 3
+                End If
                 For i As Integer = 0 To tblSensors.Rows.Count - 1
                     line_params &= tblSensors.Rows(i)("SensorAliasName").ToString & Space(25 - tblSensors.Rows(i)("SensorAliasName").ToString.Length)
                 Next
@@ -672,8 +677,9 @@ Public Class AWSSenderService
                 End If
 
                 f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & FileName & "\AWS_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-                f.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") + ":" + log)
-                f.Close()
+                Using f
+                    f.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") + ":" + log)
+                End Using
             Catch ex As Exception
                 Try
                     f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & FileName & "\AWS_Sender_Service_Log_Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)

@@ -50,6 +50,27 @@ Public Class SenderTests
     End Sub
 
     <Fact>
+    Public Sub Leaves_the_clock_alone_when_the_collectors_time_is_its_own()
+        Svc.Start()
+        Station.WaitFor(Function() Now.Millisecond < 500, "the start of a second")
+        Svc.DCS_Command_Response_Arrival("DateTime=" & Now.ToString("yyyy/MM/dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & vbCrLf)
+        Dim log As String = S.Log("AWS_Sender_Service_")
+        Assert.Contains("Date/Time:", log)
+        Assert.DoesNotContain("Synch Date&Time", log)
+    End Sub
+
+    <Fact>
+    Public Sub After_a_failed_sensor_query_only_the_start_timer_runs()
+        Svc.Start()
+        Station.Stop_Timers(Svc)
+        Svc.DatabaseLayer = New AWS_Report_Sender_Service.clsDataBase("Data Source=127.0.0.1,1;Initial Catalog=ICSDB;User ID=sa;Password=sa;Connect Timeout=2")
+        Svc.tmrMainTasks_Elapsed()
+        Dim timer As Func(Of String, Boolean) = Function(name) CType(GetType(AWS_Sender_Service.AWSSenderService).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Svc), Timers.Timer).Enabled
+        Assert.True(timer("tmrStartOperation"))
+        Assert.False(timer("tmrMainTasks"))
+    End Sub
+
+    <Fact>
     Public Sub Writes_uploads_and_records_a_back_fill_log_for_the_collectors_last_sample_time()
         Dim t1 As Date = Now.Date.AddDays(-1).AddHours(1), t2 As Date = Now.Date.AddDays(-1).AddHours(2)
         For Each row As Object() In {({11, 10.5, t1}), ({12, 1.5, t1}), ({13, 50, t1}), ({11, 11.5, t2}), ({12, 2.5, t2})}
