@@ -215,7 +215,7 @@ er1:
                             ' message, and the loop goes on.
                             FileLen = Data_To_File(.Item("ReportID").ToString, .Item("ReportContent"), CA.GetConfigItem(RegPath, "LocalLogs"))
                             If FileLen = 0 Then
-                                Dim strFileName As String = CA.GetConfigItem(RegPath, "") & .Item("ReportID").ToString & ".BUFR"
+                                Dim strFileName As String = CA.GetConfigItem(RegPath, "LocalLogs") & .Item("ReportID").ToString & ".BUFR"
                                 Dim strFileRemoteName As String = .Item("ReportID").ToString & ".BUFR"
                                 WriteLogs("BUFR File Generation result:" & FileLen & " File Name:" & strFileName)
                                 'Save into ftp server
@@ -333,9 +333,9 @@ er1:
             End If
             ' The StreamWriter is opened in append mode. If writing fails, the message goes to the
             ' day's error file instead, and a failure there is swallowed.
-            Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DCS" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-            outFile.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-            outFile.Close()
+            Using outFile As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DCS" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                outFile.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+            End Using
         Catch ex As Exception
             Try
                 Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_Log_Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
@@ -368,9 +368,9 @@ er1:
             If Not System.IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) Then
                 System.IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
             End If
-            Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
-            outFile.WriteLine(log)
-            outFile.Close()
+            Using outFile As New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_DataArrived" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                outFile.WriteLine(log)
+            End Using
         Catch ex As Exception
             Try
                 Dim outFile = New System.IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_Log_Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
@@ -460,9 +460,9 @@ er1:
                 Try
                     ' The third reply line is split at "=" and the text after it is converted to a
                     ' DateTime. If that fails, a time twenty years before now is used instead.
-                    tmp_FSArrary = Split(tmp_My_Array(2), "=")
-                    WriteLogs("LastDailyDateTime:" & tmp_FSArrary(1))
-                    LastDailyDateTime = tmp_FSArrary(1)
+                    Dim tmp_DTArray() As String = Split(tmp_My_Array(2), "=")
+                    WriteLogs("LastDailyDateTime:" & tmp_DTArray(1))
+                    LastDailyDateTime = tmp_DTArray(1)
                 Catch ex As Exception
                     WriteLogs("Error In LastDailyDateTime:" & ex.Message)
                     LastDailyDateTime = Now.AddYears(-20)
