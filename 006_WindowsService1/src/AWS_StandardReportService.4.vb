@@ -53,7 +53,7 @@ Partial Public Class AWS_StandardReportService
                     mymetar.Day = date_ca.Day
                     ' Minute 28 or 29 means the half-hour report, stamped minute 30 of the current
                     ' hour. Any other minute builds the hourly report.
-                    If DateAndTime.Now.Minute = 28 Or DateAndTime.Now.Minute = 29 Then
+                    If date_ca.Minute = 28 Or date_ca.Minute = 29 Then
 
 
                         Dim chbxMetarHalfAutomatic As String = GetRegKey("Software\Lordabex\AWS\Config", "chbxMetarHalfAutomatic")
@@ -93,10 +93,6 @@ Partial Public Class AWS_StandardReportService
                 End Try
 
                 Try
-                    ' Only the pair hour 23, minute 56 moves the report day back by one.
-                    If mymetar.Hour = 23 AndAlso mymetar.Minute = 56 Then
-                        mymetar.Day = date_ca.AddDays(-1).Day
-                    End If
                     Err_num = 5
 
 
@@ -150,10 +146,10 @@ Partial Public Class AWS_StandardReportService
 
                         mymetar.SetParameter(cMETAR.Parameters.WindDirection, Convert.ToInt32(Math.Round(CDec(tbls.Rows(0)("SensorValue")))), tblminmax.Rows(0)("MonthlySensormin"), tblminmax.Rows(0)("MonthlySensormax"))
 
-                        WriteLogStandardReports("metar wind direction :" & Math.Round(RadMean(value_WD)).ToString)
+                        WriteLogStandardReports("metar wind direction :" & Convert.ToInt32(Math.Round(CDec(tbls.Rows(0)("SensorValue")))).ToString)
 
                         DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_Log", _
-                       Now.ToString("yyyy/MM/dd HH:mm:ss"), "Info", "metar wind direction :" & Math.Round(RadMean(value_WD)).ToString)
+                       Now.ToString("yyyy/MM/dd HH:mm:ss"), "Info", "metar wind direction :" & Convert.ToInt32(Math.Round(CDec(tbls.Rows(0)("SensorValue")))).ToString)
                     Catch ex As Exception
                         WriteLogStandardReports("metar wind direction  err 2" & ex.Message)
 
@@ -196,7 +192,9 @@ Partial Public Class AWS_StandardReportService
                             ' This retries with fixed bounds 0..360 for the case where the monthly
                             ' bounds could not be read. Any further failure is ignored and the
                             ' direction stays unset.
-                            mymetar.SetParameter(cMETAR.Parameters.WindDirection, CInt(Math.Round(RadMean(value_WD))), 0, 360)
+                            If value_WD.Length > 1 Then
+                                mymetar.SetParameter(cMETAR.Parameters.WindDirection, CInt(Math.Round(RadMean(value_WD))), 0, 360)
+                            End If
                         Catch ex6 As Exception
 
                         End Try
@@ -540,9 +538,9 @@ Partial Public Class AWS_StandardReportService
               Now.ToString("yyyy/MM/dd HH:mm:ss"), "Info", "Metar Code:" & _result)
 
 
-                    ' The minute is read again here. A run that began at :29 and reaches this line
-                    ' at :30 takes the hourly branch.
-                    If DateAndTime.Now.Minute = 28 Or DateAndTime.Now.Minute = 29 Then
+                    ' The minute is taken from the run's start time, so a run that began at :29
+                    ' and reaches this line at :30 still takes the half-hour branch.
+                    If date_ca.Minute = 28 Or date_ca.Minute = 29 Then
                         Dim chbxMetarHalfAutomatic As String = GetRegKey("Software\Lordabex\AWS\Config", "chbxMetarHalfAutomatic")
                         If MetShouldBeGen(Now.AddHours(1).Hour, chbxMetarHalfAutomatic) Then
                             ' The half-hour bulletin has four parts: ZCZC with a sequence number;
