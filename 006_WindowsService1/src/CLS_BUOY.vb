@@ -519,7 +519,7 @@ Public Class CLS_BUOY
         ' The tendency is derived when the characteristic was passed, or when either the amount or
         ' the pressure three hours ago is available.
         If (Not (Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" AndAlso Not _values.ContainsKey(Parameters.S1_PressureTendencyOverThePastThreeHours))) OrElse Not ((Section_1.ppp_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation.Replace("/", "").Trim = "" AndAlso Not _values.ContainsKey(Parameters.S1_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation)) AndAlso (PressureAtStationLevel_ThreeHoursAgo.Replace("/", "").Trim = "" AndAlso Not _values.ContainsKey(Parameters.PressureAtStationLevel_ThreeHoursAgo))) Then
-            If Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" Then
+            If Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" AndAlso PressureAtStationLevel_ThreeHoursAgo <> "" Then
                 ' The characteristic comes from comparing the four-digit coded station pressures:
                 ' 2 when higher now, 7 when lower, 4 when equal.
                 Section_1.a_PressureTendencyOverThePastThreeHours = "4"
