@@ -630,7 +630,7 @@ Public Module ModuleWS
                     Dim J As Double = 0.9863013698630136 * (J0 - 81) 'day number 360/365=0.9863 (deg/day)
                     Dim SineOfSunsDeclination_DELTA As Double = 23.45 * Math.Sin(J * ȆT)
                     'Equation Of Time  ET (expressed in minutes) correction for time based on the sun’s vector position at solar noon.
-                    Dim ET As Double = ((9.87 * Math.Sin(2 * J)) - (7.53 * Math.Cos(J)) - (1.5 * Math.Sin(J)))
+                    Dim ET As Double = ((9.87 * Math.Sin(2 * J * ȆT)) - (7.53 * Math.Cos(J * ȆT)) - (1.5 * Math.Sin(J * ȆT)))
 
                     ' GMT 3.5 gives a standard meridian of 52.5 degrees.
                     Dim L0m As Double = 15 * GMT
