@@ -15,7 +15,9 @@ Partial Module MDL_Assign
         Dim WD As Object = _synop_sensor("Wind Direction")
         Dim WS As Object = _synop_sensor("Wind Speed")
 
-        mysyn.SetParameter(cSYNOP_IR.SynopParameters.Day, Now.Day)
+        ' The 00 slot chosen in the evening is the next day's, so its date is tomorrow's.
+        Dim _date As Date = If(utc = "00" AndAlso Now.Hour > 12, Now.AddDays(1), Now)
+        mysyn.SetParameter(cSYNOP_IR.SynopParameters.Day, _date.Day)
         mysyn.SetParameter(cSYNOP_IR.SynopParameters.StationCode, CStr(stWmocode))
         mysyn.SetParameter(cSYNOP_IR.SynopParameters.Time, utc)
         Try
@@ -55,9 +57,9 @@ Partial Module MDL_Assign
         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.WMO_station_number_307080_301090_301004_001002, CInt(stWmocode Mod 1000), 1, True)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Station_or_site_name_307080_301090_301004_001015, stName, 1, True)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Type_of_station_307080_301090_301004_002001, 0, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Year_307080_301090_301011_004001, Now.Year, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Month_307080_301090_301011_004002, Now.Month, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Day_307080_301090_301011_004003, Now.Day, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Year_307080_301090_301011_004001, _date.Year, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Month_307080_301090_301011_004002, _date.Month, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Day_307080_301090_301011_004003, _date.Day, 1, True)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, CInt(Val(utc)), 1, True)
         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Minute_307080_301090_301012_004005, 0, 1, True)
         Try
