@@ -74,13 +74,12 @@ Partial Public Class AWS_StandardReportService
                     _bouy.SetParameter(CLS_BUOY.Parameters.S0_Month, Now.Month)
 
                 End If
-                ' The year is the last digit of the current year and is taken from today's date
-                ' only. A year ending in 7 gives 7.
-                _bouy.SetParameter(CLS_BUOY.Parameters.S0_Year, Now.Year Mod 10)
+                ' The year is the last digit of the year of the next full hour. A year ending in
+                ' 7 gives 7.
+                _bouy.SetParameter(CLS_BUOY.Parameters.S0_Year, Now.AddHours(1).Year Mod 10)
 
-                ' The day moves forward only after 23:30. Between 23:00 and 23:30 the hour below
-                ' becomes "00" but the day stays the same.
-                If (Now.Hour = 23 And Now.Minute > 30) Then
+                ' The day moves forward in hour 23, where the hour below becomes "00".
+                If (Now.Hour = 23) Then
 
                     _bouy.SetParameter(CLS_BUOY.Parameters.S0_Day, Now.AddDays(1).Day)
 
