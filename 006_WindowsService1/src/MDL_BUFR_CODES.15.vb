@@ -171,10 +171,10 @@ Partial Public Module MDL_BUFR_CODES
             ' Only string input is converted; Nothing and values that are already numeric are
             ' stored as passed.
             If TypeOf value Is String Then
-                ' With underscores removed, the last six characters of the member name are the
-                ' element descriptor in F XX YYY form. For example,
+                ' With underscores and trailing i's removed, the last six characters of the member
+                ' name are the element descriptor in F XX YYY form. For example,
                 ' Significant_present_weather_307056_307053_307014_020019_ gives "020019".
-                Dim parameter_Name_ As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").Length - 6)
+                Dim parameter_Name_ As String = [Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Substring([Enum].GetName(GetType(Parameters), parameter).Replace("_", "").TrimEnd("i"c).Length - 6)
 
                 ' The descriptor is split into F (first digit), X (next two) and Y (last three),
                 ' and matched against the first three columns of TBL_B2; column 4 of that row is
