@@ -1432,7 +1432,7 @@ Public Class cSYNOP_IR
                 End If
                 If Me._time = ISYNOP_IR.Times._15 AndAlso splReport_list.Item(ReportIndex)(0) = "1" Then
                     Me._1snTxTxTx.AutoFill(splReport_list.Item(ReportIndex).Substring(1, 1), _
-                                        Val(splReport_list.Item(ReportIndex).Substring(2, 3)) / 10)
+                                        IIf(splReport_list.Item(ReportIndex).Substring(2, 3).Replace("/", "") = "", "", Val(splReport_list.Item(ReportIndex).Substring(2, 3)) / 10))
                     ReportIndex += 1
                     If ReportIndex >= splReport_list.Count Then Exit Sub
                 End If
@@ -1604,8 +1604,8 @@ Public Class cSYNOP_IR
 
                     End If
                     If splReport_list.Item(ReportIndex)(0) = "4" Then
-                        Me.SetParameter(SynopParameters.WindDirectionGust24h, splReport_list.Item(ReportIndex).Substring(1, 2) & "0")
-                        Me.SetParameter(SynopParameters.WindSpeedGust24h, splReport_list.Item(ReportIndex).Substring(3, 2))
+                        Me.SetParameter(SynopParameters.WindDirectionGust24h, IIf(splReport_list.Item(ReportIndex).Substring(1, 2).Replace("/", "") = "", "", splReport_list.Item(ReportIndex).Substring(1, 2) & "0"))
+                        Me.SetParameter(SynopParameters.WindSpeedGust24h, splReport_list.Item(ReportIndex).Substring(3, 2).Replace("/", ""))
                         ReportIndex += 1
                         If ReportIndex >= splReport_list.Count Then Exit Sub
 
