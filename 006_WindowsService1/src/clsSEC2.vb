@@ -335,7 +335,7 @@ Public Class clsSEC2
 
         Try
             If AirTemp_Monthly_Standard_Daviation() = "" Then
-                sl_Line = sl_Line & "////"
+                sl_Line = sl_Line & "///"
             ElseIf AirTemp_Monthly_Standard_Daviation >= 0 Then
                 ' The deviation has no sign digit, and a negative value is written as its
                 ' magnitude. 1.5 gives "015".
@@ -344,7 +344,7 @@ Public Class clsSEC2
                 sl_Line = sl_Line & Format(Math.Abs(CInt(AirTemp_Monthly_Standard_Daviation() * 10)), "000")
             End If
         Catch ex As Exception
-            sl_Line = sl_Line & "////"
+            sl_Line = sl_Line & "///"
         End Try
 
         Return sl_Line
