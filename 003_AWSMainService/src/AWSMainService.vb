@@ -58,6 +58,7 @@ Public Class AWSMainService
             Application.CurrentCulture = cultureEnUs
 
             Thread.CurrentThread.CurrentCulture = cultureEnUs
+            CultureInfo.DefaultThreadCurrentCulture = cultureEnUs
 
             ' Records "version|install directory\" under the Versions key.
             CA.SetConfigItem("Software\Lordabex\AWS\Config\Versions", "AWS_Main_Service.exe", ManualVer & "|" + My.Application.Info.DirectoryPath + "\")
@@ -429,7 +430,8 @@ Public Class AWSMainService
     Public Sub Good_Time_For_Read_Logs() Handles BUS_Interface.Good_Time_For_Read_Logs
         Dim R As Long, strLog As String()
         Dim I As Integer
-        Dim strLastLog As String = "", strlast50Chr As String = ""
+        Static strLastLog As String = ""
+        Dim strlast50Chr As String = ""
         Dim mdl As clsModule_Details
         Dim logStr As String
         Dim logForFile As String = ""
@@ -961,10 +963,9 @@ Public Class AWSMainService
     Public Sub usp_tblLogs_Insert(ByVal WMOcode As String, ByVal ComponentName As String, ByVal LogSubjectName As String, ByVal strDateTime As String, ByVal LogTypeName As String, ByVal Description As String)
         Try
             If CA.GetConfigItem("Software\Lordabex\AWS\Config", "EVENTLOGMAINSERVICE") = True Then
+                Dim Command As New SqlCommand()
+                Dim Connection As New SqlConnection()
                 Try
-
-                    Dim Command As New SqlCommand()
-                    Dim Connection As New SqlConnection()
 
                     ' The connection string is read straight from the registry, not through
                     ' clsConfigAccess.
@@ -993,6 +994,9 @@ Public Class AWSMainService
                     Connection.Close()
                 Catch ex As Exception
 
+                Finally
+                    Command.Dispose()
+                    Connection.Dispose()
                 End Try
             End If
         Catch ex As Exception
