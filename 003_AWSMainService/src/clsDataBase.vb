@@ -746,6 +746,7 @@ Public Class clsDataBase
             da.Fill(ds, "usp_tblFRCs_Select_byFuncANDAliasNameANDHour")
             tblStation = ds.Tables("usp_tblFRCs_Select_byFuncANDAliasNameANDHour")
         Catch ex As Exception
+            WriteLogs("GettblFRCs_Select_byFuncANDAliasNameANDhour: " & ex.Message, "Error_Log")
         End Try
     End Function
 
@@ -780,6 +781,7 @@ Public Class clsDataBase
             da.Fill(ds, "tblSamplings_Select_byFuncANDAliasNameANDHou")
             tblStation = ds.Tables("tblSamplings_Select_byFuncANDAliasNameANDHou")
         Catch ex As Exception
+            WriteLogs("GettblSamplings_Select_byFuncANDAliasNameANDhour: " & ex.Message, "Error_Log")
         End Try
     End Function
 
@@ -838,9 +840,9 @@ Public Class clsDataBase
             ' Nothing is written unless EVENTLOGMAINSERVICE is true. Every error is swallowed, so
             ' callers never see a logging failure.
             If CA.GetConfigItem(RegPath, "EVENTLOGMAINSERVICE") = True Then
+                Dim dCMD As New SqlCommand
+                Dim dCON As New SqlConnection
                 Try
-                    Dim dCMD As New SqlCommand
-                    Dim dCON As New SqlConnection
                     dCON.ConnectionString = Me.m_Connection.ConnectionString
                     dCMD.Connection = dCON
                     dCMD.CommandType = CommandType.StoredProcedure
@@ -858,6 +860,9 @@ Public Class clsDataBase
                     dCON.Close()
                 Catch ex As Exception
 
+                Finally
+                    dCMD.Dispose()
+                    dCON.Dispose()
                 End Try
 
             End If
