@@ -195,6 +195,7 @@ Partial Public Class clsLoggerInterface
                                             ' A value longer than 25 characters makes Space
                                             ' negative and throws. That line is then skipped.
                                             str_New_Data = str_New_Data & Val(arrCell(17)) & Space(25 - Len(Val(arrCell(17)).ToString)) & Val(arrCell(2)) & Space(25 - Len(Val(arrCell(2)).ToString))
+                                            j = j + 1
                                         ElseIf selectedExt = ".HIW" Then
                                             str_New_Data = str_New_Data & Val(arrCell(9)) & Space(25 - Len(Val(arrCell(9)).ToString)) & Val(arrCell(8)) & Space(25 - Len(Val(arrCell(8)).ToString))
                                             ' For .HIW and GPS.TXT the two values fill this
@@ -255,6 +256,7 @@ Partial Public Class clsLoggerInterface
                         For i = 8 To arrLines.Count - 1
                             Dim strLine As String
                             strLine = arrLines(i)
+                            If strLine.Trim = "" Then Continue For
                             Dim new_LastUpdate As DateTime
                             Try
                                 ' A bad timestamp does not skip the line; the record is written
