@@ -82,9 +82,13 @@ Partial Public Class clsLoggerInterface
                         ' software version, in that order.
                         Spil = Split(res_buffer, ",")
                         mylogger.Logger_Vendor = "Nesa"
-                        mylogger.Logger_Model = Spil(0)
-                        mylogger.HW_VER = Spil(1)
-                        mylogger.SW_VER = Spil(2)
+                        Try
+                            mylogger.Logger_Model = Spil(0)
+                            mylogger.HW_VER = Spil(1)
+                            mylogger.SW_VER = Spil(2)
+                        Catch ex As Exception
+                            WriteLogs("$01V parse: " & ex.Message, "Error_Log")
+                        End Try
                         Delay_ms(1000)
                         res_buffer = ""
                         Waiting_timeout = False
@@ -145,8 +149,8 @@ Partial Public Class clsLoggerInterface
                             ' logger is not added to dataloggers.
                             If mylogger.Logger_ChannelNo > 0 Then
                                 dataloggers.Add(mylogger)
-                                Logger_Count = dataloggers.Count
                             End If
+                            Logger_Count = dataloggers.Count
                         Else
                             ' A missing R reply raises error 1 at once and leaves without the
                             ' count check.
@@ -1186,6 +1190,7 @@ Partial Public Class clsLoggerInterface
                                         ' minus 3. Every other key becomes a channel name.
                                         mylogger.Logger_ChannelNo = strtemp.Count - 3
 
+                                        mysensor = New SEN()
                                         For I = 0 To strtemp.Count - 1
                                             Spil = Split(strtemp(I), ":")
                                             If (Spil(0) <> "S") And (Spil(0) <> "D") And (Spil(0) <> "T") Then
@@ -1429,6 +1434,7 @@ Partial Public Class clsLoggerInterface
                             ' on spaces. The three branches below read vendor, model and versions
                             ' from different columns depending on the text found.
                             Dim Sp As String() = Split(Mid(res_buffer, 2), " ")
+                            Try
                             If res_buffer.Contains("Gantner") Then
                                 mylogger.Logger_Vendor = Sp(0)
                                 mylogger.Logger_Model = Sp(1)
@@ -1446,6 +1452,9 @@ Partial Public Class clsLoggerInterface
                                 mylogger.SW_VER = Trim(Mid(Sp(1), 6, 5))
 
                             End If
+                            Catch ex As Exception
+                                WriteLogs("V parse: " & ex.Message, "Error_Log")
+                            End Try
                             ' A module reporting zero channels is not added to dataloggers, but
                             ' polling goes on to the next address.
                             If mylogger.Logger_ChannelNo > 0 Then
@@ -2004,6 +2013,7 @@ Partial Public Class clsLoggerInterface
                     ' then a 3 s sleep. Thread.Sleep stops the message pump, so one request can
                     ' take about 10 × 3.5 s = 35 s.
                     For J As Integer = 0 To 9
+                        TempSendArray = New List(Of Byte)
                         TempSendArray.AddRange(Encoder().ToArray)
                         CommandType = 0
                         tmrWaitingTimeout.Interval = 500
@@ -2025,6 +2035,7 @@ Partial Public Class clsLoggerInterface
                         ' The device ID is built from SAB1(1) then SAB1(0) and read little-endian,
                         ' so SAB1(0) is the high byte. For example, SAB1(0) = 1 and SAB1(1) = 2
                         ' give 258.
+                        TempConverter = New List(Of Byte)
                         TempConverter.Add(RecivedSnap(0).SAB1(1))
                         TempConverter.Add(RecivedSnap(0).SAB1(0))
                         Tropos.DeviceID = BitConverter.ToInt16(TempConverter.ToArray, 0)
