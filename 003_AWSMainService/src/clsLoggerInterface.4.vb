@@ -791,6 +791,7 @@ Partial Public Class clsLoggerInterface
                         WriteLogs("Could not catch error in event Good_Time_For_Synch(): " & ex.Message, "Error_Log")
                     End Try
                 Catch ex As Exception
+                    WriteLogs("ReadChannels() Error: " & ex.Message, "Error_Log")
                 Finally
                     Bus_Busy = False
                     If m_auto_sample Then
@@ -830,10 +831,13 @@ Partial Public Class clsLoggerInterface
                 If Buff_Ready Then
                     Try
                         strSpil = Split(res_buffer, vbCrLf)
-                        While Not strSpil(start_loc_2).Contains("Instantaneous") And start_loc_2 < strSpil.Count
+                        While start_loc_2 < strSpil.Count AndAlso Not strSpil(start_loc_2).Contains("Instantaneous")
                             start_loc_2 += 1
                         End While
-                        While Not strSpil(end_loc_2).Contains("END") And end_loc_2 < strSpil.Count
+                        If start_loc_2 >= strSpil.Count Then
+                            ErrorFlag = True
+                        End If
+                        While end_loc_2 < strSpil.Count AndAlso Not strSpil(end_loc_2).Contains("END")
                             end_loc_2 += 1
                         End While
                         WriteLogs("start_loc_2:" & start_loc_2 & "end_loc_2:" & end_loc_2 & " strSpil.Count:" & strSpil.Count, "Info")
@@ -929,7 +933,12 @@ Partial Public Class clsLoggerInterface
                 Buff_Ready = False
                 tmrWaitingTimeout.Interval = 3000
                 tmrWaitingTimeout.Enabled = True
-                SPort.Write(Chr(2) & "MM" & Chr(3))
+                Try
+                    SPort.Write(Chr(2) & "MM" & Chr(3))
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error: " & ex.Message, "Error_Log")
+                    Waiting_timeout = True
+                End Try
                 While Not Buff_Ready And Not Waiting_timeout
                     Application.DoEvents()
                 End While
@@ -937,10 +946,13 @@ Partial Public Class clsLoggerInterface
                 If Buff_Ready Then
                     Try
                         strSpil = Split(res_buffer, vbCrLf)
-                        While Not strSpil(start_loc_2).Contains("Momentane") And start_loc_2 < strSpil.Count
+                        While start_loc_2 < strSpil.Count AndAlso Not strSpil(start_loc_2).Contains("Momentane")
                             start_loc_2 += 1
                         End While
-                        While Not strSpil(end_loc_2).Contains("END") And end_loc_2 < strSpil.Count
+                        If start_loc_2 >= strSpil.Count Then
+                            ErrorFlag = True
+                        End If
+                        While end_loc_2 < strSpil.Count AndAlso Not strSpil(end_loc_2).Contains("END")
                             end_loc_2 += 1
                         End While
                         WriteLogs("start_loc_2:" & start_loc_2 & "end_loc_2:" & end_loc_2 & " strSpil.Count:" & strSpil.Count, "Info")
@@ -1009,7 +1021,12 @@ Partial Public Class clsLoggerInterface
                 tmrWaitingTimeout.Enabled = True
                 res_buffer = ""
                 ' The command is STX, "01", ESC (Chr(27)), "A", then CR.
-                SPort.Write(Chr(2) & "01" & Chr(27) & "A" & vbCr)
+                Try
+                    SPort.Write(Chr(2) & "01" & Chr(27) & "A" & vbCr)
+                Catch ex As Exception
+                    WriteLogs("SPort.Write Error: " & ex.Message, "Error_Log")
+                    Waiting_timeout = True
+                End Try
                 While Not Buff_Ready And Not Waiting_timeout
                     Application.DoEvents()
                 End While
