@@ -1617,6 +1617,8 @@ Partial Public Class clsLoggerInterface
                                 End If
                                 temp_date = temp_date.AddMinutes(AverageValue)
 
+                            Else
+                                Exit While
                             End If
                         End While
                     End If

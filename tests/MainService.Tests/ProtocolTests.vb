@@ -132,6 +132,20 @@ Public Class ProtocolTests
         End Using
     End Sub
 
+    ''' <summary>The logger stops answering in the middle of a stored-record download: the read ends and the records read so far are stored.</summary>
+    <Fact>
+    Public Sub Tropos_Log_Read_Ends_When_The_Logger_Stops_Answering()
+        Using st As New Station("32", "TEMP01|TA|Temperature", "HUM02|RH|Humidity")
+            TestRegistry.SetConfig("LastReadOut", Now.AddDays(-10).ToString("yyyy/MM/dd 00:00:00", Globalization.CultureInfo.InvariantCulture))
+            st.StartBus()
+            st.StartLogger("32", "TEMP=15.25;HUM=42.5")
+            st.StartService()
+            Assert.True(Station.WaitFor(Function() st.ServiceLog.Contains("TempDateLog:"), 90), st.ServiceLog() & st.LoggerOutput.ToString)
+            st.Logger.Kill()
+            Assert.True(Station.WaitFor(Function() st.Count("SELECT COUNT(*) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2 AND Value = 42.5") > 0, 120), st.ServiceLog())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Lufft_Scan_Poll_Log()
         Using st As New Station("5", "Air Temperature|TA|Temperature", "Relative Humidity|RH|Humidity")

@@ -11,6 +11,7 @@ Public Class Station
     Public ReadOnly Folder As String
     Private ReadOnly m_Processes As New List(Of Process)
     Public ReadOnly LoggerOutput As New Text.StringBuilder
+    Public Logger As Process
 
     ''' <summary>channels: ChannelName|AliasName|SensorTypeName[|Formula], one per entry.</summary>
     Public Sub New(ByVal protocolID As String, ByVal ParamArray channels() As String)
@@ -84,7 +85,7 @@ Public Class Station
 
     Public Sub StartLogger(ByVal protocolID As String, ByVal readings As String, Optional ByVal clockOffsetSeconds As Integer = 0)
         Dim exe As String = Path.Combine(TestRegistry.RepoRoot(), "stubs", "Logger", "bin", "Debug", "net48", "Logger.exe")
-        Launch("mono", """" & exe & """ """ & Path.Combine(Folder, "logger") & """ " & protocolID & " """ & readings & """ " & clockOffsetSeconds, LoggerOutput)
+        Logger = Launch("mono", """" & exe & """ """ & Path.Combine(Folder, "logger") & """ " & protocolID & " """ & readings & """ " & clockOffsetSeconds, LoggerOutput)
     End Sub
 
     Public Sub StartService()
