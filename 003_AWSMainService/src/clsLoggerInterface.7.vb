@@ -63,9 +63,9 @@ Partial Public Class clsLoggerInterface
 
         Try
             If (CA.GetConfigItem("Software\Lordabex\AWS\Config", "EVENTLOGMAINSERVICE") = True) Then
+                Dim cmd As New SqlCommand()
+                Dim con As New SqlConnection()
                 Try
-                    Dim cmd As New SqlCommand()
-                    Dim con As New SqlConnection()
                     ' The connection string is read straight from the registry, not through CA.
                     con.ConnectionString = GetRegKey("Software\Lordabex\AWS\Config", "OBSDBConnectionString")
                     cmd.Connection = con
@@ -84,6 +84,9 @@ Partial Public Class clsLoggerInterface
                     cmd.ExecuteNonQuery()
                     con.Close()
                 Catch ex As Exception
+                Finally
+                    cmd.Dispose()
+                    con.Dispose()
                 End Try
             End If
         Catch ex As Exception
@@ -96,9 +99,8 @@ Partial Public Class clsLoggerInterface
             Dim oreg As Microsoft.Win32.RegistryKey
             Dim regKey As Microsoft.Win32.RegistryKey
             oreg = Microsoft.Win32.Registry.LocalMachine
-            ' The key is opened for writing, so reading also needs write access to it. A missing
-            ' key or value yields "" instead of an error.
-            regKey = oreg.OpenSubKey(KeyAddress, True)
+            ' The key is opened read-only. A missing key or value yields "" instead of an error.
+            regKey = oreg.OpenSubKey(KeyAddress, False)
             result = regKey.GetValue(DataName)
             If result Is Nothing Then result = ""
             regKey.Close()
