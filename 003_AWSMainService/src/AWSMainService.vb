@@ -1013,7 +1013,7 @@ Public Class AWSMainService
             Dim result As Object
 
             pKey = Registry.LocalMachine
-            sKey = pKey.OpenSubKey(KeyAddress, True)
+            sKey = pKey.OpenSubKey(KeyAddress, False)
             result = sKey.GetValue(DataName)
             If result Is Nothing Then
                 result = ""
