@@ -378,6 +378,7 @@ Partial Public Class clsLoggerInterface
                     Catch ex As Exception
                         ' A file that fails to read is kept and not deleted. Lines added before
                         ' the failure stay in Logs.
+                        If ReadFile IsNot Nothing Then ReadFile.Close()
                         WriteLogs("Error 933: " & ex.Message, "Error_Log")
                     End Try
                 Next
@@ -715,8 +716,11 @@ Partial Public Class clsLoggerInterface
                 ' The name must be OCEANOR- followed by exactly 12 characters and .TXT.
                 If Fls(I).ToUpper Like "*OCEANOR-????????????.TXT" Then
                     Dim TRD As New StreamReader(Fls(I))
-                    Buf = TRD.ReadToEnd
-                    TRD.Close()
+                    Try
+                        Buf = TRD.ReadToEnd
+                    Finally
+                        TRD.Close()
+                    End Try
                     tmpStr = Split(Buf, vbCrLf)
                     ' Sensor names are read from the sixth line, from column 20 on, in fixed
                     ' 12-character fields. A shorter file or line throws and returns -1.
