@@ -18,8 +18,11 @@ Partial Public Class clsLoggerInterface
             For i As Int64 = 0 To Files.Count - 1 Step 1
                 If Files(i).ToUpper Like "*\DATA.AEL" Then
                     fileReader = New System.IO.StreamReader(Files(i))
-                    DataStr = fileReader.ReadToEnd
-                    fileReader.Close()
+                    Try
+                        DataStr = fileReader.ReadToEnd
+                    Finally
+                        fileReader.Close()
+                    End Try
                 Else
                     Continue For
                 End If
@@ -93,8 +96,11 @@ Partial Public Class clsLoggerInterface
                 If Files(i).ToUpper.Contains(Now.ToString("yyyy-MM") + ".HIS") Then
                     Try
                         fileReader = New System.IO.StreamReader(Files(i))
-                        DataStr = fileReader.ReadToEnd
-                        fileReader.Close()
+                        Try
+                            DataStr = fileReader.ReadToEnd
+                        Finally
+                            fileReader.Close()
+                        End Try
                         Dim TMP_Data() As String = Split(DataStr, vbCrLf)
                         ' Count - 2 skips the empty element after the file's trailing CRLF, so
                         ' this is the last data row. Fields are zero-based comma columns.
@@ -148,8 +154,11 @@ Partial Public Class clsLoggerInterface
                 ElseIf Files(i).ToUpper.Contains(Now.ToString("yyyy-MM") + ".HIW") Then
                     Try
                         fileReader = New System.IO.StreamReader(Files(i))
-                        DataStr = fileReader.ReadToEnd
-                        fileReader.Close()
+                        Try
+                            DataStr = fileReader.ReadToEnd
+                        Finally
+                            fileReader.Close()
+                        End Try
                         Dim TMP_Data() As String = Split(DataStr, vbCrLf)
                         Dim TMP_Param() As String = Split(TMP_Data(TMP_Data.Count - 2), ",")
                         Dim D As DateTime
@@ -194,8 +203,11 @@ Partial Public Class clsLoggerInterface
                 ElseIf Files(i).ToUpper.Contains(Now.ToString("yyyy-MM") + " GPS.TXT") Then
                     Try
                         fileReader = New System.IO.StreamReader(Files(i))
-                        DataStr = fileReader.ReadToEnd
-                        fileReader.Close()
+                        Try
+                            DataStr = fileReader.ReadToEnd
+                        Finally
+                            fileReader.Close()
+                        End Try
                         Dim TMP_Data() As String = Split(DataStr, vbCrLf)
                         Dim TMP_Param_RAW As String = TMP_Data(TMP_Data.Count - 2)
                         ' This is one pass, so a run of three or more spaces still leaves an empty
@@ -268,8 +280,11 @@ Partial Public Class clsLoggerInterface
                 If Files(i).ToUpper Like "*OCEANOR-????????????.TXT" Then
                     Try
                         fileReader = New System.IO.StreamReader(Files(i))
-                        DataStr = fileReader.ReadToEnd
-                        fileReader.Close()
+                        Try
+                            DataStr = fileReader.ReadToEnd
+                        Finally
+                            fileReader.Close()
+                        End Try
                         Dim TMP_Data() As String = Split(DataStr, vbCrLf)
                         ' This takes the very last element of the split, so the file must not end
                         ' with CRLF. Otherwise the element is empty, Substring fails, and every
