@@ -20,8 +20,11 @@ Partial Public Class clsLoggerInterface
                     Try
                         Dim sr As System.IO.StreamReader
                         sr = New StreamReader(file_name)
-                        str_AEM_File = sr.ReadToEnd
-                        sr.Close()
+                        Try
+                            str_AEM_File = sr.ReadToEnd
+                        Finally
+                            sr.Close()
+                        End Try
                         arrLines = Split(str_AEM_File, vbNewLine)
                         If arrLines.Count > 0 Then
                             arrCell = Split(arrLines(0), " ")
@@ -150,8 +153,11 @@ Partial Public Class clsLoggerInterface
                     Try
                         Dim sr As System.IO.StreamReader
                         sr = New StreamReader(file_name)
-                        str_File = sr.ReadToEnd
-                        sr.Close()
+                        Try
+                            str_File = sr.ReadToEnd
+                        Finally
+                            sr.Close()
+                        End Try
                         arrLines = Split(str_File, vbNewLine)
                         ' Stops one short of the end to skip the empty entry after the file's last
                         ' line break.
@@ -246,8 +252,11 @@ Partial Public Class clsLoggerInterface
                     Try
                         Dim sr As System.IO.StreamReader
                         sr = New StreamReader(file_name)
-                        str_File = sr.ReadToEnd
-                        sr.Close()
+                        Try
+                            str_File = sr.ReadToEnd
+                        Finally
+                            sr.Close()
+                        End Try
                         WriteLogs("File has been read.", "Info")
                         arrLines = Split(str_File, vbNewLine)
                         WriteLogs("Line Count:" & arrLines.Count, "Info")
@@ -344,8 +353,11 @@ Partial Public Class clsLoggerInterface
                     Try
                         Dim sr As System.IO.StreamReader
                         sr = New StreamReader(file_name)
-                        str_AEM_File = sr.ReadToEnd
-                        sr.Close()
+                        Try
+                            str_AEM_File = sr.ReadToEnd
+                        Finally
+                            sr.Close()
+                        End Try
                         arrLines = Split(str_AEM_File, vbNewLine)
                         For i = 0 To arrLines.Count - 2
                             Dim strLine As String
