@@ -41,7 +41,7 @@ Module mduMain
     Public Function GetRegKey(ByVal KeyAddress As String, ByVal DataName As String) As Object
         Try
             Dim HL As RegistryKey = Registry.LocalMachine
-            Dim Ky As RegistryKey = HL.OpenSubKey(KeyAddress, True)
+            Dim Ky As RegistryKey = HL.OpenSubKey(KeyAddress, False)
             ' Returns "" rather than Nothing when the key or value is missing, so callers can
             ' concatenate the result directly.
             GetRegKey = Ky.GetValue(DataName) : If GetRegKey Is Nothing Then GetRegKey = ""
