@@ -129,6 +129,8 @@ Public Partial Class clsDataBase
             Com.ExecuteNonQuery()
         Catch Ex As Exception
             mduMain.WriteLog("InsertINtotblDaily" & Ex.Message)
+        Finally
+            Conn.Close()
         End Try
     End Sub
     ''' <summary>
