@@ -44,8 +44,8 @@ Partial Public Class clsDataBase
 
 
     ''' <summary>
-    ''' Has no Return, so it yields Nothing on success and on failure alike. On failure the error is
-    ''' only logged and tblSensors keeps the value the caller passed in.
+    ''' Returns 0 on success and 3 on failure. On failure the error is only logged and tblSensors
+    ''' keeps the value the caller passed in.
     ''' </summary>
     Public Function tblDailyMonthlyGetDaysDonHaveSunShine(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -70,10 +70,12 @@ Partial Public Class clsDataBase
             tblSensors = DS.Tables("tblDailyMonthlyGetDaysDonHaveSunShine")
         Catch ex As Exception
             WriteLog("tblDailyMonthlyGetDaysDonHaveSunShine" & ex.Message)
+            Return 3
         End Try
+        Return 0
     End Function
     ''' <summary>
-    ''' Yields Nothing in every case. A failure is logged and leaves tblSensors as passed in.
+    ''' Returns 0 on success and 3 on failure. A failure is logged and leaves tblSensors as passed in.
     ''' </summary>
     Public Function tblDailyMonthlyGetDaysDonHaveRain(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -98,10 +100,12 @@ Partial Public Class clsDataBase
             tblSensors = DS.Tables("usp_tblDaily_GetDaysdonotHaveRain")
         Catch ex As Exception
             WriteLog("usp_tblDaily_GetDaysdonotHaveRain" & ex.Message)
+            Return 3
         End Try
+        Return 0
     End Function
     ''' <summary>
-    ''' Yields Nothing in every case. A failure is logged and leaves tblSensors as passed in.
+    ''' Returns 0 on success and 3 on failure. A failure is logged and leaves tblSensors as passed in.
     ''' </summary>
     Public Function tblDaily_GetDaysDonotHaveWetTemp(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -128,11 +132,12 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             WriteLog("usp_tblDaily_GetDaysDonotHaveWetTemp" & ex.Message)
-
+            Return 3
         End Try
+        Return 0
     End Function
     ''' <summary>
-    ''' Yields Nothing in every case. A failure is logged and leaves tblSensors as passed in.
+    ''' Returns 0 on success and 3 on failure. A failure is logged and leaves tblSensors as passed in.
     ''' </summary>
     Public Function tblDaily_GetDaysdonotHavePressure(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -159,12 +164,13 @@ Partial Public Class clsDataBase
 
         Catch ex As Exception
             WriteLog("usp_tblDaily_GetDaysdonotHavePressure" & ex.Message)
-
+            Return 3
         End Try
+        Return 0
     End Function
     ''' <summary>
-    ''' Calls usp_tblDaily_GetRainSum. It yields Nothing in every case, and a failure is logged and
-    ''' leaves tblSensors as passed in.
+    ''' Calls usp_tblDaily_GetRainSum. It returns 0 on success and 3 on failure, and a failure is
+    ''' logged and leaves tblSensors as passed in.
     ''' </summary>
     Public Function tblDailyMonthlyGetRainyCount(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -189,11 +195,13 @@ Partial Public Class clsDataBase
             tblSensors = DS.Tables("tblDailyMonthlyGetRainyCount")
         Catch ex As Exception
             WriteLog("tblDailyMonthlyGetRainyCount" & ex.Message)
+            Return 3
         End Try
+        Return 0
     End Function
 
     ''' <summary>
-    ''' Yields Nothing in every case. A failure is logged and leaves tblSensors as passed in.
+    ''' Returns 0 on success and 3 on failure. A failure is logged and leaves tblSensors as passed in.
     ''' </summary>
     Public Function tblGetDaysdonotHaveTemp(ByRef tblSensors As DataTable, ByVal MonthNum As Integer, ByVal year As Integer)
         Dim sqlCommand As New SqlClient.SqlCommand
@@ -218,7 +226,9 @@ Partial Public Class clsDataBase
             tblSensors = DS.Tables("usp_tblDaily_GetDaysdonotHaveTemp")
         Catch ex As Exception
             WriteLog("usp_tblDaily_GetDaysdonotHaveTemp" & ex.Message)
+            Return 3
         End Try
+        Return 0
     End Function
 
     ''' <summary>
