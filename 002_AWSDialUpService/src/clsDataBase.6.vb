@@ -20,9 +20,7 @@ Partial Public Class clsDataBase
 
         dbDataAdapter.SelectCommand = dbCommand
         Try
-            ' The procedure name carries "Max" while the function and table names do not. Callers
-            ' get the Max procedure's result set.
-            dbCommand.CommandText = "usp_tblDaily_GetAirTemperatureMaxDaysBYValue"
+            dbCommand.CommandText = "usp_tblDaily_GetAirTemperatureDaysBYValue"
             dbCommand.Parameters.AddWithValue("@Month", month)
             dbCommand.Parameters.AddWithValue("@wmocode", wmocode)
             dbCommand.Parameters.AddWithValue("@Year", Year)
