@@ -65,7 +65,7 @@ Partial Public Class clsDataBase
         ' The station exists only when the procedure returns a first value. No row gives Nothing
         ' and so False.
         Try
-            If (SQLCmd.ExecuteScalar = Nothing) Then result = False Else result = True
+            If (SQLCmd.ExecuteScalar Is Nothing) Then result = False Else result = True
         Finally
             SQLConnection.Close()
         End Try
