@@ -340,7 +340,7 @@ Partial Public Class clsDataBase
 
             ' A null scalar (no matching row) gives False. An exception is passed on to the caller,
             ' so a failure is not reported as "not found".
-            If mycmd.ExecuteScalar() = Nothing Then
+            If mycmd.ExecuteScalar() Is Nothing Then
                 myreturn = False
             Else
                 myreturn = True

@@ -58,6 +58,13 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub StationStoredWithoutANameIsFoundByItsCode()
+        ' The station import (frmInsertProvince) skips a code this finds, so it is not stored twice.
+        InsertStation(40790, "")
+        Assert.True(DialUpDb.IsExistStationWMOCODE("40790"))
+    End Sub
+
+    <Fact>
     Public Sub UserIsStoredAndLogsIn()
         Dim g As New DataTable
         g.Columns.Add("GroupName") : g.Columns.Add("GroupWelcomeMessage") : g.Columns.Add("GroupRights")
