@@ -542,8 +542,7 @@ Partial Public Class clsDataBase
         Return usp_GetPresentWeatherOfStationsByProvinceDateTime
     End Function
     ''' <summary>
-    ''' Failure returns 2. Success reaches End Function without a Return, so the caller receives
-    ''' Nothing rather than 0.
+    ''' Returns 0 on success and 2 on failure.
     ''' </summary>
     Public Function tblStations_SelectRowByWMOCode(ByRef tblSensors As DataTable, ByVal WMOCode As String)
         Dim da As New SqlDataAdapter
@@ -570,5 +569,6 @@ Partial Public Class clsDataBase
         Catch ex As Exception
             Return 2
         End Try
+        Return 0
     End Function
 End Class
