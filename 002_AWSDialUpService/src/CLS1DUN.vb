@@ -43,18 +43,17 @@ Public Class ProjectInstaller
 
     ' This method is called when the service gets installed.
     Public Overrides Sub Install(ByVal v_IDstateserver As IDictionary)
-        ' Exceptions are logged and printed but not rethrown, so installation still reports
-        ' success if the registry edits fail.
+        ' Exceptions are logged and printed, then rethrown, so a failed install is reported.
+        Dim v_Key As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key1 As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key2 As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key3 As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key4 As Microsoft.Win32.RegistryKey = Nothing
         Try
             ' The base install must run first, because it creates the Services key that the lines
             ' below open for writing.
             MyBase.Install(v_IDstateserver)
             ' Opens the registry key and sets the description for the service.
-            Dim v_Key As Microsoft.Win32.RegistryKey
-            Dim v_Key1 As Microsoft.Win32.RegistryKey
-            Dim v_Key2 As Microsoft.Win32.RegistryKey
-            Dim v_Key3 As Microsoft.Win32.RegistryKey
-            Dim v_Key4 As Microsoft.Win32.RegistryKey
             v_Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("System")
             v_Key1 = v_Key.OpenSubKey("CurrentControlSet")
             v_Key2 = v_Key1.OpenSubKey("Services")
@@ -73,16 +72,23 @@ Public Class ProjectInstaller
         Catch ex As Exception
             My.Application.Log.WriteEntry("An exception was thrown during service installation:" & ControlChars.CrLf & ex.ToString, TraceEventType.Error)
             Console.WriteLine("An exception was thrown during service installation:" & ControlChars.CrLf & ex.ToString)
+            Throw
+        Finally
+            If v_Key4 IsNot Nothing Then v_Key4.Close()
+            If v_Key3 IsNot Nothing Then v_Key3.Close()
+            If v_Key2 IsNot Nothing Then v_Key2.Close()
+            If v_Key1 IsNot Nothing Then v_Key1.Close()
+            If v_Key IsNot Nothing Then v_Key.Close()
         End Try
     End Sub
 
     ' This method is called when the service gets uninstalled.
     Public Overrides Sub Uninstall(ByVal v_IDstateserver As IDictionary)
+        Dim v_Key As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key1 As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key2 As Microsoft.Win32.RegistryKey = Nothing
+        Dim v_Key3 As Microsoft.Win32.RegistryKey = Nothing
         Try
-            Dim v_Key As Microsoft.Win32.RegistryKey
-            Dim v_Key1 As Microsoft.Win32.RegistryKey
-            Dim v_Key2 As Microsoft.Win32.RegistryKey
-            Dim v_Key3 As Microsoft.Win32.RegistryKey
             v_Key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("System")
             v_Key1 = v_Key.OpenSubKey("CurrentControlSet")
             v_Key2 = v_Key1.OpenSubKey("Services")
@@ -97,6 +103,10 @@ Public Class ProjectInstaller
             My.Application.Log.WriteEntry("Exception encountered while uninstalling service:" & ControlChars.CrLf & ex.ToString, TraceEventType.Error)
             Console.WriteLine("Exception encountered while uninstalling service:" & ControlChars.CrLf & ex.ToString)
         Finally
+            If v_Key3 IsNot Nothing Then v_Key3.Close()
+            If v_Key2 IsNot Nothing Then v_Key2.Close()
+            If v_Key1 IsNot Nothing Then v_Key1.Close()
+            If v_Key IsNot Nothing Then v_Key.Close()
             ' Runs in Finally, so the service is unregistered even when the registry cleanup above
             ' fails.
             MyBase.Uninstall(v_IDstateserver)
