@@ -147,8 +147,8 @@ Partial Public Class clsDataBase
         End Try
     End Function
     ''' <summary>
-    ''' Changes the formula and unit of the sensor link with this ID. Any exception is discarded
-    ''' without logging, so the caller cannot tell a failed update from a successful one.
+    ''' Changes the formula and unit of the sensor link with this ID. Any exception is logged and
+    ''' not passed on.
     ''' </summary>
     Public Function tblFormula_Update(ByVal JoinSensorType_LoggerModuleID As Long, ByVal Formula As String, ByVal unit As String) As Long
         Try
@@ -168,6 +168,7 @@ Partial Public Class clsDataBase
                 sqlConnection.Close()
             End Try
         Catch ex As Exception
+            WriteLog("tblFormula_Update" + ex.Message)
         End Try
     End Function
     ''' <summary>
