@@ -5,7 +5,7 @@ Partial Public Class clsDataBase
     ''' <summary>
     ''' Fills Name and Code as parallel arrays: Name(i) and Code(i) come from the same row. Three
     ''' rows give both arrays an upper bound of 2. Zero rows leave both arrays exactly as passed in.
-    ''' Any error ends the method silently with the rows copied so far.
+    ''' Any error is logged and ends the method with the rows copied so far.
     ''' </summary>
     Public Sub GetStationsType(ByRef Name() As String, ByRef Code() As Integer)
         Dim cmd As New SqlCommand
@@ -43,7 +43,7 @@ Partial Public Class clsDataBase
             Next RowCount
 
         Catch ex As Exception
-
+            WriteLog("GetStationsType*   " & ex.Message)
         End Try
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class clsDataBase
             Next RowCount
 
         Catch ex As Exception
-
+            WriteLog("GetVendors*   " & ex.Message)
         End Try
 
     End Sub
