@@ -140,7 +140,6 @@ Partial Public Class clsDataBase
         Dim USerCommand As New SqlCommand
         Dim USerConnection As New SqlConnection
         USerConnection.ConnectionString = m_Connection.ConnectionString
-        USerConnection.Open()
         USerCommand.Connection = USerConnection
         USerCommand.CommandType = CommandType.StoredProcedure
         USerCommand.CommandText = "usp_tbluser_Update"
@@ -153,8 +152,12 @@ Partial Public Class clsDataBase
         USerCommand.Parameters.AddWithValue("@Userport", tblUser.Rows(0)("Userport"))
         USerCommand.Parameters.AddWithValue("@UserID", tblUser.Rows(0)("UserID"))
 
-        USerCommand.ExecuteNonQuery()
-        USerConnection.Close()
+        USerConnection.Open()
+        Try
+            USerCommand.ExecuteNonQuery()
+        Finally
+            USerConnection.Close()
+        End Try
 
     End Sub
 
@@ -174,8 +177,11 @@ Partial Public Class clsDataBase
         USerCommand.Parameters.AddWithValue("@wmocode", stWmocode)
         USerCommand.Parameters.AddWithValue("@UserID", UserID)
 
-        USerCommand.ExecuteNonQuery()
-        USerConnection.Close()
+        Try
+            USerCommand.ExecuteNonQuery()
+        Finally
+            USerConnection.Close()
+        End Try
 
     End Sub
 
@@ -195,8 +201,11 @@ Partial Public Class clsDataBase
         cmdGroup.CommandText = "usp_tblGroup_DeleteRow"
         cmdGroup.Parameters.AddWithValue("@GroupID", GroupID)
 
-        cmdGroup.ExecuteNonQuery()
-        conGroup.Close()
+        Try
+            cmdGroup.ExecuteNonQuery()
+        Finally
+            conGroup.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -209,7 +218,6 @@ Partial Public Class clsDataBase
 
         con1.ConnectionString = m_Connection.ConnectionString
         com1.Connection = con1
-        con1.Open()
         com1.CommandType = CommandType.StoredProcedure
         com1.CommandText = "usp_tblStations_Update"
 
@@ -239,11 +247,15 @@ Partial Public Class clsDataBase
         com1.Parameters.AddWithValue("@Comment", tblStation.Rows(0)("Comment"))
         com1.Parameters.AddWithValue("@PicAdd", tblStation.Rows(0)("PicAdd"))
         com1.Parameters.AddWithValue("@FK_StationTypeID", tblStation.Rows(0)("FK_StationTypeID"))
-        ' Active is sent as the string "true". SQL Server converts this to bit 1, so this call
-        ' always marks the station active.
-        com1.Parameters.AddWithValue("@Active", "true")
-        com1.ExecuteNonQuery()
-        con1.Close()
+        ' Active is taken from the row's active column; a table without that column sends the
+        ' string "true", which SQL Server converts to bit 1. Returns the number of rows updated.
+        com1.Parameters.AddWithValue("@Active", If(tblStation.Columns.Contains("active"), tblStation.Rows(0)("active"), "true"))
+        con1.Open()
+        Try
+            Return com1.ExecuteNonQuery()
+        Finally
+            con1.Close()
+        End Try
 
     End Function
 
@@ -259,8 +271,11 @@ Partial Public Class clsDataBase
 
         com1.Parameters.AddWithValue("@WMOCODE", WMOCODE)
         com1.Parameters.AddWithValue("@GPSHeight", Height)
-        com1.ExecuteNonQuery()
-        con1.Close()
+        Try
+            com1.ExecuteNonQuery()
+        Finally
+            con1.Close()
+        End Try
 
     End Function
 
@@ -280,8 +295,11 @@ Partial Public Class clsDataBase
         com1.Parameters.AddWithValue("@WMOCODE", WMOCODE)
         com1.Parameters.AddWithValue("@IP", ip)
         com1.Parameters.AddWithValue("@Port", port)
-        com1.ExecuteNonQuery()
-        con1.Close()
+        Try
+            com1.ExecuteNonQuery()
+        Finally
+            con1.Close()
+        End Try
 
     End Function
 
@@ -299,8 +317,11 @@ Partial Public Class clsDataBase
         ' call, not by a parameter.
         com1.Parameters.AddWithValue("@WMOCODE", GetRegKey("Software\Lordabex\AWS\Config", "WMOCode"))
         com1.Parameters.AddWithValue("@FK_TypeOfCommunicationID", comunicationID)
-        com1.ExecuteNonQuery()
-        con1.Close()
+        Try
+            com1.ExecuteNonQuery()
+        Finally
+            con1.Close()
+        End Try
 
     End Function
 
@@ -319,8 +340,11 @@ Partial Public Class clsDataBase
         ' type is matched by its name inside the procedure.
         com1.Parameters.AddWithValue("@WMOCODE", GetRegKey("Software\Lordabex\AWS\Config", "WMOCode"))
         com1.Parameters.AddWithValue("@TypeOfCommunication", TypeOfCommunication)
-        com1.ExecuteNonQuery()
-        con1.Close()
+        Try
+            com1.ExecuteNonQuery()
+        Finally
+            con1.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -541,15 +565,15 @@ Partial Public Class clsDataBase
                 ReDim Preserve Name(index)
                 ReDim Preserve Code(index)
 
-                ' A DBNull name or ID makes this conversion throw. The catch below then stops the
-                ' loop, leaving the arrays filled only up to the failing row, with that row's slot
+                ' A DBNull name or ID makes this conversion throw. The catch below passes the error
+                ' on, leaving the arrays filled only up to the failing row, with that row's slot
                 ' possibly empty.
                 Name(index) = Ds1.Tables("usp_tblTypesOfCommunication_SelectAll").Rows(index)("TypeOfCommunicationName")
                 Code(index) = Ds1.Tables("usp_tblTypesOfCommunication_SelectAll").Rows(index)("TypeOfCommunicationID")
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -590,7 +614,7 @@ Partial Public Class clsDataBase
             Next
 
         Catch ex As Exception
-
+            WriteLog("GetRegions*   " & ex.Message)
         End Try
 
     End Sub
