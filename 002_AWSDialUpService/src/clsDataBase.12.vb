@@ -153,7 +153,7 @@ Partial Public Class clsDataBase
 
     End Function
     ''' <summary>
-    ''' Open and Fill sit outside the Try, so connection and query errors reach the caller. Tables()
+    ''' Open and Fill have no Catch, so connection and query errors reach the caller. Tables()
     ''' returns Nothing for a missing name rather than throwing.
     ''' </summary>
     Public Sub usp_tblRegions_SelectAllforActiveStation(ByRef tblRegion As DataTable)
@@ -171,8 +171,11 @@ Partial Public Class clsDataBase
         sqlDA = New SqlDataAdapter
 
         sqlDA.SelectCommand = sqlCmd
-        sqlDA.Fill(myds, "tblRegion")
-        sqlConn.Close()
+        Try
+            sqlDA.Fill(myds, "tblRegion")
+        Finally
+            sqlConn.Close()
+        End Try
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -198,8 +201,11 @@ Partial Public Class clsDataBase
         sqlDA = New SqlDataAdapter
 
         sqlDA.SelectCommand = sqlCmd
-        sqlDA.Fill(myds, "tblRegion")
-        sqlConn.Close()
+        Try
+            sqlDA.Fill(myds, "tblRegion")
+        Finally
+            sqlConn.Close()
+        End Try
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -226,8 +232,11 @@ Partial Public Class clsDataBase
         sqlDA = New SqlDataAdapter
 
         sqlDA.SelectCommand = sqlCmd
-        sqlDA.Fill(myds, "tblRegion")
-        sqlConn.Close()
+        Try
+            sqlDA.Fill(myds, "tblRegion")
+        Finally
+            sqlConn.Close()
+        End Try
         Try
             tblRegion = myds.Tables("tblRegion")
         Catch ex As Exception
@@ -312,8 +321,11 @@ Partial Public Class clsDataBase
         ' parameters from the same command object when it executes.
         sqlCmd.Parameters.AddWithValue("@ProvinceCode", Code)
 
-        sqlDA.Fill(myds, "tblRegion")
-        sqlConn.Close()
+        Try
+            sqlDA.Fill(myds, "tblRegion")
+        Finally
+            sqlConn.Close()
+        End Try
         Try
             RegionCode = CLng(myds.Tables(0).Rows(0).Item("RegionID"))
         Catch ex As Exception
