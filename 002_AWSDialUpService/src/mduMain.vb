@@ -102,16 +102,16 @@ Public Module mduMain
         End Try
         Try
             ' Opened in append mode, so every call on the same day adds a line to the same file.
-            Dim objStreamWriter As New StreamWriter(GetRegKey(regAdd, "LoggingPath") & FolderName & "\" & ("AWS_DialUp_Service" & Format(Now, "yyyy_MM_dd")) & ".txt", True)
-            objStreamWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
-            objStreamWriter.Close()
+            Using objStreamWriter As New StreamWriter(GetRegKey(regAdd, "LoggingPath") & FolderName & "\" & ("AWS_DialUp_Service" & Format(Now, "yyyy_MM_dd")) & ".txt", True)
+                objStreamWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & log)
+            End Using
         Catch ex As Exception
             ' If the main log cannot be written, the reason goes to a separate error file in the
             ' same folder; if that also fails, the entry is lost.
             Try
-                Dim ObjectStreamWriter As New StreamWriter(GetRegKey(regAdd, "LoggingPath") & FolderName & "\" & ("AWS_DialUp_Service__Error_" & Format(Now, "yyyy_MM_dd")) & ".txt", True)
-                ObjectStreamWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & "SYSAVEL-AWSLogs:" & ex.Message)
-                ObjectStreamWriter.Close()
+                Using ObjectStreamWriter As New StreamWriter(GetRegKey(regAdd, "LoggingPath") & FolderName & "\" & ("AWS_DialUp_Service__Error_" & Format(Now, "yyyy_MM_dd")) & ".txt", True)
+                    ObjectStreamWriter.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") & ":" & "SYSAVEL-AWSLogs:" & ex.Message)
+                End Using
             Catch ex1 As Exception
 
             End Try
