@@ -90,7 +90,13 @@ Partial Public Class clsDataBase
 
         ' Runs outside the Try, so connection or execution errors reach the caller; only errors
         ' while reading turn into False.
-        Dim DataReader As SqlDataReader = cnCommand.ExecuteReader
+        Dim DataReader As SqlDataReader
+        Try
+            DataReader = cnCommand.ExecuteReader
+        Catch
+            cnSQLSERVER.Close()
+            Throw
+        End Try
         Try
             If DataReader.HasRows Then
                 DataReader.Read()
