@@ -224,20 +224,18 @@ Public Class AWS_DialUp_Service
 
     Public Sub GenerateBachFileDial(ByVal ISPEntry As String, ByVal ftpUser As String, ByVal ftpPassword As String)
         Try
-            Dim objWriter As System.IO.StreamWriter
+            Using objWriter As New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\DUN-Dial.bat", False)
 
-            objWriter = New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\DUN-Dial.bat", False)
+                ' This single ">" truncates logs.txt on every dial. Every other line appends with
+                ' ">>".
+                objWriter.WriteLine("@Echo =========Connect=============== > " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("date /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("time /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                ' Each rasdial argument is wrapped in quotes so values containing spaces stay intact.
+                objWriter.WriteLine("rasdial """ & ISPEntry & """ """ & ftpUser & """ """ & ftpPassword & """ >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("@Echo >> " & My.Application.Info.DirectoryPath & "\logs.txt")
 
-            ' This single ">" truncates logs.txt on every dial. Every other line appends with
-            ' ">>".
-            objWriter.WriteLine("@Echo =========Connect=============== > " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("date /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("time /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            ' Each rasdial argument is wrapped in quotes so values containing spaces stay intact.
-            objWriter.WriteLine("rasdial """ & ISPEntry & """ """ & ftpUser & """ """ & ftpPassword & """ >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("@Echo >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-
-            objWriter.Close()
+            End Using
         Catch ex As Exception
             WriteLog("GenerateBachFileDial err 1" & ex.Message)
         End Try
@@ -245,17 +243,15 @@ Public Class AWS_DialUp_Service
 
     Public Sub GenerateBachFileDisconnect(ByVal ISPEntry As String)
         Try
-            Dim objWriter As System.IO.StreamWriter
+            Using objWriter As New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\DUN-Disc.bat", False)
 
-            objWriter = New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\DUN-Disc.bat", False)
+                objWriter.WriteLine("@Echo =========Disconnect============ >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("date /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("time /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("rasdial """ & ISPEntry & """ /DISCONNECT >> " & My.Application.Info.DirectoryPath & "\logs.txt")
+                objWriter.WriteLine("@Echo >> " & My.Application.Info.DirectoryPath & "\logs.txt")
 
-            objWriter.WriteLine("@Echo =========Disconnect============ >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("date /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("time /t >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("rasdial """ & ISPEntry & """ /DISCONNECT >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-            objWriter.WriteLine("@Echo >> " & My.Application.Info.DirectoryPath & "\logs.txt")
-
-            objWriter.Close()
+            End Using
         Catch ex As Exception
             WriteLog("GenerateBachFileDisconnect err 1" & ex.Message)
         End Try
