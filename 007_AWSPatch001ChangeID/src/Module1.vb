@@ -21,14 +21,14 @@ Module Module1
     Dim busy_logfile As Boolean = False
     ''' <summary>
     ''' Returns "" when the value is absent or anything throws, including a missing key, where
-    ''' OpenSubKey gives Nothing. The key is opened for writing, which needs write access to HKLM.
+    ''' OpenSubKey gives Nothing.
     ''' </summary>
     Public Function GetRegKey(ByVal KeyAddress As String, ByVal DataName As String) As Object
         Dim regObject As Microsoft.Win32.RegistryKey
         Dim keydata As Object
         Try
             Dim msReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine
-            regObject = msReg.OpenSubKey(KeyAddress, True)
+            regObject = msReg.OpenSubKey(KeyAddress, False)
             keydata = regObject.GetValue(DataName)
             If keydata Is Nothing Then
                 keydata = ""
