@@ -10,6 +10,7 @@ Imports SharpCompress.Readers
 Imports System.Data.SqlClient
 Imports System.ServiceProcess
 Imports System.Threading
+Imports System.Text.RegularExpressions
 Imports System.ServiceModel
 
 Public Class Updater
@@ -547,13 +548,14 @@ Public Class Updater
             Try
 
                 If Test.Contains("GO") Then
-                    readtext = readtext.Replace("go", "GO")
+                    readtext = Regex.Replace(readtext, "^[ \t]*go[ \t]*(?=\r?$)", "GO", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
 
-                    Dim bResult() As String = Split(readtext, "GO")
-                    For I As Integer = 0 To bResult.Count - 2
+                    Dim bResult() As String = Regex.Split(readtext, "^GO(?=\r?$)", RegexOptions.Multiline)
+                    For I As Integer = 0 To bResult.Count - 1
 
                         Try
                             blnReExecute = False
+                            If bResult(I).Trim() = "" Then Continue For
                             cmd.CommandType = CommandType.Text
                             cmd.CommandText = bResult(I)
                             WriteSPLogs("Executing scipt  " & FN)
@@ -565,9 +567,9 @@ Public Class Updater
                             Msgstr = ex.Message
                             If Msgstr.Contains("There is already an object named ") Then
                                 If Not ((UCase(bResult(I).ToString()).Contains("ALTER TABLE") Or UCase(bResult(I).ToString()).Contains("CREATE TABLE") Or bResult(I).ToString().Contains("usp_GetCreatedFilesInCurrentMonth") Or bResult(I).ToString().Contains("usp_tblReport_SelectRow_For_"))) Then
-                                    bResult(I) = bResult(I).ToString().Replace("create", "ALTER")
-                                    bResult(I) = bResult(I).ToString().Replace("Create", "ALTER")
-                                    bResult(I) = bResult(I).ToString().Replace("CREATE", "ALTER")
+                                    bResult(I) = Regex.Replace(bResult(I).ToString(), "\bcreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                    bResult(I) = Regex.Replace(bResult(I).ToString(), "\bCreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                    bResult(I) = Regex.Replace(bResult(I).ToString(), "\bCREATE(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
                                     blnReExecute = True
                                 End If
                             ElseIf Msgstr.Contains("Column names in each table must be unique") Or Msgstr.Contains("Column already has a DEFAULT bound") Then
@@ -608,9 +610,9 @@ Public Class Updater
                         Msgstr = ex.Message
                         If Msgstr.Contains("There is already an object named ") Then
                             If Not (readtext.ToString().Contains("ALTER TABLE") Or readtext.ToString().Contains("CREATE TABLE") Or readtext.ToString().Contains("usp_GetCreatedFilesInCurrentMonth") Or readtext.ToString().Contains("usp_tblReport_SelectRow_For_")) Then
-                                readtext = readtext.ToString().Replace("create", "ALTER")
-                                readtext = readtext.ToString().Replace("Create", "ALTER")
-                                readtext = readtext.ToString().Replace("CREATE", "ALTER")
+                                readtext = Regex.Replace(readtext.ToString(), "\bcreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                readtext = Regex.Replace(readtext.ToString(), "\bCreate(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
+                                readtext = Regex.Replace(readtext.ToString(), "\bCREATE(?=\s+(?i:proc|procedure|function|view|trigger)\b)", "ALTER")
                                 blnReExecute = True
                             End If
                         ElseIf Msgstr.Contains("Column names in each table must be unique") Or Msgstr.Contains("Column already has a DEFAULT bound") Then
@@ -637,6 +639,8 @@ Public Class Updater
                 End If
             Catch ex As Exception
 
+            Finally
+                con.Close()
             End Try
 
 
@@ -649,11 +653,11 @@ Public Class Updater
     Public Sub WriteLogs(ByVal text As String)
         Try
             Control.CheckForIllegalCrossThreadCalls = False
-            Dim sw As New StreamWriter(My.Application.Info.DirectoryPath & "\log\Logs_" & Format(Date.Now, "MMdd") & ".txt", True)
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & text & vbCrLf)
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
-            sw.Close()
+            Using sw As New StreamWriter(My.Application.Info.DirectoryPath & "\log\Logs_" & Format(Date.Now, "MMdd") & ".txt", True)
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & text & vbCrLf)
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
+            End Using
         Catch ex As Exception
 
         End Try
@@ -662,11 +666,11 @@ Public Class Updater
     Public Sub WriteSPLogs(ByVal text As String)
         Try
             Control.CheckForIllegalCrossThreadCalls = False
-            Dim sw As New StreamWriter(My.Application.Info.DirectoryPath & "\log\SPLogs_" & Format(Date.Now, "MMdd") & ".txt", True)
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & text & vbCrLf)
-            sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
-            sw.Close()
+            Using sw As New StreamWriter(My.Application.Info.DirectoryPath & "\log\SPLogs_" & Format(Date.Now, "MMdd") & ".txt", True)
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & text & vbCrLf)
+                sw.WriteLine(Format(Now(), "yyyy/MM/dd HH:mm:ss") & "============================================================================")
+            End Using
         Catch ex As Exception
 
         End Try

@@ -51,4 +51,16 @@ Public Class ScriptRunnerTests
             Assert.Equal(0, db.Execute("SELECT COUNT(*) AS N FROM tblUpdTest3").Rows(0)("N"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Script_SplitsOnlyAtGoLines_AndRunsTheLastBatch()
+        Using db = SqlStandIn.Start()
+            TestRegistry.SetConfig("ICSDBConnectionString", db.ConnectionString)
+            Dim log As String = RunScript("sp04.sql",
+                "CREATE TABLE tblUpdTest4 (ID int, Category nvarchar(20))" & vbLf & "GO" & vbLf &
+                "INSERT INTO tblUpdTest4 (ID, Category) VALUES (1, 'cargo')")
+            Assert.DoesNotContain("Error for", log)
+            Assert.Equal("cargo", db.Execute("SELECT Category FROM tblUpdTest4").Rows(0)("Category"))
+        End Using
+    End Sub
 End Class
