@@ -737,6 +737,7 @@ GET_OUT:
                     _Nddff._ff.Value = "00"
                 End If
             End If
+            If _time Mod 6 = 0 And _6RRRtR.ToString = "6////" And _iRixhVV._iR.Value = "1" Then _iRixhVV._iR.Value = 4
             s = s & " " & _iRixhVV.ToString & " " & _Nddff.ToString
             ' ff equal to 99 means the speed is carried in 00fff. An empty fff is filled with
             ' "099".
@@ -1194,7 +1195,7 @@ GET_OUT:
                 If i >= list.Count Then Exit Sub
                 'fix
                 If _time = 3 AndAlso list.Item(i)(0) = "2" Then
-                    _2snTnTnTn.AutoFill(list.Item(i).Substring(1, 1), Val(list.Item(i).Substring(2, 3)) / 10)
+                    _2snTnTnTn.AutoFill(list.Item(i).Substring(1, 1), IIf(list.Item(i).Substring(2, 3).Replace("/", "") = "", "", Val(list.Item(i).Substring(2, 3)) / 10))
                     i += 1
                     If i >= list.Count Then Exit Sub
                 End If
@@ -1221,7 +1222,7 @@ GET_OUT:
                     End If
                 End If
                 If _time = 15 AndAlso list.Item(i)(0) = "1" Then
-                    _1snTxTxTx.AutoFill(list.Item(i).Substring(1, 1), Val(list.Item(i).Substring(2, 3)) / 10)
+                    _1snTxTxTx.AutoFill(list.Item(i).Substring(1, 1), IIf(list.Item(i).Substring(2, 3).Replace("/", "") = "", "", Val(list.Item(i).Substring(2, 3)) / 10))
                     i += 1
                     If i >= list.Count Then Exit Sub
                 End If
@@ -1330,7 +1331,7 @@ GET_OUT:
                     If i >= list.Count Then Exit Sub
                 End If
                 If list.Item(i).Substring(0, 2) = "29" Then
-                    SetParameter(SynopParameters.RelativeHumidity, list.Item(i).Substring(2, 3))
+                    SetParameter(SynopParameters.RelativeHumidity, list.Item(i).Substring(2, 3).Replace("/", ""))
                     i += 1
                     If i >= list.Count Then Exit Sub
                 End If
@@ -1339,14 +1340,14 @@ GET_OUT:
                     If list.Item(i)(0) = "3" Then
                         ' A trailing 0 is appended to the direction digits, so "27" becomes 270
                         ' degrees.
-                        SetParameter(SynopParameters.WindDirectionMax24h, list.Item(i).Substring(1, 2) & "0")
-                        SetParameter(SynopParameters.WindSpeedMax24h, list.Item(i).Substring(3, 2))
+                        SetParameter(SynopParameters.WindDirectionMax24h, IIf(list.Item(i).Substring(1, 2).Replace("/", "") = "", "", list.Item(i).Substring(1, 2) & "0"))
+                        SetParameter(SynopParameters.WindSpeedMax24h, list.Item(i).Substring(3, 2).Replace("/", ""))
                         i += 1
                         If i >= list.Count Then Exit Sub
                     End If
                     If list.Item(i)(0) = "4" Then
-                        SetParameter(SynopParameters.WindDirectionGust24h, list.Item(i).Substring(1, 2) & "0")
-                        SetParameter(SynopParameters.WindSpeedGust24h, list.Item(i).Substring(3, 2))
+                        SetParameter(SynopParameters.WindDirectionGust24h, IIf(list.Item(i).Substring(1, 2).Replace("/", "") = "", "", list.Item(i).Substring(1, 2) & "0"))
+                        SetParameter(SynopParameters.WindSpeedGust24h, list.Item(i).Substring(3, 2).Replace("/", ""))
                         i += 1
                         If i >= list.Count Then Exit Sub
                     End If

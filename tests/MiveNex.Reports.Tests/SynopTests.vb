@@ -56,6 +56,27 @@ Public Class SynopTests
         End Using
     End Sub
     <Fact>
+    Public Sub MainHourWithoutPrecipitationSaysGroup6LeftOutInItsHeading()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
+            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
+            Try
+                CType(Station.Part(f, "comboTime"), ComboBox).SelectedItem = "12"
+                Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtPressure3h", "884.1", "txtTemp12h", "10.0", "txtPrecipitation_6", "")
+                Station.Click(f, "btnSynop")
+                Dim text As String = CType(Station.Part(f, "txtSynop"), TextBox).Text
+                Dim groups() As String = text.Split({vbCrLf}, StringSplitOptions.None)(3).Split(" "c)
+                Assert.Equal("40754", groups(0))
+                Assert.DoesNotContain(groups.TakeWhile(Function(g) g <> "333"), Function(g) g.StartsWith("6"))
+                Assert.StartsWith("4", groups(1))
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub UpdateSensorsFillsTheLatestReadings()
         S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 2)")
         S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, ChannelName, SensorAliasName, SensorValue, LastValueUpdatedDateTime) VALUES (1, 1, 'CH1', 'Air Temperature', 21.43, GETDATE()), (2, 1, 'CH2', 'Air Pressure', 884.127, GETDATE())")
