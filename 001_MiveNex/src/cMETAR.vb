@@ -700,7 +700,7 @@ Public Class cMETAR
             ' one.
             Case CloudTypes.TCU
                 If _additionalCloudGroup_CB_or_TCU_type_1 <> CloudTypes.TCU AndAlso _additionalCloudGroup_CB_or_TCU_type_2 <> CloudTypes.TCU Then
-                    If _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.NOT_SET Then
+                    If _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.NOT_SET AndAlso _additionalCloudGroup_CB_or_TCU_amount_1 = CloudAmounts.NOT_SET Then
                         _additionalCloudGroup_CB_or_TCU_amount_1 = lamount
                         _additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.TCU
                         _additionalCloudGroup_CB_or_TCU_height_1 = lheight
@@ -897,10 +897,9 @@ Public Class cMETAR
                 End If
             End If
         End If
-        ' _clouds returns " //////" when empty, so removing the slashes leaves nothing.
-        ' IsSkyObscured therefore becomes True whenever visibility is known or any cloud group
-        ' survives selection. It stays unchanged only when both are missing.
-        If Not (lhvisibility < 0 AndAlso _clouds().Trim.Replace("/", "").Length <= 0) Then
+        ' IsSkyObscured becomes True when a vertical visibility was given, in metres or as "/"
+        ' (-1); a blank one (-2) leaves it unchanged.
+        If _verticalVisibility >= 0 OrElse _verticalVisibility = -1 Then
             _isSkyObscured = True
         End If
 
@@ -1127,7 +1126,8 @@ Public Class cMETAR
         ' A CB and a TCU at the same height print as one CB group carrying the summed amount: CB 3
         ' oktas plus TCU 2 oktas at 600 m prints BKN020CB. The test reads the stored fields, not
         ' the list.
-        If _additionalCloudGroup_CB_or_TCU_height_1 = _additionalCloudGroup_CB_or_TCU_height_2 AndAlso
+        If _additionalCloudGroup_CB_or_TCU_amount_1 <> CloudAmounts.NOT_SET AndAlso _additionalCloudGroup_CB_or_TCU_amount_2 <> CloudAmounts.NOT_SET AndAlso
+            _additionalCloudGroup_CB_or_TCU_height_1 = _additionalCloudGroup_CB_or_TCU_height_2 AndAlso
             ((_additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.CB AndAlso _additionalCloudGroup_CB_or_TCU_type_2 = CloudTypes.TCU) OrElse
             (_additionalCloudGroup_CB_or_TCU_type_1 = CloudTypes.TCU AndAlso _additionalCloudGroup_CB_or_TCU_type_2 = CloudTypes.CB)) Then
             Dim tCu As Integer() = cloudList.First(Function(c As Integer()) c(1) = 1)
