@@ -312,7 +312,7 @@ Public Class clsSEC2
         ' appended, and vice versa.
         Try
             If m_AirTemp_Monthly_Standard_Daviation = "" Then
-                SnTTTStStSt += "////"
+                SnTTTStStSt += "///"
             Else
                 If CDbl(m_AirTemp_Monthly_Standard_Daviation) >= 0 Then
                     SnTTTStStSt += Format(CInt(CDbl(m_AirTemp_Monthly_Standard_Daviation) * 10), "000")
@@ -321,7 +321,7 @@ Public Class clsSEC2
                 End If
             End If
         Catch ex As Exception
-            SnTTTStStSt += "////"
+            SnTTTStStSt += "///"
         End Try
     End Function
 

@@ -17,9 +17,11 @@ Public Class ClimatTests
                                     "txtAvgTemp", "12.4", "txtEnheraf", "3.1", "txtAvgMaxTemp", "18.2", "txtAvgMinTemp", "6.5", "txtAvgVaper", "9.2",
                                     "txtSumRain", "35", "txtRain1", "6", "txtSumSunShine", "210", "txtPercentSunShine", "70",
                                     "txtNoDaysPressure", "0", "txtNoDaysTemp", "0", "txtNoDaysTempMax", "0", "txtNoDaysTempMin", "0",
-                                    "txtNoDaysVaper", "0", "txtNoDaysRain", "0", "txtNoDaysSunShine", "0")
+                                    "txtNoDaysVaper", "0", "txtNoDaysRain", "0", "txtNoDaysSunShine", "0", "txt2TempAvg", "11.8", "txt2Enheraf", "")
                     Station.Click(f, "Button1")
                     Dim text As String = CType(Station.Part(f, "txtClimat"), TextBox).Text
+                    ' A normal mean temperature without its deviation keeps group 3 of section 222 five figures long.
+                    Assert.Matches(" 222[^=]* 30118///[ =\r]", text)
                     Dim lines() As String = text.Split({vbCrLf}, StringSplitOptions.None)
                     Assert.True(lines.Length = 4, String.Join("|", catcher.Texts) & text)
                     Assert.Equal("ZCZC", lines(0))
