@@ -159,9 +159,9 @@ Public Class clsSEC4
             If Max_Daily_Precipitation_in_Month = "0" Then
                 Result = " 40000"
             Else
-                ' Text that compares below "1" gets the fixed code 9999. Other amounts go in
+                ' A nonzero amount under a tenth gets the trace code 9999. Other amounts go in
                 ' tenths over four digits, so 12.3 gives " 40123".
-                If Max_Daily_Precipitation_in_Month < "1" Then
+                If CDbl(Max_Daily_Precipitation_in_Month) <> 0 AndAlso CInt(CDbl(Max_Daily_Precipitation_in_Month) * 10) <= 0 Then
                     Result = " 49999"
                 Else
                     Result = " 4" & Format(CInt(CDbl(Max_Daily_Precipitation_in_Month) * 10), "0000")
