@@ -380,7 +380,7 @@ Public Class CLS_BUOY
         Else
             ' A missing tendency code is derived from the two station pressures: higher now gives
             ' "2", lower gives "7", equal gives "4".
-            If Me.Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" Then
+            If Me.Section_1.a_PressureTendencyOverThePastThreeHours.Replace("/", "").Trim = "" AndAlso Not Me.PressureAtStationLevel_ThreeHoursAgo = "" Then
 
                 Me.Section_1.a_PressureTendencyOverThePastThreeHours = "4"
                 If PressureDifference(Val(Me.Section_1.P0P0P0P0_StationLevelPressure), Val(Me.PressureAtStationLevel_ThreeHoursAgo)) > 0 Then Me.Section_1.a_PressureTendencyOverThePastThreeHours = "2"

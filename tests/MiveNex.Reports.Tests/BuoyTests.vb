@@ -55,6 +55,15 @@ Public Class BuoyTests
     End Sub
 
     <Fact>
+    Public Sub TendencyAmountWithoutThePressureThreeHoursAgoLeavesItsCharacteristicMissing()
+        Dim buoy As New CLS_BUOY
+        buoy.SetParameter(CLS_BUOY.Parameters.S1_StationLevelPressure, "1001.0")
+        buoy.SetParameter(CLS_BUOY.Parameters.PressureAtStationLevel_ThreeHoursAgo, "")
+        buoy.SetParameter(CLS_BUOY.Parameters.S1_AmountOfPressureTendencyAtStationLevelDuringTheThreeHoursPrecedingTheTimeOfObservation, "2.3", 0, 10)
+        Assert.Contains(" 5/023", buoy.GenerateReport())
+    End Sub
+
+    <Fact>
     Public Sub GpsPositionFromTheSensorsKeepsQffAndTheReportPosition()
         For Each kv As String() In {({"ID", "OIBB"}), ({"BoyeA1bw", "23"}), ({"BoyeNum", "5"}), ({"Mogheyat", "1"}), ({"Lat", "27.30.00"}), ({"Long", "52.36.00"}), ({"WSUnit", "1"})}
             SetConfig(kv(0), kv(1))
