@@ -103,14 +103,15 @@ Public Class clsMinMax
 	''' caller.
 	''' </summary>
 	Public Function Generate_MinMax() As String
-		If Now.Hour = 11 Or Now.Hour = 12 Or Now.Hour = 13 Or Now.Hour = 14 Or Now.Hour = 15 Or Now.Hour = 16 Or Now.Hour = 17 Or Now.Hour = 18 Or Now.Hour = 19 Or Now.Hour = 20 Or Now.Hour = 21 Or Now.Hour = 22 Or Now.Hour = 23 Then
+		Dim h As Integer = CInt(m_Hour)
+		If h = 11 Or h = 12 Or h = 13 Or h = 14 Or h = 15 Or h = 16 Or h = 17 Or h = 18 Or h = 19 Or h = 20 Or h = 21 Or h = 22 Or h = 23 Then
 			' The group body is built first because the next line reads it back from
 			' Generate_MinMax while wrapping it with the header and trailer.
 			Generate_MinMax = TMx12() & " " & TMn12()
 			' The time field is day, hour and "00". For example, DAY "5" and Hour "6" give
 			' "050600". The COR suffix is only added while chkCOR is checked.
 			Generate_MinMax = "ZCZC" & vbCrLf & "MMIR43 " & GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode") & " " & Format(CInt(m_DAY), "00") & Format(CInt(m_Hour), "00") & "00" & IIf(frmMinmaxptr.chkCOR.Checked, Choose(frmMinmaxptr.comboCOR.SelectedIndex, " CCA", " CCB", " CCC"), "") & vbCrLf & stWmocode & " " & Generate_MinMax & "=" & vbCrLf & "NNNN"
-		ElseIf Now.Hour = 0 Or Now.Hour = 1 Or Now.Hour = 2 Or Now.Hour = 3 Or Now.Hour = 4 Or Now.Hour = 5 Or Now.Hour = 6 Or Now.Hour = 7 Or Now.Hour = 8 Or Now.Hour = 9 Or Now.Hour = 10 Then
+		ElseIf h = 0 Or h = 1 Or h = 2 Or h = 3 Or h = 4 Or h = 5 Or h = 6 Or h = 7 Or h = 8 Or h = 9 Or h = 10 Then
 			' Max_WD24 and Max_WS24 are joined with no space, so direction and speed form one
 			' group, e.g. "527" & "07" gives "52707".
 			Generate_MinMax = TMx12() & " " & TMn12() & " " & HumMax24() & " " & HumMin24() & " " & Max_WD24() & Max_WS24()
