@@ -45,10 +45,11 @@ Partial Module MDL_Assign
 
 
         ' The BUFR date is also taken from the local clock when this runs, not from any form
-        ' field.
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Year_307080_301090_301011_004001, Now.Year, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Month_307080_301090_301011_004002, Now.Month, 1, True)
-        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Day_307080_301090_301011_004003, Now.Day, 1, True)
+        ' field. The 00 term made during hour 23 is dated tomorrow, as its text and report ID are.
+        Dim _date As Date = If(Now.Hour = 23 AndAlso frmSynopptr.comboTime.SelectedItem = "00", Now.AddDays(1), Now)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Year_307080_301090_301011_004001, _date.Year, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Month_307080_301090_301011_004002, _date.Month, 1, True)
+        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Day_307080_301090_301011_004003, _date.Day, 1, True)
         yweghale_tarikh = vbNullString
         Dim yweghale_saat As String = "  3 07 080 / 3 01 090 / 3 01 012  "                                               '3 
         ' This line is also outside a Try. If no hour is selected, or the selection does not
