@@ -281,13 +281,13 @@ Module MDL_Main
                 End If
             Next
 
-            Dim search_text As String = text.Replace("[", "[[]")
+            Dim search_text As String = text
 
-            ' The typed text is used as a Like pattern, so "*", "?" and "#" in it act as
-            ' wildcards; "[" is matched literally. Empty text matches every literal.
+            ' The typed text is matched as plain text, wildcard characters included. Empty text
+            ' matches every literal.
             match_count = _
                      literals.Where( _
-                             Function(s As String) s.ToLower Like "*" & search_text.ToLower & "*" _
+                             Function(s As String) s.ToLower.Contains(search_text.ToLower) _
                         ).Count
 
 
@@ -297,7 +297,7 @@ Module MDL_Main
             ' leave the text as typed.
             If match_count = 1 AndAlso auto_complete AndAlso text.Length > 0 Then
                 text = literals.First( _
-                                         Function(s As String) s.ToLower Like "*" & search_text.ToLower & "*" _
+                                         Function(s As String) s.ToLower.Contains(search_text.ToLower) _
                                                              )
                 Return True
             Else
