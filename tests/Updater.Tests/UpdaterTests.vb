@@ -20,6 +20,10 @@ Public Class UpdaterTests
         ' Luncher.exe.config sets UpdateServer; Mono reads no applicationSettings in a test's AppDomain
         Dim settings As Type = GetType(Luncher.Updater).Assembly.GetType("Luncher.My.MySettings")
         CType(settings.GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)("UpdateServer") = "http://127.0.0.1:" & Port & "/"
+        ' Mono's web client resumes a SOAP call on the thread's WinForms context, which the test's thread,
+        ' blocked in that call, never pumps: the call then hangs until its timeout
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
