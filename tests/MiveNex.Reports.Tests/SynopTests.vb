@@ -58,9 +58,7 @@ Public Class SynopTests
     <Fact>
     Public Sub MainHourWithoutPrecipitationSaysGroup6LeftOutInItsHeading()
         Using catcher As New MsgBoxCatcher, main As New frmMain
-            Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
-            Dim f As Form = CType(Station.ProgramType("mdlConfig").GetField("frmSynopptr").GetValue(Nothing), Form)
-            Try
+            Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
                 CType(Station.Part(f, "comboTime"), ComboBox).SelectedItem = "12"
                 Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
                                 "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtPressure3h", "884.1", "txtTemp12h", "10.0", "txtPrecipitation_6", "")
@@ -70,10 +68,7 @@ Public Class SynopTests
                 Assert.Equal("40754", groups(0))
                 Assert.DoesNotContain(groups.TakeWhile(Function(g) g <> "333"), Function(g) g.StartsWith("6"))
                 Assert.StartsWith("4", groups(1))
-            Finally
-                f.Close()
-                f.Dispose()
-            End Try
+            End Sub)
         End Using
     End Sub
     <Fact>
