@@ -23,7 +23,7 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     if [ -n "$finished" ] && [ $((SECONDS - finished)) -gt 60 ]; then pkill -9 -f "xunit.console.exe $dll"; fi
   done
   wait $job; r=$?
-  grep -v "\[STARTING\]\|\[FINISHED\]" "$log"
+  grep -av "\[STARTING\]\|\[FINISHED\]" "$log"
   ran=$(grep -c "\[FINISHED\]" "$log"); bad=$(grep -c "\[FAIL\]" "$log")
   passed=$((passed + ran - bad)); failed=$((failed + bad))
   if [ $bad -gt 0 ] || ! grep -q "^  Finished: *$name\$" "$log" || { [ -z "$finished" ] && [ $r -ne 0 ]; }; then rc=1; fi

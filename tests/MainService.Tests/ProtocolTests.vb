@@ -140,7 +140,7 @@ Public Class ProtocolTests
             st.StartBus()
             st.StartLogger("32", "TEMP=15.25;HUM=42.5")
             st.StartService()
-            Assert.True(Station.WaitFor(Function() st.ServiceLog.Contains("TempDateLog:"), 90), st.ServiceLog() & st.LoggerOutput.ToString)
+            Assert.True(Station.WaitFor(Function() st.ServiceLog.Contains("Read Time 1:"), 90), st.ServiceLog() & st.LoggerOutput.ToString)
             st.Logger.Kill()
             Assert.True(Station.WaitFor(Function() st.Count("SELECT COUNT(*) FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID = 2 AND Value = 42.5") > 0, 120), st.ServiceLog())
         End Using
