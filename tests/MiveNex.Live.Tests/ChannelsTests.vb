@@ -57,7 +57,7 @@ Public Class ChannelsTests
             f.Dispose()
             ' Closing restarts the main window's refresh timers; there is no main window here.
             Dim main As Form = Station.DefaultForm("frmMain")
-            CType(Station.Part(main, "tmrUpdateValue"), Timers.Timer).Enabled = False
+            Station.StopTimers(main)
             main.Dispose()
         End Try
     End Sub
@@ -96,6 +96,9 @@ Public Class ChannelsTests
         Finally
             msg.Dispose()
             f.Dispose()
+            Dim main As Form = Station.DefaultForm("frmMain")
+            Station.StopTimers(main)
+            main.Dispose()
         End Try
     End Sub
 End Class

@@ -69,8 +69,7 @@ Public Class DashboardTests
     End Sub
 
     Private Shared Sub StopTimers(ByVal f As frmMain)
-        CType(Station.Part(f, "tmrBlink"), Timers.Timer).Enabled = False
-        CType(Station.Part(f, "tmrUpdateValue"), Timers.Timer).Enabled = False
+        Station.StopTimers(f)
         CType(Station.Part(f, "tmrGridUpdate"), Timer).Enabled = False
     End Sub
 End Class

@@ -48,7 +48,7 @@ Public Class LastReportTests
         Using f As New frmMain
             f.Show()
             CType(Station.GetField("mdlConfig", "_tmrAlarmSynMet"), Timers.Timer).Enabled = False
-            f.tmrUpdateValue.Enabled = False
+            Station.StopTimers(f)
             Dim lbl As Label = Station.Part(f, "lbllastreport")
             Dim shown As Rectangle = f.RectangleToClient(lbl.RectangleToScreen(lbl.ClientRectangle))
             Assert.Contains("SYNOP", lbl.Text)

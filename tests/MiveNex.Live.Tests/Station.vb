@@ -89,6 +89,16 @@ Public Class Station
         Return target.GetType.GetField(name, flags).GetValue(target)
     End Function
 
+    ''' <summary>
+    ''' Disposes a window's System.Timers: a tick still running can then not start its timer again, so
+    ''' no gauge refresh of this window writes logs while later tests run.
+    ''' </summary>
+    Public Shared Sub StopTimers(ByVal window As Form)
+        For Each f In window.GetType.GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(x) x.FieldType Is GetType(Timers.Timer))
+            CType(f.GetValue(window), Timers.Timer).Dispose()
+        Next
+    End Sub
+
     ''' <summary>A form's default instance (My.Forms), the one the program's own code opens and fills.</summary>
     Public Shared Function DefaultForm(ByVal name As String) As Form
         Dim flags = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
