@@ -11,9 +11,7 @@ Partial Public Class clsDataBase
     Private m_Connection As clsConnection
 
     ''' <summary>
-    ''' If clsConnection throws, the message box is the only report. m_Connection then stays Nothing
-    ''' and m_CON has no connection string, so later calls that read m_Connection.ConnectionString
-    ''' throw.
+    ''' If clsConnection throws, the exception is passed on to the caller and no object is created.
     ''' </summary>
     Public Sub New(ByVal ConnectionString As String)
         Try
@@ -21,7 +19,7 @@ Partial Public Class clsDataBase
             m_Connection = New clsConnection(ConnectionString)
             m_CON.ConnectionString = ConnectionString
         Catch ex As Exception
-            MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
