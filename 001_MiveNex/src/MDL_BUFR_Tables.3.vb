@@ -1,2 +1,0 @@
-Partial Module MDL_BUFR_Tables
-End Module
