@@ -574,17 +574,17 @@ Partial Public Class clsLoggerInterface
         '                                           hH
         '//*******************************************************************
         Dim yy, mo, dd, hh, mi As Long
-        ' The positions assume "yyyy/MM/dd" and "HH:mm". dd takes the year digits, yy the day, mi
-        ' the hour and hh the minute, so the output order is day, month, year, hour, minute.
-        hh = Val(Mid$(TimeString, 4, 2)) + 28
-        mi = Val(Mid$(TimeString, 1, 2)) + 28
-        dd = Val(Mid$(DateString, 3, 2)) + 28
+        ' The positions assume "yyyy/MM/dd" and "HH:mm". The output order is day, month, year,
+        ' hour, minute.
+        mi = Val(Mid$(TimeString, 4, 2)) + 28
+        hh = Val(Mid$(TimeString, 1, 2)) + 28
+        yy = Val(Mid$(DateString, 3, 2)) + 28
         mo = Val(Mid$(DateString, 6, 2)) + 28
-        yy = Val(Mid$(DateString, 9, 2)) + 28
+        dd = Val(Mid$(DateString, 9, 2)) + 28
         Dim m_string As String
         ' Each field is offset by 28 into a single character, so 07 becomes Chr(35) and 45 becomes
         ' Chr(73).
-        m_string = Chr(yy) & Chr(mo) & Chr(dd) & Chr(mi) & Chr(hh)
+        m_string = Chr(dd) & Chr(mo) & Chr(yy) & Chr(hh) & Chr(mi)
         ConvDateTimeToThiesCoding = m_string
     End Function 'ConvDateTime
 
