@@ -424,14 +424,14 @@ Partial Public Class clsLoggerInterface
             Convert_Hex_log_to_Dec = ""
         End Try
     End Function
-    Function Convert_Dec_2_25_DEC(ByVal strHex As String) As String
+    Function Convert_Dec_2_25_DEC(ByVal strDec As String) As String
         'this function convert string of DEC to 25Dec's
         Dim mystrarr() As String
         Dim i As Long
         Dim res As String = ""
         Dim value As String = ""
         Try
-            mystrarr = Split(strHex, ";")
+            mystrarr = Split(strDec, ";")
             For i = 0 To mystrarr.Count - 2
                 value = mystrarr(i)
                 ' Non-numeric entries become 99999 so every column is still filled.
