@@ -261,11 +261,11 @@ Partial Public Class clsLoggerInterface
                 End While
                 Bus_Busy = True
                 dataloggers.Clear()
-                Dim strMessage As New List(Of SEN)
+                Dim buoySensors As New List(Of SEN)
 
                 ' The folder name is built as BUOY-DATAFOLDER & yyyy & "\" & MonthNameByNo(month)
                 ' & "\". The configured value is joined directly, so it must end with a backslash.
-                lngtemp = ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER") & Now.ToString("yyyy") & "\" & MonthNameByNo(Val(Now.ToString("MM"))) & "\"), strMessage)
+                lngtemp = ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER") & Now.ToString("yyyy") & "\" & MonthNameByNo(Val(Now.ToString("MM"))) & "\"), buoySensors)
                 WriteLogs("lngRes:" & lngtemp & " BUOY-DATAFOLDER:" & CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER") & Now.ToString("yyyy") & "\" & MonthNameByNo(Val(Now.ToString("MM"))) & "\", "Info")
                 ' A result of 0 still builds the logger but adds no channels and leaves it out of
                 ' dataloggers. Only a negative result reports Error_ID 2.
@@ -300,14 +300,14 @@ Partial Public Class clsLoggerInterface
                             Try
                                 ' Only the names are copied from the detector's list. New SEN
                                 ' objects are added, so the logger holds no reference to
-                                ' strMessage items.
-                                For I = 0 To strMessage.Count - 1
+                                ' buoySensors items.
+                                For I = 0 To buoySensors.Count - 1
                                     mysensor = New SEN
-                                    mysensor.Sensor_Name = strMessage.Item(I).Sensor_Name
+                                    mysensor.Sensor_Name = buoySensors.Item(I).Sensor_Name
                                     WriteLogs("[" & I.ToString & "]:" & mysensor.Sensor_Name, "Info")
                                     mylogger.Sensors.Add(mysensor)
                                 Next
-                                mylogger.Logger_ChannelNo = strMessage.Count
+                                mylogger.Logger_ChannelNo = buoySensors.Count
 
                             Catch ex As Exception
                                 mylogger.Logger_ChannelNo = 0
@@ -349,11 +349,11 @@ Partial Public Class clsLoggerInterface
                 End While
                 Bus_Busy = True
                 dataloggers.Clear()
-                Dim strMessage As New List(Of SEN)
+                Dim buoySensors As New List(Of SEN)
 
                 ' Unlike protocol 71, the configured folder is passed as it stands, with no year
                 ' or month subfolder.
-                lngtemp = AANDERAA_ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER")), strMessage)
+                lngtemp = AANDERAA_ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER")), buoySensors)
                 WriteLogs("lngRes:" & lngtemp & " BUOY-DATAFOLDER:" & CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER"), "Info")
                 If lngtemp >= 0 Then
 
@@ -384,13 +384,13 @@ Partial Public Class clsLoggerInterface
                         If lngtemp > 0 Then
                             WriteLogs("===========Scan=============", "Info")
                             Try
-                                For I = 0 To strMessage.Count - 1
+                                For I = 0 To buoySensors.Count - 1
                                     mysensor = New SEN
-                                    mysensor.Sensor_Name = strMessage.Item(I).Sensor_Name
+                                    mysensor.Sensor_Name = buoySensors.Item(I).Sensor_Name
                                     WriteLogs("[" & I.ToString & "]:" & mysensor.Sensor_Name, "Info")
                                     mylogger.Sensors.Add(mysensor)
                                 Next
-                                mylogger.Logger_ChannelNo = strMessage.Count
+                                mylogger.Logger_ChannelNo = buoySensors.Count
 
                             Catch ex As Exception
                                 mylogger.Logger_ChannelNo = 0
@@ -432,9 +432,9 @@ Partial Public Class clsLoggerInterface
                 End While
                 Bus_Busy = True
                 dataloggers.Clear()
-                Dim strMessage As New List(Of SEN)
+                Dim buoySensors As New List(Of SEN)
 
-                lngtemp = OCEANOR_ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER")), strMessage)
+                lngtemp = OCEANOR_ParamDetector(CStr(CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER")), buoySensors)
                 WriteLogs("lngRes:" & lngtemp & " BUOY-DATAFOLDER:" & CA.GetConfigItem("Software\Lordabex\AWS\Config", "BUOY-DATAFOLDER"), "Info")
                 ' This branch requires a positive result, so a detector result of 0 reports
                 ' Error_ID 2 here.
@@ -467,13 +467,13 @@ Partial Public Class clsLoggerInterface
                         If lngtemp > 0 Then
                             WriteLogs("===========Scan=============", "Info")
                             Try
-                                For I = 0 To strMessage.Count - 1
+                                For I = 0 To buoySensors.Count - 1
                                     mysensor = New SEN
-                                    mysensor.Sensor_Name = strMessage.Item(I).Sensor_Name
+                                    mysensor.Sensor_Name = buoySensors.Item(I).Sensor_Name
                                     WriteLogs("[" & I.ToString & "]:" & mysensor.Sensor_Name, "Info")
                                     mylogger.Sensors.Add(mysensor)
                                 Next
-                                mylogger.Logger_ChannelNo = strMessage.Count
+                                mylogger.Logger_ChannelNo = buoySensors.Count
 
                             Catch ex As Exception
                                 mylogger.Logger_ChannelNo = 0
