@@ -1347,17 +1347,17 @@ Partial Public Class clsLoggerInterface
                 Try
 
                     If IsConnected Then
-                        Dim strlogtime As UInt32
+                        Dim logTimeSeconds As UInt32
                         Dim array_temp1 As New List(Of Byte)
                         ' DateDiff from the start date to 1970 is negative for any later date, so
                         ' Abs turns it into seconds since 1970-01-01. The value must fit a UInt32;
                         ' the conversion throws otherwise, and the outer Catch returns an empty
                         ' row.
-                        strlogtime = Math.Abs(DateDiff(DateInterval.Second, InpStartDate, New Date(1970, 1, 1)))
+                        logTimeSeconds = Math.Abs(DateDiff(DateInterval.Second, InpStartDate, New Date(1970, 1, 1)))
                         ' BitConverter returns machine byte order. Reverse puts the most
                         ' significant byte first for the request. The reply timestamp at 1238 is
                         ' read without this reversal.
-                        array_temp1.AddRange(BitConverter.GetBytes(strlogtime).Reverse)
+                        array_temp1.AddRange(BitConverter.GetBytes(logTimeSeconds).Reverse)
                         array_temp1.Add(17)
 
                         Waiting_timeout = False
@@ -1380,9 +1380,9 @@ Partial Public Class clsLoggerInterface
                                 For i = 0 To 3
                                     temp_array.Add(DSnap.DB1.Item(i))
                                 Next
-                                strlogtime = BitConverter.ToUInt32(temp_array.ToArray, 0)
+                                logTimeSeconds = BitConverter.ToUInt32(temp_array.ToArray, 0)
                                 Dim Temp_date_time As DateTime = New Date(1970, 1, 1, 0, 0, 0)
-                                Temp_date_time = Temp_date_time.AddSeconds(strlogtime)
+                                Temp_date_time = Temp_date_time.AddSeconds(logTimeSeconds)
 
                                 strout1 = Temp_date_time.ToString("yyyy/MM/dd               HH:mm:ss") & Space(17)
                                 Dim chn_count As Byte
