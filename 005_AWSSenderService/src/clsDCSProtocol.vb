@@ -186,7 +186,7 @@ er1:
     Public Function SendReport(ByVal StationName As String, ByVal WMOCode As String, ByVal DT As DateTime, ByVal ReportType As REP_TYPE, ByVal tblReports As DataTable) As Long
         Dim i As Integer
         Dim Report_Str As String = ""
-        Dim FileLen As Long = 0
+        Dim stateResult As Long = 0
         ' The state is set to METAR_RES whatever ReportType is.
         Response_State = RES_STATE.METAR_RES
         Try
@@ -213,11 +213,11 @@ er1:
                             ' Data_To_File returns 0 on success. Only rows whose file was written
                             ' are uploaded. Rows whose write or upload fails are left out of the
                             ' message, and the loop goes on.
-                            FileLen = Data_To_File(.Item("ReportID").ToString, .Item("ReportContent"), CA.GetConfigItem(RegPath, "LocalLogs"))
-                            If FileLen = 0 Then
+                            stateResult = Data_To_File(.Item("ReportID").ToString, .Item("ReportContent"), CA.GetConfigItem(RegPath, "LocalLogs"))
+                            If stateResult = 0 Then
                                 Dim strFileName As String = CA.GetConfigItem(RegPath, "LocalLogs") & .Item("ReportID").ToString & ".BUFR"
                                 Dim strFileRemoteName As String = .Item("ReportID").ToString & ".BUFR"
-                                WriteLogs("BUFR File Generation result:" & FileLen & " File Name:" & strFileName)
+                                WriteLogs("BUFR File Generation result:" & stateResult & " File Name:" & strFileName)
                                 'Save into ftp server
                                 Try
                                     ' The FTP URL is plain concatenation of ServerIP, ftpAliasName
