@@ -385,7 +385,7 @@ Public Class AWSSenderService
     Sub DCS_New_Products(ByVal Products As List(Of String)) Handles DCS.DCS_New_Products
         Dim LogFileName As String = ""
         Dim res As Long = 0
-        Dim upload_folder As String
+        Dim download_folder As String
         Dim FileName As String = ""
         Dim ss() As String
         Dim res_str As String = ""
@@ -403,7 +403,7 @@ Public Class AWSSenderService
 
         Next
         Try
-            upload_folder = CA.GetConfigItem(RegPath, "NEWPRODUCTSPATH")
+            download_folder = CA.GetConfigItem(RegPath, "NEWPRODUCTSPATH")
             Try
                 For i As Integer = 0 To Products.Count - 1
                     Try
@@ -413,12 +413,12 @@ Public Class AWSSenderService
                             Throw New IO.IOException("Invalid product file name: " & Products(i))
                         End If
                         ftp_path = "ftp://" & CA.GetConfigItem(RegPath, "ServerIP") & "/" & Products(i)
-                        My.Computer.Network.DownloadFile(ftp_path, upload_folder & FileName, CA.GetConfigItem(RegPath, "ftpUser"), CA.GetConfigItem(RegPath, "ftpPassword"), False, 100000, True)
-                        WriteLogs(ftp_path & " has been dwonload into " & upload_folder & FileName & " User:" & CA.GetConfigItem(RegPath, "ftpAliasName") & LogFileName)
+                        My.Computer.Network.DownloadFile(ftp_path, download_folder & FileName, CA.GetConfigItem(RegPath, "ftpUser"), CA.GetConfigItem(RegPath, "ftpPassword"), False, 100000, True)
+                        WriteLogs(ftp_path & " has been dwonload into " & download_folder & FileName & " User:" & CA.GetConfigItem(RegPath, "ftpAliasName") & LogFileName)
                         res_str &= "PRODUCT=" & Products(i) & ":OK" & vbCrLf
                     Catch ex As Exception
                         res_str &= "PRODUCT=" & Products(i) & ":ERROR" & vbCrLf
-                        WriteLogs("Error in Downloading " + Products(i) + " into " + upload_folder & FileName & ":" & ex.Message)
+                        WriteLogs("Error in Downloading " + Products(i) + " into " + download_folder & FileName & ":" & ex.Message)
                     End Try
                 Next
             Catch ex As Exception
@@ -516,7 +516,7 @@ Public Class AWSSenderService
             End Try
 
             If tblReport.Rows.Count <= 0 Then Return 2
-            Dim FreeFile As New IO.StreamWriter(file_name, False)
+            Dim logWriter As New IO.StreamWriter(file_name, False)
             Try
                 ' Build Line Parameter
                 Try
@@ -526,14 +526,14 @@ Public Class AWSSenderService
                     ret = 5
                 End Try
                 If tblSensors.Rows.Count <= 0 Then
-                    FreeFile.Close()
+                    logWriter.Close()
                     Return 3
                 End If
                 For i As Integer = 0 To tblSensors.Rows.Count - 1
                     line_params &= tblSensors.Rows(i)("SensorAliasName").ToString & Space(25 - tblSensors.Rows(i)("SensorAliasName").ToString.Length)
                 Next
-                FreeFile.WriteLine(line_header)
-                FreeFile.WriteLine(line_params)
+                logWriter.WriteLine(line_header)
+                logWriter.WriteLine(line_params)
                 'Insert Samplings
 
                 For i As Integer = 0 To tblReport.Rows.Count - 1
@@ -547,7 +547,7 @@ Public Class AWSSenderService
                             ret = 0
                         End Try
                     Next
-                    FreeFile.WriteLine(line_str)
+                    logWriter.WriteLine(line_str)
                 Next
             Catch ex As Exception
                 Message = ex.Message
@@ -581,14 +581,14 @@ Public Class AWSSenderService
                 For row_cntr = 0 To 20 * (tblDaily.Columns.Count + 1) - 1
                     dt_line &= "="
                 Next
-                FreeFile.WriteLine(dt_line)
-                FreeFile.WriteLine("                    Daily Usefull Parameters From:" & Daily_dt_Start & "   To:" & dt_End)
-                FreeFile.WriteLine(dt_line)
+                logWriter.WriteLine(dt_line)
+                logWriter.WriteLine("                    Daily Usefull Parameters From:" & Daily_dt_Start & "   To:" & dt_End)
+                logWriter.WriteLine(dt_line)
                 Data_Header = "Date" & Space(16) & "Time" & Space(16)
                 For u_cntr = 1 To tblDaily.Columns.Count - 1
                     Data_Header &= tblDaily.Columns(u_cntr).ColumnName & Space(20 - tblDaily.Columns(u_cntr).ColumnName.Length)
                 Next
-                FreeFile.WriteLine(Data_Header)
+                logWriter.WriteLine(Data_Header)
                 WriteLogs("tblDaily.Rows.Count:" & tblDaily.Rows.Count)
 
                 For row_cntr = 0 To tblDaily.Rows.Count - 1
@@ -596,14 +596,14 @@ Public Class AWSSenderService
                     For u_cntr = 1 To tblDaily.Columns.Count - 1
                         Data_Header &= tblDaily.Rows(CInt(row_cntr))(u_cntr).ToString & Space(20 - tblDaily.Rows(CInt(row_cntr))(u_cntr).ToString.Length)
                     Next
-                    FreeFile.WriteLine(Data_Header)
+                    logWriter.WriteLine(Data_Header)
 
                 Next
             Catch ex As Exception
                 Message = ex.Message
                 ret = 7
             End Try
-            FreeFile.Close()
+            logWriter.Close()
         Catch ex As Exception
             Message = ex.Message
             ret = 10
@@ -660,7 +660,7 @@ Public Class AWSSenderService
         End Try
     End Sub
     Public Sub WriteLogs(ByVal log As String)
-        Dim FileName As String = ""
+        Dim DayPath As String = ""
         Dim f As IO.StreamWriter
         If CA.GetConfigItem(RegPath, "SenderLoggingEnabled") = True Then
             Do
@@ -670,19 +670,19 @@ Public Class AWSSenderService
                 System.Windows.Forms.Application.DoEvents()
             Loop
             Try
-                FileName = Format(Now, "yyyyMMdd")
+                DayPath = Format(Now, "yyyyMMdd")
 
-                If IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & FileName) = False Then
-                    IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & FileName)
+                If IO.Directory.Exists(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath) = False Then
+                    IO.Directory.CreateDirectory(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath)
                 End If
 
-                f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & FileName & "\AWS_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                 Using f
                     f.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") + ":" + log)
                 End Using
             Catch ex As Exception
                 Try
-                    f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & FileName & "\AWS_Sender_Service_Log_Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
+                    f = New IO.StreamWriter(CA.GetConfigItem(RegPath, "LoggingPath") & DayPath & "\AWS_Sender_Service_Log_Error_" & Format(Now, "yyyy_MM_dd") & ".txt", True)
                     f.WriteLine(Format(Now, "yyyy/MM/dd HH:mm:ss") + ":AWS_Sender_Service:" + ex.Message)
                     f.Close()
                 Catch ex1 As Exception
