@@ -251,7 +251,7 @@ Partial Public Class clsDataBase
         ' The report methods take their connection string from m_Connection instead of the
         ' registry. It must be set first, because this line runs outside the Try and a Nothing
         ' reference raises to the caller.
-        cnDatabase.ConnectionString = CStr(Me.m_Connection.ConnectionString)
+        cnDatabase.ConnectionString = Me.m_Connection.ConnectionString
         cmdDatabase.Connection = cnDatabase
         cmdDatabase.CommandType = CommandType.StoredProcedure
         daFrom.SelectCommand = cmdDatabase
@@ -293,7 +293,7 @@ Partial Public Class clsDataBase
         Dim cnDatabase As New SqlClient.SqlConnection
         Dim ds As New DataSet
 
-        cnDatabase.ConnectionString = CStr(Me.m_Connection.ConnectionString)
+        cnDatabase.ConnectionString = Me.m_Connection.ConnectionString
         cmdDatabase.Connection = cnDatabase
         cmdDatabase.CommandType = CommandType.StoredProcedure
         daFrom.SelectCommand = cmdDatabase
@@ -329,7 +329,7 @@ Partial Public Class clsDataBase
         Dim cnDatabase As New SqlClient.SqlConnection
         Dim ds As New DataSet
 
-        cnDatabase.ConnectionString = CStr(Me.m_Connection.ConnectionString)
+        cnDatabase.ConnectionString = Me.m_Connection.ConnectionString
         ' A timeout of zero lets the query wait without limit, so a slow procedure blocks this
         ' thread instead of failing after the default 30 seconds.
         cmdDatabase.CommandTimeout = 0
@@ -381,7 +381,7 @@ Partial Public Class clsDataBase
         Dim cnDatabase As New SqlClient.SqlConnection
         Dim ds As New DataSet
 
-        cnDatabase.ConnectionString = CStr(Me.m_Connection.ConnectionString)
+        cnDatabase.ConnectionString = Me.m_Connection.ConnectionString
         cmdDatabase.Connection = cnDatabase
         cmdDatabase.CommandType = CommandType.StoredProcedure
         daFrom.SelectCommand = cmdDatabase

@@ -16,7 +16,7 @@ Partial Public Class clsDataBase
         Try
 
 
-            SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+            SQLConnection.ConnectionString = m_Connection.ConnectionString
 
             SQLCmd.Connection = SQLConnection
             SQLConnection.Open()
@@ -50,7 +50,7 @@ Partial Public Class clsDataBase
     Public Function IsExistStationWMOCODE(ByVal WMOCODE As String, ByVal StationName As String) As Boolean
         Dim SQLCmd As New System.Data.SqlClient.SqlCommand
         Dim SQLConnection As New SqlConnection
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         SQLCmd.Connection = SQLConnection
         SQLConnection.Open()
@@ -81,7 +81,7 @@ Partial Public Class clsDataBase
 
         Dim SQLCmd As New System.Data.SqlClient.SqlCommand
         Dim SQLConnection As New SqlConnection
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         SQLCmd.Connection = SQLConnection
         SQLConnection.Open()
@@ -115,7 +115,7 @@ Partial Public Class clsDataBase
 
         Dim SQLCmd As New System.Data.SqlClient.SqlCommand
         Dim SQLConnection As New SqlConnection
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
         SQLCmd.Connection = SQLConnection
 
         SQLCmd.CommandType = System.Data.CommandType.StoredProcedure
@@ -221,7 +221,7 @@ Partial Public Class clsDataBase
     Sub DeleteFromtblUser(ByVal Username As String, ByVal GroupID As Long)
 
         Dim conn As New SqlConnection
-        conn.ConnectionString = CType(m_Connection.ConnectionString, String)
+        conn.ConnectionString = m_Connection.ConnectionString
         Dim cmd As New System.Data.SqlClient.SqlCommand
         conn.Open()
         cmd.Connection = conn
@@ -241,7 +241,7 @@ Partial Public Class clsDataBase
     Sub DeleteFromtblSchedule()
 
         Dim conn As New SqlConnection
-        conn.ConnectionString = CType(m_Connection.ConnectionString, String)
+        conn.ConnectionString = m_Connection.ConnectionString
         Dim cmd As New System.Data.SqlClient.SqlCommand
         conn.Open()
         cmd.Connection = conn
@@ -263,7 +263,7 @@ Partial Public Class clsDataBase
 
         Dim SQLCmd As New System.Data.SqlClient.SqlCommand
         Dim SQLConnection As New SqlConnection
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
         SQLConnection.Open()
         SQLCmd.Connection = SQLConnection
         Try
@@ -345,7 +345,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -382,7 +382,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -418,7 +418,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -455,7 +455,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -491,7 +491,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
 
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -525,7 +525,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
         ' The connection is opened outside the Try, so an open failure reaches the caller. Only
         ' execution errors are logged and swallowed.
         SQLConnection.Open()
@@ -557,7 +557,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
         SQLConnection.Open()
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
@@ -585,7 +585,7 @@ Partial Public Class clsDataBase
         Dim SQLConnection As New SqlConnection
         Dim da As New SqlDataAdapter
         Dim ds As New DataSet
-        SQLConnection.ConnectionString = CType(m_Connection.ConnectionString, String)
+        SQLConnection.ConnectionString = m_Connection.ConnectionString
         SQLConnection.Open()
         cmd.Connection = SQLConnection
         cmd.CommandType = CommandType.StoredProcedure
