@@ -405,7 +405,7 @@ Partial Public Class clsLoggerInterface
                             ' reading its Length at 388 throws, so the Catch at 392 skips the row.
                             ReDim strLog(dataloggers(0).Logger_ChannelNo)
                             j = 0
-                            WriteLogs("$01E:" & CStr(res_buffer))
+                            WriteLogs("$01E:" & res_buffer)
                             strSpil = Split(res_buffer, ",")
                             strLogHeader = strSpil(7) & "/" & strSpil(6) & "/" & strSpil(5) & Space(15) & strSpil(2) & ":" & strSpil(3) & ":" & strSpil(4) & Space(17)
                             For k = 0 To CInt(dataloggers(0).Logger_ChannelNo) - 1
@@ -1567,7 +1567,7 @@ Partial Public Class clsLoggerInterface
                     ' so the record stamped at the start time is read again. The loop then stops
                     ' once the next slot is within one interval of now.
                     If Get_a_Log_by_Set_Pointer(temp_date.AddMinutes(-AverageValue).AddSeconds(-17)) = 0 Then
-                        While (Not (CDate(temp_date) >= Now.AddMinutes(-AverageValue)))
+                        While (Not (temp_date >= Now.AddMinutes(-AverageValue)))
                             WriteLogs("TempDateLog:" & temp_date.ToString("yyyy/MM/dd HH:mm:ss"))
                             Dim s As String
                             If Get_Next_Log() = 0 Then

@@ -236,7 +236,7 @@ Partial Public Class clsLoggerInterface
                 End If
                 ' The low nibble of the third byte sets the frame length: 0 to 8 give 8 + FC
                 ' bytes, and 9 to 14 give 8 + 2^(FC - 5) bytes, so FC = 12 gives 8 + 128 = 136.
-                Dim FC As Byte = Convert.ToByte(s_bytes(2)) Mod 16
+                Dim FC As Byte = s_bytes(2) Mod 16
                 Select Case FC
                     Case 0 To 8
                         If s_bytes.Count = 8 + FC Then
@@ -289,8 +289,8 @@ Partial Public Class clsLoggerInterface
                         ' For FC 15 the payload length is big-endian in bytes 7 and 8, and the
                         ' frame is 10 bytes longer than that. Bytes 1 and 2 give 258, so 268 bytes
                         ' in all.
-                        l1.Add(Convert.ToByte(s_bytes(8)))
-                        l1.Add(Convert.ToByte(s_bytes(7)))
+                        l1.Add(s_bytes(8))
+                        l1.Add(s_bytes(7))
                         Dim len = BitConverter.ToInt16(l1.ToArray, 0)
                         If s_bytes.Count = 10 + len Then
                             Buff_Ready = True
