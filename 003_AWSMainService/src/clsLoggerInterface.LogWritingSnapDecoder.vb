@@ -196,7 +196,6 @@ Partial Public Class clsLoggerInterface
 
     Public Function CheckSumGen(ByVal strIn As String) As String
 
-        Dim strout As String
         Dim lngTotal As Long = 0
         Dim i As Long
 
@@ -207,9 +206,7 @@ Partial Public Class clsLoggerInterface
             lngTotal = lngTotal Xor Asc(Mid(strIn, i, 1))
         Next i
 
-        strout = Format(lngTotal, "00#")
-
-        Return strout
+        Return Format(lngTotal, "00#")
 
     End Function
 
@@ -231,7 +228,6 @@ Partial Public Class clsLoggerInterface
 
     Public Function Get_Numeric_Part(ByVal strIn As String) As String
 
-        Dim strout As String
         Dim i As Long
         Dim numBreak As Long
 
@@ -245,9 +241,7 @@ Partial Public Class clsLoggerInterface
             End If
         Next i
 
-        strout = Mid(strIn, 1, numBreak)
-
-        Get_Numeric_Part = strout
+        Get_Numeric_Part = Mid(strIn, 1, numBreak)
 
     End Function
 

@@ -581,11 +581,9 @@ Partial Public Class clsLoggerInterface
         yy = Val(Mid$(DateString, 3, 2)) + 28
         mo = Val(Mid$(DateString, 6, 2)) + 28
         dd = Val(Mid$(DateString, 9, 2)) + 28
-        Dim m_string As String
         ' Each field is offset by 28 into a single character, so 07 becomes Chr(35) and 45 becomes
         ' Chr(73).
-        m_string = Chr(dd) & Chr(mo) & Chr(yy) & Chr(hh) & Chr(mi)
-        ConvDateTimeToThiesCoding = m_string
+        ConvDateTimeToThiesCoding = Chr(dd) & Chr(mo) & Chr(yy) & Chr(hh) & Chr(mi)
     End Function 'ConvDateTime
 
     Public Function GetLastReadOutRecordFromThies() As Date
@@ -619,9 +617,7 @@ Partial Public Class clsLoggerInterface
             WriteLogs("d = d.AddMinutes(1): " & ex.Message, "Error_Log")
         End Try
 
-        Dim x As String = Me.ConvDateTimeToThiesCoding(Format(d, "yyyy/MM/dd"), Format(d, "HH:mm"))
-
-        GetNextDateTimePointerForThies = x
+        GetNextDateTimePointerForThies = Me.ConvDateTimeToThiesCoding(Format(d, "yyyy/MM/dd"), Format(d, "HH:mm"))
     End Function
 
 End Class

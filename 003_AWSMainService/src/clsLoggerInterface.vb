@@ -223,9 +223,8 @@ GetLeederCommand:
                             Dim _date = "20" & s.Substring(6, 2) & "/" & s.Substring(3, 2) & "/" & s.Substring(0, 2)
                             Dim t = strSpil(start_loc + 3).Replace("Time:", "").Trim()
                             If t.Length < 8 Then t = "0" & t
-                            Dim _time = t
                             res_buffer = ""
-                            Return _date & " " & _time
+                            Return _date & " " & t
 
                         Catch ex As Exception
                             res_buffer = ""
