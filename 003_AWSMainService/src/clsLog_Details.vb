@@ -84,8 +84,7 @@ Public Class clsLog_Details
         For Each LogItem In Logs
             Dim iDate As Date = LogItem.LogDate
             For Each Dataa In LogItem.Data
-                Dim strLog As String = iDate.ToString("yyyy/MM/dd") & Space(15) & iDate.ToString("HH:mm:ss") & Space(17) & Dataa.ToString & Space(25 - Dataa.ToString.Length)
-                _Log_List.Add(strLog)
+                _Log_List.Add(iDate.ToString("yyyy/MM/dd") & Space(15) & iDate.ToString("HH:mm:ss") & Space(17) & Dataa.ToString & Space(25 - Dataa.ToString.Length))
                 ' Each sample is stamped RecordingRate milliseconds after the one before; a rate
                 ' of 60000 spaces them one minute apart.
                 iDate = iDate.AddMilliseconds(LogItem.RecordingRate)
