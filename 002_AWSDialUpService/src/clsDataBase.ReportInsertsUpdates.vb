@@ -49,8 +49,7 @@ Partial Public Class clsDataBase
             ' ExecuteScalar gives the first column of the first row the procedure selects. Return
             ' converts it to Long, so a DBNull or non-numeric value throws here and is absorbed by
             ' the Catch.
-            Dim l_GroupID = cmd.ExecuteScalar
-            Return l_GroupID
+            Return cmd.ExecuteScalar
         Catch ex As System.Exception
         Finally
             ' Finally closes the connection on both the success path and the failure path.

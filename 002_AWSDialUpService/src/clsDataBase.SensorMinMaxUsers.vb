@@ -24,7 +24,6 @@ Partial Public Class clsDataBase
 
             SQLCmd.CommandType = System.Data.CommandType.StoredProcedure
 
-            Dim res As Boolean = False
             ' A timeout of 0 lets the command wait without limit.
             SQLCmd.CommandTimeout = 0
             SQLCmd.CommandText = "usp_tblReport_SelectRow"
@@ -33,8 +32,7 @@ Partial Public Class clsDataBase
             da.Fill(dt, "tblrep")
             ' Only the first returned row is read. An empty result throws here and falls to the
             ' Catch, which returns True.
-            res = CType(dt.Tables("tblrep").Rows.Item(0).Item("Auto"), Boolean)
-            Return res
+            Return CType(dt.Tables("tblrep").Rows.Item(0).Item("Auto"), Boolean)
         Catch ex As Exception
             Return True
         Finally
@@ -283,8 +281,7 @@ Partial Public Class clsDataBase
             SQLCmd.Parameters.AddWithValue("@GroupID", tblUser.Rows(0).Item("FK_GroupID"))
             ' CLng turns a missing result (Nothing) into 0, but throws on a DBNull value. Errors are
             ' not caught here.
-            Dim result As Long = CLng(SQLCmd.ExecuteScalar)
-            Return result
+            Return CLng(SQLCmd.ExecuteScalar)
         Finally
             SQLConnection.Close()
         End Try
