@@ -249,7 +249,7 @@ Partial Public Class clsLoggerInterface
                     Me.tmrWaitingTimeout.Interval = 3000
                     Me.tmrWaitingTimeout.Enabled = True
                     ' The checksum covers everything from STX through ETB, and CR follows it.
-                    Me.SPort.Write(Chr(2) & "01" & Chr(27) & AllPackets & Chr(23) & CheckSumGen(Chr(2) & "01" & Chr(27) & AllPackets & Chr(23)) & vbCr)
+                    Me.SPort.Write(Chr(LAMB.STX) & "01" & Chr(LAMB.esc) & AllPackets & Chr(LAMB.ETB) & CheckSumGen(Chr(LAMB.STX) & "01" & Chr(LAMB.esc) & AllPackets & Chr(LAMB.ETB)) & vbCr)
                     While Me.Buff_Ready = False And Me.Waiting_timeout = False
                         Application.DoEvents()
                     End While

@@ -255,7 +255,7 @@ GetOptCommand:
                     tmrWaitingTimeout.Interval = 3000
                     tmrWaitingTimeout.Enabled = True
 
-                    SPort.Write(Chr(2) + "01" + Chr(&H1B) + "A" + Chr(&HD))
+                    SPort.Write(Chr(LAMB.STX) + "01" + Chr(LAMB.esc) + "A" + Chr(LAMB.CR))
 
                     Do Until Buff_Ready = True Or Waiting_timeout = True
                         Application.DoEvents()
