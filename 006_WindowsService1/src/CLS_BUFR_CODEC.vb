@@ -80,9 +80,9 @@ Partial Public Module MDL_BUFR_CODES
                 ' ArgumentOutOfRangeException.
                 Return _descriptors.FindAll(Function(d As CLS_Descriptor) d.F = F AndAlso d.Y = Y AndAlso d.X = X)(order - 1)
             End Get
-            Set(ByVal usk As CLS_Descriptor)
+            Set(ByVal value As CLS_Descriptor)
                 Dim d As CLS_Descriptor = _descriptors.FindAll(Function(d2 As CLS_Descriptor) d2.F = F AndAlso d2.Y = Y AndAlso d2.X = X)(order - 1)
-                _descriptors(_descriptors.IndexOf(d)) = usk
+                _descriptors(_descriptors.IndexOf(d)) = value
             End Set
         End Property
 
@@ -421,9 +421,9 @@ Partial Public Module MDL_BUFR_CODES
                 Get
                     Return _Children.FindAll(Function(d As CLS_Descriptor) d.F = F AndAlso d.Y = Y AndAlso d.X = X)(order - 1)
                 End Get
-                Set(ByVal usk As CLS_Descriptor)
+                Set(ByVal value As CLS_Descriptor)
                     Dim d As CLS_Descriptor = _Children.FindAll(Function(d2 As CLS_Descriptor) d2.F = F AndAlso d2.Y = Y AndAlso d2.X = X)(order - 1)
-                    _Children(_Children.IndexOf(d)) = usk
+                    _Children(_Children.IndexOf(d)) = value
                 End Set
             End Property
 
