@@ -68,7 +68,7 @@ Module MDL_Main
         End Sub
         Private Shared Sub TextBox_TextChanged(sender As Object, e As EventArgs)
             Dim text As TextBox = sender, analyse As CLS_Input, neg_allowed, pos_allowed As Boolean
-            Dim thr_s, thr_u, thd_u, depth, real, decimals, common_length, cursor_index As Integer
+            Dim char_index, first_sign_index, decimal_index, depth, real, decimals, common_length, cursor_index As Integer
             Dim value As String
 
             ' Setting text.Text below raises TextChanged again. The Focused check skips changes
@@ -98,11 +98,11 @@ Module MDL_Main
                 cursor_index = text.SelectionStart
                 ' Scanning backwards keeps the indices still to be visited valid after each
                 ' removal.
-                For thr_s = value.Length - 1 To 0 Step -1
-                    If Not "+-0.123456789".Contains(value(thr_s)) OrElse (decimals = 0 AndAlso value(thr_s) = ".") OrElse _
-                       (Not neg_allowed AndAlso value(thr_s) = "-") OrElse (Not pos_allowed AndAlso value(thr_s) = "+") Then
-                        If thr_s < cursor_index Then cursor_index -= 1
-                        value = value.Remove(thr_s, 1)
+                For char_index = value.Length - 1 To 0 Step -1
+                    If Not "+-0.123456789".Contains(value(char_index)) OrElse (decimals = 0 AndAlso value(char_index) = ".") OrElse _
+                       (Not neg_allowed AndAlso value(char_index) = "-") OrElse (Not pos_allowed AndAlso value(char_index) = "+") Then
+                        If char_index < cursor_index Then cursor_index -= 1
+                        value = value.Remove(char_index, 1)
                     End If
                 Next
 
@@ -116,10 +116,10 @@ Module MDL_Main
                     value = "+" & value
                 End If
 
-                For thr_s = value.Length - 1 To 1 Step -1
-                    If "+-".Contains(value(thr_s)) Then
-                        If thr_s < cursor_index Then cursor_index -= 1
-                        value = value.Remove(thr_s, 1)
+                For char_index = value.Length - 1 To 1 Step -1
+                    If "+-".Contains(value(char_index)) Then
+                        If char_index < cursor_index Then cursor_index -= 1
+                        value = value.Remove(char_index, 1)
                     End If
                 Next
                 If text.Text.Length >= previous_value(text).Length AndAlso value.Replace("-", "").Replace("+", "").Length > 0 AndAlso value.Replace("-", "").Replace("+", "")(0) = "." Then
@@ -127,32 +127,32 @@ Module MDL_Main
                     value = value.Insert(value.IndexOf("."), "0")
                 End If
                 If value.Contains(".") Then
-                    For thr_s = value.Length - 1 To value.IndexOf(".") + 1 Step -1
-                        If value(thr_s) = "." Then
-                            If cursor_index > thr_s Then cursor_index -= 1
-                            value = value.Remove(thr_s, 1)
+                    For char_index = value.Length - 1 To value.IndexOf(".") + 1 Step -1
+                        If value(char_index) = "." Then
+                            If cursor_index > char_index Then cursor_index -= 1
+                            value = value.Remove(char_index, 1)
                         End If
                     Next
                 End If
 
-                ' thr_u is -1 when there is no sign, so thd_u - thr_u - 1 counts the integer
+                ' first_sign_index is -1 when there is no sign, so decimal_index - first_sign_index - 1 counts the integer
                 ' digits. At least one integer digit is always allowed.
-                thr_u = value.IndexOfAny("-+")
-                thd_u = value.IndexOf(".")
+                first_sign_index = value.IndexOfAny("-+")
+                decimal_index = value.IndexOf(".")
                 depth = value.ToList.FindIndex(Function(a) Not "+-0".Contains(a))
-                If thd_u = -1 Then thd_u = value.Length
-                While thd_u - thr_u - 1 > Math.Max(1, real)
+                If decimal_index = -1 Then decimal_index = value.Length
+                While decimal_index - first_sign_index - 1 > Math.Max(1, real)
                     ' Leading zeros are dropped first, but only once the cursor is past the first
                     ' significant digit; otherwise the digit just before the point is removed.
-                    If value(thr_u + 1) = "0" AndAlso cursor_index > depth Then
-                        value = value.Remove(thr_u + 1, 1) : thd_u -= 1 : cursor_index -= 1
+                    If value(first_sign_index + 1) = "0" AndAlso cursor_index > depth Then
+                        value = value.Remove(first_sign_index + 1, 1) : decimal_index -= 1 : cursor_index -= 1
                         Continue While
                     End If
-                    value = value.Remove(thd_u - 1, 1) : thd_u -= 1
-                    If cursor_index > thd_u Then cursor_index -= 1
+                    value = value.Remove(decimal_index - 1, 1) : decimal_index -= 1
+                    If cursor_index > decimal_index Then cursor_index -= 1
                 End While
-                ' With no point, thd_u equals the length, so this loop never runs.
-                While value.Length - thd_u - 1 > decimals
+                ' With no point, decimal_index equals the length, so this loop never runs.
+                While value.Length - decimal_index - 1 > decimals
                     value = value.Remove(value.Length - 1, 1)
                     If cursor_index > value.Length Then cursor_index -= 1
                 End While
