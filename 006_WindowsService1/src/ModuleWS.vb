@@ -257,10 +257,8 @@ Public Module ModuleWS
 
     Public Function Dewponi_depression(ByVal AIRTEMPERATURE As Double, ByVal RH As Double) As Double
         Try
-            ' Tv holds the vapor pressure, not a temperature, since DEWPOINT takes a vapor
-            ' pressure as its second argument.
-            Dim Tv As Double = mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH)
-            Dewponi_depression = AIRTEMPERATURE - DEWPOINT(AIRTEMPERATURE, Tv)
+            Dim ActualVaporPressure As Double = mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH)
+            Dewponi_depression = AIRTEMPERATURE - DEWPOINT(AIRTEMPERATURE, ActualVaporPressure)
         Catch ex As Exception
             Return 0
         End Try
@@ -286,8 +284,8 @@ Public Module ModuleWS
         Dim t1 As Double = 1 - T / 373.16
         Dim p1 As Double = 10 ^ (11.344 * t1)
         Dim t2 As Double = 10 ^ (-3.49149 * r) - 1
-        Dim FroStd13 As Double = Log_Ten_Base(1013.246)
-        Dim Es_t As Double = 10 ^ (-7.90298 * r + 5.02808 * Log_Ten_Base_E - 0.0000001381600 * p1 + 0.0081327999 * t2 + FroStd13)
+        Dim LogStandardPressure As Double = Log_Ten_Base(1013.246)
+        Dim Es_t As Double = 10 ^ (-7.90298 * r + 5.02808 * Log_Ten_Base_E - 0.0000001381600 * p1 + 0.0081327999 * t2 + LogStandardPressure)
 
         Try
             Saturation_Dificit = Es_t - mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH)
@@ -623,14 +621,14 @@ Public Module ModuleWS
                 End Try
 
 
-                'ȆT Constant Converts Degrees To Radians
+                'DegToRad Constant Converts Degrees To Radians
                 Try
 
-                    Dim ȆT As Double = Math.PI / 180
+                    Dim DegToRad As Double = Math.PI / 180
                     Dim J As Double = 0.9863013698630136 * (J0 - 81) 'day number 360/365=0.9863 (deg/day)
-                    Dim SineOfSunsDeclination_DELTA As Double = 23.45 * Math.Sin(J * ȆT)
+                    Dim SineOfSunsDeclination_DELTA As Double = 23.45 * Math.Sin(J * DegToRad)
                     'Equation Of Time  ET (expressed in minutes) correction for time based on the sun’s vector position at solar noon.
-                    Dim ET As Double = ((9.87 * Math.Sin(2 * J * ȆT)) - (7.53 * Math.Cos(J * ȆT)) - (1.5 * Math.Sin(J * ȆT)))
+                    Dim ET As Double = ((9.87 * Math.Sin(2 * J * DegToRad)) - (7.53 * Math.Cos(J * DegToRad)) - (1.5 * Math.Sin(J * DegToRad)))
 
                     ' GMT 3.5 gives a standard meridian of 52.5 degrees.
                     Dim L0m As Double = 15 * GMT
@@ -641,7 +639,7 @@ Public Module ModuleWS
                     'why 15degree? because =(1hour×15degree),earth has rotates once a day through 15degree arc/day >>>> 360degree/24conventional hour=15degree/hour
 
                     'Solar Elevation(h) Angle ## Zenith Angle=((90-Elevation_h)#Sun Elevation=Angle of sun from the horizen ,page12
-                    Dim cos_H_angle As Double = Math.Abs(Math.Sin(SineOfSunsDeclination_DELTA * ȆT) * Math.Sin(stLattittude * ȆT) + Math.Cos(SineOfSunsDeclination_DELTA * ȆT) * Math.Cos(stLattittude * ȆT) * Math.Cos(H_hour_angle2 * ȆT))
+                    Dim cos_H_angle As Double = Math.Abs(Math.Sin(SineOfSunsDeclination_DELTA * DegToRad) * Math.Sin(stLattittude * DegToRad) + Math.Cos(SineOfSunsDeclination_DELTA * DegToRad) * Math.Cos(stLattittude * DegToRad) * Math.Cos(H_hour_angle2 * DegToRad))
 
                     deta = Math.Round((secondread - firstread) / cos_H_angle, 2)
 
