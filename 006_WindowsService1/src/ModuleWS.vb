@@ -127,9 +127,8 @@ Public Module ModuleWS
         Dim Lat_degrees As Integer = Math.Truncate(latitud)
         Dim Lat_Minutes As Integer = CInt(10000 * (latitud - Math.Truncate(latitud))) \ 100
         Dim Lat_Seconds As Integer = (10000 * (latitud - Math.Truncate(latitud)) Mod 100)
-        Dim TTT As Double = Gravity(Lat_degrees, Lat_Minutes, Lat_Seconds)
 
-        Return TTT
+        Return Gravity(Lat_degrees, Lat_Minutes, Lat_Seconds)
 
     End Function
     ''' <summary>
