@@ -58,12 +58,12 @@ Module mduMain
     ''' </summary>
     Public Function RadMean(ByVal ParamArray arc_360() As Single) As Single
         Try
-            Dim sum_sin As Single = arc_360.Select(Function(a) Math.Sin(a * Math.PI / 180)).Average()
-            Dim sum_cos As Single = arc_360.Select(Function(a) Math.Cos(a * Math.PI / 180)).Average()
+            Dim mean_sin As Single = arc_360.Select(Function(a) Math.Sin(a * Math.PI / 180)).Average()
+            Dim mean_cos As Single = arc_360.Select(Function(a) Math.Cos(a * Math.PI / 180)).Average()
             ' Atan2 gives -180..180, which this maps to 0..360 shifted by 180. The +180 Mod 360
             ' below undoes the shift, so an Atan2 of 0 gives 180 here and 0 as the result.
-            Dim mean_rad As Single = CSng((Math.Atan2(sum_sin, sum_cos) / Math.PI + 1) * 180)
-            Return (mean_rad + 180) Mod 360
+            Dim mean_deg As Single = CSng((Math.Atan2(mean_sin, mean_cos) / Math.PI + 1) * 180)
+            Return (mean_deg + 180) Mod 360
         Catch ex As Exception
 
         End Try
