@@ -30,8 +30,7 @@ Partial Public Class AWS_StandardReportService
                     mysyn = New cSYNOP_IR
 
 
-                    Dim MINE As Date = DateAndTime.Now
-                    Dim MINUT As String = Format(MINE, "HH:mm")
+                    Dim MINUT As String = Format(DateAndTime.Now, "HH:mm")
 
                     ' Maps the current local time to a three-hourly slot. Times after 21:32 fall
                     ' into the next day's 00 slot.
