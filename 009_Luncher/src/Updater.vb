@@ -190,9 +190,9 @@ Public Class Updater
             'read target file and execution
             Try
                 If filename.Contains("sp") Then
-                    Dim process = New Thread(Sub() Parsefile(filename))
-                    process.Start()
-                    process.Join()
+                    Dim scriptThread = New Thread(Sub() Parsefile(filename))
+                    scriptThread.Start()
+                    scriptThread.Join()
                 End If
 
                 StatusMSG = "Script reader successful."
