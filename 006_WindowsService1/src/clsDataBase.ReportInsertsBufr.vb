@@ -171,7 +171,7 @@ Partial Public Class clsDataBase
             ' CLng throws for a non-numeric WMO code. Because that happens inside the Try, it is
             ' reported as 2.
             command.Parameters.AddWithValue("@wmocode", CLng(wmocode))
-            command.Parameters.AddWithValue("@dt", CStr(dt))
+            command.Parameters.AddWithValue("@dt", dt)
             command.Parameters.AddWithValue("@ReportTypeName", ReportTypeName)
             command.Parameters.AddWithValue("@FK_StationID", FK_StationID)
             command.Parameters.AddWithValue("@ReportContent", ReportContent)
@@ -228,7 +228,7 @@ Partial Public Class clsDataBase
         Try
             command.CommandText = "usp_tblReports_Insert_Automatic"
             command.Parameters.AddWithValue("@wmocode", CLng(wmocode))
-            command.Parameters.AddWithValue("@dt", CStr(dt))
+            command.Parameters.AddWithValue("@dt", dt)
             command.Parameters.AddWithValue("@ReportTypeName", ReportTypeName)
             command.Parameters.AddWithValue("@FK_StationID", FK_StationID)
             command.Parameters.AddWithValue("@ReportContent", ReportContent)
@@ -271,7 +271,7 @@ Partial Public Class clsDataBase
         Try
             command.CommandText = "usp_tblReports_Insert_Bufr"
             command.Parameters.AddWithValue("@wmocode", CLng(wmocode))
-            command.Parameters.AddWithValue("@dt", CStr(dt))
+            command.Parameters.AddWithValue("@dt", dt)
             command.Parameters.AddWithValue("@ReportTypeName", ReportTypeName)
             command.Parameters.AddWithValue("@FK_StationID", FK_StationID)
             command.Parameters.AddWithValue("@BufrContent", ReportContent)
@@ -314,7 +314,7 @@ Partial Public Class clsDataBase
         Try
             command.CommandText = "usp_tblReports_Insert_Bufr_Automatic"
             command.Parameters.AddWithValue("@wmocode", CLng(wmocode))
-            command.Parameters.AddWithValue("@dt", CStr(dt))
+            command.Parameters.AddWithValue("@dt", dt)
             command.Parameters.AddWithValue("@ReportTypeName", ReportTypeName)
             command.Parameters.AddWithValue("@FK_StationID", FK_StationID)
             command.Parameters.AddWithValue("@BufrContent", ReportContent)
@@ -354,7 +354,7 @@ Partial Public Class clsDataBase
         Try
             command.CommandText = "usp_tblReports_Update_BUFR"
             command.Parameters.AddWithValue("@wmocode", CLng(wmocode))
-            command.Parameters.AddWithValue("@dt", CStr(dt))
+            command.Parameters.AddWithValue("@dt", dt)
             command.Parameters.AddWithValue("@ReportTypeName", ReportTypeName)
             command.Parameters.AddWithValue("@FK_StationID", FK_StationID)
             command.Parameters.AddWithValue("@BufrContent", ReportContent)
