@@ -73,7 +73,7 @@ Partial Public Class AWS_StandardReportService
                     Dim chbxSynopAutomatic As String = CStr(GetRegKey("Software\Lordabex\AWS\Config", "chbxSynopAutomatic"))
 
                     ' At 02:xx this checks hour 3, which reads character 1 of chbxSynopAutomatic.
-                    If (SynShouldBeGen(CInt(Now.AddHours(1).Hour), chbxSynopAutomatic) = True) Then
+                    If (SynShouldBeGen(Now.AddHours(1).Hour, chbxSynopAutomatic) = True) Then
                         Try
 
                             DatabaseLayer.usp_tblLogs_Insert(
@@ -132,7 +132,7 @@ Partial Public Class AWS_StandardReportService
                 Dim chbxMetarAutomatic As String = CStr(GetRegKey("Software\Lordabex\AWS\Config", "chbxMetarAutomatic"))
 
                 Try
-                    If MetShouldBeGen(CInt(Now.AddHours(1).Hour), chbxMetarAutomatic) = True Then
+                    If MetShouldBeGen(Now.AddHours(1).Hour, chbxMetarAutomatic) = True Then
 
                         WriteLogStandardReports("================================.chbxMetarAutomatic.start================================")
 
@@ -199,7 +199,7 @@ Partial Public Class AWS_StandardReportService
                 If Now.Minute = 28 Then
                     Dim chbxMetarHalfAutomatic As String = CStr(GetRegKey("Software\Lordabex\AWS\Config", "chbxMetarHalfAutomatic"))
                     Try
-                        If MetShouldBeGen(CInt(Now.AddHours(1).Hour), chbxMetarHalfAutomatic) = True Then
+                        If MetShouldBeGen(Now.AddHours(1).Hour, chbxMetarHalfAutomatic) = True Then
 
                             WriteLogStandardReports("================================.chbxMetarAutomatic.start================================")
 
