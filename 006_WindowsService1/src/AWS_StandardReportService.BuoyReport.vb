@@ -417,7 +417,7 @@ Partial Public Class AWS_StandardReportService
                 DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "wave period_L1")
                 ' This uses the same 30-minute freshness rule. One value fills both wave period
                 ' fields.
-                If tblValue.Rows(0)("LastValueUpdatedDateTime") >= CStr(DateTime.Now.AddMinutes(-30).ToString("yyyy/MM/dd H:mm:ss")) Then
+                If tblValue.Rows(0)("LastValueUpdatedDateTime") >= DateTime.Now.AddMinutes(-30).ToString("yyyy/MM/dd H:mm:ss") Then
 
 
                     _bouy.SetParameter(CLS_BUOY.Parameters.S2_PeriodOfWaves_PwaPwa, tblValue.Rows(0)("SensorValue"))
@@ -431,7 +431,7 @@ Partial Public Class AWS_StandardReportService
             End Try
             Try
                 DatabaseLayer.GettblJoinSensorType_LoggerModule_SelectAll_bywmocodeANDAliasName(tblValue, stWmocode, "wave height_L1")
-                If tblValue.Rows(0)("LastValueUpdatedDateTime") >= CStr(DateTime.Now.AddMinutes(-30).ToString("yyyy/MM/dd H:mm:ss")) Then
+                If tblValue.Rows(0)("LastValueUpdatedDateTime") >= DateTime.Now.AddMinutes(-30).ToString("yyyy/MM/dd H:mm:ss") Then
                     ' With ProtocolID "73" the value is used as read. Any other protocol scales it
                     ' by 0.01, so 150 becomes 1.5.
                     If GetRegKey("Software\Lordabex\AWS\Config", "ProtocolID") = "73" Then
