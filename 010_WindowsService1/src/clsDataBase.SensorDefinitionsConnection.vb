@@ -22,7 +22,7 @@ Partial Public Class clsDataBase
         ' Rows are sent one at a time, in table order, with no transaction. On the first failing
         ' row it returns 1, so earlier rows stay saved and later rows are never sent. An empty
         ' table returns 0 without calling the procedure.
-        For i As Integer = CInt(0) To CInt(tblSensors.Rows.Count - 1)
+        For i As Integer = 0 To tblSensors.Rows.Count - 1
             With tblSensors.Rows(i)
                 Try
                     cmd.CommandText = "usp_SensorDefenition"
@@ -68,7 +68,7 @@ Partial Public Class clsDataBase
 
         cmd.CommandType = CommandType.StoredProcedure
 
-        For i As Integer = CInt(0) To CInt(tblSensors.Rows.Count - 1)
+        For i As Integer = 0 To tblSensors.Rows.Count - 1
             With tblSensors.Rows(i)
                 Try
                     cmd.CommandText = "usp_SensorDefenition"
@@ -111,7 +111,7 @@ Partial Public Class clsDataBase
 
         cmd.CommandType = CommandType.StoredProcedure
 
-        For i As Integer = CInt(0) To CInt(tblSensors.Rows.Count - 1)
+        For i As Integer = 0 To tblSensors.Rows.Count - 1
             With tblSensors.Rows(i)
                 Try
                     cmd.CommandText = "usp_TblSavedFormula_Insert"
@@ -142,7 +142,7 @@ Partial Public Class clsDataBase
         cmd.Connection = con
 
         cmd.CommandType = CommandType.StoredProcedure
-        For i As Integer = CInt(0) To CInt(tblSensors.Rows.Count - 1)
+        For i As Integer = 0 To tblSensors.Rows.Count - 1
             With tblSensors.Rows(i)
                 Try
                     '' update sensors by joinsensorType_LoggerModuleID instead of sensoraliasname 
@@ -198,7 +198,7 @@ Partial Public Class clsDataBase
         cmd.CommandType = CommandType.StoredProcedure
 
         da.SelectCommand = cmd
-        For i As Integer = CInt(0) To CInt(tblSensors.Rows.Count - 1)
+        For i As Integer = 0 To tblSensors.Rows.Count - 1
             With tblSensors.Rows(i)
                 Try
                     cmd.Parameters.Clear()
