@@ -9,7 +9,7 @@ Public Class Form1
     Private Sub RichTextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles RichTextBox1.KeyPress
         ' Asc(1) is the code of the character "1", so only keys 1 to 4 and Backspace pass. Chr(0)
         ' cancels any other key.
-        If Asc(e.KeyChar) >= Asc(1) And Asc(e.KeyChar) <= Asc(4) Or e.KeyChar = Chr(8) Then
+        If Asc(e.KeyChar) >= Asc(1) And Asc(e.KeyChar) <= Asc(4) Or e.KeyChar = ChrW(Keys.Back) Then
         Else
             e.KeyChar = Chr(0)
         End If
