@@ -12,7 +12,7 @@ Public Class SettingsTests
         SetConfig("COMMPriority", "")
         Dim gsmRate As String = Nothing
         Try
-            Dim texts As List(Of String) = Open("tsmnuServiceSettings_Click", "frmSettingServices",
+            Open("tsmnuServiceSettings_Click", "frmSettingServices",
                 Sub(frm)
                     Raise(frm, "btnDefaults_Click")
                     Ctl(Of TextBox)(frm, "txtip").Text = "127.0.0.1"
@@ -80,7 +80,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub ProgramsToStartAreStoredAsAList()
         SetConfig("EXEName", "|/opt/a.exe")
-        Dim errors As New List(Of Exception)
         Using driver As New DialogDriver
             ' The confirmation is answered Yes, the success message closed.
             driver.Answer(DialogResult.Yes)
