@@ -41,8 +41,7 @@ Public Class GaugeDefinition
     ''' </summary>
     Public Shared Function Load(ByVal fileName As String) As GaugeDefinition
         Dim d As New GaugeDefinition
-        For Each raw As String In File.ReadAllLines(fileName)
-            Dim line As String = raw
+        For Each line As String In File.ReadAllLines(fileName)
             Dim eq As Integer = line.IndexOf("="c)
             If line.TrimStart().StartsWith(";") OrElse eq < 1 Then Continue For
             Dim key As String = line.Substring(0, eq).Trim().ToLowerInvariant()
