@@ -90,8 +90,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ReportIsStoredAndReadBack()
         InsertStation(40766, "Kermanshah")
-        Dim r As Long = ReportDb.tblReports_Insert("40766", "202401051200", "SYNOP", 1, "AAXX 05121 40766 32970", New Date(2024, 1, 5, 12, 0, 0), True, False, "System", True, "NO Error")
-        Assert.Equal(0L, r)
+        Assert.Equal(0L, ReportDb.tblReports_Insert("40766", "202401051200", "SYNOP", 1, "AAXX 05121 40766 32970", New Date(2024, 1, 5, 12, 0, 0), True, False, "System", True, "NO Error"))
         Dim t As DataTable = Nothing
         DialUpDb.usp_tblReports_Select_TOP_1(t)
         Assert.Equal("AAXX 05121 40766 32970", t.Rows(0)("ReportContents"))
