@@ -133,8 +133,7 @@ Public Class FormsTests
         Dim frm As New frmLogIn
         frm.Show()
         Pump(300)
-        Dim fi As FieldInfo = GetType(frmLogIn).GetField("_cmboUsername", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Dim users As ComboBox = CType(fi.GetValue(frm), ComboBox)
+        Dim users As ComboBox = CType(GetType(frmLogIn).GetField("_cmboUsername", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), ComboBox)
         users.SelectedIndex = users.Items.IndexOf("admin")
         CType(GetType(frmLogIn).GetField("_txtPassword", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), TextBox).Text = "a1"
         CType(GetType(frmLogIn).GetField("_btnLogin", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), Button).PerformClick()
