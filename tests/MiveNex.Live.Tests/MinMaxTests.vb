@@ -32,8 +32,7 @@ Public Class MinMaxTests
             Assert.Equal(Station.Msg("_0076"), msg.Texts.Last)
             Assert.Equal(24, S.Db.Execute("SELECT * FROM tblMonthlySensorMinMax").Rows.Count)
             Assert.Equal("-50", grid.Rows(2).Cells("minval").Value)
-            Dim w = S.Db.Execute("SELECT MonthlySensorMax FROM tblMonthlySensorMinMax WHERE SensorAliasName = 'Wind Speed' AND MonthNum = 7")
-            Assert.Equal(60.0, CDbl(w.Rows(0)(0)))
+            Assert.Equal(60.0, CDbl(S.Db.Execute("SELECT MonthlySensorMax FROM tblMonthlySensorMinMax WHERE SensorAliasName = 'Wind Speed' AND MonthNum = 7").Rows(0)(0)))
             f.Close()
         End Using
         Dim lines = IO.File.ReadAllLines(file)
