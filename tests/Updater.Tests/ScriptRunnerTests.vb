@@ -34,8 +34,7 @@ Public Class ScriptRunnerTests
                 "CREATE PROCEDURE usp_UpdTest AS SELECT ID, Name FROM tblUpdTest" & vbLf & "GO" & vbLf)
             Assert.Contains("reExecuting", log)
             Assert.DoesNotContain("Error for", log)
-            Dim t As DataTable = db.Execute("EXEC usp_UpdTest")
-            Assert.Equal("a", t.Rows(0)("Name"))
+            Assert.Equal("a", db.Execute("EXEC usp_UpdTest").Rows(0)("Name"))
             Assert.Equal("sp02.sql|", TestRegistry.GetConfig("script", "Versions"))
         End Using
     End Sub
