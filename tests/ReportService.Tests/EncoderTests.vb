@@ -75,7 +75,7 @@ Public Class EncoderTests
     End Function
 
     <Fact>
-    Public Sub Synop_MainHourWithoutPrecipitation_HeadingSaysGroup6Left()
+    Public Sub Synop_MainHourWithoutPrecipitation_HeadingSaysGroup6LeftOut()
         Dim groups() As String = NewSynop("06").GenerateReport().Split(" "c)
         Assert.Equal("40754", groups(2))
         Assert.StartsWith("4", groups(3))
