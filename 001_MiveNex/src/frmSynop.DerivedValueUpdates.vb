@@ -55,7 +55,7 @@ Partial Public Class frmSynop
             Static LatestRelativeHumidity As Double = -9999
             Static LatestStHeight As Double = -9999
             Static LatestWetTemperature As Double = -9999
-            Static LatestShelterHeight As Double = -9999
+            Static LatestLatitude As Double = -9999
             Static LatestSP As Double = -9999
             Static LatestReadPressure As Double = -9999
             Static LatestAssignetTemp As Double = -9999
@@ -89,7 +89,7 @@ Partial Public Class frmSynop
             Temp12H = IIf((txtTemp12h.Tag Is Nothing) OrElse txtTemp12h.Tag.Trim = "", IIf(txtTemp12h.Text = "", -9999, Val(txtTemp12h.Text)), Val(txtTemp12h.Tag))
             RelativeHumidity = IIf((txtRelativeHumidity.Tag Is Nothing) OrElse txtRelativeHumidity.Tag.Trim = "", IIf(txtRelativeHumidity.Text = "", -9999, Val(txtRelativeHumidity.Text)), Val(txtRelativeHumidity.Tag))
             WetTemperature = IIf((txtWetTemperature.Tag Is Nothing) OrElse txtWetTemperature.Tag.Trim = "", IIf(txtWetTemperature.Text = "", -9999, Val(txtWetTemperature.Text)), Val(txtWetTemperature.Tag))
-            Dim ShelterHeight As Double = IIf(stLattittude Is Nothing OrElse stLattittude.Trim = "", IIf(stLattittude = "", -9999, Val(stLattittude)), Val(stLattittude))
+            Dim Latitude As Double = IIf(stLattittude Is Nothing OrElse stLattittude.Trim = "", IIf(stLattittude = "", -9999, Val(stLattittude)), Val(stLattittude))
             SP = IIf((txtSP.Tag Is Nothing) OrElse txtSP.Tag.Trim = "", IIf(txtSP.Text = "", -9999, Val(txtSP.Text)), Val(txtSP.Tag))
             ReadPressure = IIf((txtReadPressure.Tag Is Nothing) OrElse txtReadPressure.Tag.Trim = "", IIf(txtReadPressure.Text = "", -9999, Val(txtReadPressure.Text)), Val(txtReadPressure.Tag))
             AssignetTemp = IIf((txtAssignetTemp.Tag Is Nothing) OrElse txtAssignetTemp.Tag.Trim = "", IIf(txtAssignetTemp.Text = "", -9999, Val(txtAssignetTemp.Text)), Val(txtAssignetTemp.Tag))
@@ -103,12 +103,12 @@ Partial Public Class frmSynop
             For loop_02 As Integer = 1 To 3
                 If Not txtAirPressure.Focused Then
                     ' Station pressure is derived only when all four inputs are present and the
-                    ' read pressure, assigned temperature or shelter height has changed. This path
+                    ' read pressure, assigned temperature or latitude has changed. This path
                     ' uses the Ht2 height.
-                    If ReadPressure <> -9999 AndAlso AssignetTemp <> -9999 AndAlso stHeight <> -9999 AndAlso ShelterHeight <> -9999 AndAlso (ReadPressure <> LatestReadPressure OrElse AssignetTemp <> LatestAssignetTemp OrElse ShelterHeight <> LatestShelterHeight) Then
+                    If ReadPressure <> -9999 AndAlso AssignetTemp <> -9999 AndAlso stHeight <> -9999 AndAlso Latitude <> -9999 AndAlso (ReadPressure <> LatestReadPressure OrElse AssignetTemp <> LatestAssignetTemp OrElse Latitude <> LatestLatitude) Then
                         'استفاده از فشار ایستگاه و دمای متوسط ۱۲ ساعت 
                         stHeight = GetRegKey("Software\Lordabex\AWS\Config", "Ht2")
-                        AirPressure = MDL_Compute.CLS_Compute.DQFE((ReadPressure), (AssignetTemp), (stHeight), (ShelterHeight))
+                        AirPressure = MDL_Compute.CLS_Compute.DQFE((ReadPressure), (AssignetTemp), (stHeight), (Latitude))
                         ' The correction is the corrected pressure minus the read pressure, e.g.
                         ' 1012.3 - 1011.9 = 0.4.
                         txtQFE_COR.Text = MyMath.round(AirPressure - ReadPressure, 1, 2)
@@ -163,8 +163,8 @@ Partial Public Class frmSynop
                 If Not txtQFF.Focused Then
                     ' QFF needs all six inputs present and at least one of them changed.
                     If mduMain.DatabaseLayer.IsExistSensor("QFF") And GetRegKey("Software\Lordabex\AWS\Config", "rbKhokar") = True Then
-                    ElseIf AirPressure <> -9999 AndAlso stHeight <> -9999 AndAlso AirTemperature <> -9999 AndAlso Temp12H <> -9999 AndAlso RelativeHumidity <> -9999 AndAlso ShelterHeight <> -9999 AndAlso (AirPressure <> LatestAirPressure OrElse AirTemperature <> LatestAirTemperature OrElse Temp12H <> LatestTemp12H OrElse RelativeHumidity <> LatestRelativeHumidity OrElse ShelterHeight <> LatestShelterHeight) Then
-                        QFF = MDL_Compute.CLS_Compute.QFF((AirPressure), stHeight, AirTemperature, Temp12H, RelativeHumidity, ShelterHeight)
+                    ElseIf AirPressure <> -9999 AndAlso stHeight <> -9999 AndAlso AirTemperature <> -9999 AndAlso Temp12H <> -9999 AndAlso RelativeHumidity <> -9999 AndAlso Latitude <> -9999 AndAlso (AirPressure <> LatestAirPressure OrElse AirTemperature <> LatestAirTemperature OrElse Temp12H <> LatestTemp12H OrElse RelativeHumidity <> LatestRelativeHumidity OrElse Latitude <> LatestLatitude) Then
+                        QFF = MDL_Compute.CLS_Compute.QFF((AirPressure), stHeight, AirTemperature, Temp12H, RelativeHumidity, Latitude)
                     End If
                 End If
                 If Not txtQNH.Focused Then
@@ -196,9 +196,9 @@ Partial Public Class frmSynop
                 End If
                 If Not txtHeightOf850.Focused Then
                     If mduMain.DatabaseLayer.IsExistSensor("Geopotential Height") And GetRegKey("Software\Lordabex\AWS\Config", "rbKhokar") = True Then
-                    ElseIf AirPressure <> -9999 AndAlso stHeight <> -9999 AndAlso AirTemperature <> -9999 AndAlso Temp12H <> -9999 AndAlso RelativeHumidity <> -9999 AndAlso ShelterHeight <> -9999 AndAlso (AirPressure <> LatestAirPressure OrElse AirTemperature <> LatestAirTemperature OrElse Temp12H <> LatestTemp12H OrElse RelativeHumidity <> LatestRelativeHumidity OrElse ShelterHeight <> LatestShelterHeight) Then
+                    ElseIf AirPressure <> -9999 AndAlso stHeight <> -9999 AndAlso AirTemperature <> -9999 AndAlso Temp12H <> -9999 AndAlso RelativeHumidity <> -9999 AndAlso Latitude <> -9999 AndAlso (AirPressure <> LatestAirPressure OrElse AirTemperature <> LatestAirTemperature OrElse Temp12H <> LatestTemp12H OrElse RelativeHumidity <> LatestRelativeHumidity OrElse Latitude <> LatestLatitude) Then
                         ' The 850 hPa height uses the same six inputs and change test as QFF.
-                        HeightOf850 = MDL_Compute.CLS_Compute.HEIGHT_OF_850(AirPressure, AirTemperature, RelativeHumidity, Temp12H, stHeight, ShelterHeight)
+                        HeightOf850 = MDL_Compute.CLS_Compute.HEIGHT_OF_850(AirPressure, AirTemperature, RelativeHumidity, Temp12H, stHeight, Latitude)
                     End If
                 End If
             Next
@@ -211,7 +211,7 @@ Partial Public Class frmSynop
             LatestRelativeHumidity = MyMath.round(RelativeHumidity, 1, 2)
             If Not LatestStHeight = -9999 Then LatestStHeight = MyMath.round(stHeight, 1, 2)
             LatestWetTemperature = MyMath.round(WetTemperature, 1, 2)
-            LatestShelterHeight = MyMath.round(ShelterHeight, 2, 2)
+            LatestLatitude = MyMath.round(Latitude, 2, 2)
             LatestSP = MyMath.round(SP, 2, 2)
             LatestReadPressure = MyMath.round(ReadPressure, 1, 2)
             LatestAssignetTemp = MyMath.round(AssignetTemp, 1, 2)
