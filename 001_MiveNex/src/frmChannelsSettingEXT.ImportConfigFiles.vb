@@ -13,7 +13,7 @@ Partial Public Class frmChannelsSettingEXT
     Private Sub btnReadFromConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadFromConfig.Click
 
         Dim res As Long = 0
-        Dim StationBWmocode As Long = 0
+        Dim UMsg As Long = 0
         Dim DefaultsensorAliasName As Long
         Dim tblSensor As New DataTable
 
@@ -29,9 +29,9 @@ Partial Public Class frmChannelsSettingEXT
 
         Else
 
-            StationBWmocode = MsgBox(GetMsgByCode_Lang("_0066", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.YesNo, My.Application.Info.AssemblyName)
+            UMsg = MsgBox(GetMsgByCode_Lang("_0066", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.YesNo, My.Application.Info.AssemblyName)
 
-            If StationBWmocode = MsgBoxResult.No Then Exit Sub
+            If UMsg = MsgBoxResult.No Then Exit Sub
 
             Try
                 'stop service
