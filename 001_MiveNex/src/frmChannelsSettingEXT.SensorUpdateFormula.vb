@@ -143,12 +143,12 @@ Partial Public Class frmChannelsSettingEXT
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIitielize.Click
-        Dim fooX As String
-        fooX = Me.txtFormula.Text
+        Dim formulaText As String
+        formulaText = Me.txtFormula.Text
         ' The formula box may hold the formula above a separator line. Only the text before the
         ' first separator is used, with its line breaks removed.
-        If fooX.Contains("_________________________________________________________________________________________") Then
-            Dim substrings() As String = Split(fooX, "_________________________________________________________________________________________")
+        If formulaText.Contains("_________________________________________________________________________________________") Then
+            Dim substrings() As String = Split(formulaText, "_________________________________________________________________________________________")
             formool = Replace(substrings(0), vbCrLf, "")
             formool = Initialized_P(formool)
             Initialized_DB(formool)
