@@ -160,11 +160,9 @@ Partial Public Class frmChannelsSettingEXT
     End Sub
     Private Sub btnEvaluate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEvaluate.Click
         Dim calc As mcCalc
-        Dim formula As String
         calc = New mcCalc()
-        formula = calc.evaluate(initilize)
         ' The result is appended after the existing text, so each press adds another "= result".
-        txtFormula.Text = txtFormula.Text & "   = " & formula
+        txtFormula.Text = txtFormula.Text & "   = " & calc.evaluate(initilize)
 
     End Sub
 
