@@ -881,7 +881,7 @@ Public Class cMETAR
                     ' This branch is reached only with a negative vertical visibility. SKC is
                     ' therefore set only when it is -2 or another negative value other than -1,
                     ' and no cloud group is stored.
-                    If _verticalVisibility <> CInt(-1) Then
+                    If _verticalVisibility <> -1 Then
                         _isSKC_skyClear = True ' agar hic hadei bashe ba _cloudAmount_1 valid
                     End If
                 Else
@@ -925,7 +925,7 @@ Public Class cMETAR
                     Else
                         minimumVisibility = 9999
                     End If
-                    result &= " " & Format(CInt(minimumVisibility), "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
+                    result &= " " & Format(minimumVisibility, "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                 Else
                     result &= " " & "////"
                 End If
@@ -941,7 +941,7 @@ Public Class cMETAR
                     Else
                         hvisibility = 9999
                     End If
-                    result &= " " & Format(CInt(hvisibility), "0000")
+                    result &= " " & Format(hvisibility, "0000")
                 Catch ex As Exception
                 End Try
                 Try
@@ -956,7 +956,7 @@ Public Class cMETAR
                         Else
                             hvisibility = 9999
                         End If
-                        result &= " " & Format(CInt(hvisibility), "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
+                        result &= " " & Format(hvisibility, "0000") & IIf(_minimumVisibilityDirection = EightDirections.NOT_SET, "", _minimumVisibilityDirection.ToString)
                     End If
                 Catch ex As Exception
                 End Try
