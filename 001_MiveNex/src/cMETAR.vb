@@ -784,11 +784,11 @@ Public Class cMETAR
         ' Speeds are held in m/s and converted by a factor picked with SpeedUnit + 1: 3.6 for KMH,
         ' 3600/1852 for KT, 1 for MPS. Example: 10 m/s gives 36 KMH or 19 KT (19.44, rounded by
         ' Convert.ToInt32).
-        Dim lwindSpeed_mps As Integer = Convert.ToInt32(_WindSpeed_mps * CDec(Choose(_speedUnit + 1, (60 * 60) / 1000, 3600 / 1852, 1)))
+        Dim lwindSpeed_inUnit As Integer = Convert.ToInt32(_WindSpeed_mps * CDec(Choose(_speedUnit + 1, (60 * 60) / 1000, 3600 / 1852, 1)))
 
         ' Calm limit in the report unit: below 2 KMH, or below 1 KT or MPS, the wind is coded
         ' 00000. An unset (negative) speed is coded /////.
-        If lwindSpeed_mps < Choose(_speedUnit + 1, 2, 1, 1) Then
+        If lwindSpeed_inUnit < Choose(_speedUnit + 1, 2, 1, 1) Then
             If _WindSpeed_mps >= 0 Then result &= " 00000" & _speedUnit.ToString Else result &= " /////" & _speedUnit.ToString
         Else
             If _isVRB_VariableWindDirection Then
@@ -806,28 +806,28 @@ Public Class cMETAR
             End If
             ' Speeds at or above the ceiling of the report unit print as P99 (KT), P49 (MPS) or
             ' P199 (KMH) instead of the number.
-            If (_speedUnit = SpeedUnits.KT AndAlso lwindSpeed_mps >= 100) Then
+            If (_speedUnit = SpeedUnits.KT AndAlso lwindSpeed_inUnit >= 100) Then
                 result &= "P99"
-            ElseIf (_speedUnit = SpeedUnits.MPS AndAlso lwindSpeed_mps >= 50) Then
+            ElseIf (_speedUnit = SpeedUnits.MPS AndAlso lwindSpeed_inUnit >= 50) Then
                 result &= "P49"
-            ElseIf (_speedUnit = SpeedUnits.KMH AndAlso lwindSpeed_mps >= 200) Then
+            ElseIf (_speedUnit = SpeedUnits.KMH AndAlso lwindSpeed_inUnit >= 200) Then
                 result &= "P199"
             Else
-                result &= Format(Math.Abs(lwindSpeed_mps), "00")
+                result &= Format(Math.Abs(lwindSpeed_inUnit), "00")
             End If
 
-            Dim lgustyWindSpeed_mps As Integer = Convert.ToInt32(_gustyWindSpeed_mps * CDec(Choose(_speedUnit + 1, (60 * 60) / 1000, 3600 / 1852, 1)))
-            If (_speedUnit = SpeedUnits.KT AndAlso lgustyWindSpeed_mps >= 100) Then
+            Dim lgustyWindSpeed_inUnit As Integer = Convert.ToInt32(_gustyWindSpeed_mps * CDec(Choose(_speedUnit + 1, (60 * 60) / 1000, 3600 / 1852, 1)))
+            If (_speedUnit = SpeedUnits.KT AndAlso lgustyWindSpeed_inUnit >= 100) Then
                 result &= "GP99"
-            ElseIf (_speedUnit = SpeedUnits.MPS AndAlso lgustyWindSpeed_mps >= 50) Then
+            ElseIf (_speedUnit = SpeedUnits.MPS AndAlso lgustyWindSpeed_inUnit >= 50) Then
                 result &= "GP49"
-            ElseIf (_speedUnit = SpeedUnits.KMH AndAlso lgustyWindSpeed_mps >= 200) Then
+            ElseIf (_speedUnit = SpeedUnits.KMH AndAlso lgustyWindSpeed_inUnit >= 200) Then
                 result &= "GP199"
             Else
                 ' Gust digits are written only when a gust was set. The unit follows both speed
                 ' and gust, e.g. 25012G22KT.
                 If _gustyWindSpeed_mps >= 0 Then
-                    result &= "G" & Format(Math.Abs(lgustyWindSpeed_mps), "00")
+                    result &= "G" & Format(Math.Abs(lgustyWindSpeed_inUnit), "00")
                 End If
             End If
             result &= _speedUnit.ToString
