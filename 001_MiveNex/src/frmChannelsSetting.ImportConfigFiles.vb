@@ -132,7 +132,7 @@ Partial Public Class frmChannelsSetting
                             Stcode = ValuAr(8)
                         Catch ex As Exception
                         End Try
-                        Dim STID As Long = DatabaseLayer.GetStationIDBYWMOCode(CStr(Stcode))
+                        Dim STID As Long = DatabaseLayer.GetStationIDBYWMOCode(Stcode)
                         ' Field 7 must exist and convert to Long. Otherwise the exception jumps to
                         ' the outer Catch, which logs it and ends the module import; the remaining
                         ' lines stay unread while the steps below still run.
@@ -196,7 +196,7 @@ Partial Public Class frmChannelsSetting
                         mduMain.WriteLog("Inserting Module " & strname & " start ")
                         ' Each line is saved with its own call, so lines read before a failure
                         ' stay in the database.
-                        DatabaseLayer.DefineLoggerModules_For_Station(tblConfigModules, CStr(Stcode), False)
+                        DatabaseLayer.DefineLoggerModules_For_Station(tblConfigModules, Stcode, False)
                     End If
                 End While
 
