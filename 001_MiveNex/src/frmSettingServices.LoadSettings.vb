@@ -285,17 +285,17 @@ Partial Public Class frmSettingServices
             ' Assigning to Long converts the string. An empty or non-numeric value throws here, so
             ' it takes the catch default rather than index 0.
             Dim OnlineSamplingInterval As Long = GetRegKey("Software\Lordabex\AWS\Config", "OnlineSamplingInterval")
-            If CLng(OnlineSamplingInterval) = CLng("2000") Then
+            If OnlineSamplingInterval = 2000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 2 Seconds"
-            ElseIf CLng(OnlineSamplingInterval) = CLng("3000") Then
+            ElseIf OnlineSamplingInterval = 3000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 3 Seconds"
-            ElseIf CLng(OnlineSamplingInterval) = CLng("5000") Then
+            ElseIf OnlineSamplingInterval = 5000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 5 Seconds"
-            ElseIf CLng(OnlineSamplingInterval) = CLng("10000") Then
+            ElseIf OnlineSamplingInterval = 10000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 10 Seconds"
-            ElseIf CLng(OnlineSamplingInterval) = CLng("30000") Then
+            ElseIf OnlineSamplingInterval = 30000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 30 Seconds"
-            ElseIf CLng(OnlineSamplingInterval) = CLng("60000") Then
+            ElseIf OnlineSamplingInterval = 60000 Then
                 Me.cmbOnlineSamplingInterval.SelectedItem = "Every 1 Minute"
             End If
             If Me.cmbOnlineSamplingInterval.SelectedItem = "" Then Me.cmbOnlineSamplingInterval.SelectedIndex = 0
@@ -305,21 +305,21 @@ Partial Public Class frmSettingServices
 
         Try
             Dim Report_Sender_MainTask_Interval As Long = GetRegKey("Software\Lordabex\AWS\Config", "Report_Sender_MainTask_Interval")
-            If CLng(Report_Sender_MainTask_Interval) = CLng("1000") Then
+            If Report_Sender_MainTask_Interval = 1000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 1 Second"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("3000") Then
+            ElseIf Report_Sender_MainTask_Interval = 3000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 3 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("5000") Then
+            ElseIf Report_Sender_MainTask_Interval = 5000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 5 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("10000") Then
+            ElseIf Report_Sender_MainTask_Interval = 10000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 10 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("15000") Then
+            ElseIf Report_Sender_MainTask_Interval = 15000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 15 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("20000") Then
+            ElseIf Report_Sender_MainTask_Interval = 20000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 15 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("30000") Then
+            ElseIf Report_Sender_MainTask_Interval = 30000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 30 Seconds"
-            ElseIf CLng(Report_Sender_MainTask_Interval) = CLng("60000") Then
+            ElseIf Report_Sender_MainTask_Interval = 60000 Then
                 Me.Report_Sender_MainTask_Interval.SelectedItem = "Every 1 Minute"
             End If
             If Me.Report_Sender_MainTask_Interval.SelectedItem = "" Then Me.Report_Sender_MainTask_Interval.SelectedIndex = 0
