@@ -58,8 +58,7 @@ Partial Public Class frmBuoy
             DatabaseLayer.tblStations_SelectRowByWMOCode(mduMain.tblSensors_Main_Refff, stWmocode)
             ' A station code with no row throws here; the Catch below shows it, and BUFR encoding
             ' still runs.
-            Dim idstation As Integer = tblSensors_Main_Refff.Rows(0)("StationID").ToString
-            Dim st As Integer = idstation
+            Dim st As Integer = tblSensors_Main_Refff.Rows(0)("StationID").ToString
             Dim BOUYs As String = txtReport.Text
             Dim bou() As String = Split(BOUYs, vbCrLf)
 
