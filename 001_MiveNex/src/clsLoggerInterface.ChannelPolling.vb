@@ -1101,7 +1101,7 @@ End_1:
                 End If
             Case 4 'SAP/Parto
                 'partonegar
-                Dim lastchanged As Long = 0
+                Dim errorLine As Long = 0
                 SamplingTimer.Enabled = False
                 Do Until Not Bus_Busy = True
                     Application.DoEvents()
@@ -1187,10 +1187,10 @@ End_1:
                             WriteLogs("Visala Online Response:" & Value_1 & " dataloggers(0).Logger_ChannelNo:" & dataloggers(0).Logger_ChannelNo)
 
                             strSpil = Split(Value_1, ";")
-                            lastchanged = 1
+                            errorLine = 1
 
                             For i0 As Integer = 0 To dataloggers(0).Logger_ChannelNo - 1
-                                lastchanged = 2
+                                errorLine = 2
                                 Try
                                     If IsNumeric(strSpil(i0)) = True Then
                                         dataloggers(0).Sensors(i0).Sensor_Value = Val(strSpil(i0))
@@ -1206,13 +1206,13 @@ End_1:
                             Next
                         End If
 
-                        ' lastchanged marks the step reached, so the catch below can log where an
+                        ' errorLine marks the step reached, so the catch below can log where an
                         ' exception occurred.
-                        lastchanged = 3 '"THIRD STEP"
+                        errorLine = 3 '"THIRD STEP"
                         ' This is not wrapped in its own Try. An exception from a handler jumps to
                         ' the outer catch and skips the read-logs and synch events.
                         RaiseEvent Polling_Terminated(dataloggers)
-                        lastchanged = 4 '"FOURTH STEP"
+                        errorLine = 4 '"FOURTH STEP"
                         Bus_Busy = False
                         '-----------------------------------------
                         Try
@@ -1220,15 +1220,15 @@ End_1:
                         Catch ex As Exception
                             WriteLogs("Could not catch error in event Good_Time_For_Read_Logs():" & ex.Message)
                         End Try
-                        lastchanged = 5 '"FIFTH STEP"
+                        errorLine = 5 '"FIFTH STEP"
                         Try
                             RaiseEvent Good_Time_For_Synch(dataloggers)
                         Catch ex As Exception
                             WriteLogs("Could not catch error in event Good_Time_For_Synch():" & ex.Message)
                         End Try
-                        lastchanged = 6 '"SIXTH STEP"
+                        errorLine = 6 '"SIXTH STEP"
                     Catch ex As Exception
-                        WriteLogs("Error:312 " & ex.Message & " Error Line:" & lastchanged)
+                        WriteLogs("Error:312 " & ex.Message & " Error Line:" & errorLine)
                     Finally
                         res_buffer = ""
                         Bus_Busy = False
