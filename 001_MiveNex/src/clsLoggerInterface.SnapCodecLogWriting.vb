@@ -353,9 +353,9 @@ Partial Public Class clsLoggerInterface
             Dim PckRead As SNAP
             Dim StartIndex As Integer
             Dim Shift_bytes() As Byte
-            ' &H54 and &HA0 are SYNC and C. The loop runs while the buffer begins a new packet,
+            ' The loop runs while the buffer begins a new packet with SYNC and C,
             ' and each pass removes one packet from the front.
-            While Inp(0) = &H54 And Inp(1) = &HA0
+            While Inp(0) = States.SYNC And Inp(1) = States.C
                 ReDim Shift_bytes(Inp.Length - 2 - 1)
                 Array.ConstrainedCopy(Inp, 2, Shift_bytes, 0, Inp.Length - 2)
 
