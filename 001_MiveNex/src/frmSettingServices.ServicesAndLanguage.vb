@@ -11,41 +11,41 @@ Partial Public Class frmSettingServices
         Me.Close()
     End Sub
     Private Sub cmbSynchDCSInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSynchDCSInterval.SelectedIndexChanged
-        ' cmbOnline is in milliseconds and the selected item is a count, so dividing by 1000 gives
+        ' senderIntervalMs is in ms and the selected item is a count, so dividing by 1000 gives
         ' seconds. For example, 10000 ms × 6 = 60000 ms, which shows as 60 here and 1 in lblMin.
         ' The result depends on the item converting to a number under late binding.
-        lblEqual.Text = (cmbOnline * cmbSynchDCSInterval.SelectedItem) / 1000
-        lblMin.Text = ((cmbOnline * cmbSynchDCSInterval.SelectedItem) / 1000) / 60
+        lblEqual.Text = (senderIntervalMs * cmbSynchDCSInterval.SelectedItem) / 1000
+        lblMin.Text = ((senderIntervalMs * cmbSynchDCSInterval.SelectedItem) / 1000) / 60
     End Sub
     ''' <summary>
     ''' The interval is read from cmbxSenderInterval, not from the control this handler is attached
-    ''' to. An index outside 0 to 7, including -1 when nothing is selected, leaves cmbOnline at its
+    ''' to. An index outside 0 to 7, -1 included (nothing selected), leaves senderIntervalMs at its
     ''' previous value.
     ''' </summary>
     Private Sub cmbOnlineSamplingInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOnlineSamplingInterval.SelectedIndexChanged
         If cmbxSenderInterval.SelectedIndex = 0 Then
-            cmbOnline = 5000
+            senderIntervalMs = 5000
         ElseIf cmbxSenderInterval.SelectedIndex = 1 Then
-            cmbOnline = 10000
+            senderIntervalMs = 10000
         ElseIf cmbxSenderInterval.SelectedIndex = 2 Then
-            cmbOnline = 20000
+            senderIntervalMs = 20000
         ElseIf cmbxSenderInterval.SelectedIndex = 3 Then
-            cmbOnline = 30000
+            senderIntervalMs = 30000
         ElseIf cmbxSenderInterval.SelectedIndex = 4 Then
-            cmbOnline = 60000
+            senderIntervalMs = 60000
         ElseIf cmbxSenderInterval.SelectedIndex = 5 Then
-            cmbOnline = 180000
+            senderIntervalMs = 180000
         ElseIf cmbxSenderInterval.SelectedIndex = 6 Then
-            cmbOnline = 300000
+            senderIntervalMs = 300000
         ElseIf cmbxSenderInterval.SelectedIndex = 7 Then
-            cmbOnline = 600000
+            senderIntervalMs = 600000
         End If
         ' Same calculation as in cmbSynchDCSInterval_SelectedIndexChanged. Both handlers refresh
         ' the labels, so changing either combo updates the shown duration.
-        lblEqual.Text = (cmbOnline * cmbSynchDCSInterval.SelectedItem) / 1000
+        lblEqual.Text = (senderIntervalMs * cmbSynchDCSInterval.SelectedItem) / 1000
         ' Dividing the seconds by 60 gives minutes. For example, 60000 ms × 5 gives 300 seconds
         ' here, which shows as 5 minutes.
-        lblMin.Text = ((cmbOnline * cmbSynchDCSInterval.SelectedItem) / 1000) / 60
+        lblMin.Text = ((senderIntervalMs * cmbSynchDCSInterval.SelectedItem) / 1000) / 60
     End Sub
 
     ''' <summary>

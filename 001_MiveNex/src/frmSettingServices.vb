@@ -104,8 +104,8 @@ Partial Public Class frmSettingServices
     ''' </summary>
     Private tblSensors_Main_Ref As System.Data.DataTable
     ''' <summary>
-    ''' This is a plain Integer field, not a control, and it starts at 0 until something sets it.
+    ''' Sender interval in milliseconds, as picked in cmbxSenderInterval; 0 until something sets it.
     ''' </summary>
-    Private cmbOnline As Integer
+    Private senderIntervalMs As Integer
 
 End Class
