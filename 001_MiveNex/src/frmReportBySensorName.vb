@@ -110,8 +110,8 @@ Public Class frmReportBySensorName
 
             Dim objBooks As Workbooks = ObjExcel.Workbooks
             ' This template gives a single worksheet, and Interop indexes from 1.
-            Dim objPStathat As _Workbook = objBooks.Add(XlWBatemplate.xlWBATWorksheet)
-            Dim objSheets As Sheets = objPStathat.Worksheets
+            Dim objBook As _Workbook = objBooks.Add(XlWBatemplate.xlWBATWorksheet)
+            Dim objSheets As Sheets = objBook.Worksheets
             Dim objSheet As _Worksheet = objSheets(1)
             If objSheet Is Nothing Then
                 MsgBox("Can not create worksheet.", MsgBoxStyle.Exclamation)
