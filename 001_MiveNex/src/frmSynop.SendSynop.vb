@@ -51,10 +51,8 @@ Partial Public Class frmSynop
                 ' If no station row exists for stWmocode, Rows(0) throws. The outer handler then
                 ' shows _0033 and nothing is stored.
                 StationID = tblSensors_Main_Refff.Rows(0).Item("StationID").ToString
-                Dim qctxt As String
-                qctxt = txtSynop.Text
                 Dim st() As String
-                st = Split(qctxt, vbCrLf)
+                st = Split(txtSynop.Text, vbCrLf)
 
                 Dim st5() As String
                 ' The bulletin must have at least two lines. With fewer, this index throws,
