@@ -13,7 +13,7 @@ Partial Public Class clsLoggerInterface
         Dim strSpil() As String
         Dim strDeviceInfo As String = ""
         Dim bend As Long = 0
-        Dim bstart As Long = 0
+        Dim detectResult As Long = 0
         Dim strHeader As String = ""
         WriteLogs("===========Scan Bus============")
         ' An ID not listed below raises neither event.
@@ -109,10 +109,10 @@ Partial Public Class clsLoggerInterface
                 Bus_Busy = True
                 dataloggers.Clear()
                 Dim intprm As New List(Of SEN)
-                bstart = ParamDetector(CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"), intprm)
-                WriteLogs(("lngRes:" & bstart) & " BUOY-DATAFOLDER:" & CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"))
+                detectResult = ParamDetector(CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"), intprm)
+                WriteLogs(("lngRes:" & detectResult) & " BUOY-DATAFOLDER:" & CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"))
                 'Scan finished
-                If bstart >= 0 Then
+                If detectResult >= 0 Then
                     ' Unlike case 73, a result of 0 is accepted here. The logger is counted but
                     ' gets no channels and is not added to dataloggers.
                     Try
@@ -137,7 +137,7 @@ Partial Public Class clsLoggerInterface
                         Catch ex As Exception
                             myLogger.SW_VER = "-"
                         End Try
-                        If (bstart > 0) Then
+                        If (detectResult > 0) Then
                             WriteLogs("===========Scan=============")
                             Try
                                 ' Fresh SEN objects are created, so dataloggers shares no sensor
@@ -181,10 +181,10 @@ Partial Public Class clsLoggerInterface
                 Bus_Busy = True
                 dataloggers.Clear()
                 Dim intprm As New List(Of SEN)
-                bstart = OCEANOR_ParamDetector(CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"), intprm)
-                WriteLogs(("lngRes:" & bstart) & " BUOY-DATAFOLDER:" & CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"))
+                detectResult = OCEANOR_ParamDetector(CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"), intprm)
+                WriteLogs(("lngRes:" & detectResult) & " BUOY-DATAFOLDER:" & CA.GetConfigItem(RegPath, "BUOY-DATAFOLDER"))
                 'Scan finished
-                If bstart > 0 Then
+                If detectResult > 0 Then
                     ' Unlike case 71, a result of 0 here is an error with intRes 2.
                     Try
                         myLogger = New LOGGER
@@ -208,9 +208,9 @@ Partial Public Class clsLoggerInterface
                         Catch ex As Exception
                             myLogger.SW_VER = "-"
                         End Try
-                        ' This test is always true because the outer test already required bstart
+                        ' This test is always true: the outer test already required detectResult
                         ' > 0, so the Else branch never runs.
-                        If (bstart > 0) Then
+                        If (detectResult > 0) Then
                             WriteLogs("===========Scan=============")
                             Try
                                 For i = 0 To (intprm.Count - 1)
@@ -667,9 +667,9 @@ Partial Public Class clsLoggerInterface
                 Loop
                 Bus_Busy = True
                 dataloggers.Clear()
-                bstart = Check_Gdp_Folder(CA.GetConfigItem(RegPath, "GDP_OBSV_PATH"), strHeader)
-                WriteLogs(("lngRes:" & bstart & " strHeader:" & strHeader) & " GDP_OBSV_PATH:" & CA.GetConfigItem(RegPath, "GDP_OBSV_PATH"))
-                If bstart > 0 Then
+                detectResult = Check_Gdp_Folder(CA.GetConfigItem(RegPath, "GDP_OBSV_PATH"), strHeader)
+                WriteLogs(("lngRes:" & detectResult & " strHeader:" & strHeader) & " GDP_OBSV_PATH:" & CA.GetConfigItem(RegPath, "GDP_OBSV_PATH"))
+                If detectResult > 0 Then
                     Try
                         WriteLogs("Channels Header:" & strHeader)
                         myLogger = New LOGGER
