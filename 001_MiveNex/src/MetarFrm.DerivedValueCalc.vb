@@ -33,7 +33,7 @@ Partial Public Class MetarFrm
             Static RH_OLD As Double = -9999
             Static HEIGHT_OLD As Double = -9999
             Static WETTEMPERATURE_OLD As Double = -9999
-            Static QHeight_OLD As Double = -9999
+            Static Latitude_OLD As Double = -9999
             Static VAPORPRESSURE_OLD As Double = -9999
             Static READPRESSURE_OLD As Double = -9999
             Static ASSIGNETTEMP_OLD As Double = -9999
@@ -94,7 +94,7 @@ Partial Public Class MetarFrm
             Dim WetTemperature As Double = IIf(txtWetTemperature.Tag Is Nothing OrElse txtWetTemperature.Tag.Trim = "", IIf(txtWetTemperature.Text = "", -9999, Val(txtWetTemperature.Text)), Val(txtWetTemperature.Tag))
 
             ' A config value that is whitespace only gives 0 here, not -9999.
-            Dim QHeight As Double = IIf(mdlConfig.stLattittude Is Nothing OrElse mdlConfig.stLattittude.Trim = "", IIf(mdlConfig.stLattittude = "", -9999, Val(mdlConfig.stLattittude)), Val(mdlConfig.stLattittude))
+            Dim Latitude As Double = IIf(mdlConfig.stLattittude Is Nothing OrElse mdlConfig.stLattittude.Trim = "", IIf(mdlConfig.stLattittude = "", -9999, Val(mdlConfig.stLattittude)), Val(mdlConfig.stLattittude))
             Dim VAPORPRESSURE As Double = IIf(txtSP.Tag Is Nothing OrElse txtSP.Tag.Trim = "", IIf(txtSP.Text = "", -9999, Val(txtSP.Text)), Val(txtSP.Tag))
 
             Dim READPRESSURE As Double = IIf(txtReadPressure.Tag Is Nothing OrElse txtReadPressure.Tag.Trim = "", IIf(txtReadPressure.Text = "", -9999, Val(txtReadPressure.Text)), Val(txtReadPressure.Tag))
@@ -110,8 +110,8 @@ Partial Public Class MetarFrm
 
                 If Not txtQFE.Focused Then
 
-                    If READPRESSURE <> -9999 AndAlso ASSIGNETTEMP <> -9999 AndAlso mdlConfig.stHeight <> -9999 AndAlso QHeight <> -9999 AndAlso (READPRESSURE <> READPRESSURE_OLD OrElse ASSIGNETTEMP <> ASSIGNETTEMP_OLD OrElse QHeight <> QHeight_OLD) Then
-                        QFE = CLS_Compute.DQFE(READPRESSURE, ASSIGNETTEMP, mdlConfig.stHeight, QHeight)
+                    If READPRESSURE <> -9999 AndAlso ASSIGNETTEMP <> -9999 AndAlso mdlConfig.stHeight <> -9999 AndAlso Latitude <> -9999 AndAlso (READPRESSURE <> READPRESSURE_OLD OrElse ASSIGNETTEMP <> ASSIGNETTEMP_OLD OrElse Latitude <> Latitude_OLD) Then
+                        QFE = CLS_Compute.DQFE(READPRESSURE, ASSIGNETTEMP, mdlConfig.stHeight, Latitude)
                         ' The correction shown is the corrected minus the read pressure, e.g.
                         ' 1013.4 - 1012.9 = 0.5.
                         txtQFE_COR.Text = MyMath.round(QFE - READPRESSURE, 1, CType(2, MidpointRounding))
@@ -216,7 +216,7 @@ Partial Public Class MetarFrm
 
             WETTEMPERATURE_OLD = MyMath.round(WetTemperature, 1, CType(2, MidpointRounding))
 
-            QHeight_OLD = MyMath.round(QHeight, 2, CType(2, MidpointRounding))
+            Latitude_OLD = MyMath.round(Latitude, 2, CType(2, MidpointRounding))
 
             VAPORPRESSURE_OLD = MyMath.round(VAPORPRESSURE, 2, CType(2, MidpointRounding))
 
