@@ -63,12 +63,12 @@ Partial Public Class MetarFrm
                 WriteLog("step generate metar 2")
 
                 Dim wmono As String
-                Dim Sensor1ID As Long
+                Dim StationID As Long
                 Try
                     DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
                     ' Only the first station row is used. If no row matches the WMO code, the
                     ' exception skips the whole insert.
-                    Sensor1ID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
+                    StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
 
                     Dim fullst As String = txtResult.Text
@@ -116,7 +116,7 @@ Partial Public Class MetarFrm
                         WriteLog("step generate metar 4")
 
                         Dim MetarInsertResult As String
-                        MetarInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METAR", Sensor1ID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                        MetarInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METAR", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
                         ' The result is compared as a number, so the insert must return numeric
                         ' text. With 2, the only action is a warning if the text is blank. Nothing
                         ' is sent or stored in the registry.
@@ -133,7 +133,7 @@ Partial Public Class MetarFrm
                             ' is true for this id. Otherwise message _0017 is shown and no send is
                             ' started.
                             If DatabaseLayer.ISReportAuto(idmet) Then
-                                DatabaseLayer.tblReports_Update(idmet, "METAR", Sensor1ID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                                DatabaseLayer.tblReports_Update(idmet, "METAR", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
                                 MsgBox(GetMsgByCode_Lang("_0020", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                 ' Dropping the last two characters removes the correction suffix,
                                 ' so 12 characters become yyyyMMdd + UTC item (10 characters).
@@ -181,7 +181,7 @@ Partial Public Class MetarFrm
                         ' With sending off, the same insert is made with the send flag False, and
                         ' no timer is started.
                         Dim MetarInsertResult As Integer
-                        MetarInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METAR", Sensor1ID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                        MetarInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METAR", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
 
                         WriteLog("step generate metar 11")
 
@@ -194,7 +194,7 @@ Partial Public Class MetarFrm
                             WriteLog("step generate metar 12")
 
                             If DatabaseLayer.ISReportAuto(idmet) Then
-                                DatabaseLayer.tblReports_Update(idmet, "METAR", Sensor1ID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                                DatabaseLayer.tblReports_Update(idmet, "METAR", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
                                 MsgBox(GetMsgByCode_Lang("_0020", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                 mdlConfig.SetRegKey("Software\Lordabex\AWS\Config", "LastCreationReportTimeMETAR", (Mid$(wmono, 1, wmono.Length - 2)))
 
@@ -226,7 +226,7 @@ Partial Public Class MetarFrm
                     Try
                         Dim wmono As String
 
-                        Dim SensorID As Long
+                        Dim StationID As Long
 
                         Try
                             If comboCOR.SelectedIndex = 1 Then
@@ -248,7 +248,7 @@ Partial Public Class MetarFrm
 
                         DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
 
-                        SensorID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
+                        StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
 
                         Dim fullst As String = txtResult.Text
@@ -283,7 +283,7 @@ Partial Public Class MetarFrm
 
                         If chbxSending.Checked Then
                             Dim SpeciInsertResult As Integer
-                            SpeciInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "SPECI", SensorID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                            SpeciInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "SPECI", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
 
                             If SpeciInsertResult = 2 Then
                                 If Trim(txtResult.Text) = "" Then
@@ -292,7 +292,7 @@ Partial Public Class MetarFrm
                             ElseIf SpeciInsertResult = 3 Then
 
                                 If DatabaseLayer.ISReportAuto(idSpeci) Then
-                                    DatabaseLayer.tblReports_Update(idSpeci, "SPECI", SensorID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                                    DatabaseLayer.tblReports_Update(idSpeci, "SPECI", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
                                     MsgBox(GetMsgByCode_Lang("_0022", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                     tmrSendSpeci.Interval = 5000
                                     tmrSendSpeci.Enabled = True
@@ -314,7 +314,7 @@ Partial Public Class MetarFrm
                             End If
                         Else
                             Dim SpeciInsertResult As Integer
-                            SpeciInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "SPECI", SensorID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                            SpeciInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "SPECI", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
                             If SpeciInsertResult = 2 Then
                                 If Trim(txtResult.Text) = "" Then
                                     MsgBox(GetMsgByCode_Lang("_0018", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
@@ -322,7 +322,7 @@ Partial Public Class MetarFrm
                             ElseIf SpeciInsertResult = 3 Then
 
                                 If DatabaseLayer.ISReportAuto(idSpeci) Then
-                                    DatabaseLayer.tblReports_Update(idSpeci, "SPECI", SensorID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                                    DatabaseLayer.tblReports_Update(idSpeci, "SPECI", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
                                     MsgBox(GetMsgByCode_Lang("_0022", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                 Else
                                     MsgBox(GetMsgByCode_Lang("_0017", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
@@ -358,11 +358,11 @@ Partial Public Class MetarFrm
                             CorS = "01"
                         End Try
                         Dim wmono As String
-                        Dim Sensor1ID As Long
+                        Dim StationID As Long
 
                         DatabaseLayer.tblStations_SelectRowByWMOCode(tblSensors_Main_Refff, stWmocode)
 
-                        Sensor1ID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
+                        StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
                         Dim fullst As String = txtResult.Text
                         Dim tempValuesSt() As String = Split(fullst, vbCrLf)
@@ -391,7 +391,7 @@ Partial Public Class MetarFrm
 
                         If chbxSending.Checked Then
                             Dim MetarHalfInsertResult As Integer
-                            MetarHalfInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METARHALFHOUR", Sensor1ID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                            MetarHalfInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METARHALFHOUR", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
                             If MetarHalfInsertResult = 2.0 Then
                                 If Trim(txtResult.Text) = "" Then
                                     MsgBox(GetMsgByCode_Lang("_0018", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
@@ -399,7 +399,7 @@ Partial Public Class MetarFrm
                             ElseIf MetarHalfInsertResult = 3.0 Then
 
                                 If DatabaseLayer.ISReportAuto(idMetarHalf) Then
-                                    DatabaseLayer.tblReports_Update(idMetarHalf, "METARHALFHOUR", Sensor1ID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
+                                    DatabaseLayer.tblReports_Update(idMetarHalf, "METARHALFHOUR", StationID, txtResult.Text, Now(), True, False, username1, False, "NO Error")
                                     MsgBox(GetMsgByCode_Lang("_0021", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                     tmrSendMetarHalf.Interval = 5000
                                     tmrSendMetarHalf.Enabled = True
@@ -422,7 +422,7 @@ Partial Public Class MetarFrm
                             End If
                         Else
                             Dim MetarHalfInsertResult As Integer
-                            MetarHalfInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METARHALFHOUR", Sensor1ID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                            MetarHalfInsertResult = DatabaseLayer.tblReports_Insert(stWmocode, wmono, "METARHALFHOUR", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
                             If MetarHalfInsertResult = 2.0 Then
                                 If Trim(txtResult.Text) = "" Then
                                     MsgBox(GetMsgByCode_Lang("_0018", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
@@ -430,7 +430,7 @@ Partial Public Class MetarFrm
                             ElseIf MetarHalfInsertResult = 3.0 Then
 
                                 If DatabaseLayer.ISReportAuto(idMetarHalf) Then
-                                    DatabaseLayer.tblReports_Update(idMetarHalf, "METARHALFHOUR", Sensor1ID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
+                                    DatabaseLayer.tblReports_Update(idMetarHalf, "METARHALFHOUR", StationID, txtResult.Text, Now(), False, False, username1, False, "NO Error")
                                     MsgBox(GetMsgByCode_Lang("_0021", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
                                 Else
                                     MsgBox(GetMsgByCode_Lang("_0017", (mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "language"))))
