@@ -203,7 +203,7 @@ Public Class RVR2
     '------------ Control events
 
 
-    Private Sub RVR1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub RVR2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _redraw()
     End Sub
 
