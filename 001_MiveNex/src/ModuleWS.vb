@@ -131,8 +131,7 @@ Public Module ModuleWS
                 f2 = f1
             End If
 
-            Dim error_ As Boolean = (Math.Abs(ActualVaporPressure - f1) < EPS) OrElse (N > ITER_LIMIT)
-            If error_ Then Exit Do
+            If Math.Abs(ActualVaporPressure - f1) < EPS OrElse N > ITER_LIMIT Then Exit Do
         Loop
         'return the value for a wet bulb temperture
         Return X1
@@ -206,8 +205,7 @@ Public Module ModuleWS
             Dim i1 As Integer = Mid(frmMohasebati.txtLatitude.Text, 1, 2)
             Dim NSD As Integer = Mid(frmMohasebati.txtLatitude.Text, 4, 2)
             Dim Radian As Double = (i1 + NSD / 60) * Math.PI / 180
-            Dim Ppr As Double = 980.616 * (1 - 0.002637 * Math.Cos(2 * Radian) + 0.0000059 * Math.Pow(Math.Cos(2 * Radian), 2))
-            Return Ppr
+            Return 980.616 * (1 - 0.002637 * Math.Cos(2 * Radian) + 0.0000059 * Math.Pow(Math.Cos(2 * Radian), 2))
         Catch ex As Exception
             Return 0
         End Try
@@ -532,8 +530,7 @@ Public Module ModuleWS
             TMID = ppr / (1 - 0.37802 * (mcCalc.VAPORPRESSURE(AIRTEMPERATURE, RH) / PRESSURE))
             Dim h As Double
             h = 67.442 * TMID * Math.Log10(PRESSURE / 850)
-            Dim height2 As Double = height + h
-            Return height2
+            Return height + h
 
         Catch ex As Exception
         End Try
@@ -552,10 +549,8 @@ Public Module ModuleWS
         Dim Z850 As Decimal = height + Term_1
         Dim g As Decimal = Gravity(Latitude_DD_MMSS)
         Dim G0 As Decimal = g / 9.80665
-        Dim TERM_2 As Decimal = Z850
-        Dim Height_Of_850_Mb As Decimal = G0 * TERM_2
 
-        Return Height_Of_850_Mb
+        Return G0 * Z850
 
     End Function
 #End Region
@@ -713,14 +708,12 @@ Public Module ModuleWS
         End While
         parameters = parameter
         initilize = parameter
-        Dim FormulaFromSetting As String = frmChannelsSetting.txtFormula.Text
-        frmChannelsSetting.txtFormula.Text = FormulaFromSetting + vbNewLine + "_________________________________________________________________________________________" + vbNewLine + parameters
+        frmChannelsSetting.txtFormula.Text = frmChannelsSetting.txtFormula.Text + vbNewLine + "_________________________________________________________________________________________" + vbNewLine + parameters
 
         ' The second settings form may not be usable, so a failure there is ignored and the first
         ' form's text is kept.
         Try
-            Dim FormulaFromSetting_Sonati As String = frmChannelsSettingSonati.txtFormula.Text
-            frmChannelsSettingSonati.txtFormula.Text = FormulaFromSetting_Sonati + vbNewLine + "_________________________________________________________________________________________" + vbNewLine + parameters
+            frmChannelsSettingSonati.txtFormula.Text = frmChannelsSettingSonati.txtFormula.Text + vbNewLine + "_________________________________________________________________________________________" + vbNewLine + parameters
 
         Catch ex As Exception
         End Try
