@@ -229,7 +229,6 @@ Module MDL_Compute
             Dim temp As Double
             Dim tempAtm As Double
             Dim dynHeight As Double
-            Dim GLaD As Double
 
             ' Averages AIRTEMPERATURE and temp12 in kelvin, then makes the result virtual with the
             ' 0.37802 e/P term.
@@ -241,9 +240,8 @@ Module MDL_Compute
 
             dynHeight += height
 
-            GLaD = Gravity(Latitude_DD_MMSS)
             ' Scales by local gravity over standard gravity 9.80665.
-            Return (GLaD / 9.80665) * dynHeight
+            Return (Gravity(Latitude_DD_MMSS) / 9.80665) * dynHeight
 
         End Function
 
