@@ -7,7 +7,7 @@ Module MDL_Compute
         ''' </summary>
         Public Shared Function Latitude_to_decimal(degrees As Integer, minutes As Integer, Optional seconds As Integer = 0) As Double
             'Convert DDMMSS to decimal
-            Latitude_to_decimal = CDbl(degrees + minutes / 60 + seconds / 3600)
+            Latitude_to_decimal = degrees + minutes / 60 + seconds / 3600
         End Function
 
         ''' <summary>
@@ -166,12 +166,12 @@ Module MDL_Compute
 
             Dim Lat_degree As Double = Truncate(Latitude)
             Dim Lat_minutes As Double = CInt(10000 * Abs(Latitude - Lat_degree)) \ 100
-            g0 = CDbl(Gravity(CInt(Lat_degree), CInt(Lat_minutes)))
+            g0 = Gravity(CInt(Lat_degree), CInt(Lat_minutes))
             Dim M0 As Double = 0.0289644 '[kg/mol]
             Dim R As Double = 8.31447 '[J/(K.mol)]
             ' h is in metres and must stay below T0/L0, about 44331 m, or the base goes negative
             ' and the result is NaN. At 1000 m this gives about 898.7 hPa.
-            Return CDbl(P0 * (1 - L0 * h / T0) ^ (g0 * M0 / (R * L0)))
+            Return P0 * (1 - L0 * h / T0) ^ (g0 * M0 / (R * L0))
         End Function
 
         Public Shared Function QFF(QFE As Double, H As Double, T As Double, T12 As Double, RH As Double, Lat_DD_MMSS As Double) As Double
@@ -185,7 +185,7 @@ Module MDL_Compute
             g = Gravity(Lat_DD_MMSS)
             ' 0.00325·H is half of a 0.0065 K/m lapse over H. QFE 1000 hPa, H 100 m and Tm 288 K
             ' give about 1011.9 hPa.
-            Return CDbl(QFE * Math.E ^ ((g * H) / (R * (Tm + 0.00325 * H))))
+            Return QFE * Math.E ^ ((g * H) / (R * (Tm + 0.00325 * H)))
         End Function
 
         ''' <summary>
@@ -248,7 +248,7 @@ Module MDL_Compute
         Public Shared Function QNH(P As Double, H As Double) As Double
             ' P is in hPa and H in metres; at H = 0 the result is P - 0.3, so 1013.55 gives
             ' 1013.25.
-            QNH = CDbl((P - 0.3) * (1 + 8.422880686140035E-05 * (H / (P - 0.3) ^ 0.190284)) ^ 5.255302600323726)
+            QNH = (P - 0.3) * (1 + 8.422880686140035E-05 * (H / (P - 0.3) ^ 0.190284)) ^ 5.255302600323726
         End Function
 
         ''' <summary>
@@ -281,7 +281,7 @@ Module MDL_Compute
                 E1 = 10 ^ 10
             End If
 
-            DEWPOINT = CDbl(E1 - 273.15)
+            DEWPOINT = E1 - 273.15
         End Function
     End Class
 End Module
