@@ -71,8 +71,7 @@ Partial Public Class MetarFrm
                     StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
 
-                    Dim fullst As String = txtResult.Text
-                    Dim tempValuesSt() As String = Split(fullst, vbCrLf)
+                    Dim tempValuesSt() As String = Split(txtResult.Text, vbCrLf)
                     ' This parse needs at least two lines, and at least three space-separated
                     ' tokens on the second line. Otherwise the index error is caught below and
                     ' message _0055 is shown, so nothing is stored.
@@ -251,8 +250,7 @@ Partial Public Class MetarFrm
                         StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
 
-                        Dim fullst As String = txtResult.Text
-                        Dim tempValuesSt() As String = Split(fullst, vbCrLf)
+                        Dim tempValuesSt() As String = Split(txtResult.Text, vbCrLf)
                         Dim Header() As String = Split(tempValuesSt(1), " ")
 
                         Dim time As String = (Mid$(Header(2), 3, 2))
@@ -266,8 +264,7 @@ Partial Public Class MetarFrm
                             time = Curtime.Hour
                             RepTime = Curtime
                         Else
-                            Dim Curtime As Date = RepTime
-                            time = Curtime.Hour
+                            time = RepTime.Hour
                         End If
 
                         If chkCOR.Checked Then
@@ -364,8 +361,7 @@ Partial Public Class MetarFrm
 
                         StationID = tblSensors_Main_Refff.Rows(0)("StationID").ToString
 
-                        Dim fullst As String = txtResult.Text
-                        Dim tempValuesSt() As String = Split(fullst, vbCrLf)
+                        Dim tempValuesSt() As String = Split(txtResult.Text, vbCrLf)
                         Dim Header() As String = Split(tempValuesSt(1), " ")
 
                         Dim time As String = (Mid$(Header(2), 3, 2))
@@ -376,8 +372,7 @@ Partial Public Class MetarFrm
                             time = Curtime.Hour
                             RepTime = Curtime
                         Else
-                            Dim Curtime As Date = RepTime
-                            time = Curtime.Hour
+                            time = RepTime.Hour
                         End If
                         If chkCOR.Checked Then
                             wmono = Format(RepTime, "yyyyMMdd" + Format(CInt(time), "00") + CorS)
