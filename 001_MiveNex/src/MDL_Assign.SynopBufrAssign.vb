@@ -338,7 +338,7 @@ Partial Module MDL_Assign
             ' Entries 10, 11 and 12 of the cloud amount list skip the okta conversion. Index 10
             ' sends 113, index 11 sends no value, and index 12 sends 12.5.
             If frmSynopptr.comboCloudAmount.SelectedIndex = 10 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_cover___total_in_percent___307080_302035_302004_020010, CInt(113), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_cover___total_in_percent___307080_302035_302004_020010, 113, 1, True)
             ElseIf frmSynopptr.comboCloudAmount.SelectedIndex = 11 Then
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_cover___total_in_percent___307080_302035_302004_020010, , 1, True)  '/
             ElseIf frmSynopptr.comboCloudAmount.SelectedIndex = 12 Then
@@ -361,7 +361,7 @@ Partial Module MDL_Assign
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Vertical_significance_307080_302035_302004_008002, Vertical_significance_Enum.Low_cloud, 1, True)
                 Try
                     If frmSynopptr.combo8Nh.SelectedItem = "TR" Then
-                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, CInt(1), 1, True)
+                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, 1, 1, True)
                     Else
                         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, frmSynopptr.combo8Nh.SelectedItem, 1, True)
                     End If
@@ -373,7 +373,7 @@ Partial Module MDL_Assign
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Vertical_significance_307080_302035_302004_008002, Vertical_significance_Enum.Middle_cloud, 1, True)
                 Try
                     If frmSynopptr.combo8Nh.SelectedItem = "TR" Then
-                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, CInt(1), 1, True)
+                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, 1, 1, True)
                     Else
                         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, frmSynopptr.combo8Nh.SelectedItem, 1, True)
                     End If
@@ -385,7 +385,7 @@ Partial Module MDL_Assign
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Vertical_significance_307080_302035_302004_008002, 0, 1, True)
                 Try
                     If frmSynopptr.combo8Nh.SelectedItem = "TR" Then
-                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, CInt(1), 1, True)
+                        bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, 1, 1, True)
                     Else
                         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_amount_307080_302035_302004_020011, 0, 1, True)
                     End If
@@ -414,27 +414,27 @@ Partial Module MDL_Assign
             ' The low cloud code CL is sent as 30 plus the code figure, so 0 gives 30 and 9 gives
             ' 39. "/" sends 62.
             If frmSynopptr.combo8CL.SelectedItem = 0 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(30), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 30, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 1 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(31), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 31, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 2 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(32), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 32, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 3 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(33), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 33, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 4 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(34), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 34, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 5 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(35), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 35, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 6 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(36), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 36, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 7 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(37), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 37, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 8 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(38), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 38, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = 9 Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(39), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 39, 1, True)
             ElseIf frmSynopptr.combo8CL.SelectedItem = "/" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, CInt(62), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012i, 62, 1, True)
 
 
             End If
@@ -448,39 +448,39 @@ Partial Module MDL_Assign
             ' AC7 and "AC,AS7" share 27. Option Compare Text makes these matches ignore case. A
             ' name not listed here sends nothing.
             If frmSynopptr.comboCM.SelectedItem = "-" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(20), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 20, 1, True)
             ElseIf frmSynopptr.comboCM.SelectedItem = "AS1" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(21), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 21, 1, True)
             ElseIf frmSynopptr.comboCM.SelectedItem = "AS2" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(22), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 22, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "NS2" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(22), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 22, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC3" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(23), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 23, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC4" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(24), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 24, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC5" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(25), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 25, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC6" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(26), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 26, 1, True)
 
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC7" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(27), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 27, 1, True)
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC,AS7" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(27), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 27, 1, True)
 
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC8" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(28), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 28, 1, True)
             ElseIf frmSynopptr.comboCM.SelectedItem = "AC9" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(29), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 29, 1, True)
             ElseIf frmSynopptr.comboCM.SelectedItem = "/" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, CInt(61), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012ii, 61, 1, True)
 
             End If
         Catch ex As Exception
@@ -491,29 +491,29 @@ Partial Module MDL_Assign
             ' High cloud names map onto 10 to 19, with "/" sent as 60. A name not listed here
             ' sends nothing.
             If frmSynopptr.comboCH.SelectedItem = "-" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(10), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 10, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CI1" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(11), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 11, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CI2" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(12), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 12, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CI3" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(13), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 13, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CI4" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(14), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 14, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CS5" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(15), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 15, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CS6" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(16), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 16, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CS7" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(17), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 17, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CS8" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(18), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 18, 1, True)
             ElseIf frmSynopptr.comboCH.SelectedItem = "CC9" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(19), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 19, 1, True)
 
 
             ElseIf frmSynopptr.comboCH.SelectedItem = "/" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, CInt(60), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Cloud_type_307080_302035_302004_020012iii, 60, 1, True)
 
             End If
         Catch ex As Exception
@@ -724,7 +724,7 @@ Partial Module MDL_Assign
         Try
             If frmSynopptr.txtPresentWeather.Text = "" Then
                 ' An empty present weather field sends the fixed code 508 rather than no value.
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Present_weather_307080_302043_302038_020003, CInt(508), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Present_weather_307080_302043_302038_020003, 508, 1, True)
             Else
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Present_weather_307080_302043_302038_020003, frmSynopptr.txtPresentWeather.Text, 1, True)
             End If
@@ -762,7 +762,7 @@ Partial Module MDL_Assign
             If frmSynopptr.txtPastWeather1.Text = "" Then
                 ' An empty W1 sends the fixed code 10 rather than no value. W2 below is handled
                 ' the same way.
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___1___307080_302043_302038_020004, CInt(10), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___1___307080_302043_302038_020004, 10, 1, True)
             Else
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___1___307080_302043_302038_020004, frmSynopptr.txtPastWeather1.Text, 1, True)
             End If
@@ -779,7 +779,7 @@ Partial Module MDL_Assign
         End Try
         Try
             If frmSynopptr.txtPastWeather2.Text = "" Then
-                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___2___307080_302043_302038_020005, CInt(10), 1, True)
+                bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___2___307080_302043_302038_020005, 10, 1, True)
             Else
                 bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Past_weather___2___307080_302043_302038_020005, frmSynopptr.txtPastWeather2.Text, 1, True)
             End If
@@ -1636,10 +1636,10 @@ Partial Module MDL_Assign
             ' "TR" resends N as 1, over the value set above. Any other amount fills the cloud
             ' layers through _fillCloud, in the order CL1 to CL3, then CM, then CH.
             If Val(frmSynopptr.comboCloudAmount.Text) = 9 Then
-                mysyn.SetParameter(SynopParameters.ExtendedCloudCoverage_1_Ns, CInt(9))
+                mysyn.SetParameter(SynopParameters.ExtendedCloudCoverage_1_Ns, 9)
 
             ElseIf frmSynopptr.comboCloudAmount.Text = "TR" Then
-                mysyn.SetParameter(SynopParameters.CloudCoverage_N, CInt(1))
+                mysyn.SetParameter(SynopParameters.CloudCoverage_N, 1)
 
             Else
                 Dim ExtractedCloudAmount As Integer = 1
