@@ -62,9 +62,9 @@ Module mduMain
     End Enum
     Public Function RadMean(ParamArray arc_360() As Single) As Single
         Try
-            Dim sumSin As Single = arc_360.Select(Function(a) Math.Sin(((a * Math.PI) / 180))).Average 'Sinus of source angle
-            Dim sumCos As Single = arc_360.Select(Function(a) Math.Cos(((a * Math.PI) / 180))).Average 'Cosinus of source angle
-            Dim graph As Single = (Math.Atan2(sumSin, sumCos) / Math.PI + 1) * 180  'HALF circle (PI radian) to FULL circle
+            Dim meanSin As Single = arc_360.Select(Function(a) Math.Sin(((a * Math.PI) / 180))).Average 'Sinus of source angle
+            Dim meanCos As Single = arc_360.Select(Function(a) Math.Cos(((a * Math.PI) / 180))).Average 'Cosinus of source angle
+            Dim graph As Single = (Math.Atan2(meanSin, meanCos) / Math.PI + 1) * 180  'HALF circle (PI radian) to FULL circle
             RadMean = ((graph + 180) Mod 360)
         Catch ex As Exception
 
