@@ -112,7 +112,7 @@ Public Class CLS_DUN
        Public Class CRASENTRYNAME
         Public dwSize As Integer
         Public dwfOptions As Integer
-        Public dwCountrylD As Integer
+        Public dwCountryID As Integer
         Public dwCountryCode As Integer
         <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=RAS_MaxAreaCode + 1)> _
         Public szAreaCode As String
@@ -146,7 +146,7 @@ Public Class CLS_DUN
         <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=RAS_MaxUserData + 1)> _
         Public szUserData As String
         Public dwChannels As Integer
-        Public dwReservedl As Integer
+        Public dwReserved1 As Integer
         Public dwReserved2 As Integer
         Public dwNT4En_SubEntries As Integer
         Public dwNT4En_DialMode As Integer
