@@ -247,7 +247,7 @@ Partial Public Class clsLoggerInterface
                 If s_bytes.Length > 2 Then
                     ' The low nibble of byte 2 sets the frame length. Values 0-8 give 8 + n bytes.
                     ' Values 9-14 give 8 + 2^(n-5) bytes, so 9 gives 24 and 14 gives 520.
-                    Res = Convert.ToByte(s_bytes(2)) Mod 16
+                    Res = s_bytes(2) Mod 16
                     Select Case Res
                         Case 0 To 8
                             ' Completion needs an exact length match, so surplus bytes in the same
@@ -286,8 +286,8 @@ Partial Public Class clsLoggerInterface
                             T = New List(Of Byte)
                             If s_bytes.Length > 8 Then
                                 Dim Counter As Short
-                                T.Add(Convert.ToByte(s_bytes(8)))
-                                T.Add(Convert.ToByte(s_bytes(7)))
+                                T.Add(s_bytes(8))
+                                T.Add(s_bytes(7))
                                 Counter = BitConverter.ToInt16(T.ToArray, 0)
                                 If s_bytes.Count() = 10 + Counter Then
                                     Buff_Ready = True
@@ -459,7 +459,7 @@ Partial Public Class clsLoggerInterface
 
     End Function
 
-    Function Convert_Dec_2_25_DEC(ByVal strHex As String) As String
+    Function Convert_Dec_2_25_DEC(ByVal strDec As String) As String
 
         ' این تابع دستگاه ۲ و ۲۵ را که تابع 
         ' Convert_Hex_log_to_Dec
@@ -472,7 +472,7 @@ Partial Public Class clsLoggerInterface
 
         Try
 
-            strVals = Split(strHex, ";")
+            strVals = Split(strDec, ";")
 
             For i = 0 To strVals.Count - 2
 
@@ -604,17 +604,16 @@ Partial Public Class clsLoggerInterface
         Dim intMonths As Long
         Dim intYears As Long
 
-        ' Each field is offset by 28 and sent as one character. With "yyyy/MM/dd" input, positions
-        ' 3-4 hold the two-digit year and 9-10 the day, so the output order is day, month, year,
-        ' hour, minute. A day of 17 becomes Chr(45).
+        ' Each field is offset by 28 and sent as one character. With "yyyy/MM/dd" input the output
+        ' order is day, month, year, hour, minute. A day of 17 becomes Chr(45).
         intMinutesInHour = Val(Mid(TimeString, 4, 2)) + 28  'Minutes of Hour
         intHours = Val(Mid(TimeString, 1, 2)) + 28  'Hours of Days
 
-        intDaysInMonth = Val(Mid(DateString, 3, 2)) + 28
+        intYears = Val(Mid(DateString, 3, 2)) + 28
         intMonths = Val(Mid(DateString, 6, 2)) + 28  'Months
-        intYears = Val(Mid(DateString, 9, 2)) + 28
+        intDaysInMonth = Val(Mid(DateString, 9, 2)) + 28
 
-        ConvDateTimeToThiesCoding = Chr(intYears) & Chr(intMonths) & Chr(intDaysInMonth) & Chr(intHours) & Chr(intMinutesInHour)
+        ConvDateTimeToThiesCoding = Chr(intDaysInMonth) & Chr(intMonths) & Chr(intYears) & Chr(intHours) & Chr(intMinutesInHour)
 
     End Function
 
