@@ -93,6 +93,8 @@ Public Class frmGroupsUsers
     '-------------------------------------------------------------
     Private Sub trwUsers_NodeMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trwUsers.NodeMouseClick
         If e.Button = Windows.Forms.MouseButtons.Right Then
+            ' The menu's actions work on the selected node, so the clicked node is selected first.
+            trwUsers.SelectedNode = e.Node
             If e.Node.Parent Is Nothing Then
                 mnuSubNewNodes.Text = "New Group"
                 mnuSubEditNode.Visible = False
@@ -238,11 +240,12 @@ Public Class frmGroupsUsers
                 Try
                     DatabaseLayer.usp_tbluser_Select(dtUpdateUser)
 
+                    ' The password column is left blank: passwords are not written to this file.
                     For intLoop As Integer = 0 To dtUpdateUser.Rows.Count - 1
                         swWmo.WriteLine(stWmocode & Space(30 - stWmocode.ToString.Length) _
                                         & dtUpdateUser.Rows(intLoop).Item("UserID") & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserID").ToString.Length) _
                                         & dtUpdateUser.Rows(intLoop).Item("UserName").ToString & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserName").ToString.Length) _
-                                        & dtUpdateUser.Rows(intLoop).Item("UserPassword").ToString & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserPassword").ToString.Length) _
+                                        & Space(30) _
                                         & dtUpdateUser.Rows(intLoop).Item("UserEmail").ToString & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserEmail").ToString.Length) _
                                         & dtUpdateUser.Rows(intLoop).Item("UserMobile").ToString & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserMobile").ToString.Length) _
                                         & dtUpdateUser.Rows(intLoop).Item("UserTel").ToString & Space(30 - dtUpdateUser.Rows(intLoop).Item("UserTel").ToString.Length) _
