@@ -440,16 +440,15 @@ Public Class frmWMOCode
                 DatabaseLayer.usp_tbluser_Select(tblSts)
                 For i As Integer = 0 To tblSts.Rows.Count - 1
                     ' Every user row starts with the station's WMO code, so users exported for
-                    ' different stations can be told apart.
+                    ' different stations can be told apart. The password column is left blank:
+                    ' passwords are not written to this file.
                     writer.WriteLine((stWmocode & Space(30 - stWmocode.ToString.Length) &
                                       tblSts.Rows(i).Item("UserID") &
                                       Space(30 - tblSts.Rows(i).Item("UserID").ToString.Length) &
                                       tblSts.Rows(i).Item("UserName").ToString &
                                       Space(30 -
                                             tblSts.Rows(i).Item("UserName").ToString.Length) &
-                                      tblSts.Rows(i).Item("UserPassword").ToString &
-                                      Space(30 -
-                                            tblSts.Rows(i).Item("UserPassword").ToString.Length) &
+                                      Space(30) &
                                       tblSts.Rows(i).Item("UserEmail").ToString &
                                       Space(30 -
                                             tblSts.Rows(i).Item("UserEmail").ToString.Length) &
