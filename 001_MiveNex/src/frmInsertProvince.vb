@@ -154,8 +154,8 @@ Public Class frmInsertProvince
             Dim readLog As FileStream
             Dim sr As StreamReader
             Try
-                ' Each line is expected as ID:Name:Code:FarsiName. Missing trailing fields are
-                ' skipped by the Try blocks below.
+                ' Each line is expected as ID:Name:Code:FarsiName. A blank line or one without a
+                ' name is skipped; a missing code or Farsi name is skipped by the Try blocks below.
                 readLog = New FileStream(My.Application.Info.DirectoryPath & "\Province.txt", FileMode.Open, FileAccess.Read, FileShare.Read)
                 sr = New StreamReader(readLog)
 
@@ -163,7 +163,7 @@ Public Class frmInsertProvince
                     Try
                         ' msg holds only the current line, because it is cleared at the end of
                         ' each pass.
-                        msg &= vbNewLine & sr.ReadLine
+                        msg &= sr.ReadLine
                     Catch ex As Exception
                         MsgBox(ex.Message)
                         Exit Sub
@@ -171,6 +171,10 @@ Public Class frmInsertProvince
 
                     Dim bCommit As Boolean = True
                     Dim XWord() As String = Split(msg, ":")
+                    If XWord.Length < 2 Then
+                        msg = ""
+                        Continue While
+                    End If
 
                     Try
                         ProvinceID = (XWord(0))
