@@ -59,6 +59,9 @@ Public Class StationTests
             Assert.Equal("Synoptic", GetConfig("StationType"))
             Assert.True(CBool(F.Db.Execute("SELECT Active FROM tblStations WHERE WMOCODE = 40800").Rows(0)(0)))
             Assert.StartsWith("40800 ", File.ReadAllLines(Path.Combine(F.Dir, "ConfigStation_40800.txt"))(1))
+            Dim users As String = File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40800.txt"))
+            Assert.Contains("observer", users)
+            Assert.DoesNotContain(" o1 ", users)
         Finally
             SetConfig("WMOCode", "40754")
             SetModuleField("mdlConfig", "stWmocode", 40754L)

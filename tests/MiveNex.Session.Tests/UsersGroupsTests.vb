@@ -7,10 +7,13 @@ Public Class UsersGroupsTests
         F = fixture
     End Sub
 
-    ''' <summary>Right-clicks a node (the code sets the menu's captions) and picks a menu item.</summary>
-    Private Shared Sub RightClick(ByVal frm As Form, ByVal node As TreeNode, ByVal item As String)
+    ''' <summary>
+    ''' Right-clicks a node (the code sets the menu's captions) and picks a menu item. With
+    ''' keepSelection the selection is left as it was, as a real right-click leaves it.
+    ''' </summary>
+    Private Shared Sub RightClick(ByVal frm As Form, ByVal node As TreeNode, ByVal item As String, Optional ByVal keepSelection As Boolean = False)
         Dim tree As TreeView = Ctl(Of TreeView)(frm, "trwUsers")
-        tree.SelectedNode = node
+        If Not keepSelection Then tree.SelectedNode = node
         Raise(frm, "trwUsers_NodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Right, 1, 0, 0))
         Ctl(Of ContextMenuStrip)(frm, "mnuMainUsersGroups").Close()
         Raise(frm, item)
@@ -74,8 +77,10 @@ Public Class UsersGroupsTests
                                                 Dim users As String = File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40754.txt"))
                                                 Assert.Contains("sara@example.org", users)
                                                 Assert.Contains("reza@example.org", users)
+                                                Assert.DoesNotContain(" s1 ", users)
                                                 RightClick(frm, Node(frm, "Forecasters", "sara"), "mnuSubEditNode_Click")
                                                 Assert.Equal("s2", F.Db.Execute("SELECT UserPassword FROM tblUser WHERE UserName = 'sara'").Rows(0)(0))
+                                                Assert.DoesNotContain(" s2 ", File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40754.txt")))
                                                 RightClick(frm, Node(frm, "Forecasters"), "mnuSubEditNode_Click")
                                                 Assert.Equal(-1, CInt(F.Db.Execute("SELECT GroupRights FROM tblGroup WHERE GroupName = 'Forecasters'").Rows(0)(0)))
                                                 RightClick(frm, Node(frm, "Forecasters", "sara"), "mnuSubDeletNode_Click")
@@ -89,6 +94,38 @@ Public Class UsersGroupsTests
                                         End Sub)
             Raise(DefaultForm("frmMain"), "mnuSubUsers_Click")
             Assert.Equal(New String() {"frmGroupsUsers", "frmAddNewGroup", "frmAddNewGroup", "frmAddNewUser", "frmAddNewUser", "frmUpdateUser", "frmUpdateGroup"}, driver.Seen.ToArray())
+        End Using
+        If errors.Count > 0 Then Throw errors(0)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickedGroupIsEditedAndDeletedWhileAnotherNodeIsSelected()
+        F.Db.Execute("INSERT INTO tblGroup (GroupName, GroupRights, GroupWelcomeMessage) VALUES ('Visitors', 1, 'visitors')")
+        Dim errors As New List(Of Exception)
+        Using boxes As New MsgBoxCatcher, driver As New DialogDriver
+            driver.On("frmUpdateGroup", Sub(g)
+                                            Pump()
+                                            Ctl(Of ComboBox)(g, "cmbUpdateRigh").SelectedIndex = 0
+                                            Raise(g, "btnOk_Click")
+                                        End Sub)
+            driver.On("frmGroupsUsers", Sub(frm)
+                                            Try
+                                                Dim tree As TreeView = Ctl(Of TreeView)(frm, "trwUsers")
+                                                tree.SelectedNode = Node(frm, "Observers")
+                                                RightClick(frm, Node(frm, "Visitors"), "mnuSubEditNode_Click", keepSelection:=True)
+                                                Assert.Equal(-1, CInt(F.Db.Execute("SELECT GroupRights FROM tblGroup WHERE GroupName = 'Visitors'").Rows(0)(0)))
+                                                Assert.Equal(1, CInt(F.Db.Execute("SELECT GroupRights FROM tblGroup WHERE GroupName = 'Observers'").Rows(0)(0)))
+                                                tree.SelectedNode = Node(frm, "Administrator", "admin")
+                                                RightClick(frm, Node(frm, "Visitors"), "mnuSubDeletNode_Click", keepSelection:=True)
+                                                Assert.Equal(0, F.Db.Execute("SELECT GroupID FROM tblGroup WHERE GroupName = 'Visitors'").Rows.Count)
+                                                Assert.Equal(1, F.Db.Execute("SELECT GroupID FROM tblGroup WHERE GroupName = 'Administrator'").Rows.Count)
+                                            Catch ex As Exception
+                                                errors.Add(ex)
+                                            End Try
+                                            frm.Close()
+                                        End Sub)
+            Raise(DefaultForm("frmMain"), "mnuSubUsers_Click")
+            Assert.Equal(New String() {"frmGroupsUsers", "frmUpdateGroup"}, driver.Seen.ToArray())
         End Using
         If errors.Count > 0 Then Throw errors(0)
     End Sub
