@@ -81,4 +81,39 @@ Public Class ProvinceImportTests
             server.WaitForExit(5000)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ABlankLineInTheProvinceFileDoesNotStopTheProvincesAfterIt()
+        Dim provinces As String = Path.Combine(Path.GetDirectoryName(GetType(frmLogIn).Assembly.Location), "Province.txt")
+        Dim shipped() As Byte = File.ReadAllBytes(provinces)
+        Dim list As String = Path.Combine(F.Dir, "no-stations.xml")
+        File.WriteAllText(list, "<Stations/>")
+        Try
+            File.WriteAllLines(provinces, {"41:Alborz North:OIAN:x", "", "42:Alborz South:OIAS:y"})
+            Dim errors As New List(Of Exception)
+            Open("mnuSubStation_Click", "frmWMOCode",
+                Sub(frm)
+                    Raise(frm, "Button2_Click")
+                    Pump()
+                    Dim import As Form = DefaultForm("frmInsertProvince")
+                    Try
+                        Ctl(Of OpenFileDialog)(import, "OpenFileDialog1").FileName = list
+                        Raise(import, "btnDione_Click")
+                        Dim until As DateTime = Now.AddSeconds(20)
+                        Do Until F.Db.Execute("SELECT ProvinceID FROM tblProvinces WHERE ProvinceID = 42").Rows.Count > 0 OrElse Now > until
+                            Pump(200)
+                        Loop
+                        Pump(2000)
+                    Catch ex As Exception
+                        errors.Add(ex)
+                    End Try
+                    import.Close()
+                End Sub, setup:=Sub(d) d.On("DialogForm", Sub(dlg) dlg.DialogResult = DialogResult.OK))
+            If errors.Count > 0 Then Throw errors(0)
+            Assert.Equal("OIAN", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 41").Rows(0)(0))
+            Assert.Equal("OIAS", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 42").Rows(0)(0))
+        Finally
+            File.WriteAllBytes(provinces, shipped)
+        End Try
+    End Sub
 End Class
