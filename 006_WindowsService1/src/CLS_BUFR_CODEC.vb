@@ -451,7 +451,7 @@ Partial Public Module MDL_BUFR_CODES
                     ' Setting an index that already holds a value stores it under a higher key, so
                     ' the getter keeps returning the first value.
                     If _values.ContainsKey(VPREFIX + _index) Then
-                        _values.Add(_values.Keys.Where(Function(k As Integer) k = VPREFIX + _index).Max + VPREFIX, value)
+                        _values.Add(_values.Keys.Where(Function(k As Integer) k Mod VPREFIX = _index).Max + VPREFIX, value)
                     Else
                         _values.Add(VPREFIX + _index, value)
                     End If
@@ -474,7 +474,7 @@ Partial Public Module MDL_BUFR_CODES
                 Set(ByVal value As Object)
                     If _values.ContainsKey(VPREFIX + _index) Then
                         If append Then
-                            _values.Add(_values.Keys.Where(Function(k As Integer) k = VPREFIX + _index).Max + VPREFIX, value)
+                            _values.Add(_values.Keys.Where(Function(k As Integer) k Mod VPREFIX = _index).Max + VPREFIX, value)
                         Else
                             ' Without append, the value at the index is overwritten.
                             _values(VPREFIX + _index) = value
