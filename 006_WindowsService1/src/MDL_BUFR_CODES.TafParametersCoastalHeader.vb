@@ -198,6 +198,7 @@ Partial Public Module MDL_BUFR_CODES
             ' Keeps only the last two digits of the year, e.g. a year ending in 07 gives 7. The
             ' field name marks this as used by edition 3 only.
             _bufr.Section_1.Year_Of_Century_Edition3_Only = Now.Year Mod 100
+            _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
             _bufr.Section_1.Month = Now.Month
             _bufr.Section_1.Day = Now.Day
             ' Now is the local machine clock, so these Section 1 fields hold local time rather
@@ -273,15 +274,15 @@ Partial Public Module MDL_BUFR_CODES
             ' The index written just above is padded to four digits, so 7 becomes "0007". Values
             ' above 9999 come out longer, and negative values gain a sign, which moves the heading
             ' that follows. The heading is "ISMD40 " for a main synoptic report and "ISID41 "
-            ' otherwise, then the station code, a space and DDHHMM. Each part is clamped by Max(1,
-            ' ...), so any day, hour or minute below 1, including 0, is written as 01.
+            ' otherwise, then the station code, a space and DDHHMM. The day is clamped by Max(1, ...)
+            ' and the hour and minute by Max(0, ...), so hour 00 and minute 00 stay 00.
             MSG.AddRange(System.Text.Encoding.ASCII.GetBytes(vbCrLf))
 
             'ID - IDENTIFIER
             MSG.AddRange(System.Text.Encoding.ASCII.GetBytes(IIf(MAIN_SYNOP_REPORT, "ISMD40 ", "ISID41 ") & STATION_CODE & " " &
                                                              Format(Max(1, Day_307079_301090_301011_004003.Value(1)), "00") &
-                                                             Format(Max(1, Hour_307079_301090_301012_004004.Value(1)), "00") &
-                                                             Format(Max(1, Minute_307079_301090_301012_004005.Value(1)), "00")))
+                                                             Format(Max(0, Hour_307079_301090_301012_004004.Value(1)), "00") &
+                                                             Format(Max(0, Minute_307079_301090_301012_004005.Value(1)), "00")))
             'Data (encoded in binary) 
             MSG.AddRange(System.Text.Encoding.ASCII.GetBytes(vbCrLf))
             ' The binary message is bracketed by CRLF on both sides, so the receiver finds the
