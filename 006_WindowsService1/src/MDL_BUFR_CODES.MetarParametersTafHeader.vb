@@ -278,9 +278,11 @@ Partial Public Module MDL_BUFR_CODES
             ' edition argument.
             _bufr.Section_1.Originating_Or_Generating_Centre = 117
             _bufr.Section_1.Version_Number_Of_Master_Table = 16
-            ' Keeps the last two digits of the year. Each field reads Now separately, so all of
-            ' them come from the moment of construction, not from the time the message is encoded.
+            ' Edition 3 keeps the last two digits of the year, edition 4 all four. Each field reads
+            ' Now separately, so all of them come from the moment of construction, not from the
+            ' time the message is encoded.
             _bufr.Section_1.Year_Of_Century_Edition3_Only = Now.Year Mod 100
+            _bufr.Section_1.Year_4digits_Edition4_Only = Now.Year
             _bufr.Section_1.Month = Now.Month
             _bufr.Section_1.Day = Now.Day
             _bufr.Section_1.Hour = Now.TimeOfDay.Hours
