@@ -63,6 +63,37 @@ Public Class EncoderTests
         Assert.Contains(vbCrLf & "ISMD40 OIII 050000" & vbCrLf, Text.Encoding.ASCII.GetString(b.ToFullReport("OIII", True)))
     End Sub
 
+    <Fact>
+    Public Sub CoastalSynop_BufrHeading_KeepsHourAndMinuteZero()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_COASTAL_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_COASTAL_BUFR.Parameters.Day_307079_301090_301011_004003, 5, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_COASTAL_BUFR.Parameters.Hour_307079_301090_301012_004004, 0, 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_COASTAL_BUFR.Parameters.Minute_307079_301090_301012_004005, 0, 1, True)
+        Assert.Contains(vbCrLf & "ISMD40 OIII 050000" & vbCrLf, Text.Encoding.ASCII.GetString(b.ToFullReport("OIII", True)))
+    End Sub
+
+    <Fact>
+    Public Sub TafAndCoastalSynop_Edition4_CarryTheCurrentYear()
+        Dim e4 = MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4
+        For Each message As Byte() In {New MDL_BUFR_CODES.CLS_TAF_BUFR(e4).ToBinary(), New MDL_BUFR_CODES.CLS_SYNOP_COASTAL_BUFR(e4).ToBinary()}
+            Dim file As String = Path.GetTempFileName()
+            IO.File.WriteAllBytes(file, message)
+            Dim p As Process = Process.Start(New ProcessStartInfo("bufr_get", "-p typicalYear " & file) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal(CStr(Now.Year), p.StandardOutput.ReadToEnd().Trim)
+            p.WaitForExit()
+            IO.File.Delete(file)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Synop_Bufr_ValueSetThreeTimes_KeepsTheFirst()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        For Each hour As Integer In {6, 7, 8}
+            b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, hour, 1, True)
+        Next
+        Assert.Equal("6", Bufr.Value(Bufr.Decode(b.ToBinary()), "hour"))
+    End Sub
+
     ''' <summary>The service's SYNOP text encoder, filled as the SYNOP job fills it.</summary>
     Private Shared Function NewSynop(ByVal time As String) As cSYNOP_IR
         Dim syn As New cSYNOP_IR
