@@ -200,13 +200,15 @@ Public Class frmSettingsb
         Dim i As Integer
         Try
             Dim omgh As String = ""
-            ' With no depths in the list, the "omgh" value is not written and the earlier list
-            ' stays stored.
+            ' With no depths in the list, the "omgh" value is cleared, so removed depths stay
+            ' removed.
             If Me.ListView1.Items.Count <> 0 Then
                 For i = 0 To ListView1.Items.Count - 1
                     omgh = omgh & ListView1.Items(i).Text & "|"
                 Next
                 SetRegKey("Software\Lordabex\AWS\Config", "omgh", omgh)
+            Else
+                SetRegKey("Software\Lordabex\AWS\Config", "omgh", "")
             End If
 
         Catch ex As Exception
