@@ -49,8 +49,8 @@ Public Class frmMannualComunicationselect
         Try
             Select Case rbMain.Checked
                 Case True
-                    ' If no address is selected this line throws and the error is logged. The
-                    ' three keys below are then left unchanged.
+                    ' If no address is selected this line throws: the error is logged and shown,
+                    ' the three keys below are left unchanged and the form stays open.
                     SetRegKey("Software\Lordabex\AWS\Config", "ServerIP", cmbxallIP.SelectedItem.ToString)
                     SetRegKey("Software\Lordabex\AWS\Config", "MainComunication", "True")
                     SetRegKey("Software\Lordabex\AWS\Config", "DialUP", "False")
@@ -69,10 +69,11 @@ Public Class frmMannualComunicationselect
 
         Catch ex As Exception
             DatabaseLayer.usp_tblLogs_Insert(stWmocode, "MiveNex", "MiveNex_Log", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Error_Log", "save setting in mannualcomunicat errion select form error " + ex.Message)
-
+            MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Exclamation)
+            Return
         End Try
 
-        ' Runs whether the save succeeded or failed.
+        ' Reached only when the save succeeded.
         Close()
     End Sub
 
