@@ -29,6 +29,7 @@ Public Class frmDatawell
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If FolderBrowserDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             txtDatawellPath.Text = FolderBrowserDialog1.SelectedPath
+            btnSave.Enabled = True
         End If
     End Sub
 
