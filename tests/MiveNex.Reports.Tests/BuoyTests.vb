@@ -116,4 +116,23 @@ Public Class BuoyTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RemovingEveryDepthInTheBuoySettingsClearsTheStoredList()
+        SetConfig("omgh", "5|")
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
+                Sub(f)
+                    Station.Invoke(f, "txmnuSettings_Click", Nothing, EventArgs.Empty)
+                    Application.DoEvents()
+                    Dim s As Form = Application.OpenForms.Cast(Of Form).First(Function(x) x.Name = "frmSettingsb")
+                    Dim list = CType(Station.Part(s, "ListView1"), ListView)
+                    Assert.Equal(1, list.Items.Count)
+                    list.Items(0).Selected = True
+                    Station.Click(s, "btnRemoveSalinity")
+                    Station.Click(s, "btnSave")
+                    Assert.Equal("", GetConfig("omgh"))
+                End Sub)
+        End Using
+    End Sub
 End Class
