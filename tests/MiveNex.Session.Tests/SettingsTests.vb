@@ -53,6 +53,21 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub PickingADataFolderEnablesSave()
+        For Each name As String In {"frmDegreanXaria", "frmDatawell"}
+            Dim frm As Form = DefaultForm(name)
+            frm.Show()
+            Pump()
+            Using driver As New DialogDriver
+                driver.On("DialogForm", Sub(dlg) dlg.DialogResult = DialogResult.OK)
+                Raise(frm, "Button1_Click")
+            End Using
+            Assert.True(Ctl(Of Button)(frm, "btnSave").Enabled, name)
+            frm.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ReportScheduleIsStoredAsHourPatterns()
         Open("mnuSubSettingStandard_Click", "frmsettingTolid",
              Sub(frm)
