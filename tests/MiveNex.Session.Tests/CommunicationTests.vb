@@ -129,6 +129,27 @@ Public Class CommunicationPlatformTests
         Assert.Equal("False", GetConfig("DialUP"))
         SetConfig("ServerIP", "127.0.0.1")
     End Sub
+
+    <Fact>
+    Public Sub MainChannelWithoutAnAddressIsNotTakenAsSaved()
+        SetConfig("AllIP", "127.0.0.1|127.0.0.2|")
+        SetConfig("ServerIP", "127.0.0.9")
+        SetConfig("MainComunication", "False")
+        Dim closed As Boolean = False, closedBySave As Boolean = False
+        Dim texts As List(Of String) = Open("mnuSubCommunication_Click", "frmCommunication",
+            Sub(frm) Raise(frm, "btnManual_Click"),
+            setup:=Sub(d) d.On("frmMannualComunicationselect", Sub(m)
+                                                                  Ctl(Of RadioButton)(m, "rbMain").Checked = True
+                                                                  AddHandler m.FormClosing, Sub(s, e) closed = True
+                                                                  Raise(m, "btnSave_Click")
+                                                                  closedBySave = closed
+                                                                  m.Close()
+                                                              End Sub))
+        Assert.Contains(Msg("_0174"), texts)
+        Assert.False(closedBySave)
+        Assert.Equal("False", GetConfig("MainComunication"))
+        SetConfig("ServerIP", "127.0.0.1")
+    End Sub
 End Class
 
 ''' <summary>Toolbar ▸ Dial (mduDialing over the dial-up stand-in).</summary>
