@@ -46,8 +46,15 @@ Partial Public Class frmChannelsSetting
             End Try
 
             Try
-                ' Modules are cleared before either file is opened. If the module file then cannot
-                ' be opened, the method exits with the station emptied and both grids blank.
+                ' Both files must open before anything is cleared: if either is missing or
+                ' unreadable, the method exits and the station keeps its modules and sensors.
+                File.OpenRead(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigModule_" & stWmocode & ".txt").Close()
+                File.OpenRead(GetRegKey("Software\Lordabex\AWS\Config", "LoggingPath") & "ConfigSensors_" & stWmocode & ".txt").Close()
+            Catch ex As Exception
+                mduMain.WriteLog(ex.Message)
+                Exit Sub
+            End Try
+            Try
                 DatabaseLayer.ClearAllModulesByStation(False)
             Catch ex As Exception
                 MsgBox("3" + ex.Message)
