@@ -50,8 +50,16 @@ Partial Public Class frmChannelsSettingEXT
             End Try
 
             Try
-                ' The clear happens before the config file is opened, so if opening fails below,
-                ' the handler exits with the modules already cleared.
+                ' Both files must open before anything is cleared: if either is missing or
+                ' unreadable, the handler exits and the station keeps its modules and sensors.
+                File.OpenRead(GetRegKey("Software\Lordabex\AWS\Config\Ext", "LoggingPath") & "ConfigModule_" & stWmocode & ".txt").Close()
+                File.OpenRead(GetRegKey("Software\Lordabex\AWS\Config\Ext", "LoggingPath") & "ConfigSensors_" & stWmocode & ".txt").Close()
+            Catch ex As Exception
+                WriteLog_ConfigExt(ex.Message)
+                Exit Sub
+            End Try
+
+            Try
                 DatabaseLayer.ClearAllModulesByStation(True)
             Catch ex As Exception
                 MsgBox("3" & ex.Message)
