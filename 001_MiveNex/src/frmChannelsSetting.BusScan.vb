@@ -85,10 +85,6 @@ Partial Public Class frmChannelsSetting
         delay(10000)
 
         Try
-            ' The station's modules are cleared before the bus is scanned, and nothing restores
-            ' them if the scan fails.
-            DatabaseLayer.ClearAllModulesByStation(False)
- 
             temptbl.Clear()
 
             temptbl.Columns.Add("LoggerModuleID")
@@ -185,9 +181,8 @@ Partial Public Class frmChannelsSetting
         Try
             With BUS_Interface
 
-                ' When the scan finds no loggers, nothing is saved or shown, yet the station's
-                ' modules were already cleared before the scan, so the station is left with no
-                ' modules.
+                ' When the scan finds no loggers, nothing is saved or shown, and the station keeps
+                ' its stored modules.
                 If .dataloggers.Count > 0 Then
                     Try
                         For sensor_i As Integer = 0 To BUS_Interface.dataloggers.Count - 1
@@ -201,9 +196,10 @@ Partial Public Class frmChannelsSetting
                             temptbl.Rows(sensor_i)("SoftwareVersion") = BUS_Interface.dataloggers(sensor_i).SW_VER
                             temptbl.Rows(sensor_i)("ChannelNumber") = BUS_Interface.dataloggers(sensor_i).Logger_ChannelNo
                         Next
-                        ' Modules are saved only if every row filled without error. If a row
-                        ' fails, the save is skipped, but the grid and the text file are still
-                        ' built from the partial table.
+                        ' The old modules are cleared and the new ones saved only if every row
+                        ' filled without error. If a row fails, both are skipped, but the grid
+                        ' and the text file are still built from the partial table.
+                        DatabaseLayer.ClearAllModulesByStation(False)
                         DatabaseLayer.DefineLoggerModules_For_Station(temptbl, stWmocode, False)
 
                     Catch ex
