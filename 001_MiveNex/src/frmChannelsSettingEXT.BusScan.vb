@@ -83,10 +83,6 @@ Partial Public Class frmChannelsSettingEXT
             delay(10000)
 
             Try
-                ' Existing modules are cleared before the scan. If no logger answers, the station
-                ' is left with no modules and the grids stay empty.
-                DatabaseLayer.ClearAllModulesByStation(True)
-
                 tblmodules.Clear()
                 tblmodules.Columns.Add("LoggerModuleID")
                 tblmodules.Columns.Add("LoggerModuleName")
@@ -196,6 +192,8 @@ Partial Public Class frmChannelsSettingEXT
             WriteLog("step12")
             Try
                 With BUS_Interface
+                    ' Existing modules are cleared only once loggers were found and listed. If no
+                    ' logger answers, the station keeps its modules and the grids stay empty.
                     If .dataloggers.Count > 0 Then
                         Try
                             For I As Integer = 0 To .dataloggers.Count - 1
@@ -217,6 +215,7 @@ Partial Public Class frmChannelsSettingEXT
 
                             ' The table is saved under stWmocode, and the third argument is passed
                             ' as True as in the other DatabaseLayer calls.
+                            DatabaseLayer.ClearAllModulesByStation(True)
                             DatabaseLayer.DefineLoggerModules_For_Station(tblmodules, stWmocode, True)
 
                         Catch ex As Exception
