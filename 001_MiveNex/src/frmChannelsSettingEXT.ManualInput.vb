@@ -48,35 +48,35 @@ Partial Public Class frmChannelsSettingEXT
 
                 If Not DatabaseLayer.ISSensorExist("Thunder Storme") Then
                     dt.Rows.Add()
-                    dt.Rows(1)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
-                    dt.Rows(1)("SensorTypeName") = "Manual Input"
-                    dt.Rows(1)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    dt.Rows(1)("SensorValue") = Nothing
-                    dt.Rows(1)("SensorAliasName") = "Thunder Storme"
-                    dt.Rows(1)("ChannelName") = "Phenomenon"
-                    dt.Rows(1)("IsSendingAlarm") = 0
+                    dt.Rows(dt.Rows.Count - 1)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
+                    dt.Rows(dt.Rows.Count - 1)("SensorTypeName") = "Manual Input"
+                    dt.Rows(dt.Rows.Count - 1)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    dt.Rows(dt.Rows.Count - 1)("SensorValue") = Nothing
+                    dt.Rows(dt.Rows.Count - 1)("SensorAliasName") = "Thunder Storme"
+                    dt.Rows(dt.Rows.Count - 1)("ChannelName") = "Phenomenon"
+                    dt.Rows(dt.Rows.Count - 1)("IsSendingAlarm") = 0
                 End If
 
                 If Not DatabaseLayer.ISSensorExist("Snow Depth") Then
                     dt.Rows.Add()
-                    dt.Rows(2)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
-                    dt.Rows(2)("SensorTypeName") = "Manual Input"
-                    dt.Rows(2)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    dt.Rows(2)("SensorValue") = Nothing
-                    dt.Rows(2)("SensorAliasName") = "Snow Depth"
-                    dt.Rows(2)("ChannelName") = "Phenomenon"
-                    dt.Rows(2)("IsSendingAlarm") = 0
+                    dt.Rows(dt.Rows.Count - 1)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
+                    dt.Rows(dt.Rows.Count - 1)("SensorTypeName") = "Manual Input"
+                    dt.Rows(dt.Rows.Count - 1)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    dt.Rows(dt.Rows.Count - 1)("SensorValue") = Nothing
+                    dt.Rows(dt.Rows.Count - 1)("SensorAliasName") = "Snow Depth"
+                    dt.Rows(dt.Rows.Count - 1)("ChannelName") = "Phenomenon"
+                    dt.Rows(dt.Rows.Count - 1)("IsSendingAlarm") = 0
                 End If
 
                 If Not DatabaseLayer.ISSensorExist("Visibility") Then
                     dt.Rows.Add()
-                    dt.Rows(3)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
-                    dt.Rows(3)("SensorTypeName") = "Manual Input"
-                    dt.Rows(3)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
-                    dt.Rows(3)("SensorValue") = Nothing
-                    dt.Rows(3)("SensorAliasName") = "Visibility"
-                    dt.Rows(3)("ChannelName") = "Phenomenon"
-                    dt.Rows(3)("IsSendingAlarm") = 0
+                    dt.Rows(dt.Rows.Count - 1)("FK_LoggerModuleID") = stWmocode.ToString() + "0" & (cmbModule.Items.Count - 1)
+                    dt.Rows(dt.Rows.Count - 1)("SensorTypeName") = "Manual Input"
+                    dt.Rows(dt.Rows.Count - 1)("LastValueUpdatedDateTime") = Format(Now, "yyyy/MM/dd HH:mm:ss")
+                    dt.Rows(dt.Rows.Count - 1)("SensorValue") = Nothing
+                    dt.Rows(dt.Rows.Count - 1)("SensorAliasName") = "Visibility"
+                    dt.Rows(dt.Rows.Count - 1)("ChannelName") = "Phenomenon"
+                    dt.Rows(dt.Rows.Count - 1)("IsSendingAlarm") = 0
                 End If
 
             Catch ex As Exception
