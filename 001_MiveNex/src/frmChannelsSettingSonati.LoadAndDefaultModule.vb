@@ -256,6 +256,7 @@ Partial Class frmChannelsSettingSonati
             Next
             cmbModule.SelectedIndex = 0
         Catch ex As Exception
+            MsgBox("define" & ex.Message)
         End Try
         Try
             ' LoggingPath is joined without a separator, so the stored path must end with a
