@@ -73,8 +73,8 @@ Partial Public Class clsLoggerInterface
                     Bus_Busy = True
 
                     ' Each field goes as its own command, and the reply must contain the field
-                    ' name. Status 1 to 5 tells which field was rejected. A field with no reply
-                    ' within 3 s is not reported and the next field is sent.
+                    ' name. Status 1 to 5 tells which field was rejected or got no reply within
+                    ' 3 s; the fields after it are not sent.
                     Try
 
                         'SET YEAR
@@ -97,6 +97,8 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                                 Return 1
                             End If
+                        Else
+                            Return 1
                         End If
 
 
@@ -119,6 +121,8 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                                 Return 2
                             End If
+                        Else
+                            Return 2
                         End If
 
                         'SET DAY
@@ -139,6 +143,8 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                                 Return 3
                             End If
+                        Else
+                            Return 3
                         End If
 
                         'SET HOUR
@@ -159,6 +165,8 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                                 Return 4
                             End If
+                        Else
+                            Return 4
                         End If
 
                         'SET MINUTE
@@ -179,6 +187,8 @@ Partial Public Class clsLoggerInterface
                                 res_buffer = ""
                                 Return 5
                             End If
+                        Else
+                            Return 5
                         End If
                         res_buffer = ""
 
