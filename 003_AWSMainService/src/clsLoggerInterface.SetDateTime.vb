@@ -93,9 +93,8 @@ Partial Public Class clsLoggerInterface
                     End While
                     Me.Bus_Busy = True
                     ' Five one-field commands run in a fixed order. Return codes 1 to 5 name the
-                    ' step whose reply lacked its keyword, and 6 is an exception. Only a reply
-                    ' without the keyword fails a step; if no reply comes within the timeout, the
-                    ' sequence goes on.
+                    ' step whose reply lacked its keyword or did not come within the timeout, and
+                    ' 6 is an exception.
                     Try
                         Me.res_buffer = ""
                         Me.Waiting_timeout = False
@@ -116,6 +115,8 @@ Partial Public Class clsLoggerInterface
                                 Me.res_buffer = ""
                                 Return 1
                             End If
+                        Else
+                            Return 1
                         End If
                         Me.res_buffer = ""
                         Me.Waiting_timeout = False
@@ -135,6 +136,8 @@ Partial Public Class clsLoggerInterface
                                 Me.res_buffer = ""
                                 Return 2
                             End If
+                        Else
+                            Return 2
                         End If
                         Me.res_buffer = ""
                         Me.Waiting_timeout = False
@@ -153,6 +156,8 @@ Partial Public Class clsLoggerInterface
                                 Me.res_buffer = ""
                                 Return 3
                             End If
+                        Else
+                            Return 3
                         End If
                         Me.res_buffer = ""
                         Me.Waiting_timeout = False
@@ -171,6 +176,8 @@ Partial Public Class clsLoggerInterface
                                 Me.res_buffer = ""
                                 Return 4
                             End If
+                        Else
+                            Return 4
                         End If
                         Me.res_buffer = ""
                         Me.Waiting_timeout = False
@@ -189,6 +196,8 @@ Partial Public Class clsLoggerInterface
                                 Me.res_buffer = ""
                                 Return 5
                             End If
+                        Else
+                            Return 5
                         End If
                         Me.res_buffer = ""
                         Return 0
