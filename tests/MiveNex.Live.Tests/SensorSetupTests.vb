@@ -72,6 +72,23 @@ Public Class SensorSetupTests
         End Try
     End Sub
 
+    ''' <summary>On the extension logger's settings, with Hail already stored, ticking manual input adds the other three.</summary>
+    <Fact>
+    Public Sub ExtManualInputWithHailStoredAddsTheOtherThree()
+        Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
+        S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingEXT")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                CType(Station.Part(f, "chbxManualInpit"), CheckBox).Checked = True
+                Assert.Equal({"Air Temperature", "Hail", "Thunder Storme", "Snow Depth", "Visibility"}, Stored("SensorAliasName"))
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub VirtualSensorsKeepTheirFormulasAPhysicalOneIsAddedAndBadAddsAreRefused()
         Sensors("Temp|1|21.5|1")
@@ -170,6 +187,30 @@ Public Class SensorSetupTests
                 Assert.Equal("WXT520", S.Db.Execute("SELECT LoggerModuleModel FROM tblLoggerModules WHERE LoggerModuleID = 4075400").Rows(0)(0))
                 Assert.Equal(saved(0), Shown(f, "AliasName"))
                 Assert.Equal({Station.Msg("_0069"), Station.Msg("_0075"), Station.Msg("_0066")}, msg.Texts)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Import without the saved module file, or with only the module file the scan writes, leaves the station as it is.</summary>
+    <Fact>
+    Public Sub ImportWithoutTheConfigFilesKeepsTheStation()
+        Sensors("Air Temperature|8|21.5|1")
+        File.Delete(Path.Combine(S.Dir, "ConfigModule_40754.txt"))
+        File.Delete(Path.Combine(S.Dir, "ConfigSensors_40754.txt"))
+        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnReadFromConfig_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"Air Temperature"}, Stored("SensorAliasName"))
+                Assert.Equal({"Air Temperature"}, Shown(f, "AliasName"))
+                File.WriteAllLines(Path.Combine(S.Dir, "ConfigModule_40754.txt"), {
+                    Fields50("LoggerModuleName", "VendorName", "LoggerModuleModel", "SerialNumber", "HardwareVersion", "SoftwareVersion", "ChannelNumber", "LoggerModuleID", "Wmocode"),
+                    Fields50("M1", "VAISALA", "WXT520", "", "", "", "1", "4075400", "40754")})
+                Station.Invoke(f, "btnReadFromConfig_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"Air Temperature"}, Stored("SensorAliasName"))
             End Using
         Finally
             f.Dispose()
