@@ -125,9 +125,10 @@ Public Class ScanTests
             Station.Invoke(f, "btnReadFromConfig_Click", Nothing, EventArgs.Empty)
             f.Dispose()
             Assert.Equal({"Ta", "Ua"}, Channels())
-            ' A silent bus: the wait for the answer times out, nothing is found and no success is told.
+            ' A silent bus: the wait for the answer times out, nothing is found, the stored channels
+            ' stay and no success is told.
             Dim told As Integer = msg.Texts.Count
-            Assert.Empty(Scan(Nothing))
+            Assert.Equal({"Ta", "Ua"}, Scan(Nothing))
             Assert.DoesNotContain(Station.Msg("_0561"), msg.Texts.Skip(told))
         End Using
     End Sub
@@ -148,6 +149,29 @@ Public Class ScanTests
                                         Assert.Equal({"Ta"}.Concat(Enumerable.Repeat("Phenomenon", 4)), rows.Select(Function(r) CStr(r.Cells("SenName").Value)))
                                         Assert.Single(rows.Select(Function(r) r.Cells("SenOwner").Value).Distinct)
                                     End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>Setting a Thies TDL logger's clock over a silent bus is reported as failed.</summary>
+    <Fact>
+    Public Sub LoggerClockOnASilentBusIsNotReportedSet()
+        If InOwnRunner("LoggerClockOnASilentBusIsNotReportedSet") Then Return
+        Dim bus As String = Path.Combine(S.Dir, "bus")
+        Using socat As Process = Start("socat", "pty,raw,echo=0,link=" & bus & " pty,raw,echo=0,link=" & Path.Combine(S.Dir, "logger"))
+            Dim deadline As Date = Now.AddSeconds(10)
+            Do Until File.Exists(bus) OrElse Now > deadline
+                Threading.Thread.Sleep(100)
+            Loop
+            Dim loggers As New clsLoggerInterface
+            Try
+                loggers.ProtocolID = 2
+                loggers.SPort.PortName = bus
+                loggers.SPort.Open()
+                Assert.NotEqual(0L, loggers.SetDateTime(0, Now))
+            Finally
+                loggers.SPort.Close()
+                socat.Kill()
+            End Try
         End Using
     End Sub
 
