@@ -630,8 +630,8 @@ Partial Public Class frmChannelsSettingSonati
             Dim cb50 As DataGridViewComboBoxCell = DGRD.Rows(50).Cells(5)
             ' Current speed uses cm/s, unlike the m/s used for wind on row 0. Values from the two
             ' kinds of row cannot be compared without converting.
-            cb50.Items.Add("Current Speed 1")
-            cb50.Value = "Current Speed 1"
+            cb50.Items.Add("Current Speed  1")
+            cb50.Value = "Current Speed  1"
             DGRD.Rows(50).Cells("SenName").Value = "Current Speed 1"
             DGRD.Rows(50).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(50).Cells("SenValue").Value = 0
@@ -642,8 +642,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows(51).Cells("SenID").Value = Val(stWmocode.ToString & "052")
             DGRD.Rows(51).Cells("SenOwner").Value = "ScreenBox"
             Dim cb51 As DataGridViewComboBoxCell = DGRD.Rows(51).Cells(5)
-            cb51.Items.Add("Current Speed 2")
-            cb51.Value = "Current Speed 2"
+            cb51.Items.Add("Current Speed  2")
+            cb51.Value = "Current Speed  2"
             DGRD.Rows(51).Cells("SenName").Value = "Current Speed 2"
             DGRD.Rows(51).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(51).Cells("SenValue").Value = 0
@@ -654,8 +654,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows(52).Cells("SenID").Value = Val(stWmocode.ToString & "053")
             DGRD.Rows(52).Cells("SenOwner").Value = "ScreenBox"
             Dim cb52 As DataGridViewComboBoxCell = DGRD.Rows(52).Cells(5)
-            cb52.Items.Add("Current Speed 3")
-            cb52.Value = "Current Speed 3"
+            cb52.Items.Add("Current Speed  3")
+            cb52.Value = "Current Speed  3"
             DGRD.Rows(52).Cells("SenName").Value = "Current Speed 3"
             DGRD.Rows(52).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(52).Cells("SenValue").Value = 0
@@ -666,8 +666,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows(53).Cells("SenID").Value = Val(stWmocode.ToString & "054")
             DGRD.Rows(53).Cells("SenOwner").Value = "ScreenBox"
             Dim cb53 As DataGridViewComboBoxCell = DGRD.Rows(53).Cells(5)
-            cb53.Items.Add("Current Speed 4")
-            cb53.Value = "Current Speed 4"
+            cb53.Items.Add("Current Speed  4")
+            cb53.Value = "Current Speed  4"
             DGRD.Rows(53).Cells("SenName").Value = "Current Speed 4"
             DGRD.Rows(53).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(53).Cells("SenValue").Value = 0
@@ -678,8 +678,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows(54).Cells("SenID").Value = Val(stWmocode.ToString & "055")
             DGRD.Rows(54).Cells("SenOwner").Value = "ScreenBox"
             Dim cb54 As DataGridViewComboBoxCell = DGRD.Rows(54).Cells(5)
-            cb54.Items.Add("Current Speed 5")
-            cb54.Value = "Current Speed 5"
+            cb54.Items.Add("Current Speed  5")
+            cb54.Value = "Current Speed  5"
             DGRD.Rows(54).Cells("SenName").Value = "Current Speed 5"
             DGRD.Rows(54).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(54).Cells("SenValue").Value = 0
@@ -690,8 +690,8 @@ Partial Public Class frmChannelsSettingSonati
             DGRD.Rows(55).Cells("SenID").Value = Val(stWmocode.ToString & "056")
             DGRD.Rows(55).Cells("SenOwner").Value = "ScreenBox"
             Dim cb55 As DataGridViewComboBoxCell = DGRD.Rows(55).Cells(5)
-            cb55.Items.Add("Current Speed 6")
-            cb55.Value = "Current Speed 6"
+            cb55.Items.Add("Current Speed  6")
+            cb55.Value = "Current Speed  6"
             DGRD.Rows(55).Cells("SenName").Value = "Current Speed 6"
             DGRD.Rows(55).Cells("SenType").Value = "Current Speed"
             DGRD.Rows(55).Cells("SenValue").Value = 0
