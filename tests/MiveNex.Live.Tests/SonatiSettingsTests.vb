@@ -78,4 +78,25 @@ Public Class SonatiSettingsTests
             f.Dispose()
         End Try
     End Sub
+
+    ''' <summary>On a buoy station the default current-speed parameter is stored under the alias the buoy form saves its readings by.</summary>
+    <Fact>
+    Public Sub BuoyCurrentSpeedIsStoredUnderTheBuoyFormsName()
+        S.Sensors("Old|1|0|1")
+        SetConfig("StationType", "Buoy")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim grid As DataGridView = Station.Part(f, "DGRD")
+            grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("SenType").Value) = "Current Speed").Cells("SSelect").Value = True
+            Station.Invoke(f, "btnAdd_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"Current Speed  1"}, Stored())
+        Finally
+            SetConfig("StationType", "")
+            f.Dispose()
+        End Try
+    End Sub
 End Class
