@@ -1470,10 +1470,12 @@ Public Class cMETAR
 
             Case Parameters.CloudAmount_1
                 If TypeOf lvalue Is String Then
-                    If CStr(lvalue).Trim.Length > 2 Then
+                    ' A code is stored as the least oktas it stands for (FEW 1, SCT 3, BKN 5, OVC 8),
+                    ' since _clouds reads oktas; an unknown code gives NOT_SET.
+                    If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_1 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_1 = Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)
+                        Me.CloudAmount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
                     End If
                 Else
                     Me.CloudAmount_1 = lvalue
@@ -1482,10 +1484,10 @@ Public Class cMETAR
                 Me.CloudHeight_1 = Val(lvalue)
             Case Parameters.CloudAmount_2
                 If TypeOf lvalue Is String Then
-                    If CStr(lvalue).Trim.Length > 2 Then
+                    If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_2 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_2 = Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)
+                        Me.CloudAmount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
                     End If
                 Else
                     Me.CloudAmount_2 = lvalue
@@ -1494,10 +1496,10 @@ Public Class cMETAR
                 Me.CloudHeight_2 = Val(lvalue)
             Case Parameters.CloudAmount_3
                 If TypeOf lvalue Is String Then
-                    If CStr(lvalue).Trim.Length > 2 Then
+                    If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_3 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_3 = Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)
+                        Me.CloudAmount_3 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
                     End If
                 Else
                     Me.CloudAmount_3 = lvalue
@@ -1506,10 +1508,10 @@ Public Class cMETAR
                 Me.CloudHeight_3 = Val(lvalue)
             Case Parameters.AdditionalCloudGroup_CB_or_TCU_amount_1
                 If TypeOf lvalue Is String Then
-                    If CStr(lvalue).Trim.Length > 2 Then
+                    If CStr(lvalue).Trim.Length > 3 Then
                         Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)
+                        Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
                     End If
                 Else
                     Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = lvalue
@@ -1525,10 +1527,10 @@ Public Class cMETAR
                 Me.AdditionalCloudGroup_CB_or_TCU_height_1 = Val(lvalue)
             Case Parameters.AdditionalCloudGroup_CB_or_TCU_amount_2
                 If TypeOf lvalue Is String Then
-                    If CStr(lvalue).Trim.Length > 2 Then
+                    If CStr(lvalue).Trim.Length > 3 Then
                         Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)
+                        Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
                     End If
                 Else
                     Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = lvalue
