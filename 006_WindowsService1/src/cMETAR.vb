@@ -2535,10 +2535,12 @@ Public Class cMETAR
 
             Case Parameters.CloudAmount_1
                 If TypeOf inputValue Is String Then
-                    If CStr(inputValue).Trim.Length > 2 Then
+                    ' A code is stored as the least oktas it stands for (FEW 1, SCT 3, BKN 5, OVC 8),
+                    ' since _clouds reads oktas; an unknown code gives NOT_SET.
+                    If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_1 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_1 = Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)
+                        CloudAmount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
                     End If
                 Else
                     ' A numeric value is stored as it is. _clouds reads it as eighths of sky
@@ -2548,10 +2550,10 @@ Public Class cMETAR
             Case Parameters.CloudHeight_1 : CloudHeight_1 = Val(inputValue)
             Case Parameters.CloudAmount_2
                 If TypeOf inputValue Is String Then
-                    If CStr(inputValue).Trim.Length > 2 Then
+                    If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_2 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_2 = Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)
+                        CloudAmount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
                     End If
                 Else
                     CloudAmount_2 = inputValue
@@ -2559,10 +2561,10 @@ Public Class cMETAR
             Case Parameters.CloudHeight_2 : CloudHeight_2 = Val(inputValue)
             Case Parameters.CloudAmount_3
                 If TypeOf inputValue Is String Then
-                    If CStr(inputValue).Trim.Length > 2 Then
+                    If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_3 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_3 = Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)
+                        CloudAmount_3 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
                     End If
                 Else
                     CloudAmount_3 = inputValue
@@ -2571,10 +2573,10 @@ Public Class cMETAR
 
             Case Parameters.AdditionalCloudGroup_CB_or_TCU_amount_1
                 If TypeOf inputValue Is String Then
-                    If CStr(inputValue).Trim.Length > 2 Then
+                    If CStr(inputValue).Trim.Length > 3 Then
                         AdditionalCloudGroup_CB_or_TCU_amount_1 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        AdditionalCloudGroup_CB_or_TCU_amount_1 = Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)
+                        AdditionalCloudGroup_CB_or_TCU_amount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
                     End If
                 Else
                     AdditionalCloudGroup_CB_or_TCU_amount_1 = inputValue
@@ -2585,10 +2587,10 @@ Public Class cMETAR
             Case Parameters.AdditionalCloudGroup_CB_or_TCU_height_1 : AdditionalCloudGroup_CB_or_TCU_height_1 = Val(inputValue)
             Case Parameters.AdditionalCloudGroup_CB_or_TCU_amount_2
                 If TypeOf inputValue Is String Then
-                    If CStr(inputValue).Trim.Length > 2 Then
+                    If CStr(inputValue).Trim.Length > 3 Then
                         AdditionalCloudGroup_CB_or_TCU_amount_2 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        AdditionalCloudGroup_CB_or_TCU_amount_2 = Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)
+                        AdditionalCloudGroup_CB_or_TCU_amount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
                     End If
                 Else
                     AdditionalCloudGroup_CB_or_TCU_amount_2 = inputValue
