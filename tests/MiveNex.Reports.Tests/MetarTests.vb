@@ -53,6 +53,19 @@ Public Class MetarTests
         End Using
     End Sub
     <Fact>
+    Public Sub CloudAmountsSetByTheirCodesPrintAsThoseCodes()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.OnForm(main, "tsMetar_Click", "MetarFrmptr", Sub(f)
+                Dim metar As New cMETAR
+                metar.SetParameter(cMETAR.Parameters.CloudAmount_1, "FEW")
+                metar.SetParameter(cMETAR.Parameters.CloudHeight_1, 600)
+                metar.SetParameter(cMETAR.Parameters.CloudAmount_2, "OVC")
+                metar.SetParameter(cMETAR.Parameters.CloudHeight_2, 1500)
+                Assert.Contains(" FEW020 OVC050 ", metar.GenerateReport())
+            End Sub)
+        End Using
+    End Sub
+    <Fact>
     Public Sub LeavingThePhenomenaBoxWithASpaceBeforeTSKeepsTheText()
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.OnForm(main, "tsMetar_Click", "MetarFrmptr", Sub(f)

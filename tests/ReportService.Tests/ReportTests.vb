@@ -50,6 +50,17 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Metar_CloudAmountsSetByTheirCodesPrintAsThoseCodes()
+        TestRegistry.SetConfig("AboveHeight", "1500")
+        Dim metar As New cMETAR
+        metar.SetParameter(cMETAR.Parameters.CloudAmount_1, "FEW")
+        metar.SetParameter(cMETAR.Parameters.CloudHeight_1, 600)
+        metar.SetParameter(cMETAR.Parameters.CloudAmount_2, "OVC")
+        metar.SetParameter(cMETAR.Parameters.CloudHeight_2, 1500)
+        Assert.Contains(" FEW020 OVC050 ", metar.GenerateReport())
+    End Sub
+
+    <Fact>
     Public Sub MinMax_StoresExtremesOfTheWindow()
         Using run As New ServiceRun
             For h As Integer = 1 To 20
