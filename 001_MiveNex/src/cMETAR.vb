@@ -1475,7 +1475,7 @@ Public Class cMETAR
                     If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_1 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
+                        Me.CloudAmount_1 = Choose(2 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     Me.CloudAmount_1 = lvalue
@@ -1487,7 +1487,7 @@ Public Class cMETAR
                     If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_2 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
+                        Me.CloudAmount_2 = Choose(2 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     Me.CloudAmount_2 = lvalue
@@ -1499,7 +1499,7 @@ Public Class cMETAR
                     If CStr(lvalue).Trim.Length > 3 Then
                         Me.CloudAmount_3 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.CloudAmount_3 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
+                        Me.CloudAmount_3 = Choose(2 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     Me.CloudAmount_3 = lvalue
@@ -1511,7 +1511,7 @@ Public Class cMETAR
                     If CStr(lvalue).Trim.Length > 3 Then
                         Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
+                        Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = Choose(2 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     Me.AdditionalCloudGroup_CB_or_TCU_amount_1 = lvalue
@@ -1530,7 +1530,7 @@ Public Class cMETAR
                     If CStr(lvalue).Trim.Length > 3 Then
                         Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = [Enum].Parse(GetType(CloudAmounts), CStr(lvalue).Trim.ToUpper)
                     Else
-                        Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper)))
+                        Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = Choose(2 + Array.FindIndex(Of String)("FEW,SCT,BKN,OVC".Split(","c), Function(st As String) st = CStr(lvalue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     Me.AdditionalCloudGroup_CB_or_TCU_amount_2 = lvalue

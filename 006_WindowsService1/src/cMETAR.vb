@@ -2540,7 +2540,7 @@ Public Class cMETAR
                     If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_1 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
+                        CloudAmount_1 = Choose(2 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     ' A numeric value is stored as it is. _clouds reads it as eighths of sky
@@ -2553,7 +2553,7 @@ Public Class cMETAR
                     If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_2 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
+                        CloudAmount_2 = Choose(2 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     CloudAmount_2 = inputValue
@@ -2564,7 +2564,7 @@ Public Class cMETAR
                     If CStr(inputValue).Trim.Length > 3 Then
                         CloudAmount_3 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        CloudAmount_3 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
+                        CloudAmount_3 = Choose(2 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     CloudAmount_3 = inputValue
@@ -2576,7 +2576,7 @@ Public Class cMETAR
                     If CStr(inputValue).Trim.Length > 3 Then
                         AdditionalCloudGroup_CB_or_TCU_amount_1 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        AdditionalCloudGroup_CB_or_TCU_amount_1 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
+                        AdditionalCloudGroup_CB_or_TCU_amount_1 = Choose(2 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     AdditionalCloudGroup_CB_or_TCU_amount_1 = inputValue
@@ -2590,7 +2590,7 @@ Public Class cMETAR
                     If CStr(inputValue).Trim.Length > 3 Then
                         AdditionalCloudGroup_CB_or_TCU_amount_2 = System.Enum.Parse(GetType(CloudAmounts), CStr(inputValue).Trim.ToUpper)
                     Else
-                        AdditionalCloudGroup_CB_or_TCU_amount_2 = Val("-1,1,3,5,8".Split(","c)(1 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper)))
+                        AdditionalCloudGroup_CB_or_TCU_amount_2 = Choose(2 + Array.FindIndex("FEW,SCT,BKN,OVC".Split(","c), Function(item) item = CStr(inputValue).Trim.ToUpper), -1, 1, 3, 5, 8)
                     End If
                 Else
                     AdditionalCloudGroup_CB_or_TCU_amount_2 = inputValue
