@@ -56,11 +56,9 @@ Public Class SensorSetupTests
         End Try
     End Sub
 
-    ''' <summary>With Hail already stored, ticking manual input adds the other three phenomena.</summary>
-    <Fact>
-    Public Sub ManualInputWithHailStoredAddsTheOtherThree()
-        Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
-        Dim f As Form = Station.DefaultForm("frmChannelsSetting")
+    ''' <summary>Ticks manual input on the named settings form: with Hail already stored, the other three phenomena are added.</summary>
+    Private Sub ManualInputAddsTheOtherThreeTo(ByVal formName As String)
+        Dim f As Form = Station.DefaultForm(formName)
         Try
             Using msg As New MsgBoxCatcher
                 f.Show()
@@ -72,21 +70,18 @@ Public Class SensorSetupTests
         End Try
     End Sub
 
-    ''' <summary>On the extension logger's settings, with Hail already stored, ticking manual input adds the other three.</summary>
+    <Fact>
+    Public Sub ManualInputWithHailStoredAddsTheOtherThree()
+        Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
+        ManualInputAddsTheOtherThreeTo("frmChannelsSetting")
+    End Sub
+
+    ''' <summary>The same on the extension logger's settings.</summary>
     <Fact>
     Public Sub ExtManualInputWithHailStoredAddsTheOtherThree()
         Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
         S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
-        Dim f As Form = Station.DefaultForm("frmChannelsSettingEXT")
-        Try
-            Using msg As New MsgBoxCatcher
-                f.Show()
-                CType(Station.Part(f, "chbxManualInpit"), CheckBox).Checked = True
-                Assert.Equal({"Air Temperature", "Hail", "Thunder Storme", "Snow Depth", "Visibility"}, Stored("SensorAliasName"))
-            End Using
-        Finally
-            f.Dispose()
-        End Try
+        ManualInputAddsTheOtherThreeTo("frmChannelsSettingEXT")
     End Sub
 
     <Fact>
