@@ -268,8 +268,8 @@ Partial Public Class frmBuoy
         Me.DateTimePicker2.ResetText()
         Me.cmbUTC.SelectedIndex = 0
         ' The UTC slot follows the current hour divided by three. For example, hour 14 gives 4.67
-        ' before MyMath.round is applied.
-        Me.cmbUTC.SelectedIndex = MDL_Main.MyMath.round((Now.Hour / 3), 0, 2)
+        ' before MyMath.round is applied; hour 23 rounds to 8, which wraps to 00.
+        Me.cmbUTC.SelectedIndex = MDL_Main.MyMath.round((Now.Hour / 3), 0, 2) Mod 8
         Me.lblTime.Text = Now.Date
         filltext()
         Try

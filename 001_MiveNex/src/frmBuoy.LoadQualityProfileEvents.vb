@@ -97,8 +97,8 @@ Partial Public Class frmBuoy
             ' BoyeNum reads as 0 and becomes "000".
             txtNumber.Text = ("//" + mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "BoyeA1bw")).Substring(mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "BoyeA1bw").Length, 2) + Format(Val(mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "BoyeNum")), "000")
             ' The hour slot is the current hour divided by three. For example, 13:00 gives 4.33
-            ' before rounding by MyMath.round.
-            cmbUTC.SelectedIndex = MyMath.round(Now.Hour / 3, 0, CType(2, MidpointRounding))
+            ' before rounding by MyMath.round; 23:00 rounds to 8, which wraps to 00.
+            cmbUTC.SelectedIndex = MyMath.round(Now.Hour / 3, 0, CType(2, MidpointRounding)) Mod 8
 
             Try
                 Try
