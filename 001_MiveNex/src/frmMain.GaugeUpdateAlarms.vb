@@ -220,14 +220,14 @@ Partial Public Class frmMain
     Public Function ReturnAlarmMessage(ByRef AlarmName As String) As String
         Try
             Select Case UCase(AlarmName)
-                Case "DBDISCONNECTALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\istgah.wav"
-                Case "SERVERALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\percent.wav"
+                Case "DBDISCONNECTALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "istgah.wav")
+                Case "SERVERALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "percent.wav")
 
-                Case "SENSORQUALITYALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\sensor.wav"
-                Case "SYNOPALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\feshar.wav"
-                Case "METARALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\mpers.wav"
-                Case "RAINALARM" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\baran.wav"
-                Case "WARNING" : Return "C:\Users\devuser\Desktop\devuser service\AlarmGeneratorService\AlarmGeneratorService\bin\Debug\msg\attention.wav"
+                Case "SENSORQUALITYALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "sensor.wav")
+                Case "SYNOPALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "feshar.wav")
+                Case "METARALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "mpers.wav")
+                Case "RAINALARM" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "baran.wav")
+                Case "WARNING" : Return IO.Path.Combine(My.Application.Info.DirectoryPath, "msg", "attention.wav")
 
             End Select
         Catch ex As Exception
