@@ -234,6 +234,9 @@ Partial Public Class frmSettingServices
 
             SetRegKey("Software\Lordabex\AWS\Config", "ftpAliasName", cmbftpAliasName.Text)
 
+            ' Both pairs of boxes show the one account; a box left as loaded takes the other's edit.
+            If txtUserFTP2.Text.Equals(GetRegKey("Software\Lordabex\AWS\Config", "ftpUser")) Then txtUserFTP2.Text = txtUserFTP.Text
+            If txtPassword2.Text.Equals(GetRegKey("Software\Lordabex\AWS\Config", "ftpPassword")) Then txtPassword2.Text = txtPassword.Text
             SetRegKey("Software\Lordabex\AWS\Config", "ftpUser", txtUserFTP.Text)
             SetRegKey("Software\Lordabex\AWS\Config", "ftpPassword", txtPassword.Text)
             SetRegKey("Software\Lordabex\AWS\Config", "ftpUser", txtUserFTP2.Text)
