@@ -537,7 +537,7 @@ Public Class CLS_DUN
             ElseIf ((dun_status = DUN_ST.Dialing) AndAlso ((Now.Ticks - _starting_ticks) > (TimeOut_Seconds * 10 ^ 7))) Then
                 _timer.Change(System.Threading.Timeout.Infinite, System.Threading.Timeout.Infinite)
                 RaiseEvent DialingTimedOut(Me, New EventArgs)
-            ElseIf ((My.Computer.Network.IsAvailable) AndAlso Not (My.Computer.Network.Ping((TargetIP), 500)) AndAlso dun_status = DUN_ST.Connected) Then
+            ElseIf (Not (My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping((TargetIP), 500)) AndAlso dun_status = DUN_ST.Connected) Then
                 ' A lost link needs 21 consecutive failed ticks per round. Rounds one and two raise
                 ' ConnectionTimedOut, and round three raises Disconnected, so the drop is declared
                 ' after about 63 failed seconds.
