@@ -503,11 +503,11 @@ Public Class CLS_DUN
                     _timer.Change(Timeout.Infinite, Timeout.Infinite)
                     RaiseEvent DialingTimedOut(Me, New EventArgs())
                 Else
-                    If (My.Computer.Network.IsAvailable AndAlso Not My.Computer.Network.Ping(TargetIP, 500) AndAlso dun_status = DUN_ST.Connected) Then
+                    If (Not (My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(TargetIP, 500)) AndAlso dun_status = DUN_ST.Connected) Then
                         ' The 21st failed pass bumps timeout_counter. The first two runs of 21
                         ' raise ConnectionTimedOut, and the third raises Disconnected, so 63
-                        ' failed passes must occur without an answered ping in between. Passes
-                        ' where the network is unavailable leave both counters unchanged.
+                        ' failed passes must occur without an answered ping in between. A pass
+                        ' where the network is unavailable counts as failed.
                         tick_count += 1
                         If (tick_count > 20) Then
                             tick_count = 0
