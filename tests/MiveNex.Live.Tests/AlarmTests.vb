@@ -31,4 +31,14 @@ Public Class AlarmTests
             Assert.Empty(queued)
         End If
     End Sub
+
+    <Fact>
+    Public Sub EveryAlarmMessageIsASoundOfTheProgram()
+        Using f As New frmMain
+            For Each name As String In {"DBDISCONNECTALARM", "SERVERALARM", "SENSORQUALITYALARM", "SYNOPALARM", "METARALARM", "RAINALARM", "WARNING"}
+                Assert.True(File.Exists(f.ReturnAlarmMessage(name)), name)
+            Next
+            Station.StopTimers(f)
+        End Using
+    End Sub
 End Class
