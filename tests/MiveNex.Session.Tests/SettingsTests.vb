@@ -53,6 +53,25 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub TheFtpAccountEditedOnTheDialUpTabIsSaved()
+        SetConfig("ftpUser", "aws")
+        SetConfig("ftpPassword", "secret")
+        Try
+            Open("tsmnuServiceSettings_Click", "frmSettingServices",
+                Sub(frm)
+                    Ctl(Of TextBox)(frm, "txtUserFTP").Text = "dialuser"
+                    Ctl(Of TextBox)(frm, "txtPassword").Text = "dialpass"
+                    Raise(frm, "btnOK_Click")
+                End Sub)
+            Assert.Equal("dialuser", GetConfig("ftpUser"))
+            Assert.Equal("dialpass", GetConfig("ftpPassword"))
+        Finally
+            SetConfig("ICSDBConnectionString", F.Db.ConnectionString)
+            SetConfig("LoggingPath", F.Dir & "/")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PickingADataFolderEnablesSave()
         For Each name As String In {"frmDegreanXaria", "frmDatawell"}
             Dim frm As Form = DefaultForm(name)
