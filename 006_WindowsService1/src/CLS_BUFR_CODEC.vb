@@ -180,8 +180,8 @@ Partial Public Module MDL_BUFR_CODES
 
                 ElseIf (_type.Contains("CCITT") OrElse _type.Contains("IA5")) AndAlso TypeOf _value Is String Then
                     ' Each character becomes one 8-bit code from Asc. Bits after the string, up to
-                    ' the field width, stay zero.
-                    For i As Integer = 0 To CStr(_value).Length - 1
+                    ' the field width, stay zero; a longer string is cut at the width.
+                    For i As Integer = 0 To Math.Min(CStr(_value).Length, bits_count \ 8) - 1
                         _section_4.Octets.WriteNumberToBits(_section_4.Octets.Count * 8 - fbits_count * 8 - free_bits + 1 + i * 8, 8, Asc(_value(i)))
                     Next
 
@@ -218,10 +218,10 @@ Partial Public Module MDL_BUFR_CODES
                                 Dim r As Integer = .Y
 
                                 ' Y = 0 means the count comes from the next descriptor, read from
-                                ' its first value. That factor is also written as data.
+                                ' the value it writes here. That factor is also written as data.
                                 If r = 0 Then
                                     i2 = i2 + 1
-                                    r = descriptors(i2).Value(1)
+                                    r = descriptors(i2).Value((replication_index - 1) * replication + i1)
 
                                     Call _write_data(descriptors(i2), free_bits, (replication_index - 1) * replication + i1)
                                 End If
