@@ -94,6 +94,20 @@ Public Class EncoderTests
         Assert.Equal("6", Bufr.Value(Bufr.Decode(b.ToBinary()), "hour"))
     End Sub
 
+    <Fact>
+    Public Sub TwoSubsets_DelayedReplication_RepeatsEachSubsetsOwnCount()
+        Dim b As New MDL_BUFR_CODES.CLS_BUFR_CODEC(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.Section_1.Version_Number_Of_Master_Table = 16
+        b.Section_3.Number_Of_Data_Subsets = 2
+        For Each d As Integer() In {New Integer() {1, 1, 0}, New Integer() {0, 31, 1}, New Integer() {0, 12, 101}}
+            b.Descriptors.Add(MDL_BUFR_CODES.CLS_BUFR_CODEC.Create_Descriptor(d(0), d(1), d(2)))
+        Next
+        ' one temperature in subset 1, two in subset 2 (values at (subset - 1) * count + repeat)
+        b.Descriptors(1).Value(1) = 1 : b.Descriptors(1).Value(2) = 2
+        b.Descriptors(2).Value(1) = 280 : b.Descriptors(2).Value(3) = 281 : b.Descriptors(2).Value(4) = 282
+        Assert.Equal({"280", "281", "282"}, Bufr.Decode(b.ToBinary()).Where(Function(k) k.Key = "airTemperature").Select(Function(k) k.Value))
+    End Sub
+
     ''' <summary>The service's SYNOP text encoder, filled as the SYNOP job fills it.</summary>
     Private Shared Function NewSynop(ByVal time As String) As cSYNOP_IR
         Dim syn As New cSYNOP_IR
