@@ -84,15 +84,11 @@ Partial Public Module MDL_BUFR_CODES
         Optional_Section = False
       End Sub
       ''' <summary>
-      ''' Only the length tells the edition apart. Any length other than 18 or 23 leaves _edition at
-      ''' 0, which is neither value, so every property then takes its edition 4 branch.
+      ''' The section does not carry its edition, and local data makes any length possible, so the
+      ''' edition comes from section 0.
       ''' </summary>
-      Public Sub New(data As Byte())
-        If data.Length = 18 Then
-          _edition = BUFR_Edition.Edition_3
-        ElseIf data.Length = 23 Then
-          _edition = BUFR_Edition.Edition_4
-        End If
+      Public Sub New(data As Byte(), edition As BUFR_Edition)
+        _edition = edition
         _octets = New CLS_Octets(data)
       End Sub
       Public Property Length_Of_Section As Integer
