@@ -108,6 +108,18 @@ Public Class EncoderTests
         Assert.Equal({"280", "281", "282"}, Bufr.Decode(b.ToBinary()).Where(Function(k) k.Key = "airTemperature").Select(Function(k) k.Value))
     End Sub
 
+    <Fact>
+    Public Sub Edition3Section1_WithLocalData_ReadsItsFields()
+        Dim e3 = MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_3
+        Dim s As New MDL_BUFR_CODES.CLS_BUFR_CODEC.CLS_Section_1(e3)
+        s.Month = 5
+        s.Day = 14
+        ' two octets of local data after the 18 of the section
+        Dim parsed As New MDL_BUFR_CODES.CLS_BUFR_CODEC.CLS_Section_1(s.ToBinary().Concat({CByte(7), CByte(9)}).ToArray(), e3)
+        Assert.Equal(5, parsed.Month)
+        Assert.Equal(14, parsed.Day)
+    End Sub
+
     ''' <summary>The service's SYNOP text encoder, filled as the SYNOP job fills it.</summary>
     Private Shared Function NewSynop(ByVal time As String) As cSYNOP_IR
         Dim syn As New cSYNOP_IR
