@@ -120,6 +120,16 @@ Public Class EncoderTests
         Assert.Equal(14, parsed.Day)
     End Sub
 
+    <Fact>
+    Public Sub Synop_Bufr_StationNameLongerThanItsField_IsCut()
+        Dim b As New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Station_or_site_name_307080_301090_301004_001015, "TEHRAN MEHRABAD INTL AIRPORT", 1, True)
+        b.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Hour_307080_301090_301012_004004, 6, 1, True)
+        Dim d = Bufr.Decode(b.ToBinary())
+        Assert.Equal("TEHRAN MEHRABAD INTL", Bufr.Value(d, "stationOrSiteName"))
+        Assert.Equal("6", Bufr.Value(d, "hour"))
+    End Sub
+
     ''' <summary>The service's SYNOP text encoder, filled as the SYNOP job fills it.</summary>
     Private Shared Function NewSynop(ByVal time As String) As cSYNOP_IR
         Dim syn As New cSYNOP_IR
