@@ -75,11 +75,12 @@ Partial Public Class AWS_StandardReportService
                 Try
 
 
-                    ' If construction throws, _bufr keeps whatever it held from an earlier run. If
-                    ' filling throws, _bufr is new but only partly filled.
+                    ' If construction or filling throws, _bufr is cleared, so no message from an
+                    ' earlier run or only partly filled is saved below.
                     _bufr = New MDL_BUFR_CODES.CLS_SYNOP_BUFR(MDL_BUFR_CODES.CLS_BUFR_CODEC.BUFR_Edition.Edition_4)
                     _assign_bufr_parameters_synop(_bufr)
                 Catch ex As Exception
+                    _bufr = Nothing
                     WriteLogStandardReports("CLS_BUFR_CODEC.BUFR_Edition.Edition_4" & ex.Message)
                     DatabaseLayer.usp_tblLogs_Insert(stWmocode, "AWS_StandardReportService", "AWS_StandardReportService_Log", Now.ToString("yyyy/MM/dd HH:mm:ss"), "Debug", "CLS_BUFR_CODEC.BUFR_Edition.Edition_4" & ex.Message)
                 End Try
@@ -101,12 +102,13 @@ Partial Public Class AWS_StandardReportService
                     If mysyn.Time = ISYNOP_IR.Times._00 Then
                         WriteLogStandardReports("CInt(mysyn.Time) " & CInt(mysyn.Time))
 
-                        ' For the 00 slot the header carries tomorrow's day with hour 0000,
-                        ' because that slot is also chosen after 21:32. For example, a run at
-                        ' 23:40 on the 14th gives "150000". Slots whose numeric value divides by 6
-                        ' get SMIR40, and the others get SIIR41.
-                        Report_Synop = "ZCZC " & GetZCZCNumber() & vbCrLf & CStr(IIf(CInt(mysyn.Time) Mod 6 = 0, "SMIR40 ", "SIIR41 ")) & CStr(GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode")).Trim() & " " & Format(Now.Date.AddDays(1).Day, "00") & "0000 " & vbCrLf & sl(0) & " " & sl(1) & vbCrLf & String.Join(" ", sl.Skip(2).ToArray()) & "=" & vbCrLf & "NNNN"
-                        WriteLogStandardReports(Format(Now.Date.AddDays(1).Day, "00"))
+                        ' The 00 slot chosen in the evening (after 21:32) is the next day's, so
+                        ' its header carries tomorrow's day with hour 0000; chosen after midnight
+                        ' it keeps today's. A run at 23:40 on the 14th and one at 00:30 on the 15th
+                        ' both give "150000". Slots whose numeric value divides by 6 get SMIR40,
+                        ' and the others get SIIR41.
+                        Report_Synop = "ZCZC " & GetZCZCNumber() & vbCrLf & CStr(IIf(CInt(mysyn.Time) Mod 6 = 0, "SMIR40 ", "SIIR41 ")) & CStr(GetRegKey("Software\Lordabex\AWS\Config", "ServerIcaocode")).Trim() & " " & Format(If(Now.Hour > 12, Now.AddDays(1), Now).Day, "00") & "0000 " & vbCrLf & sl(0) & " " & sl(1) & vbCrLf & String.Join(" ", sl.Skip(2).ToArray()) & "=" & vbCrLf & "NNNN"
+                        WriteLogStandardReports(Format(If(Now.Hour > 12, Now.AddDays(1), Now).Day, "00"))
 
                     Else
                         WriteLogStandardReports("CInt(mysyn.Time) " & CInt(mysyn.Time))
@@ -202,10 +204,11 @@ Partial Public Class AWS_StandardReportService
 
                             Dim ridd As String
                             ' The slot hour is zero-padded to two digits. For example, slot 3
-                            ' gives the date followed by "0300". This id uses today's date and the
-                            ' slot hour, not the next hour used for the text report.
+                            ' gives the date followed by "0300". This id uses the slot's date (for
+                            ' the 00 slot chosen in the evening, tomorrow's) and the slot hour, not
+                            ' the next hour used for the text report.
                             If imaghadeh < 10 Then
-                                ridd = Format(DateAndTime.Now, "yyyyMMdd") + "0" + imaghadeh + "00"
+                                ridd = Format(If(utc = "00" AndAlso Now.Hour > 12, Now.AddDays(1), Now), "yyyyMMdd") + "0" + imaghadeh + "00"
 
                                 WriteLogStandardReports("rId=" & ridd)
 
