@@ -32,10 +32,12 @@ Partial Public Class AWS_StandardReportService
         ' Worked example: at 10:40 the last update must be at or after 10:10.
         If CDate(tblStation_all.Rows(0)("LastValueUpdatedDateTime")) >= DateTime.Now.AddMinutes(-30) Then
             Try
-                ' A failure here is only logged. The coded text report still goes ahead.
+                ' A failure here is only logged and clears _bufrBouy, so no message from an earlier
+                ' run or only partly filled is saved. The coded text report still goes ahead.
                 _bufrBouy = New CLS_BUOY_BUFR(BUFR_Edition.Edition_4)
                 _assign_bufr_parameters_buoy(_bufrBouy)
             Catch ex As Exception
+                _bufrBouy = Nothing
                 WriteLogStandardReports("_bufrBouy err " & ex.Message)
             End Try
 
