@@ -95,17 +95,18 @@ Public Class frmSCData
                     ' Mid is 1-based, so this takes the last 12 characters of the generated path,
                     ' e.g. a 40-character path gives characters 29 to 40.
                     fname = Mid(SCDataFullFileName, SCDataFullFileName.Length - 11, 12)
-                    ' The configured folder is joined with no separator, so it must end with a
-                    ' backslash. File.Copy does not overwrite, and if it fails the empty Catch
-                    ' lets the database insert go ahead.
-                    File.Copy(SCDataFullFileName, GetRegKey(RegPath, "SCDataPath") & fname)
+                    ' File.Copy does not overwrite; if it fails, nothing is stored and the failure
+                    ' is shown. A file generated in that folder is already in place.
+                    If Path.GetFullPath(Path.Combine(GetRegKey(RegPath, "SCDataPath"), fname)) <> Path.GetFullPath(SCDataFullFileName) Then
+                        File.Copy(SCDataFullFileName, Path.Combine(GetRegKey(RegPath, "SCDataPath"), fname))
+                    End If
                     WriteLog("File Copied")
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
 
-            SCDataFullFileName = GetRegKey(RegPath, "SCDataPath") & fname
+            SCDataFullFileName = Path.Combine(GetRegKey(RegPath, "SCDataPath"), fname)
             res = DatabaseLayer.InsertGeneratedFile(CA.GetConfigItem(RegPath, "WMOCode"), GenFileID, "SCData", SCDataFullFileName, dt, False)
             WriteLogs("DatabaseLayer.InsertGeneratedFile():" + res.ToString)
             MsgBox("SCData saved successfully in DataBase")
