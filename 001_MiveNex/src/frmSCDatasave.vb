@@ -81,20 +81,21 @@ Public Class frmSCDatasave
 
                     If System.IO.File.Exists(SCDataFullFileName) Then
                         fileName = System.IO.Path.GetFileName(SCDataFullFileName)
-                        ' SCDataPath is joined without a separator, so it must end in a backslash.
-                        ' Errors here, such as an existing target file, are swallowed and the
-                        ' database record is still written.
-                        System.IO.File.Copy(SCDataFullFileName, GetRegKey(RegPath, "SCDataPath") & fileName)
+                        ' Errors here, such as an existing target file, show the failure and no
+                        ' database record is written. A file chosen in that folder is already in place.
+                        If System.IO.Path.GetFullPath(System.IO.Path.Combine(GetRegKey(RegPath, "SCDataPath"), fileName)) <> System.IO.Path.GetFullPath(SCDataFullFileName) Then
+                            System.IO.File.Copy(SCDataFullFileName, System.IO.Path.Combine(GetRegKey(RegPath, "SCDataPath"), fileName))
+                        End If
                         WriteLog("File Copied")
                     End If
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 If fileName = "" Then
                     Throw New System.IO.FileNotFoundException(SCDataFullFileName)
                 End If
-                SCDataFullFileName = mdlConfig.GetRegKey(RegPath, "SCDataPath") & fileName
+                SCDataFullFileName = System.IO.Path.Combine(mdlConfig.GetRegKey(RegPath, "SCDataPath"), fileName)
                 LastGFID = DatabaseLayer.InsertGeneratedFile(CA.GetConfigItem(RegPath, "WMOCode"), LastFileID, "SCData", SCDataFullFileName, InsertedDateTime, False)
                 WriteLogs("DatabaseLayer.InsertGeneratedFile():" & LastGFID)
                 MsgBox("SCData saved successfully in DataBase")
