@@ -268,35 +268,40 @@ Public Class frmImportantAirportParam
                 '----------------------max Hava ---------------------
                 'Wind Speed
                 Dim tblSampling As New DataTable
+                ' Each result has one row per runway that has the parameter, so this runway's row
+                ' is found by its ID.
+                Dim R() As DataRow
                 ' Max and min are in separate Try blocks, so a failed max query still lets the min
                 ' query run. On failure, boxes keep whatever text they already had.
                 Try
                     ' The window is the last two minutes up to the moment of the call. All four
                     ' sampling queries use the same format string, so change them together.
                     DatabaseLayer.usp_tblRunwayParameters_WindSpeedMax(tblSampling, stWmocode, "Wind Speed", Format(Now.AddMinutes(-2), "yyyy/MM/dd  HH:mm:ss"), Format(Now, "yyyy/MM/dd  HH:mm:ss"))
-                    If tblSampling.Rows.Count = 0 Then
+                    R = tblSampling.Select("RunwayID = " & tblRunways.Rows(I).Item("RunwayID"))
+                    If R.Length = 0 Then
                         txtSpeedKtMax.Text = "-"
                         txtSpeedMax.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Speed" Then
+                        If R(0).Item("RunwayParamName") = "Wind Speed" Then
                             ' The Kt box shows the rounded value doubled, and the other box shows
                             ' it undoubled. For example, 6.6 rounds to 7, giving 14 and 7. The
                             ' gauge above gets Speedt * 2 without rounding.
-                            txtSpeedKtMax.Text = CType(Math.Round(tblSampling.Rows(I).Item("maxval")) * 2, String)
-                            txtSpeedMax.Text = CType(Math.Round(tblSampling.Rows(I).Item("maxval")), String)
+                            txtSpeedKtMax.Text = CType(Math.Round(R(0).Item("maxval")) * 2, String)
+                            txtSpeedMax.Text = CType(Math.Round(R(0).Item("maxval")), String)
                         End If
                     End If
 
                     'Wind Direction
                     DatabaseLayer.usp_tblRunwayParameters_WindSpeedMax(tblSampling, stWmocode, "Wind Direction", Format(Now.AddMinutes(-2), "yyyy/MM/dd  HH:mm:ss"), Format(Now, "yyyy/MM/dd  HH:mm:ss"))
-                    If tblSampling.Rows.Count = 0 Then
+                    R = tblSampling.Select("RunwayID = " & tblRunways.Rows(I).Item("RunwayID"))
+                    If R.Length = 0 Then
                         txtDirMax.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Direction" Then
+                        If R(0).Item("RunwayParamName") = "Wind Direction" Then
                             ' Rounds the direction to the nearest ten degrees. For example, 247
                             ' gives 24.7, which rounds to 25, giving 250. Math.Round rounds halves
                             ' to even, so 245 gives 24.5, which rounds to 24, giving 240, not 250.
-                            txtDirMax.Text = CType(Math.Round(tblSampling.Rows(I).Item("maxval") / 10) * 10, String)
+                            txtDirMax.Text = CType(Math.Round(R(0).Item("maxval") / 10) * 10, String)
                         End If
                     End If
                 Catch ex As Exception
@@ -307,25 +312,27 @@ Public Class frmImportantAirportParam
                 'Wind Speed
                 Try
                     DatabaseLayer.usp_tblRunwayParameters_WindSpeedMin(tblSampling, stWmocode, "Wind Speed", Format(Now.AddMinutes(-2), "yyyy/MM/dd  HH:mm:ss"), Format(Now, "yyyy/MM/dd  HH:mm:ss"))
-                    If tblSampling.Rows.Count = 0 Then
+                    R = tblSampling.Select("RunwayID = " & tblRunways.Rows(I).Item("RunwayID"))
+                    If R.Length = 0 Then
                         txtSpeedKtMin.Text = "-"
                         txtSpeedMin.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Speed" Then
-                            txtSpeedKtMin.Text = CType(Math.Round(tblSampling.Rows(I).Item("minval")) * 2, String)
-                            txtSpeedMin.Text = CType(Math.Round(tblSampling.Rows(I).Item("minval")), String)
+                        If R(0).Item("RunwayParamName") = "Wind Speed" Then
+                            txtSpeedKtMin.Text = CType(Math.Round(R(0).Item("minval")) * 2, String)
+                            txtSpeedMin.Text = CType(Math.Round(R(0).Item("minval")), String)
                         End If
                     End If
 
                     'Wind Direction
                     DatabaseLayer.usp_tblRunwayParameters_WindSpeedMin(tblSampling, stWmocode, "Wind Direction", Format(Now.AddMinutes(-2), "yyyy/MM/dd  HH:mm:ss"), Format(Now, "yyyy/MM/dd  HH:mm:ss"))
-                    If tblSampling.Rows.Count = 0 Then
+                    R = tblSampling.Select("RunwayID = " & tblRunways.Rows(I).Item("RunwayID"))
+                    If R.Length = 0 Then
                         txtDirMin.Text = "-"
                     Else
-                        If tblSampling.Rows(I).Item("RunwayParamName") = "Wind Direction" Then
+                        If R(0).Item("RunwayParamName") = "Wind Direction" Then
                             ' Uses the same nearest-ten rounding as the maximum direction,
                             ' including halves rounding to even.
-                            txtDirMin.Text = CType(Math.Round(tblSampling.Rows(I).Item("minval") / 10) * 10, String)
+                            txtDirMin.Text = CType(Math.Round(R(0).Item("minval") / 10) * 10, String)
                         End If
                     End If
                 Catch ex As Exception
