@@ -250,7 +250,7 @@ Public Class frmForecast
         mduMain.DatabaseLayer.usp_tblForecastWeather_Select_all(tmptable2, 24)
         If tmptable2.Rows.Count = 0 Then
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -291,6 +291,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" insert finish 24")
             Catch ex As Exception
@@ -299,7 +300,7 @@ Public Class frmForecast
             End Try
         Else
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -333,6 +334,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" update finish24")
             Catch ex As Exception
@@ -374,7 +376,7 @@ Public Class frmForecast
         mduMain.DatabaseLayer.usp_tblForecastWeather_Select_all(tmptable2, 48)
         If tmptable2.Rows.Count = 0 Then
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -408,6 +410,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" insert finish 48")
             Catch ex As Exception
@@ -416,7 +419,7 @@ Public Class frmForecast
             End Try
         Else
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -450,6 +453,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" update finish48")
             Catch ex As Exception
@@ -491,7 +495,7 @@ Public Class frmForecast
         mduMain.DatabaseLayer.usp_tblForecastWeather_Select_all(tmptable2, 72)
         If tmptable2.Rows.Count = 0 Then
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -524,6 +528,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" insert finish72")
             Catch ex As Exception
@@ -532,7 +537,7 @@ Public Class frmForecast
             End Try
         Else
             Try
-                Dim fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
+                Using fs As New FileStream(HexFullFileName, FileMode.Open, FileAccess.Read, FileShare.None)
                 Dim sr As New System.IO.StreamReader(fs)
                 While Not sr.EndOfStream
                     fileText = sr.ReadToEnd()
@@ -565,6 +570,7 @@ Public Class frmForecast
                 fs.Dispose()
                 sr.Close()
                 sr.Dispose()
+                End Using
 
                 mduMain.WriteLog(" update finish72")
             Catch ex As Exception
