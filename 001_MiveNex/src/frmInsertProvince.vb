@@ -254,7 +254,7 @@ Public Class frmInsertProvince
                     msg = ""
                 End While
             Catch ex As Exception
-
+                WritetextLogs("Reading Province ERROR: " & ex.Message, TextType.ErrorType)
             Finally
                 If sr IsNot Nothing Then Call sr.Close()
                 If readLog IsNot Nothing Then Call readLog.Close()
