@@ -48,6 +48,20 @@ Public Class ForecastTests
         Assert.Equal(1, F.Db.Execute("SELECT WMOCode FROM tblPresentWeathers WHERE WMOCode = 40754").Rows.Count)
         Assert.Equal(1, F.Db.Execute("SELECT WMOCode FROM tblForecastWeathers WHERE WMOCode = 40754 AND Term_Of_Forecast = 24").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub AForecastFileEndingWithALineBreakDoesNotBlockTheNextOne()
+        Dim products As String = Path.Combine(F.Dir, "products-eol")
+        Directory.CreateDirectory(products)
+        Dim header As String = "code,time,min,max,ws1,wc1,ws2,wc2,ws3,wc3,ws4,wc4,ws5,wc5,ws6,weather"
+        WriteGz(Path.Combine(products, "Forecast24.TXT.gz"), header, "40754,2026-12-15 00:00:00,4,16,Sunny,and,Windy,then,Cloudy,with,Rain,later,Snow,and,Fog,1", "")
+        SetConfig("NEWPRODUCTSPATH", products & "/")
+        Open("mnuForcast_Click", "frmForecast", Sub(frm) Pump())
+        ' The next day's forecast comes in place of the one read.
+        File.WriteAllText(Path.Combine(products, "Forecast24.TXT"), header & vbCrLf & "40754,2026-12-16 00:00:00,5,18,Fog,then,Clear,and,Calm,with,Frost,later,Breeze,and,Haze,1" & vbCrLf)
+        Open("mnuForcast_Click", "frmForecast", Sub(frm) Pump())
+        Assert.Equal(18.0, CDbl(F.Db.Execute("SELECT Max_Temperature FROM tblForecastWeathers WHERE WMOCode = 40754 AND Term_Of_Forecast = 24").Rows(0)(0)))
+    End Sub
 End Class
 
 ''' <summary>The psychrometric calculator (frmMohasebati, opened from the METAR form's "Computational").</summary>
