@@ -116,4 +116,39 @@ Public Class ProvinceImportTests
             File.WriteAllBytes(provinces, shipped)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AMissingProvinceFileIsReportedInTheLog()
+        Dim provinces As String = Path.Combine(Path.GetDirectoryName(GetType(frmLogIn).Assembly.Location), "Province.txt")
+        Dim shipped() As Byte = File.ReadAllBytes(provinces)
+        Dim list As String = Path.Combine(F.Dir, "no-stations.xml")
+        File.WriteAllText(list, "<Stations/>")
+        Dim shown As String = ""
+        Try
+            File.Delete(provinces)
+            Dim errors As New List(Of Exception)
+            Open("mnuSubStation_Click", "frmWMOCode",
+                Sub(frm)
+                    Raise(frm, "Button2_Click")
+                    Pump()
+                    Dim import As Form = DefaultForm("frmInsertProvince")
+                    Try
+                        Ctl(Of OpenFileDialog)(import, "OpenFileDialog1").FileName = list
+                        Raise(import, "btnDione_Click")
+                        Dim until As DateTime = Now.AddSeconds(10)
+                        Do Until Ctl(Of RichTextBox)(import, "txtinfo").Text.Contains("Province.txt") OrElse Now > until
+                            Pump(200)
+                        Loop
+                        shown = Ctl(Of RichTextBox)(import, "txtinfo").Text
+                    Catch ex As Exception
+                        errors.Add(ex)
+                    End Try
+                    import.Close()
+                End Sub, setup:=Sub(d) d.On("DialogForm", Sub(dlg) dlg.DialogResult = DialogResult.OK))
+            If errors.Count > 0 Then Throw errors(0)
+            Assert.Contains("Province.txt", shown)
+        Finally
+            File.WriteAllBytes(provinces, shipped)
+        End Try
+    End Sub
 End Class
