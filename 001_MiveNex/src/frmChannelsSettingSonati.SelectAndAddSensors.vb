@@ -11,8 +11,8 @@ Partial Public Class frmChannelsSettingSonati
     End Sub
 
     ''' <summary>
-    ''' Saves the checked rows, reloads the grid, then writes the log; each stage swallows its own
-    ''' errors, so later stages still run after a failure.
+    ''' Saves the checked rows, reloads the grid, then writes the log; a failed save is shown, and
+    ''' each stage catches its own errors, so later stages still run after a failure.
     ''' </summary>
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim Schan As New DataTable
@@ -62,9 +62,9 @@ Partial Public Class frmChannelsSettingSonati
             Next
             ' Reached only if every selected row was copied; an exception above skips the save
             ' entirely.
-            DatabaseLayer.Save_Sensors_Of_Station(Schan)
+            If DatabaseLayer.Save_Sensors_Of_Station(Schan) <> 0 Then Throw New DataException("Save_Sensors_Of_Station")
         Catch ex As Exception
-
+            MsgBox("tblSensors" & ex.Message)
         End Try
         Try
             DGRD.Rows.Clear()
