@@ -30,12 +30,12 @@ Partial Public Class frmChannelsSettingEXT
                     tblJoinSensorType_LoggerModule.Rows(0)("SensorValue") = DGRD.Rows(j).Cells("SenValue").Value
                     tblJoinSensorType_LoggerModule.Rows(0)("LastValueUpdatedDateTime") = Date.Now
 
-                    DatabaseLayer.updatetblJoinSensorType_LoggerModule(tblJoinSensorType_LoggerModule, DGRD.Rows(j).Cells("SenID").Value)
+                    If DatabaseLayer.updatetblJoinSensorType_LoggerModule(tblJoinSensorType_LoggerModule, DGRD.Rows(j).Cells("SenID").Value) <> 0 Then MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Exclamation)
 
                     Try
                         ' This call has its own handler, so a formula failure shows a message and
-                        ' the loop goes on. A failure in the update above ends the loop for all
-                        ' later rows.
+                        ' the loop goes on, as after a failed update above. An exception in the
+                        ' update above ends the loop for all later rows.
                         DatabaseLayer.tblFormula_Update(DGRD.Rows(j).Cells("SenID").Value,
                                                      DGRD.Rows(j).Cells("formula").Value,
                                                      DGRD.Rows(j).Cells("SenUnit").Value)
@@ -181,9 +181,8 @@ Partial Public Class frmChannelsSettingEXT
 
                 .Rows(i)("JoinSensorType_LoggerModuleID") = DGRD.Rows(i).Cells("SenID").Value
                 Dim Cell As DataGridViewComboBoxCell = DGRD.Rows(i).Cells(5)
-                ' If a row's alias cell is empty, this throws outside any handler, before
-                ' Update_Sensors_Definition runs.
-                .Rows(i)("SensorAliasName") = Cell.Value.ToString
+                ' A row whose alias is not picked yet (as after a scan) is saved with an empty alias.
+                .Rows(i)("SensorAliasName") = Convert.ToString(Cell.Value)
 
                 .Rows(i)("SensorTypeName") = DGRD.Rows(i).Cells("SenType").Value
 
