@@ -29,10 +29,9 @@ Partial Public Class frmChannelsSettingEXT
                 .Item("JoinSensorType_LoggerModuleID") = DGRD.Rows(_Count).Cells("SenID").Value
                 ' Column 5 is read by position, not by name, and its value is stored as the alias
                 ' name. Reordering the grid's columns changes what gets saved. A cell with no
-                ' value makes ToString throw; nothing here catches that, so the handler stops
-                ' before anything is saved.
+                ' value (as after a scan) is saved as an empty alias.
                 Dim cmb As DataGridViewComboBoxCell = DGRD.Rows(_Count).Cells(5)
-                .Item("SensorAliasName") = cmb.Value.ToString
+                .Item("SensorAliasName") = Convert.ToString(cmb.Value)
                 .Item("SensorTypeName") = DGRD.Rows(_Count).Cells("SenType").Value
             End With
 
