@@ -23,7 +23,7 @@ Partial Public Class frmChannelsSetting
             ' The alias combo is read by column position 5, so reordering the grid columns changes
             ' what is saved.
             Dim Combo As DataGridViewComboBoxCell = DGRD.Rows(i).Cells(5)
-            .Item("SensorAliasName") = Combo.Value.ToString
+            .Item("SensorAliasName") = Convert.ToString(Combo.Value)
             .Item("SensorTypeName") = DGRD.Rows(i).Cells("SenType").Value
          End With
       Next
