@@ -16,7 +16,7 @@ Partial Public Class frmChannelsSetting
                         dTableSensors.Columns.Add(c)
                     Next
                     dTableSensors.Rows.Add(DGRD.Rows(n).Cells("SenID").Value.ToString, DGRD.Rows(n).Cells("AliasName").Value, DGRD.Rows(n).Cells("SenOwner").Value, DGRD.Rows(n).Cells("SenValue").Value, Date.Now)
-                    DatabaseLayer.updatetblJoinSensorType_LoggerModule(dTableSensors, DGRD.Rows(n).Cells("SenID").Value)
+                    If DatabaseLayer.updatetblJoinSensorType_LoggerModule(dTableSensors, DGRD.Rows(n).Cells("SenID").Value) <> 0 Then MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Exclamation)
                     Try
                         DatabaseLayer.tblFormula_Update(DGRD.Rows(n).Cells("SenID").Value, DGRD.Rows(n).Cells("formula").Value, DGRD.Rows(n).Cells("SenUnit").Value)
                     Catch ex As Exception
@@ -80,7 +80,7 @@ Partial Public Class frmChannelsSetting
         Dtsenupdate.Columns.Add("SensorTypeName")
         Try
             For ll As Integer = 0 To DGRD.Rows.Count - 1
-                Dtsenupdate.Rows.Add(DGRD.Rows(ll).Cells("SenID").Value, CType(DGRD.Rows(ll).Cells(5), DataGridViewComboBoxCell).Value.ToString, DGRD.Rows(ll).Cells("SenType").Value)
+                Dtsenupdate.Rows.Add(DGRD.Rows(ll).Cells("SenID").Value, Convert.ToString(CType(DGRD.Rows(ll).Cells(5), DataGridViewComboBoxCell).Value), DGRD.Rows(ll).Cells("SenType").Value)
             Next
             DatabaseLayer.Update_Sensors_Definition(Dtsenupdate)
             flagchange = True
