@@ -28,7 +28,7 @@ Partial Public Class frmChannelsSettingSonati
                     dTableSensors.Rows(0)("SensorValue") = DGRD.Rows(n).Cells("SenValue").Value
                     ' Only ticked rows get their last-updated time set to now.
                     dTableSensors.Rows(0)("LastValueUpdatedDateTime") = Date.Now
-                    DatabaseLayer.updatetblJoinSensorType_LoggerModule(dTableSensors, DGRD.Rows(n).Cells("SenID").Value)
+                    If DatabaseLayer.updatetblJoinSensorType_LoggerModule(dTableSensors, DGRD.Rows(n).Cells("SenID").Value) <> 0 Then MsgBox(GetMsgByCode_Lang("_0174", GetRegKey("Software\Lordabex\AWS\Config", "language")), MsgBoxStyle.Exclamation)
                     Try
                         ' The one unit chosen in cmbunit is written for every selected row. A
                         ' failure here shows a message and the loop moves on to the next row.
