@@ -84,6 +84,41 @@ Public Class SensorSetupTests
         ManualInputAddsTheOtherThreeTo("frmChannelsSettingEXT")
     End Sub
 
+    ''' <summary>
+    ''' "3- Save", then "Confirm", on the named settings form while one row's alias is not picked yet
+    ''' (as after a scan): the other row's alias is stored.
+    ''' </summary>
+    Private Sub AnUnpickedAliasKeepsTheOtherStoredOn(ByVal formName As String)
+        Dim f As Form = Station.DefaultForm(formName)
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Dim grid As DataGridView = Station.Part(f, "DGRD")
+                For Each v In {({"btn_Click", "wet Temperature"}), ({"Button1_Click", "Air Temperature"})}
+                    grid.Rows(0).Cells(5).Value = v(1)
+                    grid.Rows(1).Cells(5).Value = Nothing
+                    Station.Invoke(f, v(0), Nothing, EventArgs.Empty)
+                    Assert.Equal(v(1), Stored("SensorAliasName")(0))
+                Next
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnUnpickedAliasKeepsTheOtherStored()
+        Sensors("Air Temperature|8|21.5|1", "RH|2|40|1")
+        AnUnpickedAliasKeepsTheOtherStoredOn("frmChannelsSetting")
+    End Sub
+
+    <Fact>
+    Public Sub ExtAnUnpickedAliasKeepsTheOtherStored()
+        Sensors("Air Temperature|8|21.5|1", "RH|2|40|1")
+        S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
+        AnUnpickedAliasKeepsTheOtherStoredOn("frmChannelsSettingEXT")
+    End Sub
+
     <Fact>
     Public Sub VirtualSensorsKeepTheirFormulasAPhysicalOneIsAddedAndBadAddsAreRefused()
         Sensors("Temp|1|21.5|1")
