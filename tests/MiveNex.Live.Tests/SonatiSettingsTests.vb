@@ -47,6 +47,29 @@ Public Class SonatiSettingsTests
         End Try
     End Sub
 
+    ''' <summary>A picked parameter whose value the database refuses (typed with a decimal comma) is told as not stored.</summary>
+    <Fact>
+    Public Sub RefusedPickIsTold()
+        S.Sensors("Old|1|0|1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim grid As DataGridView = Station.Part(f, "DGRD")
+            grid.Rows(0).Cells("SSelect").Value = True
+            grid.Rows(0).Cells("SenValue").Value = "2,5"
+            Using msg As New MsgBoxCatcher
+                Station.Invoke(f, "btnAdd_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"tblSensorsSave_Sensors_Of_Station"}, msg.Texts)
+            End Using
+            Assert.Empty(Stored())
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>After "Reconfigure", a virtual sensor made with the formula builder is stored on the new module with its formula.</summary>
     <Fact>
     Public Sub VirtualSensorAfterReconfigureIsStoredWithItsFormula()
