@@ -119,6 +119,36 @@ Public Class SensorSetupTests
         AnUnpickedAliasKeepsTheOtherStoredOn("frmChannelsSettingEXT")
     End Sub
 
+    ''' <summary>"Update" on the named settings form with a ticked sensor's value typed with a decimal comma: the refused save is told.</summary>
+    Private Sub RefusedUpdateIsToldOn(ByVal formName As String)
+        Dim f As Form = Station.DefaultForm(formName)
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Dim grid As DataGridView = Station.Part(f, "DGRD")
+                grid.Rows(0).Cells("SSelect").Value = True
+                grid.Rows(0).Cells("SenValue").Value = "21,5"
+                Station.Invoke(f, "btnSensorUpdate_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({Station.Msg("_0174")}, msg.Texts)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RefusedUpdateIsTold()
+        Sensors("Air Temperature|8|21.5|1")
+        RefusedUpdateIsToldOn("frmChannelsSetting")
+    End Sub
+
+    <Fact>
+    Public Sub ExtRefusedUpdateIsTold()
+        Sensors("Air Temperature|8|21.5|1")
+        S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
+        RefusedUpdateIsToldOn("frmChannelsSettingEXT")
+    End Sub
+
     <Fact>
     Public Sub VirtualSensorsKeepTheirFormulasAPhysicalOneIsAddedAndBadAddsAreRefused()
         Sensors("Temp|1|21.5|1")
