@@ -149,7 +149,7 @@ Partial Module MDL_Assign
         Catch ex As Exception
             WriteLog(" synop Air pressure change" & ex.Message)
             Try
-                mysyn.SetParameter(SynopParameters.PressureTendencyCharacteristic_a, frmSynopptr.txtPressureChange.Text.Trim, 680, 1100)
+                mysyn.SetParameter(SynopParameters.PressureTendencyCharacteristic_a, frmSynopptr.txtPressureChange.Text.Trim, 0, 8)
 
             Catch ex3 As Exception
 
@@ -973,7 +973,13 @@ Partial Module MDL_Assign
                         WriteLog("bufr synop 39" & ex.Message)
                     End Try
 
-                    If frmSynopptr.txtWSgust24.Enabled Then mysyn.SetParameter(SynopParameters.WindSpeedGust24h, frmSynopptr.txtWSgust24.Text, tblminmax.Rows(0).Item("MonthlySensormin"), tblminmax.Rows(0).Item("MonthlySensormax"))
+                    Try
+                        tblminmax = New DataTable()
+                        tblminmax = Choose_MinMax("Wind Speed")
+                        If frmSynopptr.txtWSgust24.Enabled Then mysyn.SetParameter(SynopParameters.WindSpeedGust24h, frmSynopptr.txtWSgust24.Text, tblminmax.Rows(0).Item("MonthlySensormin"), tblminmax.Rows(0).Item("MonthlySensormax"))
+                    Catch ex As Exception
+                        WriteLog(" synop Wind Speed gust" & ex.Message)
+                    End Try
 
                     Try
                         bufr.SetParameter(MDL_BUFR_CODES.CLS_SYNOP_BUFR.Parameters.Maximum_wind_gust_speed_307080_302043_302042_011041_, frmSynopptr.txtWSgust24.Text, noWind, True)
