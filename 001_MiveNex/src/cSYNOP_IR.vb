@@ -717,7 +717,9 @@ GET_OUT:
             Dim sr3 As String
             Dim sr5 As String
             'fix
-            If Now.Hour = 23 Then
+            ' At clock hour 23 the 00 term of today's date is the next day's, as its bulletin
+            ' heading is; any other Day or Time is written as set.
+            If Now.Hour = 23 AndAlso CInt(Time) = 0 AndAlso Day = Now.Day Then
                 s = "AAXX " & Format(New Date(Now.Year, Now.Month, Day).AddDays(1).Day, "00") & "00" & iw & " " & StationCode
             Else
                 ' The header is AAXX, then YYGGiw, then the station code. Day 5, Time 12 and iw 1
