@@ -830,11 +830,10 @@ Public Class cSYNOP_IR
         Try
 
             Dim Header_new As String
-            ' This test uses the local clock hour, not Time. At 23 the header is dated to the next
-            ' day with hour 00. AddDays(1) handles the month end, e.g. day 31 in a 31-day month
-            ' gives 01. A Day that does not exist in the current month makes the Date constructor
-            ' throw, which ends in "REP???".
-            If Now.Hour = 23 Then
+            ' At clock hour 23 the 00 term of today's date is dated to the next day; a Day or Time
+            ' set otherwise (the service sets tomorrow's Day for that term) is written as set.
+            ' AddDays(1) handles the month end, e.g. day 31 in a 31-day month gives 01.
+            If Now.Hour = 23 AndAlso CInt(Me.Time) = 0 AndAlso Me.Day = Now.Day Then
                 Header_new = "AAXX " & Format((New Date(Now.Year, Now.Month, Me.Day)).AddDays(1).Day, "00") & "00" & Me.iw & " " & Me.StationCode
                 mduMain.WriteLogStandardReports("AAXX,=" & Format((New Date(Now.Year, Now.Month, Me.Day)).AddDays(1).Day, "00"))
             Else
