@@ -105,9 +105,9 @@ Partial Module MDL_Assign
 
         Try
             ' If _buoy is Nothing or the call rejects the value, the exception is only logged and
-            ' filling of bufr carries on. The -50 and +50 are passed along with the wet-bulb
-            ' value.
-            _buoy.SetParameter(CLS_BUOY.Parameters.S0_QualityControlIndicatorForTime, _TWetBulb, -50, +50)
+            ' filling of bufr carries on. The time quality indicator stays the one typed, as the
+            ' text report took it; the buoy text has no wet-bulb group.
+            _buoy.SetParameter(CLS_BUOY.Parameters.S0_QualityControlIndicatorForTime, frmBuoyptr.txtQt.Text)
         Catch ex As Exception
             WriteLog(" synop Wet Temperature err" & ex.Message)
         End Try
