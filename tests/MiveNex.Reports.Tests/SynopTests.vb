@@ -72,6 +72,38 @@ Public Class SynopTests
         End Using
     End Sub
     <Fact>
+    Public Sub HeadingCarriesTheChosenTermWhateverTheClockHour()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
+                CType(Station.Part(f, "comboTime"), ComboBox).SelectedItem = "12"
+                Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtPressure3h", "884.1", "txtTemp12h", "10.0")
+                Station.Click(f, "btnSynop")
+                Dim lines() As String = CType(Station.Part(f, "txtSynop"), TextBox).Text.Split({vbCrLf}, StringSplitOptions.None)
+                Assert.Equal("AAXX " & Format(Now.Day, "00") & "121", lines(2))
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GustTypedInTheGustHoursGoesIntoTheBufr()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
+                Station.SetText(f, "txtWindDirection", "270", "txtWindSpeed", "5", "txtAirTemperature", "15.2", "txtDewPoint", "5.0",
+                                "txtAirPressure", "885.3", "txtQFF", "1015.2", "txtPressure3h", "884.1", "txtWDgust24", "250", "txtWSgust24", "18")
+                Station.Click(f, "btnSynop")
+                CType(Station.Part(f, "chbxSending"), CheckBox).Checked = False
+                CType(Station.Part(f, "chbxBufr"), CheckBox).Checked = True
+                Station.Click(f, "btnSendSyn")
+                Dim bufr As DataRow = S.Report("SYNOP_BUFR")
+                Assert.True(bufr IsNot Nothing, String.Join("|", catcher.Texts) & S.Logs())
+                ' the gust values are filled at clock hours 20 and 21 only
+                If Now.Hour = 20 OrElse Now.Hour = 21 Then Assert.Equal("18", Station.Value(Station.Decode(CType(bufr("BufrContent"), Byte())), "maximumWindGustSpeed"))
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UpdateSensorsFillsTheLatestReadings()
         S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 2)")
         S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, ChannelName, SensorAliasName, SensorValue, LastValueUpdatedDateTime) VALUES (1, 1, 'CH1', 'Air Temperature', 21.43, GETDATE()), (2, 1, 'CH2', 'Air Pressure', 884.127, GETDATE())")
