@@ -47,6 +47,20 @@ Public Class BuoyTests
     End Sub
 
     <Fact>
+    Public Sub TheBuoyKeptAfterTheBufrStillHoldsTheTypedTimeQualityIndicator()
+        Using catcher As New MsgBoxCatcher, main As New frmMain
+            Station.Modal(Sub() Station.Invoke(main, "mnuSubBouy_Click", Nothing, EventArgs.Empty), "frmBuoyptr",
+                Sub(f)
+                    Station.SetText(f, "txtAirTemperature", "15.2", "txtAirPressure", "1010.3", "txtRH", "50", "txtQll", "1", "txtQt", "2", "txtQAA", "3")
+                    Station.Click(f, "Button1")
+                    Assert.Contains(" 6123/ ", CType(Station.Part(f, "txtReport"), TextBox).Text)
+                    Dim buoy As CLS_BUOY = CType(Station.ProgramType("MDL_Assign").GetField("_buoy").GetValue(Nothing), CLS_BUOY)
+                    Assert.Contains(" 6123/ ", buoy.GenerateReport())
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StationPressureRisingAcross1000hPaCodesARise()
         Dim buoy As New CLS_BUOY
         buoy.SetParameter(CLS_BUOY.Parameters.S1_StationLevelPressure, "1001.0")
