@@ -142,6 +142,11 @@ Public Class EncoderTests
     End Function
 
     <Fact>
+    Public Sub Synop_Heading_CarriesTheDayAndTermSet_WhateverTheClockHour()
+        Assert.StartsWith("AAXX 15121 40754 ", NewSynop("12").GenerateReport())
+    End Sub
+
+    <Fact>
     Public Sub Synop_MainHourWithoutPrecipitation_HeadingSaysGroup6LeftOut()
         Dim groups() As String = NewSynop("06").GenerateReport().Split(" "c)
         Assert.Equal("40754", groups(2))
