@@ -120,7 +120,7 @@ Public Class SensorSetupTests
     End Sub
 
     ''' <summary>"Update" on the named settings form with a ticked sensor's value typed with a decimal comma: the refused save is told.</summary>
-    Private Sub RefusedUpdateIsToldOn(ByVal formName As String)
+    Friend Shared Sub RefusedUpdateIsToldOn(ByVal formName As String)
         Dim f As Form = Station.DefaultForm(formName)
         Try
             Using msg As New MsgBoxCatcher

@@ -74,19 +74,7 @@ Public Class SonatiSettingsTests
     <Fact>
     Public Sub RefusedUpdateIsTold()
         S.Sensors("Old|1|0|1")
-        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
-        Try
-            Using msg As New MsgBoxCatcher
-                f.Show()
-                Dim grid As DataGridView = Station.Part(f, "DGRD")
-                grid.Rows(0).Cells("SSelect").Value = True
-                grid.Rows(0).Cells("SenValue").Value = "2,5"
-                Station.Invoke(f, "btnSensorUpdate_Click", Nothing, EventArgs.Empty)
-                Assert.Equal({Station.Msg("_0174")}, msg.Texts)
-            End Using
-        Finally
-            f.Dispose()
-        End Try
+        SensorSetupTests.RefusedUpdateIsToldOn("frmChannelsSettingSonati")
     End Sub
 
     ''' <summary>After "Reconfigure", a virtual sensor made with the formula builder is stored on the new module with its formula.</summary>
