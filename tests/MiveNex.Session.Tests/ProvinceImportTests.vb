@@ -82,14 +82,18 @@ Public Class ProvinceImportTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ABlankLineInTheProvinceFileDoesNotStopTheProvincesAfterIt()
+    ''' <summary>
+    ''' Imports an empty station list with Province.txt holding the lines (Nothing: no file) until the
+    ''' condition holds on the import form, then puts the shipped file back; returns the import log.
+    ''' </summary>
+    Private Function ImportProvinces(ByVal lines() As String, ByVal done As Func(Of Form, Boolean)) As String
         Dim provinces As String = Path.Combine(Path.GetDirectoryName(GetType(frmLogIn).Assembly.Location), "Province.txt")
         Dim shipped() As Byte = File.ReadAllBytes(provinces)
         Dim list As String = Path.Combine(F.Dir, "no-stations.xml")
         File.WriteAllText(list, "<Stations/>")
+        Dim shown As String = ""
         Try
-            File.WriteAllLines(provinces, {"41:Alborz North:OIAN:x", "", "42:Alborz South:OIAS:y"})
+            If lines Is Nothing Then File.Delete(provinces) Else File.WriteAllLines(provinces, lines)
             Dim errors As New List(Of Exception)
             Open("mnuSubStation_Click", "frmWMOCode",
                 Sub(frm)
@@ -100,45 +104,10 @@ Public Class ProvinceImportTests
                         Ctl(Of OpenFileDialog)(import, "OpenFileDialog1").FileName = list
                         Raise(import, "btnDione_Click")
                         Dim until As DateTime = Now.AddSeconds(20)
-                        Do Until F.Db.Execute("SELECT ProvinceID FROM tblProvinces WHERE ProvinceID = 42").Rows.Count > 0 OrElse Now > until
+                        Do Until done(import) OrElse Now > until
                             Pump(200)
                         Loop
                         Pump(2000)
-                    Catch ex As Exception
-                        errors.Add(ex)
-                    End Try
-                    import.Close()
-                End Sub, setup:=Sub(d) d.On("DialogForm", Sub(dlg) dlg.DialogResult = DialogResult.OK))
-            If errors.Count > 0 Then Throw errors(0)
-            Assert.Equal("OIAN", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 41").Rows(0)(0))
-            Assert.Equal("OIAS", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 42").Rows(0)(0))
-        Finally
-            File.WriteAllBytes(provinces, shipped)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub AMissingProvinceFileIsReportedInTheLog()
-        Dim provinces As String = Path.Combine(Path.GetDirectoryName(GetType(frmLogIn).Assembly.Location), "Province.txt")
-        Dim shipped() As Byte = File.ReadAllBytes(provinces)
-        Dim list As String = Path.Combine(F.Dir, "no-stations.xml")
-        File.WriteAllText(list, "<Stations/>")
-        Dim shown As String = ""
-        Try
-            File.Delete(provinces)
-            Dim errors As New List(Of Exception)
-            Open("mnuSubStation_Click", "frmWMOCode",
-                Sub(frm)
-                    Raise(frm, "Button2_Click")
-                    Pump()
-                    Dim import As Form = DefaultForm("frmInsertProvince")
-                    Try
-                        Ctl(Of OpenFileDialog)(import, "OpenFileDialog1").FileName = list
-                        Raise(import, "btnDione_Click")
-                        Dim until As DateTime = Now.AddSeconds(10)
-                        Do Until Ctl(Of RichTextBox)(import, "txtinfo").Text.Contains("Province.txt") OrElse Now > until
-                            Pump(200)
-                        Loop
                         shown = Ctl(Of RichTextBox)(import, "txtinfo").Text
                     Catch ex As Exception
                         errors.Add(ex)
@@ -146,9 +115,22 @@ Public Class ProvinceImportTests
                     import.Close()
                 End Sub, setup:=Sub(d) d.On("DialogForm", Sub(dlg) dlg.DialogResult = DialogResult.OK))
             If errors.Count > 0 Then Throw errors(0)
-            Assert.Contains("Province.txt", shown)
+            Return shown
         Finally
             File.WriteAllBytes(provinces, shipped)
         End Try
+    End Function
+
+    <Fact>
+    Public Sub ABlankLineInTheProvinceFileDoesNotStopTheProvincesAfterIt()
+        ImportProvinces({"41:Alborz North:OIAN:x", "", "42:Alborz South:OIAS:y"},
+                        Function(import) F.Db.Execute("SELECT ProvinceID FROM tblProvinces WHERE ProvinceID = 42").Rows.Count > 0)
+        Assert.Equal("OIAN", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 41").Rows(0)(0))
+        Assert.Equal("OIAS", F.Db.Execute("SELECT ProvinceCode FROM tblProvinces WHERE ProvinceID = 42").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub AMissingProvinceFileIsReportedInTheLog()
+        Assert.Contains("Province.txt", ImportProvinces(Nothing, Function(import) Ctl(Of RichTextBox)(import, "txtinfo").Text.Contains("Province.txt")))
     End Sub
 End Class
