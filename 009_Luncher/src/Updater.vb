@@ -261,7 +261,7 @@ Public Class Updater
             Try
 
                 Dim GETPROCESS() As Process
-                GETPROCESS = Process.GetProcesses()
+                GETPROCESS = Process.GetProcessesByName("AWS Plus")
                 For Each proc As Process In GETPROCESS
 
                     If proc.ProcessName = "AWS Plus" Then
