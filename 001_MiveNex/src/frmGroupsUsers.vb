@@ -97,7 +97,9 @@ Public Class frmGroupsUsers
             trwUsers.SelectedNode = e.Node
             If e.Node.Parent Is Nothing Then
                 mnuSubNewNodes.Text = "New Group"
+                mnuSubNewNodes.Visible = True
                 mnuSubEditNode.Visible = False
+                mnuSubDeletNode.Visible = False
             ElseIf e.Node.Parent.Parent Is Nothing Then
                 mnuSubNewNodes.Text = "New User"
                 mnuSubNewNodes.Visible = True
