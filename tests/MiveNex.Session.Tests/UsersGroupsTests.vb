@@ -81,6 +81,11 @@ Public Class UsersGroupsTests
                                                 RightClick(frm, Node(frm, "Forecasters", "sara"), "mnuSubEditNode_Click")
                                                 Assert.Equal("s2", F.Db.Execute("SELECT UserPassword FROM tblUser WHERE UserName = 'sara'").Rows(0)(0))
                                                 Assert.DoesNotContain(" s2 ", File.ReadAllText(Path.Combine(F.Dir, "ConfigUsers_40754.txt")))
+                                                ' The root right-clicked after a user offers New Group again and no Delete.
+                                                Raise(frm, "trwUsers_NodeMouseClick", New TreeNodeMouseClickEventArgs(Node(frm), MouseButtons.Right, 1, 0, 0))
+                                                Ctl(Of ContextMenuStrip)(frm, "mnuMainUsersGroups").Close()
+                                                Assert.True(Ctl(Of ToolStripMenuItem)(frm, "mnuSubNewNodes").Available)
+                                                Assert.False(Ctl(Of ToolStripMenuItem)(frm, "mnuSubDeletNode").Available)
                                                 RightClick(frm, Node(frm, "Forecasters"), "mnuSubEditNode_Click")
                                                 Assert.Equal(-1, CInt(F.Db.Execute("SELECT GroupRights FROM tblGroup WHERE GroupName = 'Forecasters'").Rows(0)(0)))
                                                 RightClick(frm, Node(frm, "Forecasters", "sara"), "mnuSubDeletNode_Click")
