@@ -647,7 +647,8 @@ Public Class Updater
             WriteSPLogs("Operation finish" & exename)
             SetRegKey("Software\Lordabex\AWS\Config\Versions", "script", exename & "|")
         Catch ex As Exception
-
+            WriteSPLogs("Error for  " & exename & "  " & ex.Message)
+            flag = True
         End Try
     End Function
     Public Sub WriteLogs(ByVal text As String)
