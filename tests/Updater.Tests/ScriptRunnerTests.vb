@@ -52,6 +52,17 @@ Public Class ScriptRunnerTests
     End Sub
 
     <Fact>
+    Public Sub Script_ThatCannotBeRead_IsLogged()
+        Directory.CreateDirectory(Path.Combine(AppDir, "log"))
+        Dim log As String = Path.Combine(AppDir, "log", "SPLogs_" & Format(Date.Now, "MMdd") & ".txt")
+        File.Delete(log)
+        Using f As New Luncher.Updater
+            f.Parsefile("sp_missing.sql")
+        End Using
+        Assert.Contains("Error for  sp_missing.sql", File.ReadAllText(log))
+    End Sub
+
+    <Fact>
     Public Sub Script_SplitsOnlyAtGoLines_AndRunsTheLastBatch()
         Using db = SqlStandIn.Start()
             TestRegistry.SetConfig("ICSDBConnectionString", db.ConnectionString)
