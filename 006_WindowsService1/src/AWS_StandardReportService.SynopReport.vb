@@ -148,6 +148,9 @@ Partial Public Class AWS_StandardReportService
 
                     End Try
 
+                    ' A report whose header could not be built is not stored, and the run is not
+                    ' marked as done.
+                    If Report_Synop Is Nothing Then Throw New Exception("no synop report")
                     ' The text report id uses the next hour with minutes 00. For example, a run at
                     ' 20:40 gives an id ending in "2100".
                     DatabaseLayer.usp_tblReports_Insert_Automatic(stWmocode, Format(Now.AddHours(+1), "yyyyMMddHH00"), "SYNOP", iSID, Report_Synop, DateTime.Now, True, False, "System", True, ierror)
