@@ -381,7 +381,7 @@ Partial Public Class clsDataBase
         CMD.CommandType = CommandType.StoredProcedure
         Dim ID As Integer = 0
         Try
-            CMD.CommandText = "GetStationCodeByName"
+            CMD.CommandText = "usp_tblSensorTypes_SelectIDByName"
             CMD.Parameters.AddWithValue("@Name", SensorName)
             ' ExecuteScalar gives Nothing when no row comes back, and Convert.ToUInt32 turns that into
             ' 0. A NULL value throws InvalidCastException, and with no Catch here it reaches the caller.

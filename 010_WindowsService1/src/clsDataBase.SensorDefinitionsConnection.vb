@@ -172,7 +172,7 @@ Partial Public Class clsDataBase
         cnn.Open()
         cmd.CommandType = CommandType.StoredProcedure
         Dim SensorTypeID As Integer = 0
-        cmd.CommandText = "GetStationCodeByName"
+        cmd.CommandText = "usp_tblSensorTypes_SelectIDByName"
         cmd.Parameters.AddWithValue("@Name", SensorName)
         ' If there is no result row, ExecuteScalar gives Nothing, which converts to 0. A value
         ' above Integer.MaxValue makes the narrowing to Integer throw OverflowException.
