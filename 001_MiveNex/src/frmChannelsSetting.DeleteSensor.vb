@@ -116,8 +116,8 @@ Partial Public Class frmChannelsSetting
             Dim sw As New StreamWriter(fs)
             Try
                 ' Each field is padded to 30 characters. For example, "WMOCode" (7 chars) gets 23
-                ' spaces. Space throws on a negative count, so any value over 30 characters stops
-                ' the writing at that row.
+                ' spaces. LSet cuts a longer channel or alias name to 30. Space throws on a negative
+                ' count, so any other value over 30 characters stops the writing at that row.
                 sw.WriteLine("WMOCode" + Space(30 - "WMOCode".Length) + _
                              "FK_LoggerModuleID" + Space(30 - "FK_LoggerModuleID".Length) + _
                              "ChannelName" + Space(30 - "ChannelName".Length) + _
@@ -137,9 +137,9 @@ Partial Public Class frmChannelsSetting
                     For i As Integer = 0 To dgdSensors.Rows.Count - 1
                         sw.WriteLine(stWmocode & Space(30 - stWmocode.ToString().Length) & _
                                        dgdSensors.Rows(i).Item("FK_LoggerModuleID") & Space(30 - dgdSensors.Rows(i).Item("FK_LoggerModuleID").ToString().Length) & _
-                                       dgdSensors.Rows(i).Item("ChannelName").ToString() & Space(30 - dgdSensors.Rows(i).Item("ChannelName").ToString().Length) & _
+                                       LSet(dgdSensors.Rows(i).Item("ChannelName").ToString(), 30) & _
                                        dgdSensors.Rows(i).Item("LastValueUpdatedDateTime").ToString() & Space(30 - dgdSensors.Rows(i).Item("LastValueUpdatedDateTime").ToString().Length) & _
-                                       dgdSensors.Rows(i).Item("SensorAliasName").ToString() & Space(30 - dgdSensors.Rows(i).Item("SensorAliasName").ToString().Length) & _
+                                       LSet(dgdSensors.Rows(i).Item("SensorAliasName").ToString(), 30) & _
                                        dgdSensors.Rows(i).Item("MonthlySensorMin").ToString() & Space(30 - dgdSensors.Rows(i).Item("MonthlySensorMin").ToString().Length) & _
                                        dgdSensors.Rows(i).Item("MonthlySensorMax").ToString() & Space(30 - dgdSensors.Rows(i).Item("MonthlySensorMax").ToString().Length) & _
                                        dgdSensors.Rows(i).Item("MeasurementUnit").ToString() & Space(30 - dgdSensors.Rows(i).Item("MeasurementUnit").ToString().Length) & _
