@@ -129,4 +129,30 @@ Public Class SonatiSettingsTests
             f.Dispose()
         End Try
     End Sub
+
+    ''' <summary>A typed channel name longer than 30 characters is cut to its 30-wide field, and the sensor after it is still written to the config file.</summary>
+    <Fact>
+    Public Sub LongChannelNameKeepsConfigFileWhole()
+        S.Sensors("Old|1|0|1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingSonati")
+        Dim longName As String = "Channel name typed well beyond thirty chars"
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                Station.Invoke(f, "btnScan_Click", Nothing, EventArgs.Empty)
+                For Each typeAndName In {({"Temperature", longName}), ({"Air Pressure", "CH2"})}
+                    CType(Station.Part(f, "cmbSentype"), ComboBox).SelectedItem = typeAndName(0)
+                    CType(Station.Part(f, "txtChanelName"), TextBox).Text = typeAndName(1)
+                    Station.Invoke(f, "btnAddVirtual_Click", Nothing, EventArgs.Empty)
+                Next
+                Station.Invoke(f, "btnSensorDel_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal({"Air Temperature", "Air Pressure"}, Stored())
+            Dim rows = File.ReadAllLines(Path.Combine(S.Dir, "ConfigSensors_40754.txt")).Skip(1).ToArray
+            Assert.Equal({longName.Substring(0, 30), "CH2"}, rows.Select(Function(r) Mid(r, 61, 30).Trim))
+            Assert.Equal({"Air Temperature", "Air Pressure"}, rows.Select(Function(r) Mid(r, 121, 30).Trim))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class
