@@ -213,12 +213,12 @@ Partial Public Class frmChannelsSettingEXT
                     DGRD.Rows(i).Cells("SenValue").Value = tblSensor.Rows(i).Item("SensorValue")
                     DGRD.Rows(i).Cells("SenUnit").Value = tblSensor.Rows(i).Item("MeasurementUnit")
                     ' Arithmetic channels take their formula and unit from a separate query, and
-                    ' that unit overrides the one set above. If the query returns no rows, Rows(0)
-                    ' throws and the remaining grid rows stay unfilled.
+                    ' that unit overrides the one set above. If the query returns no rows, the
+                    ' formula shows "-".
                     If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
                     End If
@@ -302,12 +302,11 @@ Partial Public Class frmChannelsSettingEXT
                     DGRD.Rows(i).Cells("SenType").Value = tblSensor.Rows(i).Item("SensorTypeName")
                     DGRD.Rows(i).Cells("SenValue").Value = tblSensor.Rows(i).Item("SensorValue")
                     DGRD.Rows(i).Cells("SenUnit").Value = tblSensor.Rows(i).Item("MeasurementUnit")
-                    ' A missing formula row throws here and, being caught by the outer handler,
-                    ' also skips the alias combo pass below.
+                    ' A missing formula row shows "-".
                     If tblSensor.Rows(i).Item("ChannelName") = "Arithmetic" Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i).Item("JoinSensorType_LoggerModuleID"))
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0).Item("Formula")
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0).Item("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0).Item("Unit")
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
                     End If

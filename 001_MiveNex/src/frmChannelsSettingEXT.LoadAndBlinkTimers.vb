@@ -156,15 +156,15 @@ Partial Public Class frmChannelsSettingEXT
                     ' The comparison ignores case under Option Compare Text.
                     If tblSensor.Rows(i)("ChannelName") = "Arithmetic" Then
 
-                        ' The formula query must return at least one row. Any exception here ends
-                        ' the loop, and later sensors are not added to the grid.
+                        ' If the formula query returns no row, the formula shows "-". Any
+                        ' exception here ends the loop, and later sensors are not added to the grid.
                         mduMain.DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode,
                                                                                                         tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
 
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
                         ' A computed channel shows the unit stored with its formula instead of the
                         ' sensor type's measurement unit.
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("unit")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("unit")
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
                     End If

@@ -119,10 +119,10 @@ Partial Public Class frmChannelsSettingEXT
                     ' Option Compare Text makes this comparison case-insensitive.
                     If tblSensor.Rows(i)("ChannelName") = "Arithmetic" Then
                         DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
-                        ' Only the first formula row is used. If none is returned, the exception
-                        ' ends the loop and the remaining grid rows stay unfilled.
-                        DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
-                        DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
+                        ' Only the first formula row is used. If none is returned, the formula
+                        ' shows "-".
+                        DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
+                        If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
                     Else
                         DGRD.Rows(i).Cells("formula").Value = "-"
                     End If
@@ -194,8 +194,8 @@ Partial Public Class frmChannelsSettingEXT
 
                         If tblSensor.Rows(i)("ChannelName") = "Arithmetic" Then
                             DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(i)("JoinSensorType_LoggerModuleID"))
-                            DGRD.Rows(i).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
-                            DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
+                            DGRD.Rows(i).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
+                            If tblSensor1.Rows.Count > 0 Then DGRD.Rows(i).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
                         Else
                             DGRD.Rows(i).Cells("formula").Value = "-"
                         End If

@@ -84,10 +84,9 @@ Partial Public Class frmChannelsSettingEXT
 
                     DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(_Count)("JoinSensorType_LoggerModuleID"))
 
-                    ' If tblSensor1 has no rows, this throws into the outer Catch. The remaining
-                    ' rows are not loaded and the alias combos are not rebuilt.
-                    DGRD.Rows(_Count).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
-                    DGRD.Rows(_Count).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
+                    ' If tblSensor1 has no rows, the formula shows "-".
+                    DGRD.Rows(_Count).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
+                    If tblSensor1.Rows.Count > 0 Then DGRD.Rows(_Count).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
 
                 Else
                     DGRD.Rows(_Count).Cells("formula").Value = "-"

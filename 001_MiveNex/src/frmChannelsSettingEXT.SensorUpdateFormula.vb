@@ -76,12 +76,11 @@ Partial Public Class frmChannelsSettingEXT
 
                 ' Option Compare Text makes this match case-insensitive. Arithmetic channels take
                 ' their formula and unit from a second query, and that unit replaces the one set
-                ' just above. If that query returns no row, Rows(0) throws and the remaining grid
-                ' rows are not filled.
+                ' just above. If that query returns no row, the formula shows "-".
                 If tblSensor.Rows(j)("ChannelName") = "Arithmetic" Then
                     DatabaseLayer.usp_tblJoinSensorType_LoggerModule_SelectAll_ArithmeticFormul(tblSensor1, stWmocode, tblSensor.Rows(j)("JoinSensorType_LoggerModuleID"))
-                    DGRD.Rows(j).Cells("formula").Value = tblSensor1.Rows(0)("Formula")
-                    DGRD.Rows(j).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
+                    DGRD.Rows(j).Cells("formula").Value = If(tblSensor1.Rows.Count > 0, tblSensor1.Rows(0)("Formula"), "-")
+                    If tblSensor1.Rows.Count > 0 Then DGRD.Rows(j).Cells("SenUnit").Value = tblSensor1.Rows(0)("Unit")
                 Else
                     DGRD.Rows(j).Cells("formula").Value = "-"
 
