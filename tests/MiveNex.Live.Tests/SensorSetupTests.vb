@@ -17,6 +17,7 @@ Public Class SensorSetupTests
         S.Db.Execute("UPDATE tblJoinSensorType_LoggerModule SET FK_LoggerModuleID = 4075400")
         S.Db.Execute("DELETE FROM tblFormula")
         SetConfig("ManualInpit", "False")
+        SetConfig("ManualInpit", "False", "Ext")
     End Sub
 
     Private Function Stored(ByVal column As String) As List(Of String)
@@ -82,6 +83,24 @@ Public Class SensorSetupTests
         Sensors("Air Temperature|8|21.5|1", "Hail|17|0|1")
         S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
         ManualInputAddsTheOtherThreeTo("frmChannelsSettingEXT")
+    End Sub
+
+    ''' <summary>Ticking manual input on the extension logger's settings with an arithmetic sensor that has no formula: its formula shows "-" and the rows after it are shown.</summary>
+    <Fact>
+    Public Sub ExtManualInputWithAFormulaLessArithmeticSensorShowsEveryRow()
+        Sensors("Air Temperature|8|21.5|1", "Calc|4|0|1", "RH|2|40|1")
+        S.Db.Execute("UPDATE tblJoinSensorType_LoggerModule SET ChannelName = 'Arithmetic' WHERE JoinSensorType_LoggerModuleID = 2")
+        S.Db.Execute("UPDATE tblLoggerModules SET Ext_Module = 1")
+        Dim f As Form = Station.DefaultForm("frmChannelsSettingEXT")
+        Try
+            Using msg As New MsgBoxCatcher
+                f.Show()
+                CType(Station.Part(f, "chbxManualInpit"), CheckBox).Checked = True
+                Assert.Equal(Enumerable.Repeat("-", 7), Shown(f, "formula"))
+            End Using
+        Finally
+            f.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
