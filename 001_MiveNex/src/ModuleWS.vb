@@ -943,7 +943,7 @@ Public Module ModuleWS
 #Region "SUNSHINE"
     ''' <summary>
     ''' Counts today's samples whose beam estimate (Radiation - Diffused) / SNA exceeds 120, where
-    ''' SNA is the sine-of-elevation term computed below. Each counted sample adds one sampling
+    ''' SNA is the sine-of-elevation term at the sample's time. Each counted sample adds one sampling
     ''' interval in seconds, and the sum is returned in hours to 0.1. Example: 30 samples x 600 s =
     ''' 18000 s gives 5.0 h. An empty table makes the last-row log throw, and the function then
     ''' returns "".
@@ -998,7 +998,7 @@ Public Module ModuleWS
                     K = (360 / 365) * (DOY - 81)
                     DR = 23.45 * Math.Sin(K * J)
 
-                    GMT = ((Now.Hour * 60) + Now.Minute) / 60 + stGMT 'In Iran
+                    GMT = ((CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Hour * 60) + CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Minute) / 60 + stGMT 'In Iran
                     LoCt = 15 * stGMT
                     ' Eot is in minutes. LSAT adds 4 minutes per degree between the zone meridian
                     ' and the station longitude.

@@ -560,9 +560,9 @@ Public Module ModuleWS
 
     ''' <summary>
     ''' Sunshine hours since midnight. Each row whose Radiation minus Diffused, divided by the angle
-    ''' factor, exceeds 120 adds one logging period in seconds. The sum is returned in hours rounded
-    ''' to 0.1, so 36 such rows of 600 s give 6.0. Declared without a type, it returns a Double, or
-    ''' "" on failure.
+    ''' factor at its sample time, exceeds 120 adds one logging period in seconds. The sum is
+    ''' returned in hours rounded to 0.1, so 36 such rows of 600 s give 6.0. Declared without a type,
+    ''' it returns a Double, or "" on failure.
     ''' </summary>
     Public Function SUNSHINE()
 
@@ -633,7 +633,7 @@ Public Module ModuleWS
                     Dim L0m As Double = 15 * GMT
 
                     Dim H_hour_angle1 As Double = 4 * (stLongtude - L0m) + ET 'H_hour_angle Hours displaced the true local time==SolarTime>>>> Azimuth Angle &Hour angle page12
-                    Dim SolarTime_X As Double = (18 + GMT) + H_hour_angle1 / 60 'SolarTime_X actual time of solar noon,5 minutes difference with 12,x=processor variable
+                    Dim SolarTime_X As Double = (CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Hour + CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Minute / 60 + GMT) + H_hour_angle1 / 60 'SolarTime_X local solar time of the row's sample,x=processor variable
                     Dim H_hour_angle2 As Double = (SolarTime_X - 12) * 15
                     'why 15degree? because =(1hour×15degree),earth has rotates once a day through 15degree arc/day >>>> 360degree/24conventional hour=15degree/hour
 
