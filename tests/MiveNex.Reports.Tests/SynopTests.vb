@@ -129,6 +129,37 @@ Public Class SynopTests
     End Sub
 
     <Fact>
+    Public Sub SunshineTakesTheSunAtEachSamplesOwnTime()
+        ' At latitude 0 and longitude 90 - 15 x the sample's hour, its local solar time is 06:00: the
+        ' sun on the horizon, so Radiation - Diffused = 10 counts one 600 s period. At the fill's clock
+        ' time, 6 to 7 hours on, the sun is high and it would not (before 00:35 the two are too close).
+        Dim t0 As DateTime = If(Now.Hour >= 7, Today.AddHours(Now.Hour - 6), Today.AddSeconds(10))
+        Dim at As String = "'" & Format(t0, "yyyy-MM-dd HH:mm:ss") & "'"
+        S.Db.Execute("INSERT INTO tblLoggerModules (LoggerModuleID, WMOCode, LoggerModuleName, ChannelNumber) VALUES (1, 40754, 'M1', 2)")
+        S.Db.Execute("INSERT INTO tblJoinSensorType_LoggerModule (JoinSensorType_LoggerModuleID, FK_LoggerModuleID, ChannelName, SensorAliasName) VALUES (7, 1, 'CH1', 'Radiation'), (8, 1, 'CH2', 'Diffused')")
+        S.Db.Execute("INSERT INTO tblSamplings (WMOCode, Fk_JoinSensorType_LoggerModuleID, Value, SampleDateTime) VALUES (40754, 7, 10, " & at & "), (40754, 8, 0, " & at & ")")
+        Dim lat As Object = Station.ProgramType("mdlConfig").GetField("stLattittude").GetValue(Nothing)
+        Dim lng As Object = Station.ProgramType("mdlConfig").GetField("stLongtude").GetValue(Nothing)
+        Try
+            Using catcher As New MsgBoxCatcher, main As New frmMain
+                Station.OnForm(main, "tsSynop_Click", "frmSynopptr", Sub(f)
+                    Station.SetField("mdlConfig", "stLattittude", "0")
+                    Station.SetField("mdlConfig", "stLongtude", CStr(90 - 15 * t0.Hour))
+                    Station.Click(f, "btnRefresh")
+                    Dim sunshine As String = CType(Station.Part(f, "txtSunshine"), TextBox).Text
+                    Assert.True(sunshine = "0.2", sunshine & " h from a sample at " & at & ", filled at " & Now.ToString("HH:mm"))
+                End Sub)
+            End Using
+        Finally
+            S.Db.Execute("DELETE FROM tblSamplings WHERE Fk_JoinSensorType_LoggerModuleID IN (7, 8)")
+            S.Db.Execute("DELETE FROM tblJoinSensorType_LoggerModule")
+            S.Db.Execute("DELETE FROM tblLoggerModules")
+            Station.SetField("mdlConfig", "stLattittude", lat)
+            Station.SetField("mdlConfig", "stLongtude", lng)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FocusedEntryBoxShowsItsTextEnlarged()
         Using catcher As New MsgBoxCatcher, main As New frmMain
             Station.Invoke(main, "tsSynop_Click", Nothing, EventArgs.Empty)
