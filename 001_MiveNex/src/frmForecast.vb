@@ -34,9 +34,9 @@ Public Class frmForecast
             ' selected and no station list is built.
             cmbProvince.SelectedItem = mdlConfig.GetRegKey("Software\Lordabex\AWS\Config", "ProvinceName")
         Catch ex As Exception
-            ' Reached only when something above throws. With an empty province list this line
-            ' throws in turn, and nothing here catches it.
-            cmbProvince.SelectedIndex = 0
+            ' Reached only when something above throws. With an empty province list nothing is
+            ' selected.
+            If cmbProvince.Items.Count > 0 Then cmbProvince.SelectedIndex = 0
         End Try
         ' NEWPRODUCTSPATH is joined to the file name with no separator, so the stored value must
         ' end with a backslash. For example, a stored C:\Products\ gives
