@@ -62,6 +62,22 @@ Public Class ForecastTests
         Open("mnuForcast_Click", "frmForecast", Sub(frm) Pump())
         Assert.Equal(18.0, CDbl(F.Db.Execute("SELECT Max_Temperature FROM tblForecastWeathers WHERE WMOCode = 40754 AND Term_Of_Forecast = 24").Rows(0)(0)))
     End Sub
+
+    <Fact>
+    Public Sub WhenTheProvinceListCannotBeReadTheForecastStillOpensAndImports()
+        Dim products As String = Path.Combine(F.Dir, "products-noprovinces")
+        Directory.CreateDirectory(products)
+        WriteGz(Path.Combine(products, "Forecast24.TXT.gz"), "code,time,min,max,ws1,wc1,ws2,wc2,ws3,wc3,ws4,wc4,ws5,wc5,ws6,weather",
+                "40754,2026-12-17 00:00:00,7,21,Fog,then,Clear,and,Calm,with,Frost,later,Breeze,and,Haze,1")
+        SetConfig("NEWPRODUCTSPATH", products & "/")
+        F.Db.Execute("DROP PROCEDURE usp_tblProvinces_SelectAll")
+        Try
+            Open("mnuForcast_Click", "frmForecast", Sub(frm) Pump())
+        Finally
+            F.Db.Execute(File.ReadAllText(Path.Combine(RepoRoot(), "db", "procs", "usp_tblProvinces_SelectAll.sql")))
+        End Try
+        Assert.Equal(21.0, CDbl(F.Db.Execute("SELECT Max_Temperature FROM tblForecastWeathers WHERE WMOCode = 40754 AND Term_Of_Forecast = 24").Rows(0)(0)))
+    End Sub
 End Class
 
 ''' <summary>The psychrometric calculator (frmMohasebati, opened from the METAR form's "Computational").</summary>
