@@ -998,7 +998,8 @@ Public Module ModuleWS
                     K = (360 / 365) * (DOY - 81)
                     DR = 23.45 * Math.Sin(K * J)
 
-                    GMT = ((CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Hour * 60) + CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Minute) / 60 + stGMT 'In Iran
+                    Dim SampleTime As Date = tblSensors_Main_Ref1.Rows(i)("SampleDateTime")
+                    GMT = ((SampleTime.Hour * 60) + SampleTime.Minute) / 60 + stGMT 'In Iran
                     LoCt = 15 * stGMT
                     ' Eot is in minutes. LSAT adds 4 minutes per degree between the zone meridian
                     ' and the station longitude.

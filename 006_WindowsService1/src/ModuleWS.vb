@@ -633,7 +633,8 @@ Public Module ModuleWS
                     Dim L0m As Double = 15 * GMT
 
                     Dim H_hour_angle1 As Double = 4 * (stLongtude - L0m) + ET 'H_hour_angle Hours displaced the true local time==SolarTime>>>> Azimuth Angle &Hour angle page12
-                    Dim SolarTime_X As Double = (CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Hour + CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime")).Minute / 60 + GMT) + H_hour_angle1 / 60 'SolarTime_X local solar time of the row's sample,x=processor variable
+                    Dim SampleTime As Date = CDate(tblSensors_Main_Ref1.Rows(i)("SampleDateTime"))
+                    Dim SolarTime_X As Double = (SampleTime.Hour + SampleTime.Minute / 60 + GMT) + H_hour_angle1 / 60 'SolarTime_X local solar time of the row's sample,x=processor variable
                     Dim H_hour_angle2 As Double = (SolarTime_X - 12) * 15
                     'why 15degree? because =(1hour×15degree),earth has rotates once a day through 15degree arc/day >>>> 360degree/24conventional hour=15degree/hour
 
